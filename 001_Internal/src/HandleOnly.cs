@@ -1,0 +1,7 @@
+/// <summary>
+/// Wraps a single handle.
+/// </summary>
+internal struct HandleOnly
+{
+    public akp Handle;
+}

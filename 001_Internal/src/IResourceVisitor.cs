@@ -1,0 +1,9 @@
+/// <summary>
+/// Visits items and reports how many there are.
+/// </summary>
+internal interface IResourceVisitor
+{
+    void Visit(vd item);
+
+    int GetCount();
+}

@@ -1,0 +1,10 @@
+using System.Security;
+/// <summary>
+/// Three ints in declaration order.
+/// </summary>
+internal struct Int3Record2
+{
+    public int First;
+    public int Second;
+    public int Third;
+}

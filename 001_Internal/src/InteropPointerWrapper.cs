@@ -1,0 +1,23 @@
+using System;
+using System.Runtime.InteropServices;
+
+[Guid("c0bfa96c-e089-44fb-8eaf-26f8796190da")]
+public sealed class InteropPointerWrapper : InteropPointerBase<IInteropInterface>
+    {
+        public InteropPointerWrapper(IntPtr kPpv) : base(kPpv)
+        {
+        }
+        
+        /// <summary>
+        /// Explicit cast; a zero pointer yields null instead of a wrapper, so callers must check
+        /// the result.
+        /// </summary>
+        public static explicit operator InteropPointerWrapper(IntPtr kPpv)
+        {
+            if (kPpv == IntPtr.Zero)
+            {
+                return null;
+            }
+            return new InteropPointerWrapper(kPpv);
+        }
+    }

@@ -1,0 +1,17 @@
+using System.Security;
+/// <summary>
+/// Width, height and depth with the mip count, format and the usage, bind, CPU access and misc flag
+/// values.
+/// </summary>
+public struct SubresourceInfo
+{
+    public int Width;
+    public int Height;
+    public int Depth;
+    public int MipLevels;
+    public anl Format;
+    public nf Usage;
+    public amg BindFlags;
+    public he CpuAccessFlags;
+    public adg MiscFlags;
+}

@@ -1,0 +1,4 @@
+Partial Class FloatControl
+    Inherits System.Windows.Forms.Form
+
+End Class

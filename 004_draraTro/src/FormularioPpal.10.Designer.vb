@@ -1,0 +1,59 @@
+Partial Class FormularioPpal
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents RibbonStrucaxis As System.Windows.Forms.RibbonButton
+    Friend WithEvents RibbonStrucauxline As System.Windows.Forms.RibbonButton
+    Friend WithEvents RibbonPanel34 As System.Windows.Forms.RibbonPanel
+    Friend WithEvents RibbonButton10 As System.Windows.Forms.RibbonButton
+    Friend WithEvents RibbonStrucaddbeam As System.Windows.Forms.RibbonButton
+    Friend WithEvents RibbonStrucaddcol As System.Windows.Forms.RibbonButton
+    Friend WithEvents RibbonButton17 As System.Windows.Forms.RibbonButton
+    Friend WithEvents TS_Snap_End As ToolStripButton
+    Friend WithEvents TS_Snap_Perp As ToolStripButton
+    Friend WithEvents TS_Snap_Mid As ToolStripButton
+    Friend WithEvents TS_Snap_Inter As ToolStripButton
+    Friend WithEvents TS_Snap_Center As ToolStripButton
+    Friend WithEvents TS_LabelStruc_General As ToolStripLabel
+    Friend WithEvents RibbonStruclevels As RibbonButton
+    Friend WithEvents RibbonSeparator36 As RibbonSeparator
+    Friend WithEvents RibbonStructaddwall As RibbonButton
+    Friend WithEvents RibbonStructaddfloor As RibbonButton
+    Friend WithEvents RibbonPanel37 As System.Windows.Forms.RibbonPanel
+    Friend WithEvents RibbonStrucmove As System.Windows.Forms.RibbonButton
+    Friend WithEvents Ribbonstruccopy As System.Windows.Forms.RibbonButton
+    Friend WithEvents RibbonStrucmirror As System.Windows.Forms.RibbonButton
+    Friend WithEvents RibbonStructrim As System.Windows.Forms.RibbonButton
+    Friend WithEvents RibbonStrucscale As System.Windows.Forms.RibbonButton
+    Friend WithEvents RibbonStrucerase As System.Windows.Forms.RibbonButton
+    Friend WithEvents RibbonSeparator37 As System.Windows.Forms.RibbonSeparator
+    Friend WithEvents RibbonButton29 As System.Windows.Forms.RibbonButton
+    Friend WithEvents RibbonStrucaddcut As System.Windows.Forms.RibbonButton
+    Friend WithEvents RibbonPanel38 As System.Windows.Forms.RibbonPanel
+    Friend WithEvents RibbonStrucSelecc As System.Windows.Forms.RibbonButton
+    Friend WithEvents RibbonSeparator38 As System.Windows.Forms.RibbonSeparator
+    Friend WithEvents RibbonStrucSections As System.Windows.Forms.RibbonButton
+    Friend WithEvents RibbonSeparator33 As System.Windows.Forms.RibbonSeparator
+    Friend WithEvents RibbonStrucdivide As System.Windows.Forms.RibbonButton
+    Friend WithEvents RibbonStrucjoin As System.Windows.Forms.RibbonButton
+    Friend WithEvents ToolStripSeparator33 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripStrucLabels As System.Windows.Forms.ToolStripButton
+    Friend WithEvents RibbonStrucverticalsections As System.Windows.Forms.RibbonButton
+    Friend WithEvents RibbonStruchorizontalsections As System.Windows.Forms.RibbonButton
+    Friend WithEvents RibbonSeparator34 As System.Windows.Forms.RibbonSeparator
+    Friend WithEvents RibbonStrucsteelsections As System.Windows.Forms.RibbonButton
+    Friend WithEvents RibbonStrucmaterials As System.Windows.Forms.RibbonButton
+    Friend WithEvents RibbonSeparator39 As System.Windows.Forms.RibbonSeparator
+    Friend WithEvents RibbonStrucselectbypick As System.Windows.Forms.RibbonButton
+    Friend WithEvents RibbonStrucselectbybox As System.Windows.Forms.RibbonButton
+    Friend WithEvents ToolTipStrucHighlightPreSeleccion As System.Windows.Forms.ToolStripButton
+
+    Friend WithEvents RibbonSeparator40 As System.Windows.Forms.RibbonSeparator
+    Friend WithEvents RibbonStrucmeasure As System.Windows.Forms.RibbonButton
+    Friend WithEvents RibbonStrucaddaligneddim As RibbonButton
+    Friend WithEvents RibbonStrucaddlineardim As RibbonButton
+    Friend WithEvents ToolStripButtonVertex As ToolStripButton
+    Friend WithEvents EstructuraMenuStrip As ContextMenuStrip
+    Friend WithEvents RibbonStruccancel As ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator34 As ToolStripSeparator
+    Friend WithEvents RibbonStrucselectbypick2 As ToolStripMenuItem
+End Class

@@ -1,0 +1,51 @@
+Partial Class FormularioPpal
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents EstribosColumnasDG As System.Windows.Forms.DataGridView
+    Friend WithEvents RibbonTabELVER As System.Windows.Forms.RibbonTab
+    Friend WithEvents RibbonPanel19 As System.Windows.Forms.RibbonPanel
+    Friend WithEvents RibbonHideColPlan As System.Windows.Forms.RibbonButton
+    Friend WithEvents RibbonSwitchColPlan As System.Windows.Forms.RibbonButton
+    Friend WithEvents RibbonPanel20 As System.Windows.Forms.RibbonPanel
+    Friend WithEvents RibbonZinColPlan As System.Windows.Forms.RibbonButton
+    Friend WithEvents RibbonZoutColPlan As System.Windows.Forms.RibbonButton
+    Friend WithEvents RibbonZextColPlan As System.Windows.Forms.RibbonButton
+    Friend WithEvents RibbonPanel21 As System.Windows.Forms.RibbonPanel
+    Friend WithEvents RibbonAumentarEscalaCol As System.Windows.Forms.RibbonButton
+    Friend WithEvents RibbonReducirEscalaCol As System.Windows.Forms.RibbonButton
+    Friend WithEvents RibbonPanel23 As System.Windows.Forms.RibbonPanel
+    Friend WithEvents RibbonColActual As System.Windows.Forms.RibbonComboBox
+    Friend WithEvents RibbonCambiarNombreCol As System.Windows.Forms.RibbonButton
+    Friend WithEvents RibbonPanel22 As System.Windows.Forms.RibbonPanel
+    Friend WithEvents RibbonAddCol As System.Windows.Forms.RibbonButton
+    Friend WithEvents RibbonPanel24 As System.Windows.Forms.RibbonPanel
+    Friend WithEvents RibbonGrupoColActual As System.Windows.Forms.RibbonComboBox
+    Friend WithEvents RibbonAgruparColumna As System.Windows.Forms.RibbonButton
+    Friend WithEvents RibbonPanel25 As System.Windows.Forms.RibbonPanel
+    Friend WithEvents RibbonColYCoordLB As System.Windows.Forms.RibbonLabel
+    Friend WithEvents RibbonPanel26 As System.Windows.Forms.RibbonPanel
+    Friend WithEvents RibbonColSeccion As System.Windows.Forms.RibbonButton
+    Friend WithEvents RibbonPanel27 As System.Windows.Forms.RibbonPanel
+    Friend WithEvents RibbonColDXF As System.Windows.Forms.RibbonButton
+    Friend WithEvents RibbonDisCol As System.Windows.Forms.RibbonButton
+    Friend WithEvents RibbonDeleteCol As System.Windows.Forms.RibbonButton
+    Friend WithEvents RibbonDCcolumn As System.Windows.Forms.RibbonButton
+    Friend WithEvents RibbonSeparator18 As System.Windows.Forms.RibbonSeparator
+    Friend WithEvents RibbonDisenoColumna As System.Windows.Forms.RibbonButton
+    Friend WithEvents RibbonDisCortanteCol As System.Windows.Forms.RibbonButton
+    Friend WithEvents RibbonPrintCol As System.Windows.Forms.RibbonButton
+    Friend WithEvents RibbonPrintAllCol As System.Windows.Forms.RibbonButton
+    Friend WithEvents RibbonSeparator4 As System.Windows.Forms.RibbonSeparator
+    Friend WithEvents RibbonCantidadesCol As System.Windows.Forms.RibbonButton
+    Friend WithEvents ClickDerechoEsquemaCol As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents ToolStripAnadirPisoArriba As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator7 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripEliminarPisoCol As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripEliminarVigaCol As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents AceroT2ColumnasPanel As CustomPanel
+    Friend WithEvents CantidadColUD As System.Windows.Forms.NumericUpDown
+    Friend WithEvents Label18 As Label
+    Friend WithEvents RibbonButton3D1 As RibbonButton
+    Friend WithEvents RibbonButton3D2 As RibbonButton
+    Friend WithEvents RefLongColumnasMenuStrip As ContextMenuStrip
+End Class

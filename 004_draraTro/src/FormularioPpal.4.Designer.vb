@@ -1,0 +1,52 @@
+Partial Class FormularioPpal
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents ToolStripMenuItem1 As ToolStripMenuItem
+    Friend WithEvents MostrarOcultarBordesDeEstribosTSCol As ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator4 As ToolStripSeparator
+    Friend WithEvents AgregarEstriboColToolStrip As ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator5 As ToolStripSeparator
+    Friend WithEvents MostrarEstriboColToolStrip As ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator6 As ToolStripSeparator
+    Friend WithEvents DuplicarEstriboColToolStrip As ToolStripMenuItem
+    Friend WithEvents EliminarEstriboColToolStrip As ToolStripMenuItem
+    Friend WithEvents CentrarEstriboColToolStrip As ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator9 As ToolStripSeparator
+    Friend WithEvents UbicarArribaEstriboColToolStrip As ToolStripMenuItem
+    Friend WithEvents UbicarAbajoEstriboColToolStrip As ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator11 As ToolStripSeparator
+    Friend WithEvents ToolStripMenuItem16 As ToolStripMenuItem
+    Friend WithEvents BordeCentroBordeColToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents CentroColToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator13 As ToolStripSeparator
+    Friend WithEvents EliminarTodoEstriboColToolStrip As ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator14 As ToolStripSeparator
+    Friend WithEvents AgregarRefuerzoColToolStrip As ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator15 As ToolStripSeparator
+    Friend WithEvents MostrarEnCuadroRefuerzoColToolStrip As ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator16 As ToolStripSeparator
+    Friend WithEvents DuplicarRefColToolStrip As ToolStripMenuItem
+    Friend WithEvents EliminarRefColToolStrip As ToolStripMenuItem
+    Friend WithEvents CentrarRefColToolStrip As ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator17 As ToolStripSeparator
+    Friend WithEvents Gancho90InfToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents Gancho90SupToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator18 As ToolStripSeparator
+    Friend WithEvents AnclarAbajoToolStrip As ToolStripMenuItem
+    Friend WithEvents AnclarArribaToolStrip As ToolStripMenuItem
+    Friend WithEvents Label19 As Label
+    Friend WithEvents RemoveColBeam As Button
+    Friend WithEvents RibbonRefLongCol As System.Windows.Forms.RibbonButton
+    Friend WithEvents RibbonRefTransCol As System.Windows.Forms.RibbonButton
+    Friend WithEvents RibbonSeparator14 As System.Windows.Forms.RibbonSeparator
+    Friend WithEvents PlantaColumnasMenuStrip As ContextMenuStrip
+    Friend WithEvents AbrirEnNuevaVentanaPlantaCol As ToolStripMenuItem
+    Friend WithEvents RibbonsSOLI_COL As System.Windows.Forms.RibbonButton
+    Friend WithEvents RibbonSeparator15 As System.Windows.Forms.RibbonSeparator
+    Friend WithEvents EditarCoordenadasToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator10 As ToolStripSeparator
+    Friend WithEvents VerSuperficieDeInteracciónUbicaciónSuperiorToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents VerSuperficieDeInteracciónUbicaciónInferiorToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents AceroTransversalColocado2Lb As Label
+    Friend WithEvents AceroTransversalRequerido2Lb As Label
+End Class

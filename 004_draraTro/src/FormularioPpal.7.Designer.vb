@@ -1,0 +1,64 @@
+Partial Class FormularioPpal
+    Inherits System.Windows.Forms.Form
+
+
+    Friend WithEvents Fila As DataGridViewTextBoxColumn
+    Friend WithEvents T_R As DataGridViewTextBoxColumn
+    Friend WithEvents CantidadE As DataGridViewTextBoxColumn
+    Friend WithEvents Diametro1 As DataGridViewTextBoxColumn
+    Friend WithEvents Separacion As DataGridViewTextBoxColumn
+    Friend WithEvents Ramas As DataGridViewTextBoxColumn
+    Friend WithEvents Diametro2 As DataGridViewTextBoxColumn
+    Friend WithEvents XoE As DataGridViewTextBoxColumn
+    Friend WithEvents TipoE As DataGridViewComboBoxColumn
+    Friend WithEvents XfE As DataGridViewTextBoxColumn
+    Friend WithEvents AporteTorsion As DataGridViewTextBoxColumn
+    Friend WithEvents RibbonCF_EstaCol As RibbonButton
+    Friend WithEvents RibbonCF_TodasCol As RibbonButton
+    Friend WithEvents ToolStripSeparator12 As ToolStripSeparator
+    Friend WithEvents SeleccionMultipleDeVigasToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents RibbonReplicarEspacioDeTrabajo As RibbonButton
+    Friend WithEvents RibbonEspacioDeTrabajoVigas As RibbonButton
+    Friend WithEvents RibbonCopiarAlRango As RibbonButton
+    Friend WithEvents RibbonETABS_COL19 As RibbonButton
+    Friend WithEvents ToolStripSeparator23 As ToolStripSeparator
+    Friend WithEvents VerificarColumnaFuerteVigaDebilDeEsteNudoToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents RibbonPanel29 As RibbonPanel
+    Friend WithEvents RibbonButtonList3 As RibbonButtonList
+    Friend WithEvents RibbonItemGroup1 As RibbonItemGroup
+    Friend WithEvents RibbonDescriptionMenuItem3 As RibbonDescriptionMenuItem
+    Friend WithEvents RibbonButton3 As RibbonButton
+    Friend WithEvents RibbonButton4 As RibbonButton
+    Friend WithEvents RibbonItemGroup2 As RibbonItemGroup
+    Friend WithEvents MainMenu As Button
+    Friend WithEvents SideMenu As Panel
+    Friend WithEvents RibbonTabCloud As RibbonTab
+    Friend WithEvents CloudFileView As ListView
+    Friend WithEvents ImageListCloud As ImageList
+    Friend WithEvents RibbonPanel30 As RibbonPanel
+    Friend WithEvents RibbonButtonDownload As RibbonButton
+    Friend WithEvents RibbonButtonAbrirCloud As RibbonButton
+    Friend WithEvents RibbonButtonDeleteCloud As RibbonButton
+    Friend WithEvents RibbonButtonShare As RibbonButton
+    Friend WithEvents RibbonSeparator7 As RibbonSeparator
+    Friend WithEvents RibbonButtonUpload As RibbonButton
+    Friend WithEvents RibbonLabelStorage As RibbonLabel
+    Friend WithEvents RibbonLabelUsed As RibbonLabel
+    Friend WithEvents RibbonLabelAvailable As RibbonLabel
+    Friend WithEvents RibbonSeparator8 As RibbonSeparator
+    Friend WithEvents RibbonLabelDetails As RibbonLabel
+    Friend WithEvents RibbonLabelDescription As RibbonLabel
+    Friend WithEvents RibbonLabelsizeDate As RibbonLabel
+    Friend WithEvents RibbonButtonRefreshCloud As RibbonButton
+    Friend WithEvents RibbonSeparator10 As RibbonSeparator
+    Friend WithEvents LateralMenu As TabControl
+    Friend WithEvents MenuTab1 As TabPage
+    Friend WithEvents TabPage12 As TabPage
+    Friend WithEvents FileMenu As Panel
+    Friend WithEvents HideLateralMenu As Button
+    Friend WithEvents Panel7 As Panel
+    Friend WithEvents PictureBox1 As PictureBox
+    Friend WithEvents Label41 As Label
+    Friend WithEvents MensajeAdicional As RichTextBox
+    Friend WithEvents ToLabel As Label
+End Class

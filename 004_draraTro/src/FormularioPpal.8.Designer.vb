@@ -1,0 +1,53 @@
+Partial Class FormularioPpal
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents RibbonPesoDetalle1 As Windows.Forms.RibbonButton
+    Friend WithEvents ToolStripSeparator24 As Windows.Forms.ToolStripSeparator
+    Friend WithEvents NotaViga As Windows.Forms.ToolStripMenuItem
+    Friend WithEvents EliminarNotaViga As Windows.Forms.ToolStripMenuItem
+    Friend WithEvents RibbonActualizarDeflexiones As Windows.Forms.RibbonButton
+    Friend WithEvents RibbonLimitesDeflexiones As Windows.Forms.RibbonButton
+    Friend WithEvents RibbonPanel31 As Windows.Forms.RibbonPanel
+    Friend WithEvents RibbonObservacionesVigas As Windows.Forms.RibbonButton
+    Friend WithEvents RibbonVerApuntes As Windows.Forms.RibbonButton
+    Friend WithEvents RibbonSeparator9 As Windows.Forms.RibbonSeparator
+    Friend WithEvents RibbonVerTodasLasNotas As Windows.Forms.RibbonButton
+    Friend WithEvents RibbonPanel32 As Windows.Forms.RibbonPanel
+    Friend WithEvents RibbonNotasVer As Windows.Forms.RibbonButton
+    Friend WithEvents RibbonEditarNotasVer As Windows.Forms.RibbonButton
+    Friend WithEvents RibbonSeparator24 As Windows.Forms.RibbonSeparator
+    Friend WithEvents RibbonVerNotasVert As Windows.Forms.RibbonButton
+    Friend WithEvents BeamPlanTab As Windows.Forms.TabControl
+    Friend WithEvents BeamESContainer As Windows.Forms.TabPage
+    Friend WithEvents BeamContainer As Windows.Forms.TabPage
+    Friend WithEvents ES_BeamPlan_Context As Windows.Forms.ContextMenuStrip
+    Friend WithEvents MostrarNombresDeVigasCreadasToolStripMenuItem As Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MostrarNombresDeVigasSinCrearToolStripMenuItem As Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator25 As Windows.Forms.ToolStripSeparator
+    Friend WithEvents CajaDeSeleccionToolStripMenuItem As Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SeleccionarConClicToolStripMenuItem As Windows.Forms.ToolStripMenuItem
+    Friend WithEvents BeamPickSeleccion As Windows.Forms.Button
+    Friend WithEvents BeamCajaSeleccion As Windows.Forms.Button
+    Friend WithEvents SelectionTimer_ES As Windows.Forms.Timer
+    Public WithEvents Model1 As devDept.Eyeshot.Model
+    Friend WithEvents ToolStripSeparator26 As Windows.Forms.ToolStripSeparator
+    Friend WithEvents UnirVigasToolStripMenuItem As Windows.Forms.ToolStripMenuItem
+    Friend WithEvents InvertirExtremosToolStripMenuItem2 As Windows.Forms.ToolStripMenuItem
+    Friend WithEvents EditarCoordenadasDeEstePisoToolStripMenuItem As Windows.Forms.ToolStripMenuItem
+    Friend WithEvents EditarTodasLasCoordenadasToolStripMenuItem As Windows.Forms.ToolStripMenuItem
+    Friend WithEvents EditarPisoDeVigaSeleccionadaToolStripMenuItem As Windows.Forms.ToolStripMenuItem
+    Friend WithEvents VerEnVistaTradicionalToolStripMenuItem As Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator27 As Windows.Forms.ToolStripSeparator
+    Friend WithEvents EditarEjesToolStripMenuItem2 As Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator28 As Windows.Forms.ToolStripSeparator
+    Friend WithEvents RangoDeTrabajoToolStripMenuItem As Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator29 As Windows.Forms.ToolStripSeparator
+    Friend WithEvents RibbonSeparator25 As Windows.Forms.RibbonSeparator
+    Friend WithEvents RibbonBeamAnalysis As Windows.Forms.RibbonButton
+    Friend WithEvents RibbonSeparator26 As Windows.Forms.RibbonSeparator
+    Friend WithEvents RibbonSeparator29 As Windows.Forms.RibbonSeparator
+    Friend WithEvents RibbonSeparator27 As Windows.Forms.RibbonSeparator
+    Friend WithEvents RibbonSeparator28 As Windows.Forms.RibbonSeparator
+    Friend WithEvents RibbonAddOnTop As Windows.Forms.RibbonButton
+    Friend WithEvents GroupBox15 As Windows.Forms.GroupBox
+End Class

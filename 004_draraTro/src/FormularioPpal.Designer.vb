@@ -1,0 +1,55 @@
+Partial Class FormularioPpal
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents InferiorRB As System.Windows.Forms.RadioButton
+    Friend WithEvents SuperiorRB As System.Windows.Forms.RadioButton
+    Friend WithEvents Label63 As System.Windows.Forms.Label
+    Friend WithEvents Label64 As System.Windows.Forms.Label
+    Friend WithEvents Label65 As System.Windows.Forms.Label
+    Friend WithEvents Abscisa2 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents Label66 As System.Windows.Forms.Label
+    Friend WithEvents Abscisa1 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents CantidadUD As System.Windows.Forms.NumericUpDown
+    Friend WithEvents RenglonBeamUpDown As System.Windows.Forms.NumericUpDown
+    Friend WithEvents FilaRBeamUpDown As System.Windows.Forms.NumericUpDown
+    Friend WithEvents Traslapo2_Horizontal_Lb As System.Windows.Forms.Label
+    Friend WithEvents Traslapo1_Horizontal_Lb As System.Windows.Forms.Label
+    Friend WithEvents ToolStripSeparator54 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents AdicionarVanoALaDerechaToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents AdicionarVanoALaIzquierdaToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MoveAllRBeams As Button
+    Friend WithEvents RemoveStirrup As Button
+    Friend WithEvents AddStirrup As Button
+    Friend WithEvents ToolStripSeparator55 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents EstribosToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents UbicarALaIzquierdaToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents UbicarALaDerechaToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents CentrarEstriboToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents MostrarOcultarBordesDeEstribosTS As ToolStripMenuItem
+    Friend WithEvents MostrarEnCuadroDeEstribosToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator56 As ToolStripSeparator
+    Friend WithEvents DuplicarEstribosTS As ToolStripMenuItem
+    Friend WithEvents EliminarEstribosTS As ToolStripMenuItem
+    Friend WithEvents AgregarEstribosToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator57 As ToolStripSeparator
+    Friend WithEvents ToolStripSeparator59 As ToolStripSeparator
+    Friend WithEvents ToolStripSeparator58 As ToolStripSeparator
+    Friend WithEvents ToolStripSeparator60 As ToolStripSeparator
+    Friend WithEvents DistribuirEstribosAutomaticamenteToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents BordeCentroBordeToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents CentroToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents CentroBordeToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents BordeCentroToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents EstribosDeBordeToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents EstribosDeCentroToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator61 As ToolStripSeparator
+    Friend WithEvents ToolStripSeparator62 As ToolStripSeparator
+    Friend WithEvents EliminarEstribosDelVanoToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents Label71 As Label
+    Friend WithEvents Label73 As Label
+    Friend WithEvents Label72 As Label
+    Friend WithEvents BeamActualS As TabPage
+    Friend WithEvents UnitsLabel As ToolStripStatusLabel
+    Friend WithEvents Label74 As Label
+    Friend WithEvents Label75 As Label
+End Class

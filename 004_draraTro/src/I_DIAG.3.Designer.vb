@@ -1,0 +1,57 @@
+Partial Class I_DIAG
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents MP As System.Windows.Forms.Button
+    Friend WithEvents Refuerzo_dropdown As System.Windows.Forms.ToolStripDropDownButton
+    Friend WithEvents LibreToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ArregloCircularToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ArregloRectangularToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Seccion_dropdown As System.Windows.Forms.ToolStripDropDownButton
+    Friend WithEvents RectangularToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CircularToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents IrregularToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripDropDownButton1 As System.Windows.Forms.ToolStripDropDownButton
+    Friend WithEvents RectangularToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CircularToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents IrregularToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator4 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents GroupBox2 As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupBox5 As System.Windows.Forms.GroupBox
+    Friend WithEvents CambiarTamañoDelTextoToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents OcultarTextosDeBarrasInferiores As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ConvertirBarrasInferioresA2EnEquivalentesEnMMToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MymaxLB As System.Windows.Forms.Label
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents MxmaxLB As System.Windows.Forms.Label
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents MaxCLB As System.Windows.Forms.Label
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents AddZC As System.Windows.Forms.ToolStripButton
+    Friend WithEvents MomentCurvature As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator5 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents Open As System.Windows.Forms.ToolStripButton
+    Friend WithEvents Save As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator6 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ReportDLG As System.Windows.Forms.OpenFileDialog
+    Friend WithEvents ToolStripSeparator7 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents DCLB As System.Windows.Forms.Label
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents SelectionTimer As System.Windows.Forms.Timer
+    Friend WithEvents ToolStripSeparator8 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents CopyBar As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MoveBar As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MirrorBar As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DeleteBar As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Cpanel As CustomPanel
+    Friend WithEvents Undo As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator9 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents SplitContainer1 As System.Windows.Forms.SplitContainer
+    Friend WithEvents DesignButton As System.Windows.Forms.ToolStripButton
+    Friend WithEvents StressLB As System.Windows.Forms.Label
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents TypeBar As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents VcmaxLB As System.Windows.Forms.Label
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents ToolStripStatusLabel1 As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents UnitsLB As System.Windows.Forms.ToolStripStatusLabel
+End Class

@@ -1,0 +1,55 @@
+Partial Class SeccionElementoVertical
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents Approve As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripLabel1 As System.Windows.Forms.ToolStripLabel
+    Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripSeparator8 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents MCoordinates As System.Windows.Forms.ToolStripLabel
+    Friend WithEvents StatusLabel As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents GroupBox2 As System.Windows.Forms.GroupBox
+    Friend WithEvents FastAddHook As System.Windows.Forms.Button
+    Friend WithEvents HDataGrid As System.Windows.Forms.DataGridView
+    Friend WithEvents Contenedor1 As System.Windows.Forms.SplitContainer
+    Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
+    Friend WithEvents TotalBarrasLB As System.Windows.Forms.Label
+    Friend WithEvents RDataGrid As System.Windows.Forms.DataGridView
+    Friend WithEvents FastAdd As System.Windows.Forms.Button
+    Friend WithEvents SectioGB As System.Windows.Forms.GroupBox
+    Friend WithEvents ClickDerechoSeccion As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents CambiarTamañoDeTextoToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MostrarEnMiniaturaToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents StatusStrip As System.Windows.Forms.StatusStrip
+    Friend WithEvents AddHook2 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStrip As System.Windows.Forms.ToolStrip
+    Friend WithEvents Copy As System.Windows.Forms.ToolStripButton
+    Friend WithEvents BarTypes As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripDropDownButton1 As System.Windows.Forms.ToolStripDropDownButton
+    Friend WithEvents LibreToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ArregloRectangularToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ArregloCircularToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents AddHook As System.Windows.Forms.ToolStripButton
+    Friend WithEvents Crear As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents EliminarBarra As System.Windows.Forms.Button
+    Friend WithEvents EliminarGancho As System.Windows.Forms.Button
+    Friend WithEvents Estribos As System.Windows.Forms.ToolStripButton
+    Friend WithEvents Zin As System.Windows.Forms.ToolStripButton
+    Friend WithEvents Zout As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ZoomAll As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator3 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents EliminarSeccion As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripDropDownButton2 As System.Windows.Forms.ToolStripDropDownButton
+    Friend WithEvents EditarPuntosToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents EditarDimensionesToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SelectionTimer As System.Windows.Forms.Timer
+    Friend WithEvents ToolStripSeparator4 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents CopyBar As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MoveBar As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MirrorBar As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DeleteBar As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TypeBar As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SectionContainer As System.Windows.Forms.Panel
+    Friend WithEvents Cpanel As draraTro.CustomPanel
+    Friend WithEvents ToolStripSeparator5 As System.Windows.Forms.ToolStripSeparator
+End Class

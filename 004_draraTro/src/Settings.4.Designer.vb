@@ -1,0 +1,75 @@
+Partial Class Settings
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents MenuStrip1 As System.Windows.Forms.MenuStrip
+    Friend WithEvents ArchivoToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents AbrirConfiguracionToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents GuardarConfiguracionToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+
+    Friend WithEvents FolderBrowserDialog1 As System.Windows.Forms.FolderBrowserDialog
+    Friend WithEvents CUSTOMTT As System.Windows.Forms.ToolTip
+    Friend WithEvents ToolTip1 As System.Windows.Forms.ToolTip
+
+    Friend WithEvents TabPage5 As TabPage
+    Friend WithEvents GroupBox20 As GroupBox
+    Friend WithEvents Label37 As Label
+    Friend WithEvents Tolerancia2 As TextBox
+    Friend WithEvents SetTolerance As Button
+    Friend WithEvents Label35 As Label
+    Friend WithEvents Tolerancia1 As TextBox
+    Friend WithEvents TempFilesGB As GroupBox
+    Friend WithEvents DeleteFiles As Button
+    Friend WithEvents SetPath As Button
+    Friend WithEvents TempLocationLB As Label
+    Friend WithEvents RutaSysvar As TextBox
+    Friend WithEvents GroupBoxChecks As GroupBox
+    Friend WithEvents CheckStirrupCB As CheckBox
+    Friend WithEvents TabPage3 As TabPage
+    Friend WithEvents TabControlSettings As TabControl
+    Friend WithEvents TabPage7 As TabPage
+    Friend WithEvents Dist1Vigas As NumericUpDown
+    Friend WithEvents Label52 As Label
+    Friend WithEvents SubrayarVigaCB As CheckBox
+    Friend WithEvents PictureBox1 As PictureBox
+    Friend WithEvents Label51 As Label
+    Friend WithEvents CajasViga As CheckBox
+    Friend WithEvents CajaAEjeViga As NumericUpDown
+    Friend WithEvents BEAMAXIS1 As RadioButton
+    Friend WithEvents Label47 As Label
+    Friend WithEvents BEAMAXIS2 As RadioButton
+    Friend WithEvents RadioEjeViga As NumericUpDown
+    Friend WithEvents PictureBox2 As PictureBox
+    Friend WithEvents Label33 As Label
+    Friend WithEvents HatchVigas As CheckBox
+    Friend WithEvents SuaveVigasUD As NumericUpDown
+    Friend WithEvents AlturaCajaViga As NumericUpDown
+    Friend WithEvents Label28 As Label
+    Friend WithEvents SuavizarCajaVigas As CheckBox
+    Friend WithEvents TabPage8 As TabPage
+    Friend WithEvents DistanciaVerticalCotasVigasUD As NumericUpDown
+    Friend WithEvents CotaTraslapoVigasCB As CheckBox
+    Friend WithEvents OmitirCotaBeamUD As NumericUpDown
+    Friend WithEvents Label53 As Label
+    Friend WithEvents CotaRefVigasCB As CheckBox
+    Friend WithEvents Label54 As Label
+    Friend WithEvents SeccionesvigasCB As CheckBox
+    Friend WithEvents AcotarCoordenadasVigaCB As CheckBox
+    Friend WithEvents TramosFCvigasCB As CheckBox
+    Friend WithEvents AcotarEjesVigas As CheckBox
+    Friend WithEvents AcotarLucesApoyosCB As CheckBox
+    Friend WithEvents AlturaFlechaEstribosUD As NumericUpDown
+    Friend WithEvents Label58 As Label
+    Friend WithEvents Label56 As Label
+    Friend WithEvents CajaACotaRefInfUD As NumericUpDown
+    Friend WithEvents CajaACotaRefSupUD As NumericUpDown
+    Friend WithEvents Label57 As Label
+    Friend WithEvents EscalaSeccionesVigaUD As NumericUpDown
+    Friend WithEvents GanchoFalsoViga As RadioButton
+    Friend WithEvents Label55 As Label
+    Friend WithEvents GanchoRealViga As RadioButton
+    Friend WithEvents Label32 As Label
+    Friend WithEvents GanchoFalsoVigaUD As NumericUpDown
+    Friend WithEvents SeparacionBarrasVigas As NumericUpDown
+    Friend WithEvents MostrarEstribosVigaCB As CheckBox
+    Friend WithEvents Label31 As Label
+End Class
