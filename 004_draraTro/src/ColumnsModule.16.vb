@@ -32,17 +32,17 @@ Partial Module ColumnsModule
 					' 0.
 					If RType = 0 Then
 						If col = 2 Then
-							ReinfColocado = ReinfColocado & DG.Rows(row).Cells(col).Value / IDUnitsConv.Item(8) & ","
+							ReinfColocado = ReinfColocado & DG.Rows(row).Cells(col).Value / IDUnitsConv(8) & ","
 						ElseIf col = 3 Then
-							ReinfColocado = ReinfColocado & DG.Rows(row).Cells(col).Value / IDUnitsConv.Item(0) & ","
+							ReinfColocado = ReinfColocado & DG.Rows(row).Cells(col).Value / IDUnitsConv(0) & ","
 						Else
 							ReinfColocado = ReinfColocado & DG.Rows(row).Cells(col).Value & ","
 						End If
 					Else
 						If col = 2 Then
-							ReinfColocado = ReinfColocado & DG.Rows(row).Cells(col).Value / IDUnitsConv.Item(7) & ","
+							ReinfColocado = ReinfColocado & DG.Rows(row).Cells(col).Value / IDUnitsConv(7) & ","
 						ElseIf col = 4 Or col = 5 Then
-							ReinfColocado = ReinfColocado & DG.Rows(row).Cells(col).Value / IDUnitsConv.Item(0) & ","
+							ReinfColocado = ReinfColocado & DG.Rows(row).Cells(col).Value / IDUnitsConv(0) & ","
 						Else
 							ReinfColocado = ReinfColocado & DG.Rows(row).Cells(col).Value & ","
 
@@ -110,14 +110,14 @@ Partial Module ColumnsModule
             Dim xStr() As String = Split(Av_Vertical(9, ColumnIndex), "-")
             Dim i As Integer
             For i = FormularioPpal.ColGeomDG.RowCount - 1 To 0 Step -1
-                DGLX = DGLX & FormularioPpal.ColGeomDG.Rows(i).Cells(1).Value / IDUnitsConv.Item(0) & ","
+                DGLX = DGLX & FormularioPpal.ColGeomDG.Rows(i).Cells(1).Value / IDUnitsConv(0) & ","
             Next
 
             If DGLX <> Nothing Then DGLX = DGLX.Remove(DGLX.Length - 1)
 
             For i = FormularioPpal.ColGeomDG.RowCount - 1 To 1 Step -2
                 DGYZ = DGYZ & FormularioPpal.ColGeomDG.Rows(i).Cells(0).Value & ","
-                r0 = r0 & FormularioPpal.ColGeomDG.Rows(i - 1).Cells(2).Value / IDUnitsConv.Item(5) & ","
+                r0 = r0 & FormularioPpal.ColGeomDG.Rows(i - 1).Cells(2).Value / IDUnitsConv(5) & ","
 
                 ' The first token is a 1-based position in the current column's row 9 split on
                 ' "-". For example, "2 ..." picks its second item.

@@ -235,7 +235,7 @@ lbl:
 
                         confinement = ConfinamientoDialog.AutoReBarLayout
 
-                        For Bar = 0 To UBound(confinement, 1) Step 3
+                        For Bar As Integer = 0 To UBound(confinement, 1) Step 3
                             If CDbl(SrcTypContNumCol(0)) > CDbl(SrcTypContNumCol(1)) Then
                                 ' A bar closer than D_end to both ends counts only at the first
                                 ' end, because of the ElseIf.
@@ -272,7 +272,7 @@ lbl:
                         DisX = BornBarsX(PisoCont) - SrcTypContNumCol(0) / 200
                         DisY = BornBarsY(PisoCont) - SrcTypContNumCol(1) / 200
 
-                        For Bar = 0 To UBound(confinement, 1) Step 3
+                        For Bar As Integer = 0 To UBound(confinement, 1) Step 3
 
                             If CDbl(SrcTypContNumCol(0)) > CDbl(SrcTypContNumCol(1)) Then
                                 If confinement(Bar) - DisX < D_end Then

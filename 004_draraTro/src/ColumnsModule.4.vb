@@ -15,7 +15,7 @@ Partial Module ColumnsModule
         Dim Piso As String
         Dim PreviousStory As String
         Dim i, j, k As Long
-        Dim fEtabs As New StreamReader(SysVar(10) & "CSheet4.txt")
+        Dim fEtabs As New StreamReader(CStr(SysVar(10)) & "CSheet4.txt")
         Dim linea As String
         Dim separar() As String
         Dim temporal As Long = 1
@@ -38,7 +38,7 @@ Partial Module ColumnsModule
         ' For SAP22, the distinct first fields of the design sheet CSheet7 decide which frames of
         ' CSheet3 are read as columns.
         If SAP22 = True Then
-            fEtabs = New StreamReader(SysVar(10) & "CSheet7.txt")
+            fEtabs = New StreamReader(CStr(SysVar(10)) & "CSheet7.txt")
             Do While fEtabs.Peek <> -1
                 linea = fEtabs.ReadLine
                 separar = Split(linea, vbTab)
@@ -48,7 +48,7 @@ Partial Module ColumnsModule
             Loop
         End If
 
-        fEtabs = New StreamReader(SysVar(10) & "CSheet4.txt")
+        fEtabs = New StreamReader(CStr(SysVar(10)) & "CSheet4.txt")
 
         Do While fEtabs.Peek <> -1
             linea = fEtabs.ReadLine
@@ -69,7 +69,7 @@ Partial Module ColumnsModule
             temporal = temporal + 1
         Loop
 
-        fEtabs = New StreamReader(SysVar(10) & "CSheet2.txt")
+        fEtabs = New StreamReader(CStr(SysVar(10)) & "CSheet2.txt")
         ' MatEtabs holds nodes. Column 0 is left unfilled, then each line adds one column with the
         ' node name in row 0 and three numbers in rows 1 to 3. Dividing by 1 turns each field into
         ' a number and throws on non-numeric text.
@@ -108,7 +108,7 @@ Partial Module ColumnsModule
                 ' Etabs18 sections come from up to three optional files: circles, rectangles and
                 ' other shapes. temporal runs across all three, so their rows follow on in Sec.
                 If My.Computer.FileSystem.FileExists(SysVar(10) & "CSheet5.1.txt") Then
-                    fEtabs = New StreamReader(SysVar(10) & "CSheet5.1.txt")
+                    fEtabs = New StreamReader(CStr(SysVar(10)) & "CSheet5.1.txt")
                     Do While fEtabs.Peek <> -1
                         linea = fEtabs.ReadLine
                         separar = Split(linea, vbTab)
@@ -150,7 +150,7 @@ Partial Module ColumnsModule
                 End If
 
                 If My.Computer.FileSystem.FileExists(SysVar(10) & "CSheet5.2.txt") Then
-                    fEtabs = New StreamReader(SysVar(10) & "CSheet5.2.txt")
+                    fEtabs = New StreamReader(CStr(SysVar(10)) & "CSheet5.2.txt")
                     Do While fEtabs.Peek <> -1
                         linea = fEtabs.ReadLine
                         separar = Split(linea, vbTab)
@@ -184,7 +184,7 @@ Partial Module ColumnsModule
                 End If
 
                 If My.Computer.FileSystem.FileExists(SysVar(10) & "CSheet5.3.txt") Then
-                    fEtabs = New StreamReader(SysVar(10) & "CSheet5.3.txt")
+                    fEtabs = New StreamReader(CStr(SysVar(10)) & "CSheet5.3.txt")
                     Do While fEtabs.Peek <> -1
                         linea = fEtabs.ReadLine
                         separar = Split(linea, vbTab)
@@ -209,7 +209,7 @@ Partial Module ColumnsModule
 
             ElseIf SAP22 Then
 
-                fEtabs = New StreamReader(SysVar(10) & "CSheet5.txt")
+                fEtabs = New StreamReader(CStr(SysVar(10)) & "CSheet5.txt")
 
                 Do While fEtabs.Peek <> -1
                     linea = fEtabs.ReadLine
@@ -250,7 +250,7 @@ Partial Module ColumnsModule
 
             Else
                 'Not ETABS 18 or SAP 22
-                fEtabs = New StreamReader(SysVar(10) & "CSheet5.txt")
+                fEtabs = New StreamReader(CStr(SysVar(10)) & "CSheet5.txt")
 
                 Do While fEtabs.Peek <> -1
                     linea = fEtabs.ReadLine
@@ -301,7 +301,7 @@ Partial Module ColumnsModule
                 ReDim DesignForcesNames(ColsInSap.Count + 1, 3)
             End If
 
-            fEtabs = New StreamReader(SysVar(10) & "CSheet3.txt")
+            fEtabs = New StreamReader(CStr(SysVar(10)) & "CSheet3.txt")
 
             Do While fEtabs.Peek <> -1
                 linea = fEtabs.ReadLine
@@ -378,7 +378,7 @@ Partial Module ColumnsModule
 
 
             If CSheetRange(1) > 0 Then
-                fEtabs = New StreamReader(SysVar(10) & "CSheet1.txt")
+                fEtabs = New StreamReader(CStr(SysVar(10)) & "CSheet1.txt")
                 Do While fEtabs.Peek <> -1
                     linea = fEtabs.ReadLine
                     separar = Split(linea, vbTab)
@@ -409,7 +409,7 @@ Partial Module ColumnsModule
 
 
             temporal = 1
-            fEtabs = New StreamReader(SysVar(10) & "CSheet7.txt")
+            fEtabs = New StreamReader(CStr(SysVar(10)) & "CSheet7.txt")
             ReDim DiseñoEtabs(CSheetRange(7) + 2, 8)
             Dim controlcheck As Boolean
             Do While fEtabs.Peek <> -1
@@ -761,7 +761,7 @@ LOOK:               For i2 As Integer = 1 To UBound(ColumnConection, 1)
                     GC.Collect()
                     GC.WaitForPendingFinalizers()
                 Catch ex As Exception
-                    fEtabs = New StreamReader(SysVar(10) & "CSheet6.txt")
+                    fEtabs = New StreamReader(CStr(SysVar(10)) & "CSheet6.txt")
                     Do While fEtabs.Peek <> -1
                         linea = fEtabs.ReadLine
                         ReDim Preserve datalines(temporal)

@@ -30,16 +30,16 @@ Partial Module DibujoRefuerzo
 
         If gancho = True Then
             'Greater Extra Length in Terms of the diameter.
-            Greater = DataRCB.ganchos(BarNum)
+            Greater = ColumnsModule.ganchos(BarNum)
         Else
             Greater = 0
         End If
 
         ' The array grows by one before each record, so records start at index 1. That matches
         ' ExcelData row i in ExportRbar, where row 0 holds the headers.
-        ReDim Preserve DataRCB.VRWeight(UBound(DataRCB.VRWeight) + 1)
+        ReDim Preserve ColumnsModule.VRWeight(UBound(ColumnsModule.VRWeight) + 1)
 
-        If DataRCB.GroupDraw = MsgBoxResult.Yes Then
+        If ColumnsModule.GroupDraw = MsgBoxResult.Yes Then
             ' If the user chose to label with a number of the drawings "Draw with number"
             ' all the group counting will be drawn in the CAD program
             ' Ex: 0608(4)
@@ -60,11 +60,11 @@ Partial Module DibujoRefuerzo
         If DobleG Then
             ' ExportRbar reads exactly six fields in this order. The weight uses the unrounded
             ' longitud, and Greater is only reported.
-            DataRCB.VRWeight(UBound(DataRCB.VRWeight)) = Cantidad & ";" & DataRCB.NotacionRefuerzo(BarNum) & _
+            ColumnsModule.VRWeight(UBound(ColumnsModule.VRWeight)) = Cantidad & ";" & ColumnsModule.NotacionRefuerzo(BarNum) & _
                 ";" & Math.Round(longitud, 1) & ";" & Greater & "x2" & ";" & _
                 PesoBars(BarNum) * Cantidad * longitud * MultiplicationFactor & ";" & Elements
         Else
-            DataRCB.VRWeight(UBound(DataRCB.VRWeight)) = Cantidad & ";" & DataRCB.NotacionRefuerzo(BarNum) & _
+            ColumnsModule.VRWeight(UBound(ColumnsModule.VRWeight)) = Cantidad & ";" & ColumnsModule.NotacionRefuerzo(BarNum) & _
                ";" & Math.Round(longitud, 1) & ";" & Greater & ";" &
                PesoBars(BarNum) * Cantidad * longitud * MultiplicationFactor & ";" & Elements
         End If
@@ -85,7 +85,7 @@ Partial Module DibujoRefuerzo
         Dim Elements As String
 
 
-        If DataRCB.GroupDraw = MsgBoxResult.Yes Then
+        If ColumnsModule.GroupDraw = MsgBoxResult.Yes Then
             ' If the user chose to label with a number of the drawings "Draw with number"
             ' all the group counting will be drawn in the CAD program
             ' Ex: 0608(4)
@@ -102,16 +102,16 @@ Partial Module DibujoRefuerzo
 
             ' A foundation record has eight fields. The 0 fills the slot exported as "Cantidad en
             ' el nudo".
-            ReDim Preserve DataRCB.TRWeight(UBound(DataRCB.TRWeight) + 1)
+            ReDim Preserve ColumnsModule.TRWeight(UBound(ColumnsModule.TRWeight) + 1)
 
             'Contains all the references in terms of the same Bar's Number and the same quantity of Hooks.
-            DataRCB.TRWeight(UBound(DataRCB.TRWeight)) = Seccion & ";" & "Fundación" & ";" & cantidad & ";" & g1 & ";" & _
-                        g2 & ";" & DataRCB.NotacionRefuerzo(num) & ";" & 0 & ";" & Elements
+            ColumnsModule.TRWeight(UBound(ColumnsModule.TRWeight)) = Seccion & ";" & "Fundación" & ";" & cantidad & ";" & g1 & ";" & _
+                        g2 & ";" & ColumnsModule.NotacionRefuerzo(num) & ";" & 0 & ";" & Elements
 
             'Contains all the references and all information of the transversal reinforcement.
-            ReDim Preserve DataRCB.TRWeight2(UBound(DataRCB.TRWeight2) + 1)
-            DataRCB.TRWeight2(UBound(DataRCB.TRWeight2)) = Seccion & ";" & "Fundación" & ";" & cantidad & ";" & g1 & ";" & _
-                        g2 & ";" & DataRCB.NotacionRefuerzo(num) & ";" & 0 & ";" & Elements
+            ReDim Preserve ColumnsModule.TRWeight2(UBound(ColumnsModule.TRWeight2) + 1)
+            ColumnsModule.TRWeight2(UBound(ColumnsModule.TRWeight2)) = Seccion & ";" & "Fundación" & ";" & cantidad & ";" & g1 & ";" & _
+                        g2 & ";" & ColumnsModule.NotacionRefuerzo(num) & ";" & 0 & ";" & Elements
 
         Else
             'If the reinforcement selected is a beam or a column.
@@ -120,19 +120,19 @@ Partial Module DibujoRefuerzo
             If Viga = False And Fundacion = False Then
                 'If the reinforcement is a column
 
-                ReDim Preserve DataRCB.TRWeight(UBound(DataRCB.TRWeight) + 1)
+                ReDim Preserve ColumnsModule.TRWeight(UBound(ColumnsModule.TRWeight) + 1)
 
                 'Contains all the references in terms of the same Bar's Number and the same quantity of Hooks.
-                DataRCB.TRWeight(UBound(DataRCB.TRWeight)) = Seccion & ";" & nivel & ";" & cantidad & ";" & g1 & ";" & _
-                            g2 & ";" & DataRCB.NotacionRefuerzo(num) & ";"
+                ColumnsModule.TRWeight(UBound(ColumnsModule.TRWeight)) = Seccion & ";" & nivel & ";" & cantidad & ";" & g1 & ";" & _
+                            g2 & ";" & ColumnsModule.NotacionRefuerzo(num) & ";"
 
                 ' A column record ends in ";" with only seven fields. It needs a later call with
                 ' Viga = True to complete it.
-                ReDim Preserve DataRCB.TRWeight2(UBound(DataRCB.TRWeight2) + 1)
+                ReDim Preserve ColumnsModule.TRWeight2(UBound(ColumnsModule.TRWeight2) + 1)
 
                 'Contains all the references and all information of the transversal reinforcement. 
-                DataRCB.TRWeight2(UBound(DataRCB.TRWeight2)) = Seccion & ";" & nivel & ";" & cantidad & ";" & g1 & ";" & _
-                            g2 & ";" & DataRCB.NotacionRefuerzo(num) & ";"
+                ColumnsModule.TRWeight2(UBound(ColumnsModule.TRWeight2)) = Seccion & ";" & nivel & ";" & cantidad & ";" & g1 & ";" & _
+                            g2 & ";" & ColumnsModule.NotacionRefuerzo(num) & ";"
             End If
 
             ' No new entry is added here. The beam's cantidad (exported as "Cantidad en el nudo")
@@ -142,9 +142,9 @@ Partial Module DibujoRefuerzo
                 'If the reinforcement is a beam.
 
                 'Contains all the references in terms of the same Bar's Number and the same quantity of Hooks.
-                DataRCB.TRWeight(UBound(DataRCB.TRWeight)) = DataRCB.TRWeight(UBound(DataRCB.TRWeight)) & cantidad & ";" & Elements
+                ColumnsModule.TRWeight(UBound(ColumnsModule.TRWeight)) = ColumnsModule.TRWeight(UBound(ColumnsModule.TRWeight)) & cantidad & ";" & Elements
                 'Contains all the references and all information of the transversal reinforcement.
-                DataRCB.TRWeight2(UBound(DataRCB.TRWeight2)) = DataRCB.TRWeight2(UBound(DataRCB.TRWeight2)) & cantidad & ";" & Elements
+                ColumnsModule.TRWeight2(UBound(ColumnsModule.TRWeight2)) = ColumnsModule.TRWeight2(UBound(ColumnsModule.TRWeight2)) & cantidad & ";" & Elements
 
             End If
 
@@ -159,45 +159,45 @@ Partial Module DibujoRefuerzo
             'Do nothing
         Else
             'INSERT IN REINFORCEMENT AMOUNTS
-            If UBound(DataRCB.TRWeight) > UBound(DataRCB.VRWeight) Then
+            If UBound(ColumnsModule.TRWeight) > UBound(ColumnsModule.VRWeight) Then
                 ' Rows follow the longer of the two lists. Columns 0-5 are longitudinal, column 6
                 ' stays empty as a separator, and columns 7-14 are transverse.
-                ReDim DataRCB.ExcelData(UBound(DataRCB.TRWeight), 14)
+                ReDim ColumnsModule.ExcelData(UBound(ColumnsModule.TRWeight), 14)
             Else
-                ReDim DataRCB.ExcelData(UBound(DataRCB.VRWeight), 14)
+                ReDim ColumnsModule.ExcelData(UBound(ColumnsModule.VRWeight), 14)
             End If
 
-            DataRCB.ExcelData(0, 0) = "Cantidad"
-            DataRCB.ExcelData(0, 1) = "Diámetro de la barra"
-            DataRCB.ExcelData(0, 2) = "Longitud (m)"
-            DataRCB.ExcelData(0, 3) = "Longitud de gancho (m)"
-            DataRCB.ExcelData(0, 4) = "Peso total (kg)"
-            DataRCB.ExcelData(0, 5) = "Elemento(s)"
-            DataRCB.ExcelData(0, 7) = "Sección"
-            DataRCB.ExcelData(0, 8) = "Nivel"
-            DataRCB.ExcelData(0, 9) = "Cantidad de estribos"
-            DataRCB.ExcelData(0, 10) = "Ganchos en h"
-            DataRCB.ExcelData(0, 11) = "Ganchos en b"
-            DataRCB.ExcelData(0, 12) = "Diámetro del estribo"
-            DataRCB.ExcelData(0, 13) = "Cantidad en el nudo"
-            DataRCB.ExcelData(0, 14) = "Elemento(s)"
+            ColumnsModule.ExcelData(0, 0) = "Cantidad"
+            ColumnsModule.ExcelData(0, 1) = "Diámetro de la barra"
+            ColumnsModule.ExcelData(0, 2) = "Longitud (m)"
+            ColumnsModule.ExcelData(0, 3) = "Longitud de gancho (m)"
+            ColumnsModule.ExcelData(0, 4) = "Peso total (kg)"
+            ColumnsModule.ExcelData(0, 5) = "Elemento(s)"
+            ColumnsModule.ExcelData(0, 7) = "Sección"
+            ColumnsModule.ExcelData(0, 8) = "Nivel"
+            ColumnsModule.ExcelData(0, 9) = "Cantidad de estribos"
+            ColumnsModule.ExcelData(0, 10) = "Ganchos en h"
+            ColumnsModule.ExcelData(0, 11) = "Ganchos en b"
+            ColumnsModule.ExcelData(0, 12) = "Diámetro del estribo"
+            ColumnsModule.ExcelData(0, 13) = "Cantidad en el nudo"
+            ColumnsModule.ExcelData(0, 14) = "Elemento(s)"
 
             Dim Aux As Object
-            For i = 1 To UBound(DataRCB.VRWeight)
-                Aux = Split(DataRCB.VRWeight(i), ";")
+            For i = 1 To UBound(ColumnsModule.VRWeight)
+                Aux = Split(ColumnsModule.VRWeight(i), ";")
                 For j = 0 To 5
-                    DataRCB.ExcelData(i, j) = Aux(j)
+                    ColumnsModule.ExcelData(i, j) = Aux(j)
                 Next
             Next
-            For i = 1 To UBound(DataRCB.TRWeight)
-                Aux = Split(DataRCB.TRWeight(i), ";")
+            For i = 1 To UBound(ColumnsModule.TRWeight)
+                Aux = Split(ColumnsModule.TRWeight(i), ";")
                 ' Each transverse record must split into at least eight fields.
                 For j = 0 To 7
-                    DataRCB.ExcelData(i, j + 7) = Aux(j)
+                    ColumnsModule.ExcelData(i, j + 7) = Aux(j)
                 Next
             Next
             FormularioPpal.Consola.AppendText("Exportando cantidades, por favor espere" & vbNewLine)
-            DataRCB.ExportToExcel("REINFORCEMENT AMOUNT", 1)
+            ColumnsModule.ExportToExcel("REINFORCEMENT AMOUNT", 1)
         End If
     End Sub
 
@@ -211,7 +211,7 @@ Partial Module DibujoRefuerzo
         ''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''
 
         Dim Resultado As String = ""
-        Dim Dist As Double = DataRCB.SysVar(4)
+        Dim Dist As Double = ColumnsModule.SysVar(4)
         Dim bc As Double
         If bc / 2 < Dist Then Dist = bc / 2
 
@@ -238,20 +238,20 @@ Partial Module DibujoRefuerzo
 
             ' Lo is a dimensionless factor, 0.2 * (Ag / Ach - 1) with SysVar(3) taken off each
             ' side. Ex: b = 30, h = 40 and SysVar(3) = 5 give 1200 / 875 - 1 = 0.371.
-            Lo = 0.2 * (((b * h) / (b - DataRCB.SysVar(3))) / (h - DataRCB.SysVar(3)) - 1)
+            Lo = 0.2 * (((b * h) / (b - ColumnsModule.SysVar(3))) / (h - ColumnsModule.SysVar(3)) - 1)
             If Lo < 0.06 Then Lo = 0.06
 
         Else
             ' Ex: 0.3 * 0.371 = 0.111, which stays above the 0.09 floor.
-            Lo = 0.3 * (((b * h) / (b - DataRCB.SysVar(3))) / (h - DataRCB.SysVar(3)) - 1)
+            Lo = 0.3 * (((b * h) / (b - ColumnsModule.SysVar(3))) / (h - ColumnsModule.SysVar(3)) - 1)
             If Lo < 0.09 Then Lo = 0.09
 
         End If
 
         ' Confinamiento en el sentido h
-        Dim Ash As Double = (Lo * S) * (h - DataRCB.SysVar(3)) * fc / Settings.FyTB.Value
+        Dim Ash As Double = (Lo * S) * (h - ColumnsModule.SysVar(3)) * fc / Settings.FyTB.Value
         ' Confinamiento en el sentido b
-        Dim Asb As Double = (Lo * S) * (b - DataRCB.SysVar(3)) * fc / Settings.FyTB.Value
+        Dim Asb As Double = (Lo * S) * (b - ColumnsModule.SysVar(3)) * fc / Settings.FyTB.Value
 
         ' Confinamiento adicional h y b
         Dim Aaux1 As Double
@@ -260,16 +260,16 @@ Partial Module DibujoRefuerzo
         ' the legs that fit across the core at spacing SysVar(4).
         If Settings.CB_DMO.Checked = True And fc <= 35 And S <= 10 Then
 
-            Aaux1 = (Lo * S) * (h - DataRCB.SysVar(3)) * fc / Settings.FyTB.Value
+            Aaux1 = (Lo * S) * (h - ColumnsModule.SysVar(3)) * fc / Settings.FyTB.Value
             ' Ex: a core of 35 at SysVar(4) = 15 gives 35 / 15 + 1 = 3.33 legs times the bar area.
-            Aaux2 = ((h - DataRCB.SysVar(3)) / DataRCB.SysVar(4) + 1) * DataRCB.RBarArea(D_estribo)
+            Aaux2 = ((h - ColumnsModule.SysVar(3)) / ColumnsModule.SysVar(4) + 1) * ColumnsModule.RBarArea(D_estribo)
             If Aaux1 < Aaux2 Then
                 Ash = Aaux1
             Else
                 Ash = Aaux2
             End If
-            Aaux1 = (Lo * S) * (b - DataRCB.SysVar(3)) * fc / Settings.FyTB.Value
-            Aaux2 = ((b - DataRCB.SysVar(3)) / DataRCB.SysVar(4) + 1) * DataRCB.RBarArea(D_estribo)
+            Aaux1 = (Lo * S) * (b - ColumnsModule.SysVar(3)) * fc / Settings.FyTB.Value
+            Aaux2 = ((b - ColumnsModule.SysVar(3)) / ColumnsModule.SysVar(4) + 1) * ColumnsModule.RBarArea(D_estribo)
             If Aaux1 < Aaux2 Then
                 Asb = Aaux1
             Else
@@ -278,15 +278,15 @@ Partial Module DibujoRefuerzo
         End If
 
         'Ash: Confinamiento requerido (cm ^2)
-        '(DataRCB.RBarArea(D_estribo) * (ramas + 2)): Area real de refuerzo de confinamiento (cm^2)
+        '(ColumnsModule.RBarArea(D_estribo) * (ramas + 2)): Area real de refuerzo de confinamiento (cm^2)
 
         'Alerta de confinamiento en el plano Height
-        If Ash / (DataRCB.RBarArea(D_estribo) * (Ramasb + 2)) > DataRCB.SysVar(0) Then
+        If Ash / (ColumnsModule.RBarArea(D_estribo) * (Ramasb + 2)) > ColumnsModule.SysVar(0) Then
             Resultado = "*"
         End If
 
         'Alerta de confinamiento en el plano Base
-        If Asb / (DataRCB.RBarArea(D_estribo) * (Ramash + 2)) > DataRCB.SysVar(0) Then
+        If Asb / (ColumnsModule.RBarArea(D_estribo) * (Ramash + 2)) > ColumnsModule.SysVar(0) Then
             Resultado = "*"
         End If
 
@@ -309,15 +309,15 @@ Partial Module DibujoRefuerzo
         End If
         ' The factor is the larger of the floor and 0.45 * ((D / Dc)^2 - 1). Ex: D = 50 and
         ' SysVar(3) = 5 give 0.45 * 0.2346 = 0.1056, so the 0.12 floor holds without DMO.
-        If Lo < 0.45 * ((Diametro / (Diametro - DataRCB.SysVar(3))) ^ 2 - 1) Then
-            Lo = 0.45 * ((Diametro / (Diametro - DataRCB.SysVar(3))) ^ 2 - 1)
+        If Lo < 0.45 * ((Diametro / (Diametro - ColumnsModule.SysVar(3))) ^ 2 - 1) Then
+            Lo = 0.45 * ((Diametro / (Diametro - ColumnsModule.SysVar(3))) ^ 2 - 1)
         End If
         Lo = Lo * fc / Settings.FyTB.Value
         ' This is the provided ratio from ramas + pi bar areas per spacing S over the core
         ' diameter.
-        Dim Aspi As Double = (4 / System.Math.PI * (ramas + System.Math.PI) * DataRCB.RBarArea(D_estribo) / S) / (Diametro - DataRCB.SysVar(3))
+        Dim Aspi As Double = (4 / System.Math.PI * (ramas + System.Math.PI) * ColumnsModule.RBarArea(D_estribo) / S) / (Diametro - ColumnsModule.SysVar(3))
         ' Here SysVar(0) multiplies the provided ratio, while the rectangular check divides by it.
-        If Aspi * DataRCB.SysVar(0) < Lo Then
+        If Aspi * ColumnsModule.SysVar(0) < Lo Then
             Resultado = "*"
         End If
 

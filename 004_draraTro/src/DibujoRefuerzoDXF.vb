@@ -2,7 +2,6 @@ Imports DXFGO
 Imports draraTro.DibujoRefuerzo
 Module DibujoRefuerzoDXF
 
-    Public MtextWidth As Double
     Public puntoinicial(2) As Double
     '___________________________________________________________
     'Subrutina para dibujar el refuerzo en alzado
@@ -66,7 +65,7 @@ Module DibujoRefuerzoDXF
                 ALZADOPOLINEA(7) = ALZADOPOLINEA(5)
                 ' Clears the flag so the single-bar case is drawn only once.
                 OneLevelEven = False
-                DxfEntities.AppendText(DXF.LWpolyline(DXFid, Reinforcementlayer, ALZADOPOLINEA, False))
+                DxfEntities.AppendText(DXF.LWpolyline(DXFid, Reinforcementlayer, ALZADOPOLINEA, False, 0))
                 DXFid = DXFid + 1
 
 
@@ -161,7 +160,7 @@ Module DibujoRefuerzoDXF
         ' gives the same value back.
         LongitudRef = Math.Round(pos(0) - pos(2) + pos(5) - pos(3) + 0.04, 1)
 
-        DxfEntities.AppendText(DXF.LWpolyline(DXFid, Reinforcementlayer, pos, False))
+        DxfEntities.AppendText(DXF.LWpolyline(DXFid, Reinforcementlayer, pos, False, 0))
         DXFid = DXFid + 1
 
 
@@ -285,7 +284,7 @@ Module DibujoRefuerzoDXF
                 ' 2.2. Start drops 0.03, vertical becomes 2.50, and the full length below is 2.80.
                 pos(1) = pos(1) + (pos(3) - pos(1) + pos(4) - pos(2) - Math.Round(pos(3) - pos(1) + pos(4) - pos(2), 1))
                 '***********************************************************************************
-                DxfEntities.AppendText(DXF.LWpolyline(DXFid, Reinforcementlayer, pos, False))
+                DxfEntities.AppendText(DXF.LWpolyline(DXFid, Reinforcementlayer, pos, False, 0))
                 DXFid = DXFid + 1
 
 
@@ -524,7 +523,7 @@ fin:        'FIN OF FOR X ******************************************************
             '********************************************************************************************
             'Dibujada de la poliline en Autocad 
 
-            DxfEntities.AppendText(DXF.LWpolyline(DXFid, Reinforcementlayer, pos, False))
+            DxfEntities.AppendText(DXF.LWpolyline(DXFid, Reinforcementlayer, pos, False, 0))
             DXFid = DXFid + 1
 
 
@@ -1127,7 +1126,7 @@ fin:        'FIN OF FOR X ******************************************************
 
                         End If
                         ' *****************************se sobra el acero tanto de ganchos como silla****************************************
-                        DxfEntities.AppendText(DXF.LWpolyline(DXFid, Reinforcementlayer, E, False))
+                        DxfEntities.AppendText(DXF.LWpolyline(DXFid, Reinforcementlayer, E, False, 0))
                         DXFid = DXFid + 1
 
                         ' *************************************************************
@@ -1312,7 +1311,7 @@ fin:
                 End If
 
 
-                DxfEntities.AppendText(DXF.LWpolyline(DXFid, Reinforcementlayer, E, False))
+                DxfEntities.AppendText(DXF.LWpolyline(DXFid, Reinforcementlayer, E, False, 0))
                 DXFid = DXFid + 1
 
 

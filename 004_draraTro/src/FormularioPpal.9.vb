@@ -166,4 +166,138 @@ FindFiles:
 
         End Try
     End Sub
+    ''' <summary>Propietario del proyecto de "Proyecto actual" ("Nombre.EXCP (correo)"), o "" sin proyecto.</summary>
+    Private Function PropietarioProyecto() As String
+        Dim txt As String() = Split(RibbonProyectosCB.TextBoxText, " (")
+        If UBound(txt) <> 1 Then Return ""
+        Return txt(1).Remove(txt(1).Length - 1)
+    End Function
+
+    ''' <summary>
+    ''' Lee el proyecto de "Proyecto actual": deja en CloudFiles los archivos del propietario, muestra
+    ''' los del proyecto y guarda los permisos del usuario en JoinProject.ParametrosProyectoActual.
+    ''' </summary>
+    Public Sub RibbonProyectosCB_TextBoxTextChanged(sender As Object, e As EventArgs) Handles RibbonProyectosCB.TextBoxTextChanged
+        CloudFileView_Project.Items.Clear()
+        Dim propietario As String = PropietarioProyecto()
+        If propietario = "" Then Exit Sub
+        Dim lineas() As String = Accesovb.LeerProyecto(propietario, Split(RibbonProyectosCB.TextBoxText, " (")(0))
+        If lineas Is Nothing Then
+            MsgBox("El proyecto no existe o fue eliminado por su administrador", MsgBoxStyle.Exclamation)
+            Exit Sub
+        End If
+
+        Dim permisos() As String = Nothing
+        If propietario = email Then permisos = {email, "Editar", "True", "True"}
+        Dim seccion As String = ""
+        Dim archivos As New List(Of String)
+        For i As Integer = 0 To UBound(lineas)
+            If lineas(i) = "MIEMBROS" Or lineas(i) = "FILES" Then
+                seccion = lineas(i)
+                i += 1
+            ElseIf seccion = "MIEMBROS" And Split(lineas(i), ";")(0) = email And permisos Is Nothing Then
+                permisos = Split(lineas(i), ";")
+            ElseIf seccion = "FILES" And lineas(i) <> "" Then
+                archivos.Add(lineas(i))
+            End If
+        Next
+        If permisos Is Nothing Then
+            MsgBox("No tiene acceso a este proyecto", MsgBoxStyle.Critical)
+            Exit Sub
+        End If
+        ' Permiso ("Editar", "Comentar" o "Solo lectura"), subir, eliminar y propietario.
+        JoinProject.ParametrosProyectoActual = {permisos(1), permisos(2), permisos(3), propietario}
+
+        For k As Integer = 0 To UBound(Accesovb.CloudFiles, 2)
+            Dim nombre As String = Mid(Accesovb.CloudFiles(3, k), propietario.Length + 1)
+            If archivos.Contains(nombre) Then CloudFileView_Project.Items.Add(nombre)
+        Next
+        SinArchivosProyecto.Visible = (CloudFileView_Project.Items.Count = 0)
+    End Sub
+
+    ' CloudFiles sigue a la lista que recibe el foco: "Mis archivos" o los archivos del proyecto.
+    Private Sub CloudFileView_Enter(sender As Object, e As EventArgs) Handles CloudFileView.Enter
+        CloudFileView_Project.SelectedItems.Clear()
+        Accesovb.GetUserFiles(email, False)
+    End Sub
+
+    Private Sub CloudFileView_Project_Enter(sender As Object, e As EventArgs) Handles CloudFileView_Project.Enter
+        CloudFileView.SelectedItems.Clear()
+        If PropietarioProyecto() <> "" Then Accesovb.GetUserFiles(PropietarioProyecto(), False)
+    End Sub
+
+    Private Sub RibbonButtonRefreshCloud_Click(sender As Object, e As EventArgs) Handles RibbonButtonRefreshCloud.Click
+        Accesovb.GetUserFiles(email, True)
+    End Sub
+
+    ' Copia al portapapeles los enlaces de descarga de los archivos seleccionados.
+    Private Sub RibbonButtonShare_Click(sender As Object, e As EventArgs) Handles RibbonButtonShare.Click
+        Dim vista As ListView = CloudFileView
+        Dim propietario As String = email
+        If CloudFileView.SelectedItems.Count = 0 Then
+            vista = CloudFileView_Project
+            propietario = PropietarioProyecto()
+        End If
+        Dim enlaces As New List(Of String)
+        For Each item As ListViewItem In vista.SelectedItems
+            For k As Integer = 0 To UBound(Accesovb.CloudFiles, 2)
+                If Accesovb.CloudFiles(3, k) = propietario & item.Text Then enlaces.Add(Accesovb.CloudFiles(1, k))
+            Next
+        Next
+        If enlaces.Count = 0 Then
+            MsgBox("Ningún archivo seleccionado", MsgBoxStyle.Information)
+            Exit Sub
+        End If
+        Clipboard.SetText(String.Join(vbCrLf, enlaces))
+        MsgBox("Los enlaces de descarga se copiaron al portapapeles", MsgBoxStyle.Information)
+    End Sub
+
+    Private Sub RibbonUnirse_Click(sender As Object, e As EventArgs) Handles RibbonUnirse.Click
+        JoinProject.ShowDialog()
+    End Sub
+
+    Private Sub RibbonActualizarProyecto_Click(sender As Object, e As EventArgs) Handles RibbonActualizarProyecto.Click
+        RibbonProyectosCB_TextBoxTextChanged(Nothing, EventArgs.Empty)
+    End Sub
+
+    Private Sub RibbonLimpiarProyectos_Click(sender As Object, e As EventArgs) Handles RibbonLimpiarProyectos.Click
+        If File.Exists(Application.StartupPath & "\MyProjects") Then File.Delete(Application.StartupPath & "\MyProjects")
+        RibbonProyectosCB.DropDownItems.Clear()
+        RibbonProyectosCB.TextBoxText = ""
+        CloudFileView_Project.Items.Clear()
+    End Sub
+
+    Private Sub SendMail_Click(sender As Object, e As EventArgs) Handles SendMail.Click
+        If ParaTB.Text.Trim = "" Or MensajeAdicional.Text.Trim = "" Then
+            MsgBox("Escriba el destinatario y el mensaje", MsgBoxStyle.Exclamation)
+            Exit Sub
+        End If
+        Try
+            Using cliente As New SmtpClient(My.Settings.ServidorCorreo, My.Settings.PuertoCorreo),
+                  mensaje As New MailMessage(email, ParaTB.Text.Trim, "Mensaje de " & ColumnsModule.Name, MensajeAdicional.Text)
+                cliente.Send(mensaje)
+            End Using
+            MensajeAdicional.Text = ""
+            MsgBox("Mensaje enviado", MsgBoxStyle.Information)
+        Catch ex As Exception
+            MsgBox("No fue posible enviar el mensaje: " & ex.Message, MsgBoxStyle.Critical)
+        End Try
+    End Sub
+
+    ' El actualizador revisa (o repara) la instalación y vuelve a abrir el programa.
+    Private Sub BuscarActualizaciones_Click(sender As Object, e As EventArgs) Handles BuscarActualizaciones.Click, RepararApp.Click
+        Dim updaterProcess As New Process()
+        updaterProcess.StartInfo.FileName = Application.StartupPath & "\CheckForUp.exe"
+        If sender Is RepararApp Then updaterProcess.StartInfo.Arguments = "reparar"
+        updaterProcess.Start()
+        Accesovb.Close()
+    End Sub
+
+    Private Sub Cuenta_Click(sender As Object, e As EventArgs) Handles Cuenta.Click
+        AccCorreo.Text = email
+        AccNombre.Text = ColumnsModule.Name
+        AccPlan.Text = If(Accesovb.UserAcces1 = 5, "Gratuito", rol)
+        AccExpira.Text = expire
+        LateralMenu.SelectedTab = TabPage11
+    End Sub
 End Class

@@ -1,5 +1,5 @@
 ''' <summary>
-''' Every routine here appends comma-separated records to DataRCB.AlzadoLocal: a keyword such as
+''' Every routine here appends comma-separated records to ColumnsModule.AlzadoLocal: a keyword such as
 ''' LINE, DIM, TXT90 or PLINE, then coordinates, then optional extra fields. Numbers are joined with
 ''' &amp;, which formats them in the current culture, so the records rely on a decimal separator
 ''' other than the comma.
@@ -97,7 +97,7 @@ Module LocalDraw
 
         ' Puts the origin so the level box, which starts espcaj + BajoAlt left of it, begins at X
         ' = 0.
-        If Not DataRCB.TotalDraw Then DibujoRefuerzoDXF.puntoinicial(0) = BajoAlt + espcaj
+        If Not ColumnsModule.TotalDraw Then DibujoRefuerzoDXF.puntoinicial(0) = BajoAlt + espcaj
 
         '*******************************************************************************************************************************************************************************************************************************************************
         'SECCION transversal de la columna
@@ -108,11 +108,11 @@ Module LocalDraw
         p1SecT(1) = DibujoRefuerzoDXF.puntoinicial(1) + alturabase
         ' The first f'c and section dimensions cover the lap space plus the storey and beam of the
         ' bottom row. The loop then extends or closes them storey by storey.
-        p2SecT(1) = p1SecT(1) + EntrePiso + FormularioPpal.GeomGrid.Rows.Item(DataRCB.LimiteDePisos - 1).Cells.Item(1).Value + FormularioPpal.GeomGrid.Rows.Item(DataRCB.LimiteDePisos - 1).Cells.Item(2).Value
+        p2SecT(1) = p1SecT(1) + EntrePiso + FormularioPpal.GeomGrid.Rows.Item(ColumnsModule.LimiteDePisos - 1).Cells.Item(1).Value + FormularioPpal.GeomGrid.Rows.Item(ColumnsModule.LimiteDePisos - 1).Cells.Item(2).Value
         p3SecT(0) = DibujoRefuerzoDXF.puntoinicial(0) + NMcoef + spaccolumn2
         p4SecT(0) = p3SecT(0)
         p3SecT(1) = DibujoRefuerzoDXF.puntoinicial(1) + alturabase
-        p4SecT(1) = p3SecT(1) + EntrePiso + FormularioPpal.GeomGrid.Rows.Item(DataRCB.LimiteDePisos - 1).Cells.Item(1).Value + FormularioPpal.GeomGrid.Rows.Item(DataRCB.LimiteDePisos - 1).Cells.Item(2).Value
+        p4SecT(1) = p3SecT(1) + EntrePiso + FormularioPpal.GeomGrid.Rows.Item(ColumnsModule.LimiteDePisos - 1).Cells.Item(1).Value + FormularioPpal.GeomGrid.Rows.Item(ColumnsModule.LimiteDePisos - 1).Cells.Item(2).Value
         p6SecT(0) = p3SecT(0) + 0.75
         p5SecT(0) = DibujoRefuerzoDXF.puntoinicial(0) + NMcoef + 1.4 + (spaccolumn2 * 2)
 
@@ -138,9 +138,9 @@ Module LocalDraw
         ' Without lap space it is this line; otherwise it is the line drawn after adding
         ' EntrePiso.
         If EntrePiso > 0 Then
-            DataRCB.AlzadoLocal.Append("LINE," & PlistY1(0) & "," & PlistY1(1) & "," & PlistY2(0) & "," & PlistY2(1) & vbNewLine)
+            ColumnsModule.AlzadoLocal.Append("LINE," & PlistY1(0) & "," & PlistY1(1) & "," & PlistY2(0) & "," & PlistY2(1) & vbNewLine)
         Else
-            DataRCB.AlzadoLocal.Append("LINE," & PlistY1(0) & "," & PlistY1(1) & "," & PlistY2(0) & "," & PlistY2(1) & "," & DataRCB.LimiteDePisos - 1 & "," & alturabase & vbNewLine)
+            ColumnsModule.AlzadoLocal.Append("LINE," & PlistY1(0) & "," & PlistY1(1) & "," & PlistY2(0) & "," & PlistY2(1) & "," & ColumnsModule.LimiteDePisos - 1 & "," & alturabase & vbNewLine)
         End If
 
         '******************************************************************************************************************************
@@ -152,7 +152,7 @@ Module LocalDraw
         p1SecY(1) = PlistY1(1)
         p2SecY(1) = PlistY1(1)
 
-        If Settings.CAJANIVELESCB.Checked Then DataRCB.AlzadoLocal.Append("LINE," & p1SecY(0) & "," & p1SecY(1) & "," & p2SecY(0) & "," & p2SecY(1) & vbNewLine)
+        If Settings.CAJANIVELESCB.Checked Then ColumnsModule.AlzadoLocal.Append("LINE," & p1SecY(0) & "," & p1SecY(1) & "," & p2SecY(0) & "," & p2SecY(1) & vbNewLine)
 
         If (Settings.CustomCB1.Checked) Then
             p3SecY(0) = DibujoRefuerzoDXF.puntoinicial(0) - (espcaj / 5) + 0.3
@@ -166,27 +166,27 @@ Module LocalDraw
         p3SecY(1) = DibujoRefuerzoDXF.puntoinicial(1) + 0.4
         p4SecY(1) = DibujoRefuerzoDXF.puntoinicial(1) + alturabase
 
-        DataRCB.AlzadoLocal.Append("DIM," & p3SecY(0) & "," & p3SecY(1) & "," & p4SecY(0) & "," & p4SecY(1) & vbNewLine)
+        ColumnsModule.AlzadoLocal.Append("DIM," & p3SecY(0) & "," & p3SecY(1) & "," & p4SecY(0) & "," & p4SecY(1) & vbNewLine)
 
         ' The custom layout also writes the dimension value as vertical text, rounded to two
         ' decimals and formatted with RedCol.
-        If (Settings.CustomCB1.Checked) Then DataRCB.AlzadoLocal.Append("TXT90," & p3SecY(0) - 0.3 & "," & ((p3SecY(1) + p4SecY(1)) / 2) - 0.2 & "," & Math.Round(p4SecY(1) - p3SecY(1), 2).ToString(RedCol) & vbNewLine)
+        If (Settings.CustomCB1.Checked) Then ColumnsModule.AlzadoLocal.Append("TXT90," & p3SecY(0) - 0.3 & "," & ((p3SecY(1) + p4SecY(1)) / 2) - 0.2 & "," & Math.Round(p4SecY(1) - p3SecY(1), 2).ToString(RedCol) & vbNewLine)
 
         If (EntrePiso > 0) Then
 
             PlistY1(1) = PlistY1(1) + EntrePiso
             PlistY2(1) = PlistY2(1) + EntrePiso
 
-            DataRCB.AlzadoLocal.Append("LINE," & PlistY1(0) & "," & PlistY1(1) & "," & PlistY2(0) & "," & PlistY2(1) & "," & DataRCB.LimiteDePisos - 1 & "," & alturabase + EntrePiso & vbNewLine)
+            ColumnsModule.AlzadoLocal.Append("LINE," & PlistY1(0) & "," & PlistY1(1) & "," & PlistY2(0) & "," & PlistY2(1) & "," & ColumnsModule.LimiteDePisos - 1 & "," & alturabase + EntrePiso & vbNewLine)
 
             p1SecY(1) = PlistY1(1)
             p2SecY(1) = PlistY1(1)
 
             p3SecY(1) = p4SecY(1) + EntrePiso
 
-            DataRCB.AlzadoLocal.Append("DIM," & p3SecY(0) & "," & p3SecY(1) & "," & p4SecY(0) & "," & p4SecY(1) & vbNewLine)
+            ColumnsModule.AlzadoLocal.Append("DIM," & p3SecY(0) & "," & p3SecY(1) & "," & p4SecY(0) & "," & p4SecY(1) & vbNewLine)
 
-            If Settings.CustomCB1.Checked Then DataRCB.AlzadoLocal.Append("TXT90," & p3SecY(0) - 0.3 & "," & ((p3SecY(1) + p4SecY(1)) / 2) - 0.2 & "," & Math.Round(p4SecY(1) - p3SecY(1), 2).ToString(RedCol) & vbNewLine)
+            If Settings.CustomCB1.Checked Then ColumnsModule.AlzadoLocal.Append("TXT90," & p3SecY(0) - 0.3 & "," & ((p3SecY(1) + p4SecY(1)) / 2) - 0.2 & "," & Math.Round(p4SecY(1) - p3SecY(1), 2).ToString(RedCol) & vbNewLine)
 
         Else
             p1SecY(1) = DibujoRefuerzoDXF.puntoinicial(1) + alturabase
@@ -196,10 +196,10 @@ Module LocalDraw
         ArrYNivTexto(1) = p1SecY(1) + 0.1     'Este es el punto Y (arriba) donde se va a indicar el nombre del PRIMER NIVEL
         ArrYNivTexto(0) = p1SecY(0) + mBump
 
-        DataRCB.AlzadoLocal.Append("LINE," & p1SecY(0) & "," & p1SecY(1) & "," & p2SecY(0) & "," & p2SecY(1) & vbNewLine)
-        ntotales = DataRCB.LimiteDePisos - 1
+        ColumnsModule.AlzadoLocal.Append("LINE," & p1SecY(0) & "," & p1SecY(1) & "," & p2SecY(0) & "," & p2SecY(1) & vbNewLine)
+        ntotales = ColumnsModule.LimiteDePisos - 1
 
-        DataRCB.AlzadoLocal.Append("TXT," & ArrYNivTexto(0) & "," & ArrYNivTexto(1) & "," & Settings.Prefijo.Text & FormularioPpal.GeomGrid.Rows(ntotales).Cells(0).Value & vbNewLine)
+        ColumnsModule.AlzadoLocal.Append("TXT," & ArrYNivTexto(0) & "," & ArrYNivTexto(1) & "," & Settings.Prefijo.Text & FormularioPpal.GeomGrid.Rows(ntotales).Cells(0).Value & vbNewLine)
 
         ' ReDim clears the array. Row 0 is never filled, and the hatch loops treat index 0 as the
         ' footing.
@@ -215,7 +215,7 @@ Module LocalDraw
         ArrIndicPiso(4) = ArrIndicPiso(0) - 0.0866
         ArrIndicPiso(5) = ArrIndicPiso(1) + 0.15
 
-        If (Settings.IndicadorNivelCB.Checked) Then DataRCB.AlzadoLocal.Append("PLINET," & ArrIndicPiso(0) & "," & ArrIndicPiso(1) & "," & ArrIndicPiso(2) & "," & ArrIndicPiso(3) & "," & ArrIndicPiso(4) & "," & ArrIndicPiso(5) & "," & vbNewLine)
+        If (Settings.IndicadorNivelCB.Checked) Then ColumnsModule.AlzadoLocal.Append("PLINET," & ArrIndicPiso(0) & "," & ArrIndicPiso(1) & "," & ArrIndicPiso(2) & "," & ArrIndicPiso(3) & "," & ArrIndicPiso(4) & "," & ArrIndicPiso(5) & "," & vbNewLine)
 
         '*******************************************************************************************************************************************************************************************************************************************************
         ' Cajas de secciones y refuerzo
@@ -245,11 +245,11 @@ Module LocalDraw
             p4SecY(1) = p1SecY(1)
             p3SecY(1) = p4SecY(1) - FormularioPpal.GeomGrid.Rows.Item(ntotales).Cells(1).Value
 
-            DataRCB.AlzadoLocal.Append("DIM," & p3SecY(0) & "," & p3SecY(1) & "," & p4SecY(0) & "," & p4SecY(1) & vbNewLine)
-            If Settings.CustomCB1.Checked Then DataRCB.AlzadoLocal.Append("TXT90," & p3SecY(0) - 0.3 & "," & ((p3SecY(1) + p4SecY(1)) / 2) - 0.2 & "," & Math.Round(p4SecY(1) - p3SecY(1), 2).ToString(RedCol) & vbNewLine)
+            ColumnsModule.AlzadoLocal.Append("DIM," & p3SecY(0) & "," & p3SecY(1) & "," & p4SecY(0) & "," & p4SecY(1) & vbNewLine)
+            If Settings.CustomCB1.Checked Then ColumnsModule.AlzadoLocal.Append("TXT90," & p3SecY(0) - 0.3 & "," & ((p3SecY(1) + p4SecY(1)) / 2) - 0.2 & "," & Math.Round(p4SecY(1) - p3SecY(1), 2).ToString(RedCol) & vbNewLine)
 
-            DataRCB.AlzadoLocal.Append("LINE," & PlistY1(0) & "," & PlistY1(1) & "," & PlistY2(0) & "," & PlistY2(1) & vbNewLine)
-            If Settings.CAJANIVELESCB.Checked Then DataRCB.AlzadoLocal.Append("LINE," & p1SecY(0) & "," & p1SecY(1) & "," & p2SecY(0) & "," & p2SecY(1) & vbNewLine)
+            ColumnsModule.AlzadoLocal.Append("LINE," & PlistY1(0) & "," & PlistY1(1) & "," & PlistY2(0) & "," & PlistY2(1) & vbNewLine)
+            If Settings.CAJANIVELESCB.Checked Then ColumnsModule.AlzadoLocal.Append("LINE," & p1SecY(0) & "," & p1SecY(1) & "," & p2SecY(0) & "," & p2SecY(1) & vbNewLine)
 
             PlistY1(1) = PlistY1(1) + FormularioPpal.GeomGrid.Rows.Item(ntotales).Cells(2).Value 'Altura de las vigas
             PlistY2(1) = PlistY1(1)
@@ -258,11 +258,11 @@ Module LocalDraw
             p4SecY(1) = p1SecY(1)
             p3SecY(1) = p4SecY(1) - FormularioPpal.GeomGrid.Rows.Item(ntotales).Cells(2).Value
 
-            DataRCB.AlzadoLocal.Append("DIM," & p3SecY(0) & "," & p3SecY(1) & "," & p4SecY(0) & "," & p4SecY(1) & vbNewLine)
-            If Settings.CustomCB1.Checked Then DataRCB.AlzadoLocal.Append("TXT90," & p3SecY(0) - 0.3 & "," & ((p3SecY(1) + p4SecY(1)) / 2) - 0.2 & "," & Math.Round(p4SecY(1) - p3SecY(1), 2).ToString(RedCol) & vbNewLine)
+            ColumnsModule.AlzadoLocal.Append("DIM," & p3SecY(0) & "," & p3SecY(1) & "," & p4SecY(0) & "," & p4SecY(1) & vbNewLine)
+            If Settings.CustomCB1.Checked Then ColumnsModule.AlzadoLocal.Append("TXT90," & p3SecY(0) - 0.3 & "," & ((p3SecY(1) + p4SecY(1)) / 2) - 0.2 & "," & Math.Round(p4SecY(1) - p3SecY(1), 2).ToString(RedCol) & vbNewLine)
 
-            DataRCB.AlzadoLocal.Append("LINE," & PlistY1(0) & "," & PlistY1(1) & "," & PlistY2(0) & "," & PlistY2(1) & "," & ntotales - 1 & "," & alturabase & vbNewLine)
-            DataRCB.AlzadoLocal.Append("LINE," & p1SecY(0) & "," & p1SecY(1) & "," & p2SecY(0) & "," & p2SecY(1) & vbNewLine)
+            ColumnsModule.AlzadoLocal.Append("LINE," & PlistY1(0) & "," & PlistY1(1) & "," & PlistY2(0) & "," & PlistY2(1) & "," & ntotales - 1 & "," & alturabase & vbNewLine)
+            ColumnsModule.AlzadoLocal.Append("LINE," & p1SecY(0) & "," & p1SecY(1) & "," & p2SecY(0) & "," & p2SecY(1) & vbNewLine)
 
             ' Stores the Y of the top of the beam; the hatches later subtract the beam height from
             ' it.
@@ -274,9 +274,9 @@ Module LocalDraw
             ' 3.4 MODIFICACIÓN PARA ESCRITURA DE PISOS
 
             If ntotales > 1 Then
-                DataRCB.AlzadoLocal.Append("TXT," & ArrYNivTexto(0) & "," & ArrYNivTexto(1) & "," & Settings.Prefijo.Text & FormularioPpal.GeomGrid.Rows.Item(ntotales - 1).Cells(0).Value & vbNewLine)
+                ColumnsModule.AlzadoLocal.Append("TXT," & ArrYNivTexto(0) & "," & ArrYNivTexto(1) & "," & Settings.Prefijo.Text & FormularioPpal.GeomGrid.Rows.Item(ntotales - 1).Cells(0).Value & vbNewLine)
             Else
-                DataRCB.AlzadoLocal.Append("TXT," & ArrYNivTexto(0) & "," & ArrYNivTexto(1) & "," & FormularioPpal.GeomGrid.Rows.Item(ntotales - 1).Cells(0).Value & vbNewLine)
+                ColumnsModule.AlzadoLocal.Append("TXT," & ArrYNivTexto(0) & "," & ArrYNivTexto(1) & "," & FormularioPpal.GeomGrid.Rows.Item(ntotales - 1).Cells(0).Value & vbNewLine)
             End If
 
             '*******************************************************************************************************************************************************************************************************************************************************
@@ -289,7 +289,7 @@ Module LocalDraw
             ArrIndicPiso(4) = ArrIndicPiso(0) - 0.0866
             ArrIndicPiso(5) = ArrIndicPiso(1) + 0.15
 
-            If (Settings.IndicadorNivelCB.Checked) Then DataRCB.AlzadoLocal.Append("PLINET," & ArrIndicPiso(0) & "," & ArrIndicPiso(1) & "," & ArrIndicPiso(2) & "," & ArrIndicPiso(3) & "," & ArrIndicPiso(4) & "," & ArrIndicPiso(5) & "," & vbNewLine)
+            If (Settings.IndicadorNivelCB.Checked) Then ColumnsModule.AlzadoLocal.Append("PLINET," & ArrIndicPiso(0) & "," & ArrIndicPiso(1) & "," & ArrIndicPiso(2) & "," & ArrIndicPiso(3) & "," & ArrIndicPiso(4) & "," & ArrIndicPiso(5) & "," & vbNewLine)
 
             alturabase = alturabase + FormularioPpal.GeomGrid.Rows.Item(ntotales).Cells(2).Value
 
@@ -310,7 +310,7 @@ Module LocalDraw
                 ' \P is the MTEXT line break. f'c is scaled by ArrCol(0): 28 becomes "280Kg/cm2"
                 ' when KgCM2CB is checked.
                 spiso = "\A1;f'c=" & FormularioPpal.GeomGrid.Rows.Item(ntotales).Cells(3).Value * ArrCol(0) & ArrCol(1) & "\P(" & wa & prefijo & ")"
-                DataRCB.AlzadoLocal.Append("DIMTM," & p1SecT(0) & "," & p1SecT(1) & "," & p2SecT(0) & "," & p2SecT(1) & "," & spiso & vbNewLine)
+                ColumnsModule.AlzadoLocal.Append("DIMTM," & p1SecT(0) & "," & p1SecT(1) & "," & p2SecT(0) & "," & p2SecT(1) & "," & spiso & vbNewLine)
 
                 p1SecT(1) = p2SecT(1)
 
@@ -369,16 +369,16 @@ Module LocalDraw
 
                 If Settings.CustomCB1.Checked Then
                     spiso = ""
-                    DataRCB.AlzadoLocal.Append("TXT90," & p4SecT(0) - 0.05 & "," & ((p4SecT(1) + p3SecT(1)) / 2) - 1.5 & "," & strSec & vbNewLine)
+                    ColumnsModule.AlzadoLocal.Append("TXT90," & p4SecT(0) - 0.05 & "," & ((p4SecT(1) + p3SecT(1)) / 2) - 1.5 & "," & strSec & vbNewLine)
                 End If
 
-                DataRCB.AlzadoLocal.Append("DIMTS," & p3SecT(0) & "," & p3SecT(1) & "," & p4SecT(0) & "," & p4SecT(1) & "," & spiso & vbNewLine)
+                ColumnsModule.AlzadoLocal.Append("DIMTS," & p3SecT(0) & "," & p3SecT(1) & "," & p4SecT(0) & "," & p4SecT(1) & "," & spiso & vbNewLine)
                 ' The second section dimension is drawn 0.2 to the right, and the X values are
                 ' restored so the next group starts at the original place.
                 If Settings.CustomCB1.Checked Then
                     p3SecT(0) = p3SecT(0) + 0.2
                     p4SecT(0) = p4SecT(0) + 0.2
-                    DataRCB.AlzadoLocal.Append("DIMTS," & p3SecT(0) & "," & p3SecT(1) & "," & p4SecT(0) & "," & p4SecT(1) & ",2nd" & vbNewLine)
+                    ColumnsModule.AlzadoLocal.Append("DIMTS," & p3SecT(0) & "," & p3SecT(1) & "," & p4SecT(0) & "," & p4SecT(1) & ",2nd" & vbNewLine)
                     p3SecT(0) = p3SecT(0) - 0.2
                     p4SecT(0) = p4SecT(0) - 0.2
                 End If
@@ -412,14 +412,14 @@ Module LocalDraw
             p1SRef(0) = DibujoRefuerzoDXF.puntoinicial(0) - espcaj - BajoAlt
             p1SRef(6) = p1SRef(0)
         End If
-        DataRCB.AlzadoLocal.Append("PLINEC," & p1SRef(0) & "," & p1SRef(1) & "," & p1SRef(2) & "," & p1SRef(3) & "," & p1SRef(4) & "," & p1SRef(5) & "," & p1SRef(6) & "," & p1SRef(7) & "," & vbNewLine)
+        ColumnsModule.AlzadoLocal.Append("PLINEC," & p1SRef(0) & "," & p1SRef(1) & "," & p1SRef(2) & "," & p1SRef(3) & "," & p1SRef(4) & "," & p1SRef(5) & "," & p1SRef(6) & "," & p1SRef(7) & "," & vbNewLine)
         '***************************************************************************************************************************************************
         p1SRef(0) = DibujoRefuerzoDXF.puntoinicial(0) - espcaj - BajoAlt
         p1SRef(4) = DibujoRefuerzoDXF.puntoinicial(0) - espcaj
         p1SRef(2) = p1SRef(4)
         p1SRef(6) = p1SRef(0)
 
-        If Settings.CAJANIVELESCB.Checked Then DataRCB.AlzadoLocal.Append("PLINEC," & p1SRef(0) & "," & p1SRef(1) & "," & p1SRef(2) & "," & p1SRef(3) & "," & p1SRef(4) & "," & p1SRef(5) & "," & p1SRef(6) & "," & p1SRef(7) & "," & vbNewLine)
+        If Settings.CAJANIVELESCB.Checked Then ColumnsModule.AlzadoLocal.Append("PLINEC," & p1SRef(0) & "," & p1SRef(1) & "," & p1SRef(2) & "," & p1SRef(3) & "," & p1SRef(4) & "," & p1SRef(5) & "," & p1SRef(6) & "," & p1SRef(7) & "," & vbNewLine)
         '***************************************************************************************************************************************************
         'ALZADO DE REFUERZO
         'Ajuste de altura de caja de informacion
@@ -439,7 +439,7 @@ Module LocalDraw
         ' Without the info box, the vertical divider stops 1.9 lower.
         If Not Settings.CAJAINFOCB.Checked Then PlistY1(1) = PlistY1(1) - 1.9
 
-        DataRCB.AlzadoLocal.Append("LINE," & PlistY1(0) & "," & PlistY1(1) & "," & PlistY2(0) & "," & PlistY2(1) & vbNewLine)
+        ColumnsModule.AlzadoLocal.Append("LINE," & PlistY1(0) & "," & PlistY1(1) & "," & PlistY2(0) & "," & PlistY2(1) & vbNewLine)
         '/***************************************************************************************************************************************************
         ' Lineas de texto
 
@@ -449,7 +449,7 @@ Module LocalDraw
         PlistY2(1) = DibujoRefuerzoDXF.puntoinicial(1) + alturabase - 2.05
         If Settings.CAJAINFOCB.Checked Then
             If Settings.CAJAESTRIBOSCB.Checked Then
-                DataRCB.AlzadoLocal.Append("TXT90," & PlistY2(0) + 0.2 & "," & PlistY2(1) & ",ESTRIBOS" & vbNewLine)
+                ColumnsModule.AlzadoLocal.Append("TXT90," & PlistY2(0) + 0.2 & "," & PlistY2(1) & ",ESTRIBOS" & vbNewLine)
             End If
         End If
 
@@ -459,31 +459,31 @@ Module LocalDraw
 
         If Settings.CAJAINFOCB.Checked Then
             If Settings.CustomCB1.Checked Then
-                DataRCB.AlzadoLocal.Append("TXT," & DibujoRefuerzoDXF.puntoinicial(0) - espcaj - (BajoAlt / 2) - 0.3 & "," & PlistY1(1) & ",PISOS" & vbNewLine)
+                ColumnsModule.AlzadoLocal.Append("TXT," & DibujoRefuerzoDXF.puntoinicial(0) - espcaj - (BajoAlt / 2) - 0.3 & "," & PlistY1(1) & ",PISOS" & vbNewLine)
             Else
-                DataRCB.AlzadoLocal.Append("TXT," & PlistY1(0) & "," & PlistY1(1) & ",ELEMENTOS" & vbNewLine)
+                ColumnsModule.AlzadoLocal.Append("TXT," & PlistY1(0) & "," & PlistY1(1) & ",ELEMENTOS" & vbNewLine)
             End If
         End If
 
         ' Indicativo de refuerzo
-        PlistY1(0) = DibujoRefuerzoDXF.puntoinicial(0) + (NMcoef / 2) - (Len(TypeOfColumn) * 0.17 * DataRCB.titletextheight / 0.2 / 2)
+        PlistY1(0) = DibujoRefuerzoDXF.puntoinicial(0) + (NMcoef / 2) - (Len(TypeOfColumn) * 0.17 * ColumnsModule.titletextheight / 0.2 / 2)
 
         If (Settings.CustomCB1.Checked) Then
-            DataRCB.AlzadoLocal.Append("TXT," & PlistY1(0) & "," & PlistY1(1) & ",REFUERZO" & vbNewLine)
-            DataRCB.AlzadoLocal.Append("TXT," & DibujoRefuerzoDXF.puntoinicial(0) - (espcaj / 2) - 0.48 & "," & PlistY1(1) & ",FLEJES" & vbNewLine)
+            ColumnsModule.AlzadoLocal.Append("TXT," & PlistY1(0) & "," & PlistY1(1) & ",REFUERZO" & vbNewLine)
+            ColumnsModule.AlzadoLocal.Append("TXT," & DibujoRefuerzoDXF.puntoinicial(0) - (espcaj / 2) - 0.48 & "," & PlistY1(1) & ",FLEJES" & vbNewLine)
         Else
-            DataRCB.AlzadoLocal.Append("TXT," & PlistY1(0) & "," & PlistY1(1) & "," & TypeOfColumn & vbNewLine)
+            ColumnsModule.AlzadoLocal.Append("TXT," & PlistY1(0) & "," & PlistY1(1) & "," & TypeOfColumn & vbNewLine)
         End If
 
         ' Indicativo de tipo
         PlistY1(0) = DibujoRefuerzoDXF.puntoinicial(0) - espcaj - (BajoAlt / 2) - 0.3
         PlistY1(1) = DibujoRefuerzoDXF.puntoinicial(1) + alturabase - 0.5
 
-        If Settings.CAJAINFOCB.Checked Then DataRCB.AlzadoLocal.Append("TXT," & PlistY1(0) & "," & PlistY1(1) & ",TIPO" & vbNewLine)
+        If Settings.CAJAINFOCB.Checked Then ColumnsModule.AlzadoLocal.Append("TXT," & PlistY1(0) & "," & PlistY1(1) & ",TIPO" & vbNewLine)
 
         PlistY1(0) = DibujoRefuerzoDXF.puntoinicial(0) + (NMcoef / 2) - 0.8
 
-        If Settings.CAJAINFOCB.Checked Then DataRCB.AlzadoLocal.Append("TXT," & PlistY1(0) & "," & PlistY1(1) & "," & GroupCol & vbNewLine)
+        If Settings.CAJAINFOCB.Checked Then ColumnsModule.AlzadoLocal.Append("TXT," & PlistY1(0) & "," & PlistY1(1) & "," & GroupCol & vbNewLine)
 
         PlistY1(1) = DibujoRefuerzoDXF.puntoinicial(1) + alturabase - 2.25
         'Separador de lineas debajo de seccion
@@ -497,7 +497,7 @@ Module LocalDraw
         p2SecY(0) = p1SecY(0) + NMcoef + spaccolumn2
 
         If (Settings.CAJANIVELESCB.Checked And Settings.CAJAINFOCB.Checked) Then
-            DataRCB.AlzadoLocal.Append("LINE," & PlistY1(0) & "," & PlistY1(1) & "," & PlistY2(0) & "," & PlistY2(1) & vbNewLine)
+            ColumnsModule.AlzadoLocal.Append("LINE," & PlistY1(0) & "," & PlistY1(1) & "," & PlistY2(0) & "," & PlistY2(1) & vbNewLine)
         End If
 
         If (Settings.CustomCB1.Checked) Then
@@ -505,7 +505,7 @@ Module LocalDraw
             p2SecY(0) = p1SecY(0) + NMcoef + spaccolumn2 + espcaj
         End If
 
-        If (Settings.CAJAINFOCB.Checked) Then DataRCB.AlzadoLocal.Append("LINE," & p1SecY(0) & "," & p1SecY(1) & "," & p2SecY(0) & "," & p2SecY(1) & vbNewLine)
+        If (Settings.CAJAINFOCB.Checked) Then ColumnsModule.AlzadoLocal.Append("LINE," & p1SecY(0) & "," & p1SecY(1) & "," & p2SecY(0) & "," & p2SecY(1) & vbNewLine)
 
         PlistY1(1) = DibujoRefuerzoDXF.puntoinicial(1) + alturabase - 0.75
         PlistY2(1) = PlistY1(1)
@@ -523,11 +523,11 @@ Module LocalDraw
         End If
 
         If (Settings.CAJANIVELESCB.Checked And Settings.CAJAINFOCB.Checked) Then
-            DataRCB.AlzadoLocal.Append("LINE," & PlistY1(0) & "," & PlistY1(1) & "," & PlistY2(0) & "," & PlistY2(1) & vbNewLine)
+            ColumnsModule.AlzadoLocal.Append("LINE," & PlistY1(0) & "," & PlistY1(1) & "," & PlistY2(0) & "," & PlistY2(1) & vbNewLine)
         End If
 
         If (Settings.CAJAINFOCB.Checked) Then
-            DataRCB.AlzadoLocal.Append("LINE," & p1SecY(0) & "," & p1SecY(1) & "," & p2SecY(0) & "," & p2SecY(1) & vbNewLine)
+            ColumnsModule.AlzadoLocal.Append("LINE," & p1SecY(0) & "," & p1SecY(1) & "," & p2SecY(0) & "," & p2SecY(1) & vbNewLine)
         End If
 
         '************************ZONA NUEVA PARA HATCH
@@ -539,9 +539,9 @@ Module LocalDraw
         If (Settings.CustomCB1.Checked) Then
             ' The custom layout needs a second set of hatches for the level column; it uses
             ' indices UBound + 1 to 2·UBound + 1. Entries stay Nothing when HatchPisoCB is off.
-            ReDim DataRCB.AlzadoLocalHatch(UBound(ArrYNivPiso, 1) * 2 + 1)
+            ReDim ColumnsModule.AlzadoLocalHatch(UBound(ArrYNivPiso, 1) * 2 + 1)
         Else
-            ReDim DataRCB.AlzadoLocalHatch(UBound(ArrYNivPiso, 1))
+            ReDim ColumnsModule.AlzadoLocalHatch(UBound(ArrYNivPiso, 1))
         End If
 
         If Settings.HatchPisoCB.Checked Then
@@ -560,13 +560,13 @@ Module LocalDraw
                     p1SRef(7) = p1SRef(5)
                 End If
 
-                DataRCB.AlzadoLocalHatch(ntotales) = "HATCH_S," & p1SRef(0) & "," & p1SRef(1) & "," & p1SRef(2) & "," & p1SRef(3) & "," & p1SRef(4) & "," & p1SRef(5) & "," & p1SRef(6) & "," & p1SRef(7)
+                ColumnsModule.AlzadoLocalHatch(ntotales) = "HATCH_S," & p1SRef(0) & "," & p1SRef(1) & "," & p1SRef(2) & "," & p1SRef(3) & "," & p1SRef(4) & "," & p1SRef(5) & "," & p1SRef(6) & "," & p1SRef(7)
             Next
 
         End If
 
         If (Settings.CustomCB1.Checked) Then
-            DataRCB.AlzadoLocal.Append("LINE," & DibujoRefuerzoDXF.puntoinicial(0) - (espcaj * 2 / 5) & "," & 0.4 & "," & DibujoRefuerzoDXF.puntoinicial(0) - (espcaj * 2 / 5) & "," & p1SecY(1) - 1.9 & vbNewLine)
+            ColumnsModule.AlzadoLocal.Append("LINE," & DibujoRefuerzoDXF.puntoinicial(0) - (espcaj * 2 / 5) & "," & 0.4 & "," & DibujoRefuerzoDXF.puntoinicial(0) - (espcaj * 2 / 5) & "," & p1SecY(1) - 1.9 & vbNewLine)
 
             p1SRef(0) = DibujoRefuerzoDXF.puntoinicial(0) - espcaj - CDbl(Settings.CNiv.Text)
             p1SRef(2) = p1SRef(0) + CDbl(Settings.CNiv.Text)
@@ -585,10 +585,10 @@ Module LocalDraw
                     p1SRef(5) = p1SRef(3) + FormularioPpal.GeomGrid.Rows.Item(ntotales).Cells(2).Value
                     p1SRef(7) = p1SRef(5)
                 End If
-                DataRCB.AlzadoLocalHatch(ntotales + UBound(ArrYNivPiso, 1) + 1) = "HATCH_S," & p1SRef(0) & "," & p1SRef(1) & "," & p1SRef(2) & "," & p1SRef(3) & "," & p1SRef(4) & "," & p1SRef(5) & "," & p1SRef(6) & "," & p1SRef(7)
+                ColumnsModule.AlzadoLocalHatch(ntotales + UBound(ArrYNivPiso, 1) + 1) = "HATCH_S," & p1SRef(0) & "," & p1SRef(1) & "," & p1SRef(2) & "," & p1SRef(3) & "," & p1SRef(4) & "," & p1SRef(5) & "," & p1SRef(6) & "," & p1SRef(7)
 
             Next
-            DataRCB.AlzadoLocal.Append("LINE," & DibujoRefuerzoDXF.puntoinicial(0) & "," & 0 & "," & DibujoRefuerzoDXF.puntoinicial(0) & "," & alturabase - 0.75 & vbNewLine)
+            ColumnsModule.AlzadoLocal.Append("LINE," & DibujoRefuerzoDXF.puntoinicial(0) & "," & 0 & "," & DibujoRefuerzoDXF.puntoinicial(0) & "," & alturabase - 0.75 & vbNewLine)
             Settings.CNiv.Text = oldCNiv
         End If
 
@@ -623,46 +623,46 @@ Module LocalDraw
 
         ' Leaves only when barras(0) is 0 and there is no nonzero barras(1); a column with bars in
         ' either slot is drawn.
-        If Not (UBound(DataRCB.barras) > 0 AndAlso Not (DataRCB.barras(1) = 0)) Then
-            If DataRCB.barras(0) = 0 Then
+        If Not (UBound(ColumnsModule.barras) > 0 AndAlso Not (ColumnsModule.barras(1) = 0)) Then
+            If ColumnsModule.barras(0) = 0 Then
                 Exit Sub
             End If
         End If
 
         '-----------------------------------------------------------------------------
 
-        DataRCB.AlturaFinal = DataRCB.AlturaFinal + Settings.EntreS.Text + Settings.AnclajeF.Text + DataRCB.RebarStartPoint(1)
+        ColumnsModule.AlturaFinal = ColumnsModule.AlturaFinal + Settings.EntreS.Text + Settings.AnclajeF.Text + ColumnsModule.RebarStartPoint(1)
 
         Dim ArrYNivTraslap() As Double
 
         ' The one-level case draws a single bar hooked at both ends, from the footing to
         ' AlturaFinal less the cover. It clears the flag so this happens once.
-        If DataRCB.OneLevelEven Then 'Revisa si se dibuja el nivel par a nivel impar
+        If ColumnsModule.OneLevelEven Then 'Revisa si se dibuja el nivel par a nivel impar
 
             ' If the quantity in row rowcount - 2 is 0, only the first lap length is set and
             ' drawing continues below.
             If DataGridSender.rows.item((DataGridSender.rowcount - 2)).cells.item(celda).value = 0 Then
                 '  Si el piso anterior tiene 0 en la cantidad de TR, toma la cantidad del piso actual
-                ReDim DataRCB.Tausar(1)
-                DataRCB.Tausar(1) = DataRCB.traslapos(DataRCB.barras(0)) * DataRCB.ClaseTraslapoC
+                ReDim ColumnsModule.Tausar(1)
+                ColumnsModule.Tausar(1) = ColumnsModule.traslapos(ColumnsModule.barras(0)) * ColumnsModule.ClaseTraslapoC
             Else
                 ReDim ArrYNivTraslap(7)
-                ArrYNivTraslap(0) = DataRCB.RebarStartPoint(0) + DataRCB.ganchos(DataRCB.barras(0)) + Settings.SeparacionTraslaposTB.Text
-                ArrYNivTraslap(1) = DataRCB.RebarStartPoint(1)
-                ArrYNivTraslap(2) = DataRCB.RebarStartPoint(0) + Settings.SeparacionTraslaposTB.Text
+                ArrYNivTraslap(0) = ColumnsModule.RebarStartPoint(0) + ColumnsModule.ganchos(ColumnsModule.barras(0)) + Settings.SeparacionTraslaposTB.Text
+                ArrYNivTraslap(1) = ColumnsModule.RebarStartPoint(1)
+                ArrYNivTraslap(2) = ColumnsModule.RebarStartPoint(0) + Settings.SeparacionTraslaposTB.Text
                 ArrYNivTraslap(3) = ArrYNivTraslap(1)
-                ArrYNivTraslap(4) = DataRCB.RebarStartPoint(0) + Settings.SeparacionTraslaposTB.Text
-                ArrYNivTraslap(5) = DataRCB.AlturaFinal - Settings.RecubrimientoGanchoTB.Text
-                ArrYNivTraslap(6) = ArrYNivTraslap(4) + DataRCB.ganchos(DataRCB.barras(UBound(DataRCB.barras)))
+                ArrYNivTraslap(4) = ColumnsModule.RebarStartPoint(0) + Settings.SeparacionTraslaposTB.Text
+                ArrYNivTraslap(5) = ColumnsModule.AlturaFinal - Settings.RecubrimientoGanchoTB.Text
+                ArrYNivTraslap(6) = ArrYNivTraslap(4) + ColumnsModule.ganchos(ColumnsModule.barras(UBound(ColumnsModule.barras)))
                 ArrYNivTraslap(7) = ArrYNivTraslap(5)
-                DataRCB.OneLevelEven = False
+                ColumnsModule.OneLevelEven = False
                 ' A bar is drawn red only when AlturaTipSelecc falls inside it and its bar column
                 ' is the selected one. The color goes back to black right after the record, so the
                 ' highlight never carries over to the next element.
                 If AlturaTipSelecc > ArrYNivTraslap(3) And AlturaTipSelecc < ArrYNivTraslap(5) And PuntoRefX = TipologiaSeleccionada Then
                     ColumnBarColor = "RED"
                 End If
-                DataRCB.AlzadoLocal.Append("PLINE2," & ArrYNivTraslap(0) & "," & ArrYNivTraslap(1) & "," & ArrYNivTraslap(2) & "," & ArrYNivTraslap(3) & "," & ArrYNivTraslap(4) & "," & ArrYNivTraslap(5) & "," & ArrYNivTraslap(6) & "," & ArrYNivTraslap(7) & "," & ColumnBarColor & "," & vbNewLine)
+                ColumnsModule.AlzadoLocal.Append("PLINE2," & ArrYNivTraslap(0) & "," & ArrYNivTraslap(1) & "," & ArrYNivTraslap(2) & "," & ArrYNivTraslap(3) & "," & ArrYNivTraslap(4) & "," & ArrYNivTraslap(5) & "," & ArrYNivTraslap(6) & "," & ArrYNivTraslap(7) & "," & ColumnBarColor & "," & vbNewLine)
                 ColumnBarColor = "BLACK"
 
                 ' Developed length: bottom hook + vertical run + top hook.
@@ -670,56 +670,56 @@ Module LocalDraw
 
                 'Aqui se mete la cantidad, diametro y longitud del traslapo
 
-                ArrYNivCant(1) = DataRCB.RebarStartPoint(1) + LimInf / 3
-                ArrYNivCant(0) = DataRCB.RebarStartPoint(0) - 0.1
+                ArrYNivCant(1) = ColumnsModule.RebarStartPoint(1) + LimInf / 3
+                ArrYNivCant(0) = ColumnsModule.RebarStartPoint(0) - 0.1
 
-                DataRCB.AlzadoLocal.Append("TXT90," & ArrYNivCant(0) & "," & ArrYNivCant(1) & "," & DataRCB.Cantidad(nbarras) & Settings.NotacionDiamTB.Text & DataRCB.NotacionRefuerzo(DataRCB.barras(nbarras)) & Settings.NotacionLongitudTB.Text & Math.Round(LimInf, 2).ToString("0.00") & vbNewLine)
-                DibujoConvencionLocal(ArrYNivCant(0) - DataRCB.Maintextheight / 2, ArrYNivCant(1) - (DataRCB.Maintextheight), convencion)
+                ColumnsModule.AlzadoLocal.Append("TXT90," & ArrYNivCant(0) & "," & ArrYNivCant(1) & "," & ColumnsModule.Cantidad(nbarras) & Settings.NotacionDiamTB.Text & ColumnsModule.NotacionRefuerzo(ColumnsModule.barras(nbarras)) & Settings.NotacionLongitudTB.Text & Math.Round(LimInf, 2).ToString("0.00") & vbNewLine)
+                DibujoConvencionLocal(ArrYNivCant(0) - ColumnsModule.Maintextheight / 2, ArrYNivCant(1) - (ColumnsModule.Maintextheight), convencion)
 
-                ArrYNivCant(0) = DataRCB.RebarStartPoint(0) + Settings.SeparacionTXTvertTB.Text
-                ArrYNivCant(1) = DataRCB.RebarStartPoint(1) - 0.2
+                ArrYNivCant(0) = ColumnsModule.RebarStartPoint(0) + Settings.SeparacionTXTvertTB.Text
+                ArrYNivCant(1) = ColumnsModule.RebarStartPoint(1) - 0.2
 
                 If Not Settings.CustomCB1.Checked Then
-                    DataRCB.AlzadoLocal.Append("TXT0," & ArrYNivCant(0) & "," & ArrYNivCant(1) & "," & DataRCB.ganchos(DataRCB.barras(0)).ToString("0.00") & vbNewLine)
+                    ColumnsModule.AlzadoLocal.Append("TXT0," & ArrYNivCant(0) & "," & ArrYNivCant(1) & "," & ColumnsModule.ganchos(ColumnsModule.barras(0)).ToString("0.00") & vbNewLine)
                 End If
 
                 ArrYNivCant(1) = ArrYNivTraslap(5) + Settings.SeparacionTXTvertTB.Text
 
                 If Not Settings.CustomCB1.Checked Then
-                    DataRCB.AlzadoLocal.Append("TXT0," & ArrYNivCant(0) & "," & ArrYNivCant(1) & "," & DataRCB.ganchos(DataRCB.barras(UBound(DataRCB.barras))).ToString("0.00") & vbNewLine)
+                    ColumnsModule.AlzadoLocal.Append("TXT0," & ArrYNivCant(0) & "," & ArrYNivCant(1) & "," & ColumnsModule.ganchos(ColumnsModule.barras(UBound(ColumnsModule.barras))).ToString("0.00") & vbNewLine)
                 End If
                 Exit Sub 'Se sale de terminar dibujando el nivel solamente
             End If
         End If
 
-        ArrY5Y1(0) = DataRCB.RebarStartPoint(0) + DataRCB.ganchos(DataRCB.barras(0)) + Settings.SeparacionTraslaposTB.Text
+        ArrY5Y1(0) = ColumnsModule.RebarStartPoint(0) + ColumnsModule.ganchos(ColumnsModule.barras(0)) + Settings.SeparacionTraslaposTB.Text
 
-        ArrY5Y1(1) = DataRCB.RebarStartPoint(1)
-        ArrY5Y1(2) = DataRCB.RebarStartPoint(0) + Settings.SeparacionTraslaposTB.Text
+        ArrY5Y1(1) = ColumnsModule.RebarStartPoint(1)
+        ArrY5Y1(2) = ColumnsModule.RebarStartPoint(0) + Settings.SeparacionTraslaposTB.Text
         ArrY5Y1(3) = ArrY5Y1(1)
-        ArrY5Y1(4) = DataRCB.RebarStartPoint(0) + Settings.SeparacionTraslaposTB.Text
+        ArrY5Y1(4) = ColumnsModule.RebarStartPoint(0) + Settings.SeparacionTraslaposTB.Text
 
         ' "par" centres the first lap at mid-height of storey 2 (storey 1 + beam 1 + half storey 2
         ' + half lap). The other modes centre it at mid-height of storey 1. Example: storey 2.8
         ' and lap 0.8 give 1.8 above the base in the second case.
         If Mode = "par" Then 'Revisa si se dibuja el nivel par a nivel impar
-            ArrY5Y1(5) = DataRCB.RebarStartPoint(1) + Settings.EntreS.Text + Settings.AnclajeF.Text + DataRCB.alturas(1) + DataRCB.alturasV(1) + (DataRCB.alturas(2) / 2) + DataRCB.Tausar(1) / 2
+            ArrY5Y1(5) = ColumnsModule.RebarStartPoint(1) + Settings.EntreS.Text + Settings.AnclajeF.Text + ColumnsModule.alturas(1) + ColumnsModule.alturasV(1) + (ColumnsModule.alturas(2) / 2) + ColumnsModule.Tausar(1) / 2
         Else
-            ArrY5Y1(5) = DataRCB.RebarStartPoint(1) + Settings.EntreS.Text + Settings.AnclajeF.Text + DataRCB.alturas(1) / 2 + DataRCB.Tausar(1) / 2
+            ArrY5Y1(5) = ColumnsModule.RebarStartPoint(1) + Settings.EntreS.Text + Settings.AnclajeF.Text + ColumnsModule.alturas(1) / 2 + ColumnsModule.Tausar(1) / 2
         End If
 
         ' With laps at levels in "par" mode, this removes the half of storey 2 and adds
         ' alturasV(1) once more.
         If (ubicacion = 1) And (Mode = "par") Then
-            ArrY5Y1(5) = ArrY5Y1(5) - DataRCB.alturas(2) / 2 + DataRCB.alturasV(1)
+            ArrY5Y1(5) = ArrY5Y1(5) - ColumnsModule.alturas(2) / 2 + ColumnsModule.alturasV(1)
         End If
 
         If (ubicacion = 1) And (Mode <> "par") Then
-            ArrY5Y1(5) = (DataRCB.RebarStartPoint(1) + Settings.EntreS.Text + Settings.AnclajeF.Text + DataRCB.Tausar(1))
+            ArrY5Y1(5) = (ColumnsModule.RebarStartPoint(1) + Settings.EntreS.Text + Settings.AnclajeF.Text + ColumnsModule.Tausar(1))
         End If
 
         If (ubicacion = 1) And (Mode = "todos") Then
-            ArrY5Y1(5) = (DataRCB.RebarStartPoint(1) + Settings.EntreS.Text + Settings.AnclajeF.Text + DataRCB.alturas(1) + DataRCB.alturasV(1) + DataRCB.Tausar(1))
+            ArrY5Y1(5) = (ColumnsModule.RebarStartPoint(1) + Settings.EntreS.Text + Settings.AnclajeF.Text + ColumnsModule.alturas(1) + ColumnsModule.alturasV(1) + ColumnsModule.Tausar(1))
         End If
 
         ' The terms cancel to ArrY5Y1(5) + 0.03. The top is therefore first rounded to one decimal
@@ -740,34 +740,34 @@ Module LocalDraw
             ColumnBarColor = "RED"
         End If
 
-        DataRCB.AlzadoLocal.Append("PLINE," & ArrY5Y1(0) & "," & ArrY5Y1(1) & "," & ArrY5Y1(2) & "," & ArrY5Y1(3) & "," & ArrY5Y1(4) & "," & ArrY5Y1(5) & "," & ColumnBarColor & "," & vbNewLine)
+        ColumnsModule.AlzadoLocal.Append("PLINE," & ArrY5Y1(0) & "," & ArrY5Y1(1) & "," & ArrY5Y1(2) & "," & ArrY5Y1(3) & "," & ArrY5Y1(4) & "," & ArrY5Y1(5) & "," & ColumnBarColor & "," & vbNewLine)
         ColumnBarColor = "BLACK"
-        ArrYNivCant(0) = DataRCB.RebarStartPoint(0)
+        ArrYNivCant(0) = ColumnsModule.RebarStartPoint(0)
         If Mode = "par" Then
-            ArrYNivCant(1) = DataRCB.RebarStartPoint(1) + LimInf / 3
+            ArrYNivCant(1) = ColumnsModule.RebarStartPoint(1) + LimInf / 3
         Else
-            ArrYNivCant(1) = DataRCB.RebarStartPoint(1) + Settings.AnclajeF.Text / 2
+            ArrYNivCant(1) = ColumnsModule.RebarStartPoint(1) + Settings.AnclajeF.Text / 2
         End If
 
-        DataRCB.AlzadoLocal.Append("TXT90," & ArrYNivCant(0) & "," & ArrYNivCant(1) & "," & DataRCB.Cantidad(nbarras) & Settings.NotacionDiamTB.Text & DataRCB.NotacionRefuerzo(DataRCB.barras(nbarras)) & Settings.NotacionLongitudTB.Text & Math.Round(LimInf, 1).ToString("0.00") & vbNewLine)
-        DibujoConvencionLocal(ArrYNivCant(0) - DataRCB.Maintextheight / 2, ArrYNivCant(1) - (DataRCB.Maintextheight), convencion)
+        ColumnsModule.AlzadoLocal.Append("TXT90," & ArrYNivCant(0) & "," & ArrYNivCant(1) & "," & ColumnsModule.Cantidad(nbarras) & Settings.NotacionDiamTB.Text & ColumnsModule.NotacionRefuerzo(ColumnsModule.barras(nbarras)) & Settings.NotacionLongitudTB.Text & Math.Round(LimInf, 1).ToString("0.00") & vbNewLine)
+        DibujoConvencionLocal(ArrYNivCant(0) - ColumnsModule.Maintextheight / 2, ArrYNivCant(1) - (ColumnsModule.Maintextheight), convencion)
 
-        ArrYNivCant(0) = DataRCB.RebarStartPoint(0) + Settings.SeparacionTXTvertTB.Text
-        ArrYNivCant(1) = DataRCB.RebarStartPoint(1) - 0.2
+        ArrYNivCant(0) = ColumnsModule.RebarStartPoint(0) + Settings.SeparacionTXTvertTB.Text
+        ArrYNivCant(1) = ColumnsModule.RebarStartPoint(1) - 0.2
 
         If Not Settings.CustomCB1.Checked Then
-            DataRCB.AlzadoLocal.Append("TXT0," & ArrYNivCant(0) & "," & ArrYNivCant(1) & "," & DataRCB.ganchos(DataRCB.barras(0)).ToString("0.00") & vbNewLine)
+            ColumnsModule.AlzadoLocal.Append("TXT0," & ArrYNivCant(0) & "," & ArrYNivCant(1) & "," & ColumnsModule.ganchos(ColumnsModule.barras(0)).ToString("0.00") & vbNewLine)
         End If
 
-        plistY1(0) = DataRCB.RebarStartPoint(0) 'Punto inicial X
+        plistY1(0) = ColumnsModule.RebarStartPoint(0) 'Punto inicial X
         ' The next bar starts one lap below this bar's top, so the two overlap by Tausar(1).
-        plistY1(1) = Math.Round(ArrY5Y1(5) - DataRCB.Tausar(1), 2) 'Punto inicial Y
+        plistY1(1) = Math.Round(ArrY5Y1(5) - ColumnsModule.Tausar(1), 2) 'Punto inicial Y
 
         ArrY3Y1(0) = plistY1(0)
-        ArrY3Y1(1) = plistY1(1) + DataRCB.Tausar(1)
+        ArrY3Y1(1) = plistY1(1) + ColumnsModule.Tausar(1)
 
-        XY4(0) = DataRCB.RebarStartPoint(0) + (0.35)
-        ArrYNivCant(0) = DataRCB.RebarStartPoint(0) + (0.25)
+        XY4(0) = ColumnsModule.RebarStartPoint(0) + (0.35)
+        ArrYNivCant(0) = ColumnsModule.RebarStartPoint(0) + (0.25)
 
         ' With an empty quantity in row rowcount - 2, only the first bar and its labels are drawn.
         If DataGridSender.rows.item((DataGridSender.rowcount - 2)).cells.item(celda).value = 0 Then
@@ -791,11 +791,11 @@ Module LocalDraw
 
         '<----------------------------------------------------------------------------------------------------------------------------------------------
         ' Altura Total- Piso Final
-        For cont As Integer = 1 To UBound(DataRCB.barras)
+        For cont As Integer = 1 To UBound(ColumnsModule.barras)
             CambioDB = 0
             '**************************************************************************************************************************************************
             'Resta para la cantidad de TR en caso de cambio de piso
-            If Not (k2 = DataRCB.PisoFinal2) And (DataRCB.Cantidad(cont) - DataRCB.Cantidad(cont + 1)) > 0 Then
+            If Not (k2 = ColumnsModule.PisoFinal2) And (ColumnsModule.Cantidad(cont) - ColumnsModule.Cantidad(cont + 1)) > 0 Then
 
                 ' Scans four rows, from the row pair of floor k2 downward, for the first place
                 ' where the quantity changes. CambioDB keeps the number of bars that stop.
@@ -837,15 +837,15 @@ Module LocalDraw
                 ' k2. If up to three rows were passed, it ends one level higher. Otherwise no
                 ' terminating bar is drawn.
                 If ntotales = 0 Then
-                    ArrY5Y1(3) = DataRCB.alturaAcumulada(k2) - Settings.RecubrimientoGanchoTB.Text
+                    ArrY5Y1(3) = ColumnsModule.alturaAcumulada(k2) - Settings.RecubrimientoGanchoTB.Text
                 ElseIf ntotales <= 3 Then
-                    ArrY5Y1(3) = DataRCB.alturaAcumulada(k2 + 1) - Settings.RecubrimientoGanchoTB.Text
+                    ArrY5Y1(3) = ColumnsModule.alturaAcumulada(k2 + 1) - Settings.RecubrimientoGanchoTB.Text
                 Else
                     CambioDB = 0
                     GoTo L2
                 End If
 
-                ArrY5Y1(4) = ArrY5Y1(2) - DataRCB.ganchos(DataRCB.barras(cont))
+                ArrY5Y1(4) = ArrY5Y1(2) - ColumnsModule.ganchos(ColumnsModule.barras(cont))
                 ArrY5Y1(5) = ArrY5Y1(3)
 
                 ' Same snapping as for the last bar: the start moves so that (ArrY5Y1(3) -
@@ -857,7 +857,7 @@ Module LocalDraw
                     ColumnBarColor = "RED"
                 End If
 
-                DataRCB.AlzadoLocal.Append("PLINE," & ArrY5Y1(0) & "," & ArrY5Y1(1) & "," & ArrY5Y1(2) & "," & ArrY5Y1(3) & "," & ArrY5Y1(4) & "," & ArrY5Y1(5) & "," & ColumnBarColor & "," & vbNewLine)
+                ColumnsModule.AlzadoLocal.Append("PLINE," & ArrY5Y1(0) & "," & ArrY5Y1(1) & "," & ArrY5Y1(2) & "," & ArrY5Y1(3) & "," & ArrY5Y1(4) & "," & ArrY5Y1(5) & "," & ColumnBarColor & "," & vbNewLine)
                 ColumnBarColor = "BLACK"
                 LimInf = ArrY5Y1(3) - ArrY5Y1(1) - ArrY5Y1(4) + ArrY5Y1(2)
 
@@ -866,7 +866,7 @@ Module LocalDraw
                 ArrYNivCant(1) = ArrY5Y1(5) + Settings.SeparacionTXTvertTB.Text
 
                 If Not Settings.CustomCB1.Checked Then
-                    DataRCB.AlzadoLocal.Append("TXT0," & ArrYNivCant(0) & "," & ArrYNivCant(1) & "," & DataRCB.ganchos(DataRCB.barras(cont)).ToString("0.00") & vbNewLine)
+                    ColumnsModule.AlzadoLocal.Append("TXT0," & ArrYNivCant(0) & "," & ArrYNivCant(1) & "," & ColumnsModule.ganchos(ColumnsModule.barras(cont)).ToString("0.00") & vbNewLine)
                 End If
 
                 If (ntotales = 0) Then
@@ -879,13 +879,13 @@ Module LocalDraw
                 ArrYNivCant(0) = ArrY5Y1(4) + Settings.SeparacionTXTvertTB.Text
                 LimSup = ArrYNivCant(0)
 
-                DataRCB.AlzadoLocal.Append("TXT90," & ArrYNivCant(0) & "," & ArrYNivCant(1) & "," & CambioDB & Settings.NotacionDiamTB.Text & DataRCB.NotacionRefuerzo(DataRCB.barras(nbarras)) & Settings.NotacionLongitudTB.Text & Math.Round(LimInf, 1).ToString("0.00") & vbNewLine)
-                DibujoConvencionLocal(ArrYNivCant(0) - DataRCB.Maintextheight / 2, ArrYNivCant(1) - (DataRCB.Maintextheight), convencion)
-                ArrYNivCant(0) = DataRCB.RebarStartPoint(0) + 0.3
+                ColumnsModule.AlzadoLocal.Append("TXT90," & ArrYNivCant(0) & "," & ArrYNivCant(1) & "," & CambioDB & Settings.NotacionDiamTB.Text & ColumnsModule.NotacionRefuerzo(ColumnsModule.barras(nbarras)) & Settings.NotacionLongitudTB.Text & Math.Round(LimInf, 1).ToString("0.00") & vbNewLine)
+                DibujoConvencionLocal(ArrYNivCant(0) - ColumnsModule.Maintextheight / 2, ArrYNivCant(1) - (ColumnsModule.Maintextheight), convencion)
+                ArrYNivCant(0) = ColumnsModule.RebarStartPoint(0) + 0.3
 
             End If
 L2:
-            If (cont = UBound(DataRCB.barras)) Then
+            If (cont = UBound(ColumnsModule.barras)) Then
 
                 Exit For 'Esta condicion se hace para saber si es el primer punto puesto
             End If
@@ -894,17 +894,17 @@ L2:
             ArrY3YList2(1) = ArrY3Y1(1)
 
             If Mode = "todos" Then
-                ArrY3Y1(1) = plistY1(1) + DataRCB.Tausar(nbarras) / 2 + DataRCB.alturas(k2) / 2 + DataRCB.alturasV(k2) + DataRCB.alturas(k2 + 1) / 2 + DataRCB.Tausar(nbarras + 1) / 2
+                ArrY3Y1(1) = plistY1(1) + ColumnsModule.Tausar(nbarras) / 2 + ColumnsModule.alturas(k2) / 2 + ColumnsModule.alturasV(k2) + ColumnsModule.alturas(k2 + 1) / 2 + ColumnsModule.Tausar(nbarras + 1) / 2
             Else
-                ArrY3Y1(1) = plistY1(1) + DataRCB.Tausar(nbarras) / 2 + DataRCB.alturas(k2) / 2 + DataRCB.alturasV(k2) + DataRCB.alturas(k2 + 1) + DataRCB.alturasV(k2 + 1) + DataRCB.alturas(k2 + 2) / 2 + DataRCB.Tausar(nbarras + 1) / 2
+                ArrY3Y1(1) = plistY1(1) + ColumnsModule.Tausar(nbarras) / 2 + ColumnsModule.alturas(k2) / 2 + ColumnsModule.alturasV(k2) + ColumnsModule.alturas(k2 + 1) + ColumnsModule.alturasV(k2 + 1) + ColumnsModule.alturas(k2 + 2) / 2 + ColumnsModule.Tausar(nbarras + 1) / 2
             End If
 
             If (ubicacion = 1) And (Mode = "todos") Then
-                ArrY3Y1(1) = plistY1(1) + DataRCB.alturas(k2) + DataRCB.alturasV(k2) + DataRCB.Tausar(nbarras + 1)
+                ArrY3Y1(1) = plistY1(1) + ColumnsModule.alturas(k2) + ColumnsModule.alturasV(k2) + ColumnsModule.Tausar(nbarras + 1)
             End If
 
             If (ubicacion = 1) And (Mode <> "todos") Then
-                ArrY3Y1(1) = (plistY1(1) + DataRCB.alturas(k2) + DataRCB.alturasV(k2) + DataRCB.alturas(k2 + 1) + DataRCB.alturasV(k2 + 1) + DataRCB.Tausar(nbarras + 1))
+                ArrY3Y1(1) = (plistY1(1) + ColumnsModule.alturas(k2) + ColumnsModule.alturasV(k2) + ColumnsModule.alturas(k2 + 1) + ColumnsModule.alturasV(k2 + 1) + ColumnsModule.Tausar(nbarras + 1))
             End If
 
             ' Rounds the bar length to two decimals and keeps the start where it is.
@@ -915,38 +915,38 @@ L2:
             plistY1(1) = plistY1(1) + (ArrY3Y1(1) - plistY1(1) - Math.Round(ArrY3Y1(1) - plistY1(1), 1))
 
             If Settings.AcotarTraslaposCB.Checked Then
-                DataRCB.AlzadoLocal.Append("DIMR," & plistY1(0) & "," & plistY1(1) & "," & ArrY3YList2(0) & "," & ArrY3YList2(1) & vbNewLine)
+                ColumnsModule.AlzadoLocal.Append("DIMR," & plistY1(0) & "," & plistY1(1) & "," & ArrY3YList2(0) & "," & ArrY3YList2(1) & vbNewLine)
             End If
 
             If Settings.CotaRefNivelColCB.Checked Then
-                DataRCB.AlzadoLocal.Append("DIMR," & plistY1(0) & "," & DataRCB.alturaAcumulada(k2 - 1) & "," & ArrY3YList2(0) & "," & plistY1(1) & vbNewLine)
+                ColumnsModule.AlzadoLocal.Append("DIMR," & plistY1(0) & "," & ColumnsModule.alturaAcumulada(k2 - 1) & "," & ArrY3YList2(0) & "," & plistY1(1) & vbNewLine)
             End If
 
             If AlturaTipSelecc > plistY1(1) And AlturaTipSelecc < ArrY3Y1(1) And PuntoRefX = TipologiaSeleccionada Then
                 ColumnBarColor = "RED"
             End If
 
-            DataRCB.AlzadoLocal.Append("LINE," & plistY1(0) & "," & plistY1(1) & "," & ArrY3Y1(0) & "," & ArrY3Y1(1) & "," & ColumnBarColor & vbNewLine)
+            ColumnsModule.AlzadoLocal.Append("LINE," & plistY1(0) & "," & plistY1(1) & "," & ArrY3Y1(0) & "," & ArrY3Y1(1) & "," & ColumnBarColor & vbNewLine)
             ColumnBarColor = "BLACK"
             'Insertando TAMBIEN las notas pertinentes
 
             ArrYNivCant(1) = (plistY1(1) + (ArrY3Y1(1) - plistY1(1)) / 2) - 0.4
-            DataRCB.AlzadoLocal.Append("TXT90," & ArrYNivCant(0) & "," & ArrYNivCant(1) & "," & DataRCB.Cantidad(nbarras) - CambioDB & Settings.NotacionDiamTB.Text & DataRCB.NotacionRefuerzo(DataRCB.barras(nbarras)) & Settings.NotacionLongitudTB.Text & Math.Round(ArrY3Y1(1) - plistY1(1), 1).ToString("0.00") & vbNewLine)
-            DibujoConvencionLocal(ArrYNivCant(0) - DataRCB.Maintextheight / 2, ArrYNivCant(1) - (DataRCB.Maintextheight), convencion)
+            ColumnsModule.AlzadoLocal.Append("TXT90," & ArrYNivCant(0) & "," & ArrYNivCant(1) & "," & ColumnsModule.Cantidad(nbarras) - CambioDB & Settings.NotacionDiamTB.Text & ColumnsModule.NotacionRefuerzo(ColumnsModule.barras(nbarras)) & Settings.NotacionLongitudTB.Text & Math.Round(ArrY3Y1(1) - plistY1(1), 1).ToString("0.00") & vbNewLine)
+            DibujoConvencionLocal(ArrYNivCant(0) - ColumnsModule.Maintextheight / 2, ArrYNivCant(1) - (ColumnsModule.Maintextheight), convencion)
 
             ' Successive bars alternate between RebarStartPoint(0) and RebarStartPoint(0) +
             ' SeparacionTraslapos, so the lapped ends sit side by side. The quantity label moves
             ' to the opposite side.
             If (nbarras Mod 2) = 0 Then
-                plistY1(0) = DataRCB.RebarStartPoint(0)
-                ArrYNivCant(0) = DataRCB.RebarStartPoint(0) + 0.25
+                plistY1(0) = ColumnsModule.RebarStartPoint(0)
+                ArrYNivCant(0) = ColumnsModule.RebarStartPoint(0) + 0.25
             Else
-                plistY1(0) = DataRCB.RebarStartPoint(0) + Settings.SeparacionTraslaposTB.Text
-                ArrYNivCant(0) = DataRCB.RebarStartPoint(0)
+                plistY1(0) = ColumnsModule.RebarStartPoint(0) + Settings.SeparacionTraslaposTB.Text
+                ArrYNivCant(0) = ColumnsModule.RebarStartPoint(0)
             End If
             ArrY3Y1(0) = plistY1(0)
 
-            plistY1(1) = Math.Round(ArrY3Y1(1) - DataRCB.Tausar(nbarras + 1), 2)
+            plistY1(1) = Math.Round(ArrY3Y1(1) - ColumnsModule.Tausar(nbarras + 1), 2)
             nbarras = nbarras + 1
             '<***********************************************
             If Mode = "todos" Then
@@ -957,7 +957,7 @@ L2:
 
             ' Stops before alturas(k2 + 1) or alturas(k2 + 2) would be read past the end of the
             ' array.
-            If (k2 + 1) > UBound(DataRCB.alturas) Then
+            If (k2 + 1) > UBound(ColumnsModule.alturas) Then
                 Exit For
             End If
 
@@ -965,17 +965,17 @@ L2:
         '<----------------------------------------------------------------------------------------------------------------------------------------------
 
         ' ultimo refuerzo---------------------------------------------------------------------
-        If (DataRCB.UbicacionFinal = Nothing) Or (DataRCB.UbicacionFinal = "Superior" And (((DataRCB.PisoFinal + 1) / 2) <> DataRCB.PisoFinal)) Then
+        If (ColumnsModule.UbicacionFinal = Nothing) Or (ColumnsModule.UbicacionFinal = "Superior" And (((ColumnsModule.PisoFinal + 1) / 2) <> ColumnsModule.PisoFinal)) Then
             ' In "impar" mode, the last label shows the full quantity without subtracting bars
             ' that stopped earlier.
             If Mode = "impar" Then
                 CambioDB = 0
             End If
             ArrY5Y1(0) = plistY1(0)
-            ArrY5Y1(1) = ArrY3Y1(1) - DataRCB.Tausar(UBound(DataRCB.Tausar))
+            ArrY5Y1(1) = ArrY3Y1(1) - ColumnsModule.Tausar(UBound(ColumnsModule.Tausar))
             ArrY5Y1(2) = plistY1(0)
-            ArrY5Y1(3) = DataRCB.AlturaFinal - Settings.RecubrimientoGanchoTB.Text
-            ArrY5Y1(4) = plistY1(0) + DataRCB.ganchos(DataRCB.barras(UBound(DataRCB.barras)))
+            ArrY5Y1(3) = ColumnsModule.AlturaFinal - Settings.RecubrimientoGanchoTB.Text
+            ArrY5Y1(4) = plistY1(0) + ColumnsModule.ganchos(ColumnsModule.barras(UBound(ColumnsModule.barras)))
             ArrY5Y1(5) = ArrY5Y1(3)
 
             ' Moves the bottom end so that the vertical run plus the top hook is a one-decimal
@@ -986,18 +986,18 @@ L2:
             plistY1(1) = ArrY5Y1(1)
 
             If Settings.AcotarTraslaposCB.Checked Then
-                DataRCB.AlzadoLocal.Append("DIMR," & plistY1(0) & "," & plistY1(1) & "," & ArrY3Y1(0) & "," & ArrY3Y1(1) & vbNewLine)
+                ColumnsModule.AlzadoLocal.Append("DIMR," & plistY1(0) & "," & plistY1(1) & "," & ArrY3Y1(0) & "," & ArrY3Y1(1) & vbNewLine)
             End If
 
             If Settings.CotaRefNivelColCB.Checked Then
-                DataRCB.AlzadoLocal.Append("DIMR," & plistY1(0) & "," & DataRCB.alturaAcumulada(k2 - 1) & "," & ArrY3Y1(0) & "," & plistY1(1) & vbNewLine)
+                ColumnsModule.AlzadoLocal.Append("DIMR," & plistY1(0) & "," & ColumnsModule.alturaAcumulada(k2 - 1) & "," & ArrY3Y1(0) & "," & plistY1(1) & vbNewLine)
             End If
 
             If AlturaTipSelecc > ArrY5Y1(1) And AlturaTipSelecc < ArrY5Y1(5) And PuntoRefX = TipologiaSeleccionada Then
                 ColumnBarColor = "RED"
             End If
 
-            DataRCB.AlzadoLocal.Append("PLINE," & ArrY5Y1(0) & "," & ArrY5Y1(1) & "," & ArrY5Y1(2) & "," & ArrY5Y1(3) & "," & ArrY5Y1(4) & "," & ArrY5Y1(5) & "," & ColumnBarColor & "," & vbNewLine)
+            ColumnsModule.AlzadoLocal.Append("PLINE," & ArrY5Y1(0) & "," & ArrY5Y1(1) & "," & ArrY5Y1(2) & "," & ArrY5Y1(3) & "," & ArrY5Y1(4) & "," & ArrY5Y1(5) & "," & ColumnBarColor & "," & vbNewLine)
             ColumnBarColor = "BLACK"
             LimInf = ArrY5Y1(3) - ArrY5Y1(1) + ArrY5Y1(4) - ArrY5Y1(2)
 
@@ -1005,10 +1005,10 @@ L2:
             ArrYNivCant(1) = ArrY5Y1(5) + Settings.RecubrimientoGanchoTB.Text + 0.05
 
             If Not Settings.CustomCB1.Checked Then
-                DataRCB.AlzadoLocal.Append("TXT0," & ArrYNivCant(0) & "," & ArrYNivCant(1) & "," & DataRCB.ganchos(DataRCB.barras(UBound(DataRCB.barras))).ToString("0.00") & vbNewLine)
+                ColumnsModule.AlzadoLocal.Append("TXT0," & ArrYNivCant(0) & "," & ArrYNivCant(1) & "," & ColumnsModule.ganchos(ColumnsModule.barras(UBound(ColumnsModule.barras))).ToString("0.00") & vbNewLine)
             End If
 
-            If k2 = DataRCB.PisoFinal2 Then
+            If k2 = ColumnsModule.PisoFinal2 Then
                 ArrYNivCant(1) = plistY1(1) + 0.2
             Else
                 ArrYNivCant(1) = plistY1(1) + LimInf / 2
@@ -1021,30 +1021,30 @@ L2:
             If ArrYNivCant(1) < ArrY3Y1(1) Then
                 ArrYNivCant(0) = ArrYNivCant(0) - 0.1
             End If
-            DataRCB.AlzadoLocal.Append("TXT90," & ArrYNivCant(0) & "," & ArrYNivCant(1) & "," & DataRCB.Cantidad(nbarras) - CambioDB & Settings.NotacionDiamTB.Text & DataRCB.NotacionRefuerzo(DataRCB.barras(nbarras)) & Settings.NotacionLongitudTB.Text & Math.Round(LimInf, 1).ToString("0.00") & vbNewLine)
-            DibujoConvencionLocal(ArrYNivCant(0) - DataRCB.Maintextheight / 2, ArrYNivCant(1) - (DataRCB.Maintextheight), convencion)
-        ElseIf (DataRCB.UbicacionFinal = "Inferior") Then
+            ColumnsModule.AlzadoLocal.Append("TXT90," & ArrYNivCant(0) & "," & ArrYNivCant(1) & "," & ColumnsModule.Cantidad(nbarras) - CambioDB & Settings.NotacionDiamTB.Text & ColumnsModule.NotacionRefuerzo(ColumnsModule.barras(nbarras)) & Settings.NotacionLongitudTB.Text & Math.Round(LimInf, 1).ToString("0.00") & vbNewLine)
+            DibujoConvencionLocal(ArrYNivCant(0) - ColumnsModule.Maintextheight / 2, ArrYNivCant(1) - (ColumnsModule.Maintextheight), convencion)
+        ElseIf (ColumnsModule.UbicacionFinal = "Inferior") Then
 
             If Settings.AcotarTraslaposCB.Checked Then
-                DataRCB.AlzadoLocal.Append("DIMR," & plistY1(0) & "," & plistY1(1) & "," & ArrY3Y1(0) & "," & ArrY3Y1(1) & vbNewLine)
+                ColumnsModule.AlzadoLocal.Append("DIMR," & plistY1(0) & "," & plistY1(1) & "," & ArrY3Y1(0) & "," & ArrY3Y1(1) & vbNewLine)
             End If
 
             If Settings.CotaRefNivelColCB.Checked Then
-                DataRCB.AlzadoLocal.Append("DIMR," & plistY1(0) & "," & DataRCB.alturaAcumulada(k2 - 1) & "," & ArrY3Y1(0) & "," & plistY1(1) & vbNewLine)
+                ColumnsModule.AlzadoLocal.Append("DIMR," & plistY1(0) & "," & ColumnsModule.alturaAcumulada(k2 - 1) & "," & ArrY3Y1(0) & "," & plistY1(1) & vbNewLine)
             End If
 
             ' The straight end stops one beam and half a storey below AlturaFinal.
-            ArrY3Y1(1) = DataRCB.AlturaFinal - DataRCB.alturas(DataRCB.PisoFinal2) / 2 - DataRCB.alturasV(DataRCB.PisoFinal2)
+            ArrY3Y1(1) = ColumnsModule.AlturaFinal - ColumnsModule.alturas(ColumnsModule.PisoFinal2) / 2 - ColumnsModule.alturasV(ColumnsModule.PisoFinal2)
             ArrY3Y1(1) = Math.Round(ArrY3Y1(1) - plistY1(1), 1) + plistY1(1)
             If AlturaTipSelecc > plistY1(1) And AlturaTipSelecc < ArrY3Y1(1) And PuntoRefX = TipologiaSeleccionada Then
                 ColumnBarColor = "RED"
             End If
-            DataRCB.AlzadoLocal.Append("LINE," & plistY1(0) & "," & plistY1(1) & "," & ArrY3Y1(0) & "," & ArrY3Y1(1) & "," & ColumnBarColor & vbNewLine)
+            ColumnsModule.AlzadoLocal.Append("LINE," & plistY1(0) & "," & plistY1(1) & "," & ArrY3Y1(0) & "," & ArrY3Y1(1) & "," & ColumnBarColor & vbNewLine)
             ColumnBarColor = "BLACK"
             'Insertando TAMBIEN las notas pertinentes
             ArrYNivCant(1) = plistY1(1) + (ArrY3Y1(1) - plistY1(1)) / 2
-            DataRCB.AlzadoLocal.Append("TXT90," & ArrYNivCant(0) & "," & ArrYNivCant(1) & "," & DataRCB.Cantidad(nbarras) - CambioDB & Settings.NotacionDiamTB.Text & DataRCB.NotacionRefuerzo(DataRCB.barras(nbarras)) & Settings.NotacionLongitudTB.Text & Math.Round(ArrY3Y1(1) - plistY1(1), 1).ToString("0.00") & vbNewLine)
-            DibujoConvencionLocal(ArrYNivCant(0) - DataRCB.Maintextheight / 2, ArrYNivCant(1) - (DataRCB.Maintextheight), convencion)
+            ColumnsModule.AlzadoLocal.Append("TXT90," & ArrYNivCant(0) & "," & ArrYNivCant(1) & "," & ColumnsModule.Cantidad(nbarras) - CambioDB & Settings.NotacionDiamTB.Text & ColumnsModule.NotacionRefuerzo(ColumnsModule.barras(nbarras)) & Settings.NotacionLongitudTB.Text & Math.Round(ArrY3Y1(1) - plistY1(1), 1).ToString("0.00") & vbNewLine)
+            DibujoConvencionLocal(ArrYNivCant(0) - ColumnsModule.Maintextheight / 2, ArrYNivCant(1) - (ColumnsModule.Maintextheight), convencion)
         End If
 
     End Sub
@@ -1072,7 +1072,7 @@ L2:
         arrConv1(1) = Y
 
         If IsNumeric(ConventionType) Then
-            DataRCB.AlzadoLocal.Append("CIRCLE," & X & "," & Y & "," & nconven & vbNewLine)
+            ColumnsModule.AlzadoLocal.Append("CIRCLE," & X & "," & Y & "," & nconven & vbNewLine)
 
             ' Type 0 is one diagonal and type 1 a cross. Type 2 leaves the plain circle, and 3, 6
             ' and 7 add a filled circle with the value written last.
@@ -1081,27 +1081,27 @@ L2:
                 arrConv2(1) = Y - nconven
                 arrConv3(0) = X + nconven
                 arrConv3(1) = Y + nconven
-                DataRCB.AlzadoLocal.Append("LINE," & arrConv2(0) & "," & arrConv2(1) & "," & arrConv3(0) & "," & arrConv3(1) & vbNewLine)
+                ColumnsModule.AlzadoLocal.Append("LINE," & arrConv2(0) & "," & arrConv2(1) & "," & arrConv3(0) & "," & arrConv3(1) & vbNewLine)
             ElseIf ConventionType = 1 Then
                 arrConv2(0) = X - nconven
                 arrConv2(1) = Y - nconven
                 arrConv3(0) = X + nconven
                 arrConv3(1) = Y + nconven
-                DataRCB.AlzadoLocal.Append("LINE," & arrConv2(0) & "," & arrConv2(1) & "," & arrConv3(0) & "," & arrConv3(1) & vbNewLine)
+                ColumnsModule.AlzadoLocal.Append("LINE," & arrConv2(0) & "," & arrConv2(1) & "," & arrConv3(0) & "," & arrConv3(1) & vbNewLine)
 
                 arrConv2(0) = X - nconven
                 arrConv2(1) = Y + nconven
                 arrConv3(0) = X + nconven
                 arrConv3(1) = Y - nconven
-                DataRCB.AlzadoLocal.Append("LINE," & arrConv2(0) & "," & arrConv2(1) & "," & arrConv3(0) & "," & arrConv3(1) & vbNewLine)
+                ColumnsModule.AlzadoLocal.Append("LINE," & arrConv2(0) & "," & arrConv2(1) & "," & arrConv3(0) & "," & arrConv3(1) & vbNewLine)
             ElseIf ConventionType = 2 Then
 
             ElseIf ConventionType = 3 Then
-                DataRCB.AlzadoLocal.Append("HATCH_C," & X & "," & Y & "," & nconven & "," & 0 & vbNewLine)
+                ColumnsModule.AlzadoLocal.Append("HATCH_C," & X & "," & Y & "," & nconven & "," & 0 & vbNewLine)
             ElseIf ConventionType = 6 Then
-                DataRCB.AlzadoLocal.Append("HATCH_C," & X & "," & Y & "," & nconven & "," & 170 & vbNewLine)
+                ColumnsModule.AlzadoLocal.Append("HATCH_C," & X & "," & Y & "," & nconven & "," & 170 & vbNewLine)
             ElseIf ConventionType = 7 Then
-                DataRCB.AlzadoLocal.Append("HATCH_C," & X & "," & Y & "," & nconven & "," & 10 & vbNewLine)
+                ColumnsModule.AlzadoLocal.Append("HATCH_C," & X & "," & Y & "," & nconven & "," & 10 & vbNewLine)
             ElseIf ConventionType = 4 Then
                 ' Type 4 draws four short ticks outside the circle, from r to 1.9·r, up, down,
                 ' right and left.
@@ -1116,18 +1116,18 @@ L2:
                     arrConv3(0) = X
                     arrConv3(1) = (1.9 * nconven * contdb) + Y
 
-                    DataRCB.AlzadoLocal.Append("LINE," & arrConv2(0) & "," & arrConv2(1) & "," & arrConv3(0) & "," & arrConv3(1) & vbNewLine)
+                    ColumnsModule.AlzadoLocal.Append("LINE," & arrConv2(0) & "," & arrConv2(1) & "," & arrConv3(0) & "," & arrConv3(1) & vbNewLine)
 
                     arrConv2(0) = X + (nconven * contdb)
                     arrConv2(1) = Y
 
                     arrConv3(0) = X + (1.9 * nconven * contdb)
                     arrConv3(1) = Y
-                    DataRCB.AlzadoLocal.Append("LINE," & arrConv2(0) & "," & arrConv2(1) & "," & arrConv3(0) & "," & arrConv3(1) & vbNewLine)
+                    ColumnsModule.AlzadoLocal.Append("LINE," & arrConv2(0) & "," & arrConv2(1) & "," & arrConv3(0) & "," & arrConv3(1) & vbNewLine)
 
                 Next
             ElseIf ConventionType = 5 Then
-                DataRCB.AlzadoLocal.Append("CIRCLE," & X & "," & Y & "," & nconven / 1.95 & vbNewLine)
+                ColumnsModule.AlzadoLocal.Append("CIRCLE," & X & "," & Y & "," & nconven / 1.95 & vbNewLine)
             End If
 
         Else
@@ -1145,7 +1145,7 @@ L2:
             End If
 
             If LPCantidadInfo(1) = "C" Then
-                DataRCB.AlzadoLocal.Append("CIRCLE," & arrConv1(0) - 0.02 & "," & arrConv1(1) + 0.275 & "," & nconven * 2.6 & vbNewLine)
+                ColumnsModule.AlzadoLocal.Append("CIRCLE," & arrConv1(0) - 0.02 & "," & arrConv1(1) + 0.275 & "," & nconven * 2.6 & vbNewLine)
             End If
 
             arrConv1(0) = arrConv1(0) + 0.05
@@ -1156,7 +1156,7 @@ L2:
                 arrConv1(1) = arrConv1(1) - 0.09
             End If
 
-            DataRCB.AlzadoLocal.Append("TXT90," & arrConv1(0) & "," & arrConv1(1) + 0.22 & "," & LPCantidadInfo(0) & vbNewLine)
+            ColumnsModule.AlzadoLocal.Append("TXT90," & arrConv1(0) & "," & arrConv1(1) + 0.22 & "," & LPCantidadInfo(0) & vbNewLine)
 
         End If
 
@@ -1169,7 +1169,7 @@ L2:
         '*******************************************************************************************************************************************************************************************************************************************************
 
         Dim LPSplice, TauAj, ContAuxn, CambioDB, FirstFree As Integer
-        Dim contadordb, nbarras, PisoActual, LevIni, ElevCount, CantidadBarTR2 As Integer
+        Dim contadordb, nbarras, PisoActual, LevIni, ElevCount, CantidadBarTR2, nruptura As Integer
         Dim PuntoRefX As Integer
         Dim ArrAj(9, 6)     'ArrAj aguanta el numero de piso y la ubicacion de los ajustes
         Dim ArrElev As Integer
@@ -1184,17 +1184,17 @@ L2:
         '*******************************************************************************************************************************************************************************************************************************************************
         ' Creación de un Array para tomar las alturas acumuladas
         '*******************************************************************************************************************************************************************************************************************************************************
-        ReDim DataRCB.alturaAcumulada(GeomGridSender.rowcount - 1)
+        ReDim ColumnsModule.alturaAcumulada(GeomGridSender.rowcount - 1)
 
         ' Index 0 is the base of the lowest storey: 0.4 + anchorage + lap space, the same start as
         ' alturabase in ColumnDrawLocal but without the puntoinicial(1) offset. Each next entry
         ' adds storey and beam from the geometry rows, read bottom up. Example: anchorage 1.0 and
         ' space 0.5 give 1.9; a 2.8 storey and 0.5 beam give 5.2.
-        DataRCB.alturaAcumulada(0) = 0.4 + Settings.AnclajeF.Text + Settings.EntreS.Text
+        ColumnsModule.alturaAcumulada(0) = 0.4 + Settings.AnclajeF.Text + Settings.EntreS.Text
         LevIni = GeomGridSender.rowcount - 1
 
         For contnum As Integer = 0 To GeomGridSender.rowcount - 2
-            DataRCB.alturaAcumulada(contnum + 1) = DataRCB.alturaAcumulada(contnum) + GeomGridSender.Rows(LevIni).Cells(2).Value + GeomGridSender.Rows(LevIni).Cells(1).Value
+            ColumnsModule.alturaAcumulada(contnum + 1) = ColumnsModule.alturaAcumulada(contnum) + GeomGridSender.Rows(LevIni).Cells(2).Value + GeomGridSender.Rows(LevIni).Cells(1).Value
             LevIni = LevIni - 1
 
         Next
@@ -1266,9 +1266,9 @@ L2:
 
         For ArrElev = 1 To ElevCount
 
-            ReDim DataRCB.Tausar(0)
-            ReDim DataRCB.barras(0)
-            ReDim DataRCB.Cantidad(0)
+            ReDim ColumnsModule.Tausar(0)
+            ReDim ColumnsModule.barras(0)
+            ReDim ColumnsModule.Cantidad(0)
             ''' ***************************************** al piso 2 nivel impar y par
             If Mode = "impar" Then
                 ' TauAj is how many rows below the run's first row the next bar's row lies. It
@@ -1320,8 +1320,8 @@ L2:
             End If
 
             nbarras = 1
-            DataRCB.barras(nbarras - 1) = DataGridSender.rows.item(ArrAj(ArrElev, 1)).cells.item(celda + 1).value
-            DataRCB.Cantidad(nbarras - 1) = DataGridSender.rows.item(ArrAj(ArrElev, 1)).cells.item(celda).value
+            ColumnsModule.barras(nbarras - 1) = DataGridSender.rows.item(ArrAj(ArrElev, 1)).cells.item(celda + 1).value
+            ColumnsModule.Cantidad(nbarras - 1) = DataGridSender.rows.item(ArrAj(ArrElev, 1)).cells.item(celda).value
 
             For ContAux As Integer = ArrAj(ArrElev, 1) - TauAj To ArrAj(ArrElev, 2) Step -KConstante 'ContAux Variable compararacion de las convenciones de pikes por piso
 
@@ -1339,21 +1339,21 @@ L2:
                     CantidadBarTR2 = ((DataGridSender.RowCount - ContAux) + 1) / 2
                 End If
 
-                ReDim Preserve DataRCB.barras(UBound(DataRCB.barras) + 1)
-                ReDim Preserve DataRCB.Cantidad(UBound(DataRCB.Cantidad) + 1)
-                DataRCB.barras(nbarras) = DataGridSender.rows.item(ContAux).cells.item(celda + 1).value
-                DataRCB.Cantidad(nbarras) = DataGridSender.rows.item(ContAux).cells.item(celda).value
-                ReDim Preserve DataRCB.Tausar(UBound(DataRCB.Tausar) + 1)
+                ReDim Preserve ColumnsModule.barras(UBound(ColumnsModule.barras) + 1)
+                ReDim Preserve ColumnsModule.Cantidad(UBound(ColumnsModule.Cantidad) + 1)
+                ColumnsModule.barras(nbarras) = DataGridSender.rows.item(ContAux).cells.item(celda + 1).value
+                ColumnsModule.Cantidad(nbarras) = DataGridSender.rows.item(ContAux).cells.item(celda).value
+                ReDim Preserve ColumnsModule.Tausar(UBound(ColumnsModule.Tausar) + 1)
 
                 'Condicionador de TauSur Manual para los objetos en el tipo de cantidad
-                If DataRCB.traslapos(DataRCB.barras(nbarras)) > DataRCB.traslapos(DataRCB.barras(nbarras - 1)) Then
+                If ColumnsModule.traslapos(ColumnsModule.barras(nbarras)) > ColumnsModule.traslapos(ColumnsModule.barras(nbarras - 1)) Then
                     ' Uses the longer lap of the two bars, scaled by the square root of 21 over
                     ' the f'c of that floor (floor number from the row, as above) and by the class
                     ' factor. Example: lap 0.60, f'c 28 and factor 1.3 give 0.60 × 0.866 × 1.3 ≈
                     ' 0.68.
-                    DataRCB.Tausar(nbarras) = (DataRCB.traslapos(DataRCB.barras(nbarras)) * ((21 / (DataRCB.fc_bars(CantidadBarTR2))) ^ (1 / 2))) * DataRCB.ClaseTraslapoC
+                    ColumnsModule.Tausar(nbarras) = (ColumnsModule.traslapos(ColumnsModule.barras(nbarras)) * ((21 / (ColumnsModule.fc_bars(CantidadBarTR2))) ^ (1 / 2))) * ColumnsModule.ClaseTraslapoC
                 Else
-                    DataRCB.Tausar(nbarras) = (DataRCB.traslapos(DataRCB.barras(nbarras - 1)) * ((21 / (DataRCB.fc_bars(CantidadBarTR2))) ^ (1 / 2))) * DataRCB.ClaseTraslapoC
+                    ColumnsModule.Tausar(nbarras) = (ColumnsModule.traslapos(ColumnsModule.barras(nbarras - 1)) * ((21 / (ColumnsModule.fc_bars(CantidadBarTR2))) ^ (1 / 2))) * ColumnsModule.ClaseTraslapoC
                 End If
 
                 nbarras = nbarras + 1
@@ -1361,24 +1361,24 @@ L2:
             Next
 
             ' Ya tengo el TauSur y la TR2
-            ReDim Preserve DataRCB.Cantidad(UBound(DataRCB.Cantidad) + 1)      ' entonces hago una partición de más para poder ponerle yo los datos nuevos
+            ReDim Preserve ColumnsModule.Cantidad(UBound(ColumnsModule.Cantidad) + 1)      ' entonces hago una partición de más para poder ponerle yo los datos nuevos
 
-            ArrYNivTraslap(0) = DataRCB.RebarStartPoint(0) - 0.1
+            ArrYNivTraslap(0) = ColumnsModule.RebarStartPoint(0) - 0.1
             ArrYNivAjuste(0) = ArrYNivTraslap(0)
 
-            ArrY3Y1(0) = DataRCB.RebarStartPoint(0) + (0.35)
+            ArrY3Y1(0) = ColumnsModule.RebarStartPoint(0) + (0.35)
 
-            ArrYNivCant(0) = DataRCB.RebarStartPoint(0) + (0.25) + Settings.SeparacionTXTvertTB.Text
+            ArrYNivCant(0) = ColumnsModule.RebarStartPoint(0) + (0.25) + Settings.SeparacionTXTvertTB.Text
 
             If ArrAj(ArrElev, 3) = "Inferior" Then
                 ' An "Inferior" run starts 1.3 laps below its level. A "Superior" run starts with
                 ' its lap centred at mid-storey: top of floor minus beam minus half storey minus
                 ' half lap.
-                ArrYNivTraslap(1) = DataRCB.alturaAcumulada(ArrAj(ArrElev, 5) - 1) - (DataRCB.traslapos(DataRCB.barras(0)) * 1.3)
-                ArrAA(1) = DataRCB.alturaAcumulada(ArrAj(ArrElev, 5) - 1)
+                ArrYNivTraslap(1) = ColumnsModule.alturaAcumulada(ArrAj(ArrElev, 5) - 1) - (ColumnsModule.traslapos(ColumnsModule.barras(0)) * 1.3)
+                ArrAA(1) = ColumnsModule.alturaAcumulada(ArrAj(ArrElev, 5) - 1)
             Else
-                ArrYNivTraslap(1) = DataRCB.alturaAcumulada(ArrAj(ArrElev, 5)) - DataRCB.alturasV(ArrAj(ArrElev, 5)) - (DataRCB.alturas(ArrAj(ArrElev, 5)) / 2) - (DataRCB.traslapos(DataRCB.barras(0)) / 2)
-                ArrAA(1) = DataRCB.alturaAcumulada(ArrAj(ArrElev, 5))
+                ArrYNivTraslap(1) = ColumnsModule.alturaAcumulada(ArrAj(ArrElev, 5)) - ColumnsModule.alturasV(ArrAj(ArrElev, 5)) - (ColumnsModule.alturas(ArrAj(ArrElev, 5)) / 2) - (ColumnsModule.traslapos(ColumnsModule.barras(0)) / 2)
+                ArrAA(1) = ColumnsModule.alturaAcumulada(ArrAj(ArrElev, 5))
             End If
 
             If celda Mod 2 <> 0 Then
@@ -1387,74 +1387,74 @@ L2:
                 PuntoRefX = (celda / 2) - 1
             End If
 
-            If UBound(DataRCB.barras) > 0 Then
+            If UBound(ColumnsModule.barras) > 0 Then
 
                 ' ubicacion acts as a 0/1 switch. With 0 the lap is centred at mid-storey (half
                 ' storey + half lap). With 1 it starts at the level (full lap). Example with
                 ' storey 2.8 and lap 0.8: 0 gives 1.4 + 0.4 = 1.8 above the level, 1 gives 0.8.
                 If ((Mode = "impar") And (ArrAj(ArrElev, 5) Mod 2) = 0) Then   'Revisa si se dibuja el nivel par a nivel impar
-                    ArrYNivAjuste(1) = DataRCB.alturaAcumulada(ArrAj(ArrElev, 5)) + (DataRCB.alturas(ArrAj(ArrElev, 5) + 1) / 2) * (1 - ubicacion) + (DataRCB.Tausar(1) / 2) + (DataRCB.Tausar(1) / 2) * ubicacion
+                    ArrYNivAjuste(1) = ColumnsModule.alturaAcumulada(ArrAj(ArrElev, 5)) + (ColumnsModule.alturas(ArrAj(ArrElev, 5) + 1) / 2) * (1 - ubicacion) + (ColumnsModule.Tausar(1) / 2) + (ColumnsModule.Tausar(1) / 2) * ubicacion
                 ElseIf ((Mode = "impar") And (Not (ArrAj(ArrElev, 5) Mod 2) = 0)) Then
-                    ArrYNivAjuste(1) = DataRCB.alturaAcumulada(ArrAj(ArrElev, 5) - 1) + (DataRCB.alturas(ArrAj(ArrElev, 5)) / 2) * (1 - ubicacion) + (DataRCB.Tausar(1) / 2) + (DataRCB.Tausar(1) / 2) * ubicacion
+                    ArrYNivAjuste(1) = ColumnsModule.alturaAcumulada(ArrAj(ArrElev, 5) - 1) + (ColumnsModule.alturas(ArrAj(ArrElev, 5)) / 2) * (1 - ubicacion) + (ColumnsModule.Tausar(1) / 2) + (ColumnsModule.Tausar(1) / 2) * ubicacion
                 ElseIf ((Mode = "par") And ((ArrAj(ArrElev, 5) Mod 2) = 0)) Then
-                    ArrYNivAjuste(1) = DataRCB.alturaAcumulada(ArrAj(ArrElev, 5) - 1) + (DataRCB.alturas(ArrAj(ArrElev, 5)) / 2) * (1 - ubicacion) + (DataRCB.Tausar(1) / 2) + (DataRCB.Tausar(1) / 2) * ubicacion
+                    ArrYNivAjuste(1) = ColumnsModule.alturaAcumulada(ArrAj(ArrElev, 5) - 1) + (ColumnsModule.alturas(ArrAj(ArrElev, 5)) / 2) * (1 - ubicacion) + (ColumnsModule.Tausar(1) / 2) + (ColumnsModule.Tausar(1) / 2) * ubicacion
                 ElseIf ((Mode = "par") And (Not (ArrAj(ArrElev, 5) Mod 2) = 0)) Then
-                    ArrYNivAjuste(1) = DataRCB.alturaAcumulada(ArrAj(ArrElev, 5)) + (DataRCB.alturas(ArrAj(ArrElev, 5) + 1) / 2) * (1 - ubicacion) + (DataRCB.Tausar(1) / 2) + (DataRCB.Tausar(1) / 2) * ubicacion
+                    ArrYNivAjuste(1) = ColumnsModule.alturaAcumulada(ArrAj(ArrElev, 5)) + (ColumnsModule.alturas(ArrAj(ArrElev, 5) + 1) / 2) * (1 - ubicacion) + (ColumnsModule.Tausar(1) / 2) + (ColumnsModule.Tausar(1) / 2) * ubicacion
                 ElseIf Mode = "todos" And (ArrAj(ArrElev, 3) = "Inferior") Then
-                    ArrYNivAjuste(1) = DataRCB.alturaAcumulada(ArrAj(ArrElev, 5) - 1) + ((DataRCB.alturas(ArrAj(ArrElev, 5))) / 2) * (1 - ubicacion) + ((DataRCB.Tausar(1) / 2) + (DataRCB.Tausar(1) / 2) * ubicacion)
+                    ArrYNivAjuste(1) = ColumnsModule.alturaAcumulada(ArrAj(ArrElev, 5) - 1) + ((ColumnsModule.alturas(ArrAj(ArrElev, 5))) / 2) * (1 - ubicacion) + ((ColumnsModule.Tausar(1) / 2) + (ColumnsModule.Tausar(1) / 2) * ubicacion)
                 ElseIf Mode = "todos" And (ArrAj(ArrElev, 3) = "Superior") Then
-                    ArrYNivAjuste(1) = DataRCB.alturaAcumulada(ArrAj(ArrElev, 5)) + (DataRCB.alturas(ArrAj(ArrElev, 5) + 1) / 2) * (1 - ubicacion) + ((DataRCB.Tausar(1) / 2) + (DataRCB.Tausar(1) / 2) * ubicacion)
+                    ArrYNivAjuste(1) = ColumnsModule.alturaAcumulada(ArrAj(ArrElev, 5)) + (ColumnsModule.alturas(ArrAj(ArrElev, 5) + 1) / 2) * (1 - ubicacion) + ((ColumnsModule.Tausar(1) / 2) + (ColumnsModule.Tausar(1) / 2) * ubicacion)
                 End If
 
                 ArrYNivAjuste(1) = Math.Round((ArrYNivAjuste(1) - ArrYNivTraslap(1)), 1) + ArrYNivTraslap(1)
                 If (AlturaTipSelecc > ArrYNivTraslap(1)) And (AlturaTipSelecc < ArrYNivAjuste(1)) And (PuntoRefX = TipologiaSeleccionada) Then
                     ColumnBarColor = "RED"
                 End If
-                DataRCB.AlzadoLocal.Append("LINE," & ArrYNivTraslap(0) & "," & ArrYNivTraslap(1) & "," & ArrYNivAjuste(0) & "," & ArrYNivAjuste(1) & "," & ColumnBarColor & vbNewLine)
+                ColumnsModule.AlzadoLocal.Append("LINE," & ArrYNivTraslap(0) & "," & ArrYNivTraslap(1) & "," & ArrYNivAjuste(0) & "," & ArrYNivAjuste(1) & "," & ColumnBarColor & vbNewLine)
                 ColumnBarColor = "BLACK"
                 'Insertando TAMBIEN las notas pertinentes
 
                 ArrYNivCant(1) = (ArrYNivTraslap(1) + (ArrYNivAjuste(1) - ArrYNivTraslap(1)) / 2) - 0.4
-                DataRCB.AlzadoLocal.Append("TXT90," & ArrYNivCant(0) & "," & ArrYNivCant(1) & "," & DataRCB.Cantidad(0) - CambioDB & Settings.NotacionDiamTB.Text & DataRCB.NotacionRefuerzo(DataRCB.barras(0)) & Settings.NotacionLongitudTB.Text & Math.Round(ArrYNivAjuste(1) - ArrYNivTraslap(1), 1).ToString("0.00") & vbNewLine)
-                DibujoConvencionLocal(ArrYNivCant(0) - DataRCB.Maintextheight / 2, ArrYNivCant(1) - (DataRCB.Maintextheight), convencion)
+                ColumnsModule.AlzadoLocal.Append("TXT90," & ArrYNivCant(0) & "," & ArrYNivCant(1) & "," & ColumnsModule.Cantidad(0) - CambioDB & Settings.NotacionDiamTB.Text & ColumnsModule.NotacionRefuerzo(ColumnsModule.barras(0)) & Settings.NotacionLongitudTB.Text & Math.Round(ArrYNivAjuste(1) - ArrYNivTraslap(1), 1).ToString("0.00") & vbNewLine)
+                DibujoConvencionLocal(ArrYNivCant(0) - ColumnsModule.Maintextheight / 2, ArrYNivCant(1) - (ColumnsModule.Maintextheight), convencion)
 
                 ArrAA(0) = ArrYNivTraslap(0)
                 ' Dimensions the distance from the bar start to the level stored in ArrAA(1).
-                DataRCB.AlzadoLocal.Append("DIMR," & ArrYNivTraslap(0) & "," & ArrYNivTraslap(1) & "," & ArrAA(0) & "," & ArrAA(1) & vbNewLine)
+                ColumnsModule.AlzadoLocal.Append("DIMR," & ArrYNivTraslap(0) & "," & ArrYNivTraslap(1) & "," & ArrAA(0) & "," & ArrAA(1) & vbNewLine)
 
                 ' The next bar starts one lap below this bar's top, and the top itself stays
                 ' unchanged.
-                ArrYNivTraslap(1) = ArrYNivAjuste(1) - DataRCB.Tausar(1)
-                ArrYNivAjuste(1) = ArrYNivTraslap(1) + DataRCB.Tausar(1)
+                ArrYNivTraslap(1) = ArrYNivAjuste(1) - ColumnsModule.Tausar(1)
+                ArrYNivAjuste(1) = ArrYNivTraslap(1) + ColumnsModule.Tausar(1)
 
             Else
                 ' Tausar(0) is 0 after the ReDim at the start of the run, so here the top equals
                 ' the start.
-                ArrYNivAjuste(1) = ArrYNivTraslap(1) + DataRCB.Tausar(0)
+                ArrYNivAjuste(1) = ArrYNivTraslap(1) + ColumnsModule.Tausar(0)
             End If
 
-            ArrYNivTraslap(0) = DataRCB.RebarStartPoint(0)
+            ArrYNivTraslap(0) = ColumnsModule.RebarStartPoint(0)
             ArrYNivAjuste(0) = ArrYNivTraslap(0)
             'Indicador de textos cantidad
 
-            ArrYNivCant(0) = DataRCB.RebarStartPoint(0) + (0.25)
+            ArrYNivCant(0) = ColumnsModule.RebarStartPoint(0) + (0.25)
 
             PisoActual = ArrAj(ArrElev, 5)
             nruptura = 1
 
             ' A run with a single row draws no lapped bars and goes straight to its end bar.
-            If UBound(DataRCB.barras) = 0 Then
+            If UBound(ColumnsModule.barras) = 0 Then
                 nruptura = 0
                 GoTo SkipTR
             End If
 
-            For cont As Integer = 1 To UBound(DataRCB.barras)
+            For cont As Integer = 1 To UBound(ColumnsModule.barras)
 
                 CambioDB = 0
 
                 '**************************************************************************************************************************************************
                 'Resta para la cantidad de TR en caso de cambio de piso
-                If Not (PisoActual = DataRCB.PisoFinal2) And (DataRCB.Cantidad(cont) - DataRCB.Cantidad(cont + 1)) > 0 Then
+                If Not (PisoActual = ColumnsModule.PisoFinal2) And (ColumnsModule.Cantidad(cont) - ColumnsModule.Cantidad(cont + 1)) > 0 Then
                     For cont2 As Integer = (-2 * PisoActual + DataGridSender.rowcount) To (-2 * PisoActual + DataGridSender.rowcount - 3) Step -1
                         ' A runtime error while reading these rows jumps to L1, so a missing row
                         ' skips the terminating bar instead of stopping the drawing.
@@ -1489,11 +1489,11 @@ L2:
                     ArrY5Y1(2) = ArrY5Y1(0)
 
                     If FirstFree = 0 Then
-                        ArrY5Y1(3) = DataRCB.alturaAcumulada(PisoActual) - Settings.RecubrimientoGanchoTB.Text
+                        ArrY5Y1(3) = ColumnsModule.alturaAcumulada(PisoActual) - Settings.RecubrimientoGanchoTB.Text
                     Else
 
                         If FirstFree <= 3 Then
-                            ArrY5Y1(3) = DataRCB.alturaAcumulada(PisoActual + 1) - Settings.RecubrimientoGanchoTB.Text
+                            ArrY5Y1(3) = ColumnsModule.alturaAcumulada(PisoActual + 1) - Settings.RecubrimientoGanchoTB.Text
                         Else
                             CambioDB = 0
                             GoTo L1
@@ -1502,7 +1502,7 @@ L2:
 
                     End If
 
-                    ArrY5Y1(4) = ArrY5Y1(2) - DataRCB.ganchos(DataRCB.barras(cont))
+                    ArrY5Y1(4) = ArrY5Y1(2) - ColumnsModule.ganchos(ColumnsModule.barras(cont))
                     ArrY5Y1(5) = ArrY5Y1(3)
 
                     ArrY5Y1(1) = ArrY5Y1(1) + (ArrY5Y1(3) - ArrY5Y1(1) + ArrY5Y1(4) - ArrY5Y1(2) - Math.Round((ArrY5Y1(3) - ArrY5Y1(1) + ArrY5Y1(4) - ArrY5Y1(2)), 1))
@@ -1514,9 +1514,9 @@ L2:
                         FormularioPpal.Consola.AppendText("No fue posible rematar correctamente el ajuste en la columna " & FormularioPpal.ColumnsCB.Text & vbNewLine)
 
                         If ArrAj(ArrElev, 3) = "Inferior" Then
-                            ArrYNivTraslap(1) = DataRCB.alturaAcumulada(ArrAj(ArrElev, 5) - 1) - (DataRCB.traslapos(DataRCB.barras(0)) * 1.3)
+                            ArrYNivTraslap(1) = ColumnsModule.alturaAcumulada(ArrAj(ArrElev, 5) - 1) - (ColumnsModule.traslapos(ColumnsModule.barras(0)) * 1.3)
                         Else
-                            ArrYNivTraslap(1) = DataRCB.alturaAcumulada(ArrAj(ArrElev, 5)) - DataRCB.alturasV(ArrAj(ArrElev, 5)) - (DataRCB.alturas(ArrAj(ArrElev, 5)) / 2) - (DataRCB.traslapos(DataRCB.barras(0)) / 2)
+                            ArrYNivTraslap(1) = ColumnsModule.alturaAcumulada(ArrAj(ArrElev, 5)) - ColumnsModule.alturasV(ArrAj(ArrElev, 5)) - (ColumnsModule.alturas(ArrAj(ArrElev, 5)) / 2) - (ColumnsModule.traslapos(ColumnsModule.barras(0)) / 2)
                         End If
                         ArrY5Y1(1) = ArrYNivTraslap(1)
                         ArrY5Y1(0) = ArrY5Y1(0) - 0.1
@@ -1530,14 +1530,14 @@ L2:
                     If (AlturaTipSelecc > ArrY5Y1(1)) And (AlturaTipSelecc < ArrY5Y1(5)) And (PuntoRefX = TipologiaSeleccionada) Then
                         ColumnBarColor = "RED"
                     End If
-                    DataRCB.AlzadoLocal.Append("PLINE," & ArrY5Y1(0) & "," & ArrY5Y1(1) & "," & ArrY5Y1(2) & "," & ArrY5Y1(3) & "," & ArrY5Y1(4) & "," & ArrY5Y1(5) & "," & ColumnBarColor & "," & vbNewLine)
+                    ColumnsModule.AlzadoLocal.Append("PLINE," & ArrY5Y1(0) & "," & ArrY5Y1(1) & "," & ArrY5Y1(2) & "," & ArrY5Y1(3) & "," & ArrY5Y1(4) & "," & ArrY5Y1(5) & "," & ColumnBarColor & "," & vbNewLine)
                     ColumnBarColor = "BLACK"
                     'Insertando TAMBIEN las notas pertinentes
                     ArrYNivCant(0) = ArrY5Y1(4) - 0.1
                     ArrYNivCant(1) = ArrY5Y1(5) + Settings.SeparacionTXTvertTB.Text
 
                     If Not Settings.CustomCB1.Checked Then
-                        DataRCB.AlzadoLocal.Append("TXT0," & ArrYNivCant(0) & "," & ArrYNivCant(1) & "," & DataRCB.ganchos(DataRCB.barras(cont)).ToString("0.00") & vbNewLine)
+                        ColumnsModule.AlzadoLocal.Append("TXT0," & ArrYNivCant(0) & "," & ArrYNivCant(1) & "," & ColumnsModule.ganchos(ColumnsModule.barras(cont)).ToString("0.00") & vbNewLine)
                     End If
 
                     LimInf = ArrY5Y1(3) - ArrY5Y1(1) + ArrY5Y1(4) - ArrY5Y1(2)
@@ -1552,9 +1552,9 @@ L2:
                     ArrYNivCant(0) = ArrY5Y1(4) + Settings.SeparacionTXTvertTB.Text
                     LimSup = ArrYNivCant(0)
 
-                    DataRCB.AlzadoLocal.Append("TXT90," & ArrYNivCant(0) & "," & ArrYNivCant(1) & "," & CambioDB & Settings.NotacionDiamTB.Text & DataRCB.NotacionRefuerzo(DataRCB.barras(nruptura)) & Settings.NotacionLongitudTB.Text & Math.Round(LimInf, 1).ToString("0.00") & vbNewLine)
-                    DibujoConvencionLocal(ArrYNivCant(0) - DataRCB.Maintextheight / 2, ArrYNivCant(1) - (DataRCB.Maintextheight), convencion)
-                    ArrYNivCant(0) = DataRCB.RebarStartPoint(0) + 0.3
+                    ColumnsModule.AlzadoLocal.Append("TXT90," & ArrYNivCant(0) & "," & ArrYNivCant(1) & "," & CambioDB & Settings.NotacionDiamTB.Text & ColumnsModule.NotacionRefuerzo(ColumnsModule.barras(nruptura)) & Settings.NotacionLongitudTB.Text & Math.Round(LimInf, 1).ToString("0.00") & vbNewLine)
+                    DibujoConvencionLocal(ArrYNivCant(0) - ColumnsModule.Maintextheight / 2, ArrYNivCant(1) - (ColumnsModule.Maintextheight), convencion)
+                    ArrYNivCant(0) = ColumnsModule.RebarStartPoint(0) + 0.3
 
                 End If
 
@@ -1562,27 +1562,27 @@ L1:
 
                 If FooB Then
                     CambioDB = 0
-                    ArrYNivTraslap(1) = ArrYNivAjuste(1) - DataRCB.Tausar(1)
+                    ArrYNivTraslap(1) = ArrYNivAjuste(1) - ColumnsModule.Tausar(1)
                 End If
 
                 If (Settings.AcotarTraslaposCB.Checked) Then
-                    DataRCB.AlzadoLocal.Append("DIMR," & ArrYNivTraslap(0) & "," & ArrYNivTraslap(1) & "," & ArrYNivAjuste(0) & "," & ArrYNivAjuste(1) & vbNewLine)
+                    ColumnsModule.AlzadoLocal.Append("DIMR," & ArrYNivTraslap(0) & "," & ArrYNivTraslap(1) & "," & ArrYNivAjuste(0) & "," & ArrYNivAjuste(1) & vbNewLine)
                 End If
 
-                If (cont >= UBound(DataRCB.barras)) Then
+                If (cont >= UBound(ColumnsModule.barras)) Then
                     Exit For 'Esta condicion se hace para saber si es el primer punto puesto
                 End If
 
                 If Mode = "todos" Then
-                    ArrYNivAjuste(1) = ArrYNivTraslap(1) + DataRCB.Tausar(nruptura) / 2 + DataRCB.alturas(PisoActual) / 2 + DataRCB.alturasV(PisoActual) + DataRCB.alturas(PisoActual + 1) / 2 + DataRCB.Tausar(nruptura + 1) / 2
+                    ArrYNivAjuste(1) = ArrYNivTraslap(1) + ColumnsModule.Tausar(nruptura) / 2 + ColumnsModule.alturas(PisoActual) / 2 + ColumnsModule.alturasV(PisoActual) + ColumnsModule.alturas(PisoActual + 1) / 2 + ColumnsModule.Tausar(nruptura + 1) / 2
                 Else
-                    ArrYNivAjuste(1) = ArrYNivTraslap(1) + DataRCB.Tausar(nruptura) / 2 + DataRCB.alturas(PisoActual) / 2 + DataRCB.alturasV(PisoActual) + DataRCB.alturas(PisoActual + 1) + DataRCB.alturasV(PisoActual + 1) + DataRCB.alturas(PisoActual + 2) / 2 + DataRCB.Tausar(nruptura + 1) / 2
+                    ArrYNivAjuste(1) = ArrYNivTraslap(1) + ColumnsModule.Tausar(nruptura) / 2 + ColumnsModule.alturas(PisoActual) / 2 + ColumnsModule.alturasV(PisoActual) + ColumnsModule.alturas(PisoActual + 1) + ColumnsModule.alturasV(PisoActual + 1) + ColumnsModule.alturas(PisoActual + 2) / 2 + ColumnsModule.Tausar(nruptura + 1) / 2
                 End If
 
                 If (ubicacion = 1) And (Mode = "todos") Then
-                    ArrYNivAjuste(1) = ArrYNivTraslap(1) + DataRCB.alturas(PisoActual) + DataRCB.alturasV(PisoActual) + DataRCB.Tausar(nruptura + 1)
+                    ArrYNivAjuste(1) = ArrYNivTraslap(1) + ColumnsModule.alturas(PisoActual) + ColumnsModule.alturasV(PisoActual) + ColumnsModule.Tausar(nruptura + 1)
                 ElseIf (ubicacion = 1) And (Not (Mode = "todos")) Then
-                    ArrYNivAjuste(1) = (ArrYNivTraslap(1) + DataRCB.alturas(PisoActual) + DataRCB.alturasV(PisoActual) + DataRCB.alturas(PisoActual + 1) + DataRCB.alturasV(PisoActual + 1) + DataRCB.Tausar(nruptura + 1))
+                    ArrYNivAjuste(1) = (ArrYNivTraslap(1) + ColumnsModule.alturas(PisoActual) + ColumnsModule.alturasV(PisoActual) + ColumnsModule.alturas(PisoActual + 1) + ColumnsModule.alturasV(PisoActual + 1) + ColumnsModule.Tausar(nruptura + 1))
                 End If
 
                 ArrYNivAjuste(1) = Math.Round(ArrYNivAjuste(1) - ArrYNivTraslap(1), 2) + ArrYNivTraslap(1)
@@ -1590,23 +1590,23 @@ L1:
                 If (AlturaTipSelecc > ArrYNivTraslap(1)) And (AlturaTipSelecc < ArrYNivAjuste(1)) And PuntoRefX = TipologiaSeleccionada Then
                     ColumnBarColor = "RED"
                 End If
-                DataRCB.AlzadoLocal.Append("LINE," & ArrYNivTraslap(0) & "," & ArrYNivTraslap(1) & "," & ArrYNivAjuste(0) & "," & ArrYNivAjuste(1) & "," & ColumnBarColor & vbNewLine)
+                ColumnsModule.AlzadoLocal.Append("LINE," & ArrYNivTraslap(0) & "," & ArrYNivTraslap(1) & "," & ArrYNivAjuste(0) & "," & ArrYNivAjuste(1) & "," & ColumnBarColor & vbNewLine)
                 ColumnBarColor = "BLACK"
                 'Insertando TAMBIEN las notas pertinentes
 
                 ArrYNivCant(1) = (ArrYNivTraslap(1) + (ArrYNivAjuste(1) - ArrYNivTraslap(1)) / 2) - 0.4
-                DataRCB.AlzadoLocal.Append("TXT90," & ArrYNivCant(0) & "," & ArrYNivCant(1) & "," & DataRCB.Cantidad(nruptura) - CambioDB & Settings.NotacionDiamTB.Text & DataRCB.NotacionRefuerzo(DataRCB.barras(nruptura)) & Settings.NotacionLongitudTB.Text & Math.Round(ArrYNivAjuste(1) - ArrYNivTraslap(1), 1).ToString("0.00") & vbNewLine)
-                DibujoConvencionLocal(ArrYNivCant(0) - DataRCB.Maintextheight / 2, ArrYNivCant(1) - (DataRCB.Maintextheight), convencion)
+                ColumnsModule.AlzadoLocal.Append("TXT90," & ArrYNivCant(0) & "," & ArrYNivCant(1) & "," & ColumnsModule.Cantidad(nruptura) - CambioDB & Settings.NotacionDiamTB.Text & ColumnsModule.NotacionRefuerzo(ColumnsModule.barras(nruptura)) & Settings.NotacionLongitudTB.Text & Math.Round(ArrYNivAjuste(1) - ArrYNivTraslap(1), 1).ToString("0.00") & vbNewLine)
+                DibujoConvencionLocal(ArrYNivCant(0) - ColumnsModule.Maintextheight / 2, ArrYNivCant(1) - (ColumnsModule.Maintextheight), convencion)
 
                 If (nruptura Mod 2) = 0 Then
-                    ArrYNivTraslap(0) = DataRCB.RebarStartPoint(0)
-                    ArrYNivCant(0) = DataRCB.RebarStartPoint(0) + 0.25
+                    ArrYNivTraslap(0) = ColumnsModule.RebarStartPoint(0)
+                    ArrYNivCant(0) = ColumnsModule.RebarStartPoint(0) + 0.25
                 Else
-                    ArrYNivTraslap(0) = DataRCB.RebarStartPoint(0) + Settings.SeparacionTraslaposTB.Text
-                    ArrYNivCant(0) = DataRCB.RebarStartPoint(0)
+                    ArrYNivTraslap(0) = ColumnsModule.RebarStartPoint(0) + Settings.SeparacionTraslaposTB.Text
+                    ArrYNivCant(0) = ColumnsModule.RebarStartPoint(0)
                 End If
                 ArrYNivAjuste(0) = ArrYNivTraslap(0)
-                ArrYNivTraslap(1) = Math.Round(ArrYNivAjuste(1) - DataRCB.Tausar(nruptura + 1), 2)
+                ArrYNivTraslap(1) = Math.Round(ArrYNivAjuste(1) - ColumnsModule.Tausar(nruptura + 1), 2)
                 nruptura = nruptura + 1
 
                 '<***********************************************
@@ -1622,17 +1622,17 @@ L1:
 SkipTR:
             ' PisoFinal2 and AlturaFinal are overwritten for every run. The end-bar checks that
             ' follow read this run's values.
-            DataRCB.PisoFinal2 = ArrAj(ArrElev, 6)
-            DataRCB.AlturaFinal = DataRCB.alturaAcumulada(DataRCB.PisoFinal2)
+            ColumnsModule.PisoFinal2 = ArrAj(ArrElev, 6)
+            ColumnsModule.AlturaFinal = ColumnsModule.alturaAcumulada(ColumnsModule.PisoFinal2)
             AjusteSuperior = False
 
             'Punto inicial
             If (ArrAj(ArrElev, 4) = "Superior") Then
                 ArrY5Y1(0) = ArrYNivTraslap(0)
-                ArrY5Y1(1) = ArrYNivAjuste(1) - DataRCB.Tausar(UBound(DataRCB.Tausar))
+                ArrY5Y1(1) = ArrYNivAjuste(1) - ColumnsModule.Tausar(UBound(ColumnsModule.Tausar))
                 ArrY5Y1(2) = ArrY5Y1(0)
-                ArrY5Y1(3) = DataRCB.AlturaFinal - Settings.RecubrimientoGanchoTB.Text
-                ArrY5Y1(4) = ArrY5Y1(0) + DataRCB.ganchos(DataRCB.barras(UBound(DataRCB.barras)))
+                ArrY5Y1(3) = ColumnsModule.AlturaFinal - Settings.RecubrimientoGanchoTB.Text
+                ArrY5Y1(4) = ArrY5Y1(0) + ColumnsModule.ganchos(ColumnsModule.barras(UBound(ColumnsModule.barras)))
                 ArrY5Y1(5) = ArrY5Y1(3)
 
                 ArrY5Y1(1) = ArrY5Y1(1) + (ArrY5Y1(3) - ArrY5Y1(1) + ArrY5Y1(4) - ArrY5Y1(2) - Math.Round(ArrY5Y1(3) - ArrY5Y1(1) + ArrY5Y1(4) - ArrY5Y1(2), 1))
@@ -1643,14 +1643,14 @@ SkipTR:
                     ' With a single bar, the dimension runs from the top of the storey below the
                     ' beam. The two ends are swapped when needed so it always goes from bottom to
                     ' top.
-                    If UBound(DataRCB.barras) = 0 Then
-                        ArrYNivTraslap(1) = DataRCB.alturaAcumulada(ArrAj(ArrElev, 5)) - DataRCB.alturasV(ArrAj(ArrElev, 5))
+                    If UBound(ColumnsModule.barras) = 0 Then
+                        ArrYNivTraslap(1) = ColumnsModule.alturaAcumulada(ArrAj(ArrElev, 5)) - ColumnsModule.alturasV(ArrAj(ArrElev, 5))
                         If ArrYNivAjuste(1) < ArrYNivTraslap(1) Then
                             rblbl = ArrYNivTraslap(1)
                             ArrYNivTraslap(1) = ArrYNivAjuste(1)
                             ArrYNivAjuste(1) = rblbl
                         End If
-                        DataRCB.AlzadoLocal.Append("DIMR," & ArrYNivTraslap(0) & "," & ArrY5Y1(1) & "," & ArrYNivAjuste(0) & "," & ArrYNivAjuste(1) & vbNewLine)
+                        ColumnsModule.AlzadoLocal.Append("DIMR," & ArrYNivTraslap(0) & "," & ArrY5Y1(1) & "," & ArrYNivAjuste(0) & "," & ArrYNivAjuste(1) & vbNewLine)
                         AjustesArrPlist(0) = ArrYNivTraslap(0)
                         AjustesArrPlist(1) = ArrY5Y1(1)
 
@@ -1660,7 +1660,7 @@ SkipTR:
                         If ArrAA(0) = 0 Then
                             AjusteSuperior = True
                         Else
-                            DataRCB.AlzadoLocal.Append("DIMR," & ArrAA(0) & "," & ArrAA(1) & "," & AjustesArrPlist(0) & "," & AjustesArrPlist(1) & vbNewLine)
+                            ColumnsModule.AlzadoLocal.Append("DIMR," & ArrAA(0) & "," & ArrAA(1) & "," & AjustesArrPlist(0) & "," & AjustesArrPlist(1) & vbNewLine)
                         End If
 
                     End If
@@ -1669,7 +1669,7 @@ SkipTR:
                 If AlturaTipSelecc > ArrY5Y1(1) And AlturaTipSelecc < ArrY5Y1(5) And PuntoRefX = TipologiaSeleccionada Then
                     ColumnBarColor = "RED"
                 End If
-                DataRCB.AlzadoLocal.Append("PLINE," & ArrY5Y1(0) & "," & ArrY5Y1(1) & "," & ArrY5Y1(2) & "," & ArrY5Y1(3) & "," & ArrY5Y1(4) & "," & ArrY5Y1(5) & "," & ColumnBarColor & "," & vbNewLine)
+                ColumnsModule.AlzadoLocal.Append("PLINE," & ArrY5Y1(0) & "," & ArrY5Y1(1) & "," & ArrY5Y1(2) & "," & ArrY5Y1(3) & "," & ArrY5Y1(4) & "," & ArrY5Y1(5) & "," & ColumnBarColor & "," & vbNewLine)
                 ColumnBarColor = "BLACK"
                 'Insertando TAMBIEN las notas pertinentes
                 ArrYNivCant(0) = ArrY5Y1(2)
@@ -1677,10 +1677,10 @@ SkipTR:
                 LimInf = ArrY5Y1(3) - ArrY5Y1(1) + ArrY5Y1(4) - ArrY5Y1(2)
 
                 If Not Settings.CustomCB1.Checked Then
-                    DataRCB.AlzadoLocal.Append("TXT0," & ArrYNivCant(0) & "," & ArrYNivCant(1) & "," & DataRCB.ganchos(DataRCB.barras(UBound(DataRCB.barras))).ToString("0.00") & vbNewLine)
+                    ColumnsModule.AlzadoLocal.Append("TXT0," & ArrYNivCant(0) & "," & ArrYNivCant(1) & "," & ColumnsModule.ganchos(ColumnsModule.barras(UBound(ColumnsModule.barras))).ToString("0.00") & vbNewLine)
                 End If
 
-                If PisoActual = DataRCB.PisoFinal2 Then
+                If PisoActual = ColumnsModule.PisoFinal2 Then
                     ArrYNivCant(1) = ArrYNivTraslap(1) + 0.2
                 Else
                     ArrYNivCant(1) = ArrYNivTraslap(1) + LimInf / 2
@@ -1696,26 +1696,26 @@ SkipTR:
                     ArrYNivCant(0) = ArrYNivCant(0) - 0.1
                 End If
 
-                DataRCB.AlzadoLocal.Append("TXT90," & ArrYNivCant(0) & "," & ArrYNivCant(1) & "," & DataRCB.Cantidad(nruptura) - CambioDB & Settings.NotacionDiamTB.Text & DataRCB.NotacionRefuerzo(DataRCB.barras(nruptura)) & Settings.NotacionLongitudTB.Text & Math.Round(LimInf, 1).ToString("0.00") & vbNewLine)
-                DibujoConvencionLocal(ArrYNivCant(0) - DataRCB.Maintextheight / 2, ArrYNivCant(1) - (DataRCB.Maintextheight), convencion)
+                ColumnsModule.AlzadoLocal.Append("TXT90," & ArrYNivCant(0) & "," & ArrYNivCant(1) & "," & ColumnsModule.Cantidad(nruptura) - CambioDB & Settings.NotacionDiamTB.Text & ColumnsModule.NotacionRefuerzo(ColumnsModule.barras(nruptura)) & Settings.NotacionLongitudTB.Text & Math.Round(LimInf, 1).ToString("0.00") & vbNewLine)
+                DibujoConvencionLocal(ArrYNivCant(0) - ColumnsModule.Maintextheight / 2, ArrYNivCant(1) - (ColumnsModule.Maintextheight), convencion)
 
             ElseIf (ArrAj(ArrElev, 4) = "Inferior") Then
 
-                ArrYNivAjuste(1) = DataRCB.AlturaFinal - (DataRCB.alturas(DataRCB.PisoFinal2) / 2) - DataRCB.alturasV(DataRCB.PisoFinal2)
+                ArrYNivAjuste(1) = ColumnsModule.AlturaFinal - (ColumnsModule.alturas(ColumnsModule.PisoFinal2) / 2) - ColumnsModule.alturasV(ColumnsModule.PisoFinal2)
                 ArrYNivAjuste(1) = Math.Round(ArrYNivAjuste(1) - ArrYNivTraslap(1), 1) + ArrYNivTraslap(1)
                 If (AlturaTipSelecc > ArrYNivTraslap(1)) And (AlturaTipSelecc < ArrYNivAjuste(1)) And (PuntoRefX = TipologiaSeleccionada) Then
                     ColumnBarColor = "RED"
                 End If
-                DataRCB.AlzadoLocal.Append("LINE," & ArrYNivTraslap(0) & "," & ArrYNivTraslap(1) & "," & ArrYNivAjuste(0) & "," & ArrYNivAjuste(1) & "," & ColumnBarColor & vbNewLine)
+                ColumnsModule.AlzadoLocal.Append("LINE," & ArrYNivTraslap(0) & "," & ArrYNivTraslap(1) & "," & ArrYNivAjuste(0) & "," & ArrYNivAjuste(1) & "," & ColumnBarColor & vbNewLine)
                 ColumnBarColor = "BLACK"
                 'Insertando TAMBIEN las notas pertinentes
                 ArrYNivCant(1) = ArrYNivTraslap(1) + (ArrYNivAjuste(1) - ArrYNivTraslap(1)) / 2
-                DataRCB.AlzadoLocal.Append("TXT90," & ArrYNivCant(0) & "," & ArrYNivCant(1) & "," & DataRCB.Cantidad(nruptura) - CambioDB & Settings.NotacionDiamTB.Text & DataRCB.NotacionRefuerzo(DataRCB.barras(nruptura)) & Settings.NotacionLongitudTB.Text & Math.Round(ArrYNivAjuste(1) - ArrYNivTraslap(1), 1).ToString("0.00") & vbNewLine)
-                DibujoConvencionLocal(ArrYNivCant(0) - DataRCB.Maintextheight / 2, ArrYNivCant(1) - (DataRCB.Maintextheight), convencion)
+                ColumnsModule.AlzadoLocal.Append("TXT90," & ArrYNivCant(0) & "," & ArrYNivCant(1) & "," & ColumnsModule.Cantidad(nruptura) - CambioDB & Settings.NotacionDiamTB.Text & ColumnsModule.NotacionRefuerzo(ColumnsModule.barras(nruptura)) & Settings.NotacionLongitudTB.Text & Math.Round(ArrYNivAjuste(1) - ArrYNivTraslap(1), 1).ToString("0.00") & vbNewLine)
+                DibujoConvencionLocal(ArrYNivCant(0) - ColumnsModule.Maintextheight / 2, ArrYNivCant(1) - (ColumnsModule.Maintextheight), convencion)
                 ArrAA(0) = ArrYNivTraslap(0)
                 If Settings.AcotarTraslaposCB.Checked Then
-                    If UBound(DataRCB.barras) = 0 And Not AjusteSuperior Then
-                        DataRCB.AlzadoLocal.Append("DIMR," & ArrAA(0) & "," & ArrAA(1) & "," & ArrYNivTraslap(0) & "," & ArrYNivTraslap(1) & vbNewLine)
+                    If UBound(ColumnsModule.barras) = 0 And Not AjusteSuperior Then
+                        ColumnsModule.AlzadoLocal.Append("DIMR," & ArrAA(0) & "," & ArrAA(1) & "," & ArrYNivTraslap(0) & "," & ArrYNivTraslap(1) & vbNewLine)
                     End If
                 End If
             End If
@@ -1727,7 +1727,7 @@ SkipTR:
     ''' <summary>
     ''' Writes the stirrup notes: one for the anchorage zone, then for each storey either a single
     ''' uniform note or two end-zone notes and a middle note, plus one note for the joint. In custom
-    ''' layout it also appends a summary of the grouped entries in DataRCB.TRWeight2.
+    ''' layout it also appends a summary of the grouped entries in ColumnsModule.TRWeight2.
     ''' </summary>
     Sub EstribosLocal()
         Dim CuantosEstribos As Integer = 1
@@ -1741,7 +1741,7 @@ SkipTR:
         Dim AnotacionDiamEstr As String
         Dim AnotacionDiamEstrUnLN As String = "\P"
         Dim SPEstribosTB1 As String = Settings.IndicativoSeparacionEstribosTB.Text
-        Dim TextHt10 As Double = 10 * DataRCB.Maintextheight + (0.5)
+        Dim TextHt10 As Double = 10 * ColumnsModule.Maintextheight + (0.5)
         Dim ConstGroupColumnMult As Double = 1
         Dim RedCol As String = Settings.RedondeoTB.Text
         Dim TRTypeColumn As String = Settings.NotacionDiamTB.Text
@@ -1767,7 +1767,7 @@ SkipTR:
 
             DisplazarTexto90 = 0.4
         End If
-        ReDim DataRCB.TRWeight2(0)
+        ReDim ColumnsModule.TRWeight2(0)
 
         If (Settings.CustomCB1.Checked) Then TRTypeColumn = ""
 
@@ -1813,7 +1813,7 @@ SkipTR:
             strSep = s1Tr
         End If
 
-        AnotacionDiamEstr = Settings.NotacionDeEstriboTB.Text + AddEntreEstCuantitativos + TRTypeColumn + DataRCB.NotacionRefuerzo(FormularioPpal.TRANSDATAGRID.Rows.Item(FormularioPpal.TRANSDATAGRID.RowCount - 1).Cells(7).Value)
+        AnotacionDiamEstr = Settings.NotacionDeEstriboTB.Text + AddEntreEstCuantitativos + TRTypeColumn + ColumnsModule.NotacionRefuerzo(FormularioPpal.TRANSDATAGRID.Rows.Item(FormularioPpal.TRANSDATAGRID.RowCount - 1).Cells(7).Value)
 
         If Not Settings.DiametroEstriboCB.Checked Then
             AnotacionDiamEstr = Settings.NotacionDeEstriboTB.Text + AddEntreEstCuantitativos
@@ -1827,15 +1827,15 @@ SkipTR:
             ArrYNivCant(1) = DibujoRefuerzoDXF.puntoinicial(1) + 0.4
             ArrYNivAjuste(1) = DibujoRefuerzoDXF.puntoinicial(1) + 0.4 + Settings.AnclajeF.Text - (0.05)
 
-            DataRCB.AlzadoLocal.Append("DIMTE," & ArrYNivCant(0) & "," & ArrYNivCant(1) & "," & ArrYNivAjuste(0) & "," & ArrYNivAjuste(1) & ",\A1;" & Ells & AnotacionDiamEstr & AnotacionDiamEstrUnLN & SPEstribosTB1 & strSep & vbNewLine)
+            ColumnsModule.AlzadoLocal.Append("DIMTE," & ArrYNivCant(0) & "," & ArrYNivCant(1) & "," & ArrYNivAjuste(0) & "," & ArrYNivAjuste(1) & ",\A1;" & Ells & AnotacionDiamEstr & AnotacionDiamEstrUnLN & SPEstribosTB1 & strSep & vbNewLine)
         Else
 
             If (Settings.CustomCB1.Checked) Then
-                DataRCB.AlzadoLocal.Append("TXT90," & ArrEstribLocal(0) & "," & ArrEstribLocal(1) - 0.5 & "," & Ells & " E" & vbNewLine)
+                ColumnsModule.AlzadoLocal.Append("TXT90," & ArrEstribLocal(0) & "," & ArrEstribLocal(1) - 0.5 & "," & Ells & " E" & vbNewLine)
             ElseIf (Settings.TextoEstribos90Cl.Checked) Then
-                DataRCB.AlzadoLocal.Append("TXT90," & ArrEstribLocal(0) + AnchoCajaEstribos & "," & ArrEstribLocal(1) - DisplazarTexto90 & "," & Ells & AnotacionDiamEstr & AnotacionDiamEstrUnLN & SPEstribosTB1 & strSep & vbNewLine)
+                ColumnsModule.AlzadoLocal.Append("TXT90," & ArrEstribLocal(0) + AnchoCajaEstribos & "," & ArrEstribLocal(1) - DisplazarTexto90 & "," & Ells & AnotacionDiamEstr & AnotacionDiamEstrUnLN & SPEstribosTB1 & strSep & vbNewLine)
             Else
-                DataRCB.AlzadoLocal.Append("MTXT," & ArrEstribLocal(0) & "," & ArrEstribLocal(1) & "," & Ells & AnotacionDiamEstr & AnotacionDiamEstrUnLN & SPEstribosTB1 & strSep & vbNewLine)
+                ColumnsModule.AlzadoLocal.Append("MTXT," & ArrEstribLocal(0) & "," & ArrEstribLocal(1) & "," & Ells & AnotacionDiamEstr & AnotacionDiamEstrUnLN & SPEstribosTB1 & strSep & vbNewLine)
             End If
         End If
 
@@ -1843,14 +1843,14 @@ SkipTR:
         ' Escritura de estribos por piso
         ''''
         For yCount As Integer = FormularioPpal.TRANSDATAGRID.RowCount - 1 To 0 Step -1
-            AnotacionDiamEstr = Settings.NotacionDeEstriboTB.Text + AddEntreEstCuantitativos + TRTypeColumn + DataRCB.NotacionRefuerzo(FormularioPpal.TRANSDATAGRID.Rows.Item(yCount).Cells(7).Value)
+            AnotacionDiamEstr = Settings.NotacionDeEstriboTB.Text + AddEntreEstCuantitativos + TRTypeColumn + ColumnsModule.NotacionRefuerzo(FormularioPpal.TRANSDATAGRID.Rows.Item(yCount).Cells(7).Value)
 
             If Not Settings.DiametroEstriboCB.Checked Then AnotacionDiamEstr = Settings.NotacionDeEstriboTB.Text + AddEntreEstCuantitativos
 
             ' A row with no end-zone count gets one note at mid-storey: count from cell 3, spacing
             ' from cell 4.
             If ((FormularioPpal.TRANSDATAGRID.Rows.Item(yCount).Cells(1).Value = Nothing) Or (FormularioPpal.TRANSDATAGRID.Rows.Item(yCount).Cells(1).Value = 0)) Then
-                ArrEstribLocal(1) = ConstNivY1StrypTeach + (DataRCB.alturas(CuantosEstribos) / 2)
+                ArrEstribLocal(1) = ConstNivY1StrypTeach + (ColumnsModule.alturas(CuantosEstribos) / 2)
 
                 If (Str(FormularioPpal.TRANSDATAGRID.Rows.Item(yCount).Cells(4).Value).Length = 3) Then
                     strSep = CDbl(FormularioPpal.TRANSDATAGRID.Rows.Item(yCount).Cells(4).Value * ConstGroupColumnMult).ToString(RedCol)
@@ -1860,16 +1860,16 @@ SkipTR:
 
                 If (Settings.CotasEstribosColCB.Checked) Then
                     ArrYNivCant(1) = ConstNivY1StrypTeach + 0.05
-                    ArrYNivAjuste(1) = ConstNivY1StrypTeach + DataRCB.alturas(CuantosEstribos) - (0.05)
-                    DataRCB.AlzadoLocal.Append("DIMTE," & ArrYNivCant(0) & "," & ArrYNivCant(1) & "," & ArrYNivAjuste(0) & "," & ArrYNivAjuste(1) & ",\A1;" & FormularioPpal.TRANSDATAGRID.Rows.Item(yCount).Cells(3).Value & AnotacionDiamEstr & AnotacionDiamEstrUnLN & SPEstribosTB1 & strSep & vbNewLine)
+                    ArrYNivAjuste(1) = ConstNivY1StrypTeach + ColumnsModule.alturas(CuantosEstribos) - (0.05)
+                    ColumnsModule.AlzadoLocal.Append("DIMTE," & ArrYNivCant(0) & "," & ArrYNivCant(1) & "," & ArrYNivAjuste(0) & "," & ArrYNivAjuste(1) & ",\A1;" & FormularioPpal.TRANSDATAGRID.Rows.Item(yCount).Cells(3).Value & AnotacionDiamEstr & AnotacionDiamEstrUnLN & SPEstribosTB1 & strSep & vbNewLine)
                 Else
 
                     If Settings.CustomCB1.Checked Then
-                        DataRCB.AlzadoLocal.Append("TXT90," & ArrEstribLocal(0) & "," & ArrEstribLocal(1) - 0.5 & "," & FormularioPpal.TRANSDATAGRID.Rows.Item(yCount).Cells(3).Value & AnotacionDiamEstr & SPEstribosTB1 & strSep & vbNewLine)
+                        ColumnsModule.AlzadoLocal.Append("TXT90," & ArrEstribLocal(0) & "," & ArrEstribLocal(1) - 0.5 & "," & FormularioPpal.TRANSDATAGRID.Rows.Item(yCount).Cells(3).Value & AnotacionDiamEstr & SPEstribosTB1 & strSep & vbNewLine)
                     ElseIf Settings.TextoEstribos90Cl.Checked Then
-                        DataRCB.AlzadoLocal.Append("TXT90," & ArrEstribLocal(0) + AnchoCajaEstribos & "," & ArrEstribLocal(1) - DisplazarTexto90 & "," & FormularioPpal.TRANSDATAGRID.Rows.Item(yCount).Cells(3).Value & AnotacionDiamEstr & AnotacionDiamEstrUnLN & SPEstribosTB1 & strSep & vbNewLine)
+                        ColumnsModule.AlzadoLocal.Append("TXT90," & ArrEstribLocal(0) + AnchoCajaEstribos & "," & ArrEstribLocal(1) - DisplazarTexto90 & "," & FormularioPpal.TRANSDATAGRID.Rows.Item(yCount).Cells(3).Value & AnotacionDiamEstr & AnotacionDiamEstrUnLN & SPEstribosTB1 & strSep & vbNewLine)
                     Else
-                        DataRCB.AlzadoLocal.Append("MTXT," & ArrEstribLocal(0) & "," & ArrEstribLocal(1) & "," & FormularioPpal.TRANSDATAGRID.Rows.Item(yCount).Cells(3).Value & AnotacionDiamEstr & AnotacionDiamEstrUnLN & SPEstribosTB1 & strSep & vbNewLine)
+                        ColumnsModule.AlzadoLocal.Append("MTXT," & ArrEstribLocal(0) & "," & ArrEstribLocal(1) & "," & FormularioPpal.TRANSDATAGRID.Rows.Item(yCount).Cells(3).Value & AnotacionDiamEstr & AnotacionDiamEstrUnLN & SPEstribosTB1 & strSep & vbNewLine)
                     End If
                 End If
 
@@ -1881,7 +1881,7 @@ SkipTR:
                 CantEstrTotal = FormularioPpal.TRANSDATAGRID.Rows.Item(yCount).Cells(1).Value * 2 + FormularioPpal.TRANSDATAGRID.Rows.Item(yCount).Cells(3).Value
                 ' The end-zone notes go at 1/6 and 5/6 of the storey; a 3.0 storey puts them 0.5
                 ' and 2.5 above the level.
-                ArrEstribLocal(1) = ConstNivY1StrypTeach + DataRCB.alturas(CuantosEstribos) / 3 - (DataRCB.alturas(CuantosEstribos) / 6)
+                ArrEstribLocal(1) = ConstNivY1StrypTeach + ColumnsModule.alturas(CuantosEstribos) / 3 - (ColumnsModule.alturas(CuantosEstribos) / 6)
 
                 If (Str(FormularioPpal.TRANSDATAGRID.Rows.Item(yCount).Cells(2).Value).Length = 3) Then
                     strSep = CDbl(FormularioPpal.TRANSDATAGRID.Rows.Item(yCount).Cells(2).Value * ConstGroupColumnMult).ToString(RedCol)
@@ -1893,18 +1893,18 @@ SkipTR:
                     ' The end zone spans (count - 1) × spacing, trimmed 0.05 at each end. Six
                     ' stirrups at 0.10 give 0.05 to 0.45.
                     ArrYNivAjuste(1) = ConstNivY1StrypTeach + (FormularioPpal.TRANSDATAGRID.Rows.Item(yCount).Cells(1).Value - 1) * (FormularioPpal.TRANSDATAGRID.Rows.Item(yCount).Cells(2).Value) - (0.05)
-                    DataRCB.AlzadoLocal.Append("DIMTE," & ArrYNivCant(0) & "," & ArrYNivCant(1) & "," & ArrYNivAjuste(0) & "," & ArrYNivAjuste(1) & ",\A1;" & FormularioPpal.TRANSDATAGRID.Rows.Item(yCount).Cells(1).Value & AnotacionDiamEstr & AnotacionDiamEstrUnLN & SPEstribosTB1 & strSep & vbNewLine)
+                    ColumnsModule.AlzadoLocal.Append("DIMTE," & ArrYNivCant(0) & "," & ArrYNivCant(1) & "," & ArrYNivAjuste(0) & "," & ArrYNivAjuste(1) & ",\A1;" & FormularioPpal.TRANSDATAGRID.Rows.Item(yCount).Cells(1).Value & AnotacionDiamEstr & AnotacionDiamEstrUnLN & SPEstribosTB1 & strSep & vbNewLine)
                 Else
                     If Settings.CustomCB1.Checked Then
-                        DataRCB.AlzadoLocal.Append("TXT90," & ArrEstribLocal(0) & "," & ArrEstribLocal(1) - 0.5 & "," & FormularioPpal.TRANSDATAGRID.Rows.Item(yCount).Cells(1).Value & AnotacionDiamEstr & SPEstribosTB1 & strSep & vbNewLine)
+                        ColumnsModule.AlzadoLocal.Append("TXT90," & ArrEstribLocal(0) & "," & ArrEstribLocal(1) - 0.5 & "," & FormularioPpal.TRANSDATAGRID.Rows.Item(yCount).Cells(1).Value & AnotacionDiamEstr & SPEstribosTB1 & strSep & vbNewLine)
                     ElseIf Settings.TextoEstribos90Cl.Checked Then
-                        DataRCB.AlzadoLocal.Append("TXT90," & ArrEstribLocal(0) + AnchoCajaEstribos & "," & ArrEstribLocal(1) - DisplazarTexto90 & "," & FormularioPpal.TRANSDATAGRID.Rows.Item(yCount).Cells(1).Value & AnotacionDiamEstr & AnotacionDiamEstrUnLN & SPEstribosTB1 & strSep & vbNewLine)
+                        ColumnsModule.AlzadoLocal.Append("TXT90," & ArrEstribLocal(0) + AnchoCajaEstribos & "," & ArrEstribLocal(1) - DisplazarTexto90 & "," & FormularioPpal.TRANSDATAGRID.Rows.Item(yCount).Cells(1).Value & AnotacionDiamEstr & AnotacionDiamEstrUnLN & SPEstribosTB1 & strSep & vbNewLine)
                     Else
-                        DataRCB.AlzadoLocal.Append("MTXT," & ArrEstribLocal(0) & "," & ArrEstribLocal(1) & "," & FormularioPpal.TRANSDATAGRID.Rows.Item(yCount).Cells(1).Value & AnotacionDiamEstr & AnotacionDiamEstrUnLN & SPEstribosTB1 & strSep & vbNewLine)
+                        ColumnsModule.AlzadoLocal.Append("MTXT," & ArrEstribLocal(0) & "," & ArrEstribLocal(1) & "," & FormularioPpal.TRANSDATAGRID.Rows.Item(yCount).Cells(1).Value & AnotacionDiamEstr & AnotacionDiamEstrUnLN & SPEstribosTB1 & strSep & vbNewLine)
                     End If
                 End If
 
-                ArrEstribLocal(1) = ConstNivY1StrypTeach + DataRCB.alturas(CuantosEstribos) * 2 / 3 + (DataRCB.alturas(CuantosEstribos) / 6)
+                ArrEstribLocal(1) = ConstNivY1StrypTeach + ColumnsModule.alturas(CuantosEstribos) * 2 / 3 + (ColumnsModule.alturas(CuantosEstribos) / 6)
 
                 If (Str(FormularioPpal.TRANSDATAGRID.Rows.Item(yCount).Cells(2).Value).Length = 3) Then
                     strSep = CDbl(FormularioPpal.TRANSDATAGRID.Rows.Item(yCount).Cells(2).Value * ConstGroupColumnMult).ToString(RedCol)
@@ -1913,19 +1913,19 @@ SkipTR:
                 End If
 
                 If (Settings.CotasEstribosColCB.Checked) Then
-                    ArrYNivCant(1) = ConstNivY1StrypTeach + DataRCB.alturas(CuantosEstribos) + 0.05 - ((FormularioPpal.TRANSDATAGRID.Rows.Item(yCount).Cells(1).Value - 1) * (FormularioPpal.TRANSDATAGRID.Rows.Item(yCount).Cells(2).Value))
-                    ArrYNivAjuste(1) = ConstNivY1StrypTeach + DataRCB.alturas(CuantosEstribos) - (0.05)
-                    DataRCB.AlzadoLocal.Append("DIMTE," & ArrYNivCant(0) & "," & ArrYNivCant(1) & "," & ArrYNivAjuste(0) & "," & ArrYNivAjuste(1) & ",\A1;" & FormularioPpal.TRANSDATAGRID.Rows.Item(yCount).Cells(1).Value & AnotacionDiamEstr & AnotacionDiamEstrUnLN & SPEstribosTB1 & strSep & vbNewLine)
+                    ArrYNivCant(1) = ConstNivY1StrypTeach + ColumnsModule.alturas(CuantosEstribos) + 0.05 - ((FormularioPpal.TRANSDATAGRID.Rows.Item(yCount).Cells(1).Value - 1) * (FormularioPpal.TRANSDATAGRID.Rows.Item(yCount).Cells(2).Value))
+                    ArrYNivAjuste(1) = ConstNivY1StrypTeach + ColumnsModule.alturas(CuantosEstribos) - (0.05)
+                    ColumnsModule.AlzadoLocal.Append("DIMTE," & ArrYNivCant(0) & "," & ArrYNivCant(1) & "," & ArrYNivAjuste(0) & "," & ArrYNivAjuste(1) & ",\A1;" & FormularioPpal.TRANSDATAGRID.Rows.Item(yCount).Cells(1).Value & AnotacionDiamEstr & AnotacionDiamEstrUnLN & SPEstribosTB1 & strSep & vbNewLine)
                 Else
                     If Settings.CustomCB1.Checked Then
-                        DataRCB.AlzadoLocal.Append("TXT90," & ArrEstribLocal(0) & "," & ArrEstribLocal(1) - 0.5 & "," & FormularioPpal.TRANSDATAGRID.Rows.Item(yCount).Cells(1).Value & AnotacionDiamEstr & SPEstribosTB1 & strSep & vbNewLine)
+                        ColumnsModule.AlzadoLocal.Append("TXT90," & ArrEstribLocal(0) & "," & ArrEstribLocal(1) - 0.5 & "," & FormularioPpal.TRANSDATAGRID.Rows.Item(yCount).Cells(1).Value & AnotacionDiamEstr & SPEstribosTB1 & strSep & vbNewLine)
                     ElseIf Settings.TextoEstribos90Cl.Checked Then
-                        DataRCB.AlzadoLocal.Append("TXT90," & ArrEstribLocal(0) + AnchoCajaEstribos & "," & ArrEstribLocal(1) - DisplazarTexto90 & "," & FormularioPpal.TRANSDATAGRID.Rows.Item(yCount).Cells(1).Value & AnotacionDiamEstr & AnotacionDiamEstrUnLN & SPEstribosTB1 & strSep & vbNewLine)
+                        ColumnsModule.AlzadoLocal.Append("TXT90," & ArrEstribLocal(0) + AnchoCajaEstribos & "," & ArrEstribLocal(1) - DisplazarTexto90 & "," & FormularioPpal.TRANSDATAGRID.Rows.Item(yCount).Cells(1).Value & AnotacionDiamEstr & AnotacionDiamEstrUnLN & SPEstribosTB1 & strSep & vbNewLine)
                     Else
-                        DataRCB.AlzadoLocal.Append("MTXT," & ArrEstribLocal(0) & "," & ArrEstribLocal(1) & "," & FormularioPpal.TRANSDATAGRID.Rows.Item(yCount).Cells(1).Value & AnotacionDiamEstr & AnotacionDiamEstrUnLN & SPEstribosTB1 & strSep & vbNewLine)
+                        ColumnsModule.AlzadoLocal.Append("MTXT," & ArrEstribLocal(0) & "," & ArrEstribLocal(1) & "," & FormularioPpal.TRANSDATAGRID.Rows.Item(yCount).Cells(1).Value & AnotacionDiamEstr & AnotacionDiamEstrUnLN & SPEstribosTB1 & strSep & vbNewLine)
                     End If
                 End If
-                ArrEstribLocal(1) = ConstNivY1StrypTeach + DataRCB.alturas(CuantosEstribos) / 2
+                ArrEstribLocal(1) = ConstNivY1StrypTeach + ColumnsModule.alturas(CuantosEstribos) / 2
                 If (Str(FormularioPpal.TRANSDATAGRID.Rows.Item(yCount).Cells(4).Value).Length = 3) Then
                     strSep = CDbl(FormularioPpal.TRANSDATAGRID.Rows.Item(yCount).Cells(4).Value * ConstGroupColumnMult).ToString(RedCol)
                 Else
@@ -1935,15 +1935,15 @@ SkipTR:
                     ' The middle zone runs from the top of the lower end zone to the bottom of the
                     ' upper one.
                     ArrYNivCant(1) = ConstNivY1StrypTeach + ((FormularioPpal.TRANSDATAGRID.Rows.Item(yCount).Cells(1).Value - 1) * (FormularioPpal.TRANSDATAGRID.Rows.Item(yCount).Cells(2).Value))
-                    ArrYNivAjuste(1) = ConstNivY1StrypTeach + DataRCB.alturas(CuantosEstribos) - ((FormularioPpal.TRANSDATAGRID.Rows.Item(yCount).Cells(1).Value - 1) * (FormularioPpal.TRANSDATAGRID.Rows.Item(yCount).Cells(2).Value))
-                    DataRCB.AlzadoLocal.Append("DIMTE," & ArrYNivCant(0) & "," & ArrYNivCant(1) & "," & ArrYNivAjuste(0) & "," & ArrYNivAjuste(1) & ",\A1;" & FormularioPpal.TRANSDATAGRID.Rows.Item(yCount).Cells(3).Value & AnotacionDiamEstr & AnotacionDiamEstrUnLN & SPEstribosTB1 & strSep & vbNewLine)
+                    ArrYNivAjuste(1) = ConstNivY1StrypTeach + ColumnsModule.alturas(CuantosEstribos) - ((FormularioPpal.TRANSDATAGRID.Rows.Item(yCount).Cells(1).Value - 1) * (FormularioPpal.TRANSDATAGRID.Rows.Item(yCount).Cells(2).Value))
+                    ColumnsModule.AlzadoLocal.Append("DIMTE," & ArrYNivCant(0) & "," & ArrYNivCant(1) & "," & ArrYNivAjuste(0) & "," & ArrYNivAjuste(1) & ",\A1;" & FormularioPpal.TRANSDATAGRID.Rows.Item(yCount).Cells(3).Value & AnotacionDiamEstr & AnotacionDiamEstrUnLN & SPEstribosTB1 & strSep & vbNewLine)
                 Else
                     If Settings.CustomCB1.Checked Then
-                        DataRCB.AlzadoLocal.Append("TXT90," & ArrEstribLocal(0) & "," & ArrEstribLocal(1) - 0.5 & "," & FormularioPpal.TRANSDATAGRID.Rows.Item(yCount).Cells(3).Value & AnotacionDiamEstr & SPEstribosTB1 & strSep & vbNewLine)
+                        ColumnsModule.AlzadoLocal.Append("TXT90," & ArrEstribLocal(0) & "," & ArrEstribLocal(1) - 0.5 & "," & FormularioPpal.TRANSDATAGRID.Rows.Item(yCount).Cells(3).Value & AnotacionDiamEstr & SPEstribosTB1 & strSep & vbNewLine)
                     ElseIf Settings.TextoEstribos90Cl.Checked Then
-                        DataRCB.AlzadoLocal.Append("TXT90," & ArrEstribLocal(0) + AnchoCajaEstribos & "," & ArrEstribLocal(1) - DisplazarTexto90 & "," & FormularioPpal.TRANSDATAGRID.Rows.Item(yCount).Cells(3).Value & AnotacionDiamEstr & AnotacionDiamEstrUnLN & SPEstribosTB1 & strSep & vbNewLine)
+                        ColumnsModule.AlzadoLocal.Append("TXT90," & ArrEstribLocal(0) + AnchoCajaEstribos & "," & ArrEstribLocal(1) - DisplazarTexto90 & "," & FormularioPpal.TRANSDATAGRID.Rows.Item(yCount).Cells(3).Value & AnotacionDiamEstr & AnotacionDiamEstrUnLN & SPEstribosTB1 & strSep & vbNewLine)
                     Else
-                        DataRCB.AlzadoLocal.Append("MTXT," & ArrEstribLocal(0) & "," & ArrEstribLocal(1) & "," & FormularioPpal.TRANSDATAGRID.Rows.Item(yCount).Cells(3).Value & AnotacionDiamEstr & AnotacionDiamEstrUnLN & SPEstribosTB1 & strSep & vbNewLine)
+                        ColumnsModule.AlzadoLocal.Append("MTXT," & ArrEstribLocal(0) & "," & ArrEstribLocal(1) & "," & FormularioPpal.TRANSDATAGRID.Rows.Item(yCount).Cells(3).Value & AnotacionDiamEstr & AnotacionDiamEstrUnLN & SPEstribosTB1 & strSep & vbNewLine)
                     End If
                 End If
                 ' For zoned rows, s1Tr carries the end-zone spacing into the joint count.
@@ -1951,14 +1951,14 @@ SkipTR:
                 DiamEstr = FormularioPpal.TRANSDATAGRID.Rows.Item(yCount).Cells(7).Value
             End If
 
-            ArrEstribLocal(1) = ConstNivY1StrypTeach + DataRCB.alturas(CuantosEstribos) + DataRCB.alturasV(CuantosEstribos) / 2
+            ArrEstribLocal(1) = ConstNivY1StrypTeach + ColumnsModule.alturas(CuantosEstribos) + ColumnsModule.alturasV(CuantosEstribos) / 2
             ' Same rounding as the anchorage zone, over the beam height. Example: beam 0.5 and
             ' spacing 0.10 give 0.4 / 0.1 + 1.4 = 5.4, so 5 stirrups; 0.4 / 4 keeps the spacing at
             ' 0.10.
-            Ells = Math.Round((DataRCB.alturasV(CuantosEstribos) - 0.1) / s1Tr + 1 + 0.4, 0)
-            s1Tr = Math.Round((DataRCB.alturasV(CuantosEstribos) - 0.1) / (Ells - 1), 2)
+            Ells = Math.Round((ColumnsModule.alturasV(CuantosEstribos) - 0.1) / s1Tr + 1 + 0.4, 0)
+            s1Tr = Math.Round((ColumnsModule.alturasV(CuantosEstribos) - 0.1) / (Ells - 1), 2)
 
-            AnotacionDiamEstr = Settings.NotacionDeEstriboTB.Text + AddEntreEstCuantitativos + TRTypeColumn + DataRCB.NotacionRefuerzo(DiamEstr)
+            AnotacionDiamEstr = Settings.NotacionDeEstriboTB.Text + AddEntreEstCuantitativos + TRTypeColumn + ColumnsModule.NotacionRefuerzo(DiamEstr)
 
             If Not Settings.DiametroEstriboCB.Checked Then AnotacionDiamEstr = Settings.NotacionDeEstriboTB.Text + AddEntreEstCuantitativos
 
@@ -1975,23 +1975,23 @@ SkipTR:
             If (Settings.EstribosNudosCortoCB.Checked) Then SacarTexto90 = AnotacionDiamEstrUnLN
 
             If (Settings.CotasEstribosColCB.Checked) Then
-                ArrYNivCant(1) = ConstNivY1StrypTeach + DataRCB.alturas(CuantosEstribos) + (0.03)
-                ArrYNivAjuste(1) = ConstNivY1StrypTeach + DataRCB.alturas(CuantosEstribos) + DataRCB.alturasV(CuantosEstribos) - (0.03)
-                DataRCB.AlzadoLocal.Append("DIMTE," & ArrYNivCant(0) & "," & ArrYNivCant(1) & "," & ArrYNivAjuste(0) & "," & ArrYNivAjuste(1) & ",\A1;" & Ells & AnotacionDiamEstr & SacarTexto90 & vbNewLine)
+                ArrYNivCant(1) = ConstNivY1StrypTeach + ColumnsModule.alturas(CuantosEstribos) + (0.03)
+                ArrYNivAjuste(1) = ConstNivY1StrypTeach + ColumnsModule.alturas(CuantosEstribos) + ColumnsModule.alturasV(CuantosEstribos) - (0.03)
+                ColumnsModule.AlzadoLocal.Append("DIMTE," & ArrYNivCant(0) & "," & ArrYNivCant(1) & "," & ArrYNivAjuste(0) & "," & ArrYNivAjuste(1) & ",\A1;" & Ells & AnotacionDiamEstr & SacarTexto90 & vbNewLine)
             Else
 
                 If (Settings.CustomCB1.Checked) Then
-                    DataRCB.AlzadoLocal.Append("TXT90," & ArrEstribLocal(0) & "," & ArrEstribLocal(1) - 0.25 & "," & Ells & " E" & vbNewLine)
+                    ColumnsModule.AlzadoLocal.Append("TXT90," & ArrEstribLocal(0) & "," & ArrEstribLocal(1) - 0.25 & "," & Ells & " E" & vbNewLine)
                 ElseIf Settings.TextoEstribos90Cl.Checked Then
-                    DataRCB.AlzadoLocal.Append("TXT90," & ArrEstribLocal(0) + AnchoCajaEstribos & "," & ArrEstribLocal(1) - DisplazarTexto90 & "," & Ells & AnotacionDiamEstr & SacarTexto90 & vbNewLine)
+                    ColumnsModule.AlzadoLocal.Append("TXT90," & ArrEstribLocal(0) + AnchoCajaEstribos & "," & ArrEstribLocal(1) - DisplazarTexto90 & "," & Ells & AnotacionDiamEstr & SacarTexto90 & vbNewLine)
                 Else
-                    DataRCB.AlzadoLocal.Append("MTXT," & ArrEstribLocal(0) & "," & ArrEstribLocal(1) & "," & Ells & AnotacionDiamEstr & SacarTexto90 & vbNewLine)
+                    ColumnsModule.AlzadoLocal.Append("MTXT," & ArrEstribLocal(0) & "," & ArrEstribLocal(1) & "," & Ells & AnotacionDiamEstr & SacarTexto90 & vbNewLine)
                 End If
             End If
 
             ' The next storey starts above this storey and its beam; alturas is read from index 1
             ' in the same bottom-up order as the grid rows.
-            ConstNivY1StrypTeach = ConstNivY1StrypTeach + DataRCB.alturas(CuantosEstribos) + DataRCB.alturasV(CuantosEstribos)
+            ConstNivY1StrypTeach = ConstNivY1StrypTeach + ColumnsModule.alturas(CuantosEstribos) + ColumnsModule.alturasV(CuantosEstribos)
 
             CuantosEstribos = CuantosEstribos + 1
 
@@ -2004,13 +2004,13 @@ SkipTR:
             Dim TR2String As String
             Dim cariter1 As Integer = 1, cariter2 As Integer
 
-            Do Until cariter1 > UBound(DataRCB.TRWeight2)
-                arrx = Split(DataRCB.TRWeight2(cariter1), ";")
+            Do Until cariter1 > UBound(ColumnsModule.TRWeight2)
+                arrx = Split(ColumnsModule.TRWeight2(cariter1), ";")
                 ReDim EstriboStg(7)
 
-                For cariter2 = cariter1 To UBound(DataRCB.TRWeight2)
+                For cariter2 = cariter1 To UBound(ColumnsModule.TRWeight2)
 
-                    EstriboStgP = Split(DataRCB.TRWeight2(cariter2), ";")
+                    EstriboStgP = Split(ColumnsModule.TRWeight2(cariter2), ";")
 
                     ' Consecutive entries with equal field 0 and field 5 are merged. Field 2 is
                     ' summed, and fields 3 and 4 are summed weighted by field 2.
@@ -2026,12 +2026,12 @@ SkipTR:
                             ' Perimeter: both sides of the section in metres, less eight covers,
                             ' plus two hooks. Example "30x40" with cover 0.04 and hook 0.10: 0.6 +
                             ' 0.8 - 0.32 + 0.20 = 1.28.
-                            EstriboStg(5) = Math.Round(((estrub(0) / 100 * 2) + (estrub(1) / 100 * 2)) - (Settings.RecubrimientoTXT.Text * 8) + (DataRCB.ganchos135(EstriboStgP(5)) * 2), 2)
+                            EstriboStg(5) = Math.Round(((estrub(0) / 100 * 2) + (estrub(1) / 100 * 2)) - (Settings.RecubrimientoTXT.Text * 8) + (ColumnsModule.ganchos135(EstriboStgP(5)) * 2), 2)
 
                             If Settings.Seismic180CB.Checked Then
-                                ag135 = DataRCB.ganchos180(EstriboStgP(5)) * 2
+                                ag135 = ColumnsModule.ganchos180(EstriboStgP(5)) * 2
                             Else
-                                ag135 = DataRCB.ganchos135(EstriboStgP(5)) * 2
+                                ag135 = ColumnsModule.ganchos135(EstriboStgP(5)) * 2
                             End If
 
                             ' Crosstie length: one side less two covers plus two hooks; ganchos180
@@ -2069,7 +2069,7 @@ SkipTR:
             ' Drops the trailing " + " left by the last group.
             TR2String = TR2String.Remove(TR2String.Length - 3)
 
-            DataRCB.AlzadoLocal.Append("TXT90," & DibujoRefuerzoDXF.puntoinicial(0) - (Settings.EspacioCajasTB.Text * 3 / 5) & "," & DataRCB.AlturaFinal / 2 - (TR2String.Length * 0.05) & "," & TR2String & vbNewLine)
+            ColumnsModule.AlzadoLocal.Append("TXT90," & DibujoRefuerzoDXF.puntoinicial(0) - (Settings.EspacioCajasTB.Text * 3 / 5) & "," & ColumnsModule.AlturaFinal / 2 - (TR2String.Length * 0.05) & "," & TR2String & vbNewLine)
         End If
 
     End Sub

@@ -80,10 +80,10 @@ Public Class MODIFY_BARTYPES
             ' is loaded.
             charTB.Text = ""
             'This part of the code looks for the selected type on the informationType variable
-            For i = 1 To UBound(DataRCB.InformacionTipologia)
+            For i = 1 To UBound(ColumnsModule.InformacionTipologia)
                 ' Row 0 is skipped. If no row matches, i ends one past UBound and the first read
                 ' below throws. The empty Catch then leaves the remaining controls unchanged.
-                If FormularioPpal.ColumnsCB.Text = DataRCB.InformacionTipologia(i, 0) Then
+                If FormularioPpal.ColumnsCB.Text = ColumnsModule.InformacionTipologia(i, 0) Then
                     Exit For
                 End If
             Next
@@ -92,26 +92,26 @@ Public Class MODIFY_BARTYPES
             ' every), 3t-1 the lap position (0 middle third, 1 first third) and 3t the symbol. For
             ' t = 2 these are columns 4, 5 and 6. The combo text is turned into a number
             ' implicitly.
-            If DataRCB.InformacionTipologia(i, TipologiasCB.Text * 3 - 2) = 0 Then
+            If ColumnsModule.InformacionTipologia(i, TipologiasCB.Text * 3 - 2) = 0 Then
                 EvenFloor.Checked = True
-            ElseIf DataRCB.InformacionTipologia(i, TipologiasCB.Text * 3 - 2) = 1 Then
+            ElseIf ColumnsModule.InformacionTipologia(i, TipologiasCB.Text * 3 - 2) = 1 Then
                 unEvenFloor.Checked = True
-            ElseIf DataRCB.InformacionTipologia(i, TipologiasCB.Text * 3 - 2) = 2 Then
+            ElseIf ColumnsModule.InformacionTipologia(i, TipologiasCB.Text * 3 - 2) = 2 Then
                 EveryFloor.Checked = True
             End If
 
-            If DataRCB.InformacionTipologia(i, TipologiasCB.Text * 3 - 2 + 1) = 0 Then
+            If ColumnsModule.InformacionTipologia(i, TipologiasCB.Text * 3 - 2 + 1) = 0 Then
                 Mid3.Checked = True
-            ElseIf DataRCB.InformacionTipologia(i, TipologiasCB.Text * 3 - 2 + 1) = 1 Then
+            ElseIf ColumnsModule.InformacionTipologia(i, TipologiasCB.Text * 3 - 2 + 1) = 1 Then
                 First3.Checked = True
             End If
 
             ' A text symbol is stored as "text,C" (enclosed) or "text,N". For example, "A,C" loads
             ' "A" with Enclose checked.
-            If IsNumeric(DataRCB.InformacionTipologia(i, TipologiasCB.Text * 3 - 2 + 2)) Then
-                ConvencionesCB.SelectedItem = ConvencionesCB.Items(DataRCB.InformacionTipologia(i, TipologiasCB.Text * 3))
+            If IsNumeric(ColumnsModule.InformacionTipologia(i, TipologiasCB.Text * 3 - 2 + 2)) Then
+                ConvencionesCB.SelectedItem = ConvencionesCB.Items(ColumnsModule.InformacionTipologia(i, TipologiasCB.Text * 3))
             Else
-                Dim Partes() As String = Split(DataRCB.InformacionTipologia(i, TipologiasCB.Text * 3 - 2 + 2), ",")
+                Dim Partes() As String = Split(ColumnsModule.InformacionTipologia(i, TipologiasCB.Text * 3 - 2 + 2), ",")
                 ' This raises TextChanged, which enables Enclose and locks the image list.
                 charTB.Text = Partes(0)
                 If Partes(1) = "C" Then
@@ -138,41 +138,41 @@ Public Class MODIFY_BARTYPES
         Try
             Dim i As Integer
             'This part of the code looks for the selected type on the informationType variable
-            For i = 1 To UBound(DataRCB.InformacionTipologia)
-                If FormularioPpal.ColumnsCB.Text = DataRCB.InformacionTipologia(i, 0) Then
+            For i = 1 To UBound(ColumnsModule.InformacionTipologia)
+                If FormularioPpal.ColumnsCB.Text = ColumnsModule.InformacionTipologia(i, 0) Then
                     Exit For
                 End If
             Next
 
             If EvenFloor.Checked Then
-                DataRCB.InformacionTipologia(i, TipologiasCB.Text * 3 - 2) = 0
+                ColumnsModule.InformacionTipologia(i, TipologiasCB.Text * 3 - 2) = 0
             ElseIf unEvenFloor.Checked Then
-                DataRCB.InformacionTipologia(i, TipologiasCB.Text * 3 - 2) = 1
+                ColumnsModule.InformacionTipologia(i, TipologiasCB.Text * 3 - 2) = 1
             ElseIf EveryFloor.Checked Then
-                DataRCB.InformacionTipologia(i, TipologiasCB.Text * 3 - 2) = 2
+                ColumnsModule.InformacionTipologia(i, TipologiasCB.Text * 3 - 2) = 2
             End If
 
             If Mid3.Checked Then
-                DataRCB.InformacionTipologia(i, TipologiasCB.Text * 3 - 2 + 1) = 0
+                ColumnsModule.InformacionTipologia(i, TipologiasCB.Text * 3 - 2 + 1) = 0
             ElseIf First3.Checked Then
-                DataRCB.InformacionTipologia(i, TipologiasCB.Text * 3 - 2 + 1) = 1
+                ColumnsModule.InformacionTipologia(i, TipologiasCB.Text * 3 - 2 + 1) = 1
             End If
 
             ' Enclose.Enabled follows whether charTB has text, so exactly one form is stored:
             ' "text,C" or "text,N", or the list index. With nothing selected in the list, -1 is
             ' stored.
             If Enclose.Enabled = True And Enclose.Checked = True Then
-                DataRCB.InformacionTipologia(i, TipologiasCB.Text * 3 - 2 + 2) = charTB.Text & ",C"
+                ColumnsModule.InformacionTipologia(i, TipologiasCB.Text * 3 - 2 + 2) = charTB.Text & ",C"
             ElseIf Enclose.Enabled Then
-                DataRCB.InformacionTipologia(i, TipologiasCB.Text * 3 - 2 + 2) = charTB.Text & ",N"
+                ColumnsModule.InformacionTipologia(i, TipologiasCB.Text * 3 - 2 + 2) = charTB.Text & ",N"
             End If
 
             If Enclose.Enabled = False Then
-                DataRCB.InformacionTipologia(i, TipologiasCB.Text * 3 - 2 + 2) = ConvencionesCB.SelectedIndex
+                ColumnsModule.InformacionTipologia(i, TipologiasCB.Text * 3 - 2 + 2) = ConvencionesCB.SelectedIndex
             End If
 
             If loadfromSection = True Then
-                ColumnSection.Cpanel.Refresh()
+                SeccionElementoVertical.Cpanel.Refresh()
             End If
         Catch ex As Exception
             ' Failures, including a type row that cannot be found, are reported to the console
@@ -226,7 +226,7 @@ Public Class MODIFY_BARTYPES
         If Limite = 4 Then
             ' A row matching ColumnsCB.Text must exist. The loop has no upper bound and throws
             ' past the end of the array otherwise.
-            While Not (DataRCB.InformacionTipologia(i, 0) = FormularioPpal.ColumnsCB.Text)
+            While Not (ColumnsModule.InformacionTipologia(i, 0) = FormularioPpal.ColumnsCB.Text)
                 i = i + 1
             End While
         End If
@@ -239,7 +239,7 @@ Public Class MODIFY_BARTYPES
             ' Tipo is read only when Limite is 4. Otherwise it keeps its default 0, so every group
             ' is laid out as even-floor zones.
             If Limite = 4 Then
-                Tipo = DataRCB.InformacionTipologia(i, 3 * j - 2)
+                Tipo = ColumnsModule.InformacionTipologia(i, 3 * j - 2)
             Else
             End If
 

@@ -33,7 +33,7 @@ Public Class PlantaVerticales
                 ColScale(2) = (ColumnPlan.Height / (CYmax - CYmin)) * FSE
                 If ColScale(1) = 0 Or Double.IsInfinity(ColScale(1)) Then ColScale(1) = 50
                 If ColScale(2) = 0 Or Double.IsInfinity(ColScale(2)) Then ColScale(2) = 50
-                e.Graphics.TextRenderingHint = Drawing.Text.TextRenderingHint.ClearTypeGridFit
+                e.Graphics.TextRenderingHint = System.Drawing.Text.TextRenderingHint.ClearTypeGridFit
                 e.Graphics.SmoothingMode = Drawing2D.SmoothingMode.AntiAlias
                 'Determine uniform scale
                 If Math.Abs(CXmax - CXmin) > Math.Abs(CYmax - CYmin) Then FZoomX = ColScale(1) Else FZoomX = ColScale(2)
@@ -62,7 +62,7 @@ Public Class PlantaVerticales
                 Dim AxisFont As New Drawing.Font("Console", (9 * (ColumnPlan.Height)) / ColumnContainer.Height)
                 'Draw axis
                 Dim blackPen As New Drawing.Pen(Color.Maroon)
-                blackPen.DashStyle = Drawing.Drawing2D.DashStyle.Dot
+                blackPen.DashStyle = System.Drawing.Drawing2D.DashStyle.Dot
                 ' Entries have the form "label,coordinate". Entries that do not have exactly two
                 ' fields are skipped.
                 If AxisY.Count > 0 Then

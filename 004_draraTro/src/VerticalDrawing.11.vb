@@ -382,7 +382,7 @@ Partial Module VerticalDrawing
                         Dim BarDiameters() As String = Split(DiameterCodes(idx), ",")
                         Dim DimXList As New ArrayList
                         Dim DimYList As New ArrayList
-                        For bar = 0 To UBound(ValuesArray) Step 3
+                        For bar As Integer = 0 To UBound(ValuesArray) Step 3
                             If ValuesArray(0) = "" Then Exit For
                             ' Coordinates are scaled in place, so later reads in this loop
                             ' already see the scaled values.

@@ -2,7 +2,7 @@ Partial Module VerticalDrawing
 
     Sub EstriboSeccion(ByVal puntos() As Double, ByVal Escala As Double, ByVal InsertionX As Double, ByVal TXTG As String, ByVal Diam As Integer,
                       ByVal CotaID As Boolean, ByVal InsertionY As Double, ByVal Cantidad As Integer, ByVal DatosMuro As String,
-                      ByVal Xo As Double, ByVal Yo As Double, ByVal Puntos2)
+                      ByVal Xo As Double, ByVal Yo As Double, ByVal Puntos2 As Object)
 
         'dibuja estribos en VMuros
         Dim rvm As Double

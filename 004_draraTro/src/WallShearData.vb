@@ -1,0 +1,7 @@
+Public Class WallShearData
+
+    Private Sub Volver_Click(sender As Object, e As EventArgs) Handles Volver.Click
+        Close()
+    End Sub
+
+End Class
