@@ -40,25 +40,25 @@ Partial Module BeamsModule
             Dim minor As Boolean = False
             Dim VUFinal As Double
 
-            FyV = CDbl(FormularioPpal.Settings.FyTB.Value)
+            FyV = CDbl(Settings.FyTB.Value)
 
             Xsec = CDbl(FormularioPpal.BeamGeomDG.Rows(0).Cells(0).Value) / IDUnitsConv(0)
             ' Example: 7 geometry columns give 3 spans, and the table gets 33 columns.
             Dim da As Integer = CInt((FormularioPpal.BeamGeomDG.ColumnCount - 1) / 2)
 
             ' Under DMI the method leaves before any table is filled.
-            If FormularioPpal.Settings.CB_DMI.Checked Then
+            If Settings.CB_DMI.Checked Then
                 FormularioPpal.Consola.AppendText(
                     "Este nivel de disipación de energía no requiere verificación" + Chr(13) + Chr(10))
                 Exit Sub
             End If
 
-            If FormularioPpal.Settings.CB_DES.Checked Then
+            If Settings.CB_DES.Checked Then
                 FyV = FyV * 1.25
             End If
 
             ' The two seismic combinations must point to different rows.
-            If FormularioPpal.EQ_Select.SeismicSpecial_Viga(3) = FormularioPpal.EQ_Select.SeismicSpecial_Viga(4) Then
+            If EQ_Select.SeismicSpecial_Viga(3) = EQ_Select.SeismicSpecial_Viga(4) Then
                 FormularioPpal.Consola.AppendText("Las combinaciones no están configuradas correctamente" + Chr(13) +
                                                   Chr(10))
                 Exit Sub
@@ -67,7 +67,7 @@ Partial Module BeamsModule
             ' Each combination number maps to grid row number*2+2, for example combination 3 maps
             ' to row 8. A row beyond the grid stops the run before any table is touched.
             For i = 1 To 4
-                VSdTemp(i) = FormularioPpal.EQ_Select.SeismicSpecial_Viga(i) * 2 + 2
+                VSdTemp(i) = EQ_Select.SeismicSpecial_Viga(i) * 2 + 2
                 If VSdTemp(i) > FormularioPpal.SolicitacionesVigasDG.RowCount - 1 Then
                     FormularioPpal.Consola.AppendText(
                         "Número incorrecto de solicitaciones! recuerde que debe configurar 4 combinaciones mínimo" +
@@ -111,8 +111,8 @@ Partial Module BeamsModule
                 Lsopt = CDbl(FormularioPpal.BeamGeomDG.Rows(2).Cells(ii).Value) / IDUnitsConv(9) * 1000
                 fj = CDbl(FormularioPpal.BeamGeomDG.Rows(5).Cells(ii).Value) / IDUnitsConv(5)
                 VPlast = ShearPhiBeams(bb, CDbl(FormularioPpal.BeamGeomDG.Rows(0).Cells(ii).Value) / IDUnitsConv(0),
-                                       Len, Lsopt - CDbl(FormularioPpal.Settings.RecubrimientoVigasTXT.Value * 1000),
-                                       fj, CDbl(FormularioPpal.Settings.FyTB.Value))
+                                       Len, Lsopt - CDbl(Settings.RecubrimientoVigasTXT.Value * 1000),
+                                       fj, CDbl(Settings.FyTB.Value))
                 ' Spans shorter than 0.4, or with a support of 0.2 or less on either side, show
                 ' N/A for the capacity rows.
                 If CDbl(FormularioPpal.BeamGeomDG.Rows(0).Cells(ii).Value) / IDUnitsConv(0) < 0.4 Then
@@ -130,28 +130,28 @@ Partial Module BeamsModule
 
                 ' When a bar depth is missing or not positive, cover plus SysVar(12) plus 0.01 is
                 ' used instead. The text box value is converted implicitly.
-                If Double.IsNaN(AsBot(2)) Then AsBot(2) = FormularioPpal.Settings.RecubrimientoTXT.Text + SysVar(12) + CDbl(0.01)
-                If Double.IsNaN(AsTop(2)) Then AsTop(2) = FormularioPpal.Settings.RecubrimientoTXT.Text + SysVar(12) + CDbl(0.01)
-                If AsBot(2) <= 0 Then AsBot(2) = FormularioPpal.Settings.RecubrimientoTXT.Text + SysVar(12) + CDbl(0.01)
-                If AsTop(2) <= 0 Then AsTop(2) = FormularioPpal.Settings.RecubrimientoTXT.Text + SysVar(12) + CDbl(0.01)
+                If Double.IsNaN(AsBot(2)) Then AsBot(2) = Settings.RecubrimientoTXT.Text + SysVar(12) + CDbl(0.01)
+                If Double.IsNaN(AsTop(2)) Then AsTop(2) = Settings.RecubrimientoTXT.Text + SysVar(12) + CDbl(0.01)
+                If AsBot(2) <= 0 Then AsBot(2) = Settings.RecubrimientoTXT.Text + SysVar(12) + CDbl(0.01)
+                If AsTop(2) <= 0 Then AsTop(2) = Settings.RecubrimientoTXT.Text + SysVar(12) + CDbl(0.01)
 
-                If FormularioPpal.Settings.CB_DMO.Checked Then
+                If Settings.CB_DMO.Checked Then
                     ' The first call puts the bottom steel in tension with depth Lsopt minus its
                     ' cover, and the second swaps the layers. Index 0 is the positive capacity and
                     ' index 1 the negative one.
-                    help = BeamMnResistance(Len, Lsopt - AsBot(2), AsTop(2), CDbl(FormularioPpal.Settings.FyTB.Value), 200000,
+                    help = BeamMnResistance(Len, Lsopt - AsBot(2), AsTop(2), CDbl(Settings.FyTB.Value), 200000,
                                             fj, AsBot(1), AsTop(1), Ec)
                     Mpl(0) = help(0) / 10000000
-                    help = BeamMnResistance(Len, Lsopt - AsTop(2), AsBot(2), CDbl(FormularioPpal.Settings.FyTB.Value), 200000,
+                    help = BeamMnResistance(Len, Lsopt - AsTop(2), AsBot(2), CDbl(Settings.FyTB.Value), 200000,
                                             fj, AsTop(1), AsBot(1), Ec)
                     Mpl(1) = help(0) / 10000000
 
-                ElseIf FormularioPpal.Settings.CB_DES.Checked Then
+                ElseIf Settings.CB_DES.Checked Then
                     ' DES capacities use 1.25 times the yield stress.
-                    help = BeamMnResistance(Len, Lsopt - AsBot(2), AsTop(2), CDbl(FormularioPpal.Settings.FyTB.Value) * 1.25,
+                    help = BeamMnResistance(Len, Lsopt - AsBot(2), AsTop(2), CDbl(Settings.FyTB.Value) * 1.25,
                                             200000, fj, AsBot(1), AsTop(1), Ec)
                     Mpl(0) = help(0) / 10000000
-                    help = BeamMnResistance(Len, Lsopt - AsTop(2), AsBot(2), CDbl(FormularioPpal.Settings.FyTB.Value) * 1.25,
+                    help = BeamMnResistance(Len, Lsopt - AsTop(2), AsBot(2), CDbl(Settings.FyTB.Value) * 1.25,
                                             200000, fj, AsTop(1), AsBot(1), Ec)
                     Mpl(1) = help(0) / 10000000
                 End If
@@ -164,23 +164,23 @@ Partial Module BeamsModule
 
 
 
-                If Double.IsNaN(AsBot(2)) Then AsBot(2) = FormularioPpal.Settings.RecubrimientoTXT.Text + SysVar(12) + CDbl(0.01)
-                If Double.IsNaN(AsTop(2)) Then AsTop(2) = FormularioPpal.Settings.RecubrimientoTXT.Text + SysVar(12) + CDbl(0.01)
-                If AsBot(2) <= 0 Then AsBot(2) = FormularioPpal.Settings.RecubrimientoTXT.Text + SysVar(12) + CDbl(0.01)
-                If AsTop(2) <= 0 Then AsTop(2) = FormularioPpal.Settings.RecubrimientoTXT.Text + SysVar(12) + CDbl(0.01)
+                If Double.IsNaN(AsBot(2)) Then AsBot(2) = Settings.RecubrimientoTXT.Text + SysVar(12) + CDbl(0.01)
+                If Double.IsNaN(AsTop(2)) Then AsTop(2) = Settings.RecubrimientoTXT.Text + SysVar(12) + CDbl(0.01)
+                If AsBot(2) <= 0 Then AsBot(2) = Settings.RecubrimientoTXT.Text + SysVar(12) + CDbl(0.01)
+                If AsTop(2) <= 0 Then AsTop(2) = Settings.RecubrimientoTXT.Text + SysVar(12) + CDbl(0.01)
 
-                If FormularioPpal.Settings.CB_DMO.Checked Then
-                    help = BeamMnResistance(Len, Lsopt - AsBot(2), AsTop(2), CDbl(FormularioPpal.Settings.FyTB.Value), 200000,
+                If Settings.CB_DMO.Checked Then
+                    help = BeamMnResistance(Len, Lsopt - AsBot(2), AsTop(2), CDbl(Settings.FyTB.Value), 200000,
                                             fj, AsBot(1), AsTop(1), Ec)
                     Mop(0) = help(0) / 10000000
-                    help = BeamMnResistance(Len, Lsopt - AsTop(2), AsBot(2), CDbl(FormularioPpal.Settings.FyTB.Value), 200000,
+                    help = BeamMnResistance(Len, Lsopt - AsTop(2), AsBot(2), CDbl(Settings.FyTB.Value), 200000,
                                             fj, AsTop(1), AsBot(1), Ec)
                     Mop(1) = help(0) / 10000000
-                ElseIf FormularioPpal.Settings.CB_DES.Checked Then
-                    help = BeamMnResistance(Len, Lsopt - AsBot(2), AsTop(2), CDbl(FormularioPpal.Settings.FyTB.Value) * 1.25,
+                ElseIf Settings.CB_DES.Checked Then
+                    help = BeamMnResistance(Len, Lsopt - AsBot(2), AsTop(2), CDbl(Settings.FyTB.Value) * 1.25,
                                             200000, fj, AsBot(1), AsTop(1), Ec)
                     Mop(0) = help(0) / 10000000
-                    help = BeamMnResistance(Len, Lsopt - AsTop(2), AsBot(2), CDbl(FormularioPpal.Settings.FyTB.Value) * 1.25,
+                    help = BeamMnResistance(Len, Lsopt - AsTop(2), AsBot(2), CDbl(Settings.FyTB.Value) * 1.25,
                                             200000, fj, AsTop(1), AsBot(1), Ec)
                     Mop(1) = help(0) / 10000000
                 End If
@@ -215,11 +215,11 @@ Partial Module BeamsModule
                     ' weights, and the worse orientation is kept. Otherwise they are combined by
                     ' SRSS. Example: weights 1 and 0.3 with VSd2t=10 and MBW=4 give max(11.2,
                     ' 7)=11.2. SRSS gives √116 ≈ 10.77.
-                    If FormularioPpal.EQ_Select.BidireccionalEff = 0 Then
-                        Dim V1 As Double = FormularioPpal.EQ_Select.BidireccionalEffValues(1) * VSd2t +
-                                           FormularioPpal.EQ_Select.BidireccionalEffValues(2) * MBW
-                        Dim V2 As Double = FormularioPpal.EQ_Select.BidireccionalEffValues(1) * MBW +
-                                           FormularioPpal.EQ_Select.BidireccionalEffValues(2) * VSd2t
+                    If EQ_Select.BidireccionalEff = 0 Then
+                        Dim V1 As Double = EQ_Select.BidireccionalEffValues(1) * VSd2t +
+                                           EQ_Select.BidireccionalEffValues(2) * MBW
+                        Dim V2 As Double = EQ_Select.BidireccionalEffValues(1) * MBW +
+                                           EQ_Select.BidireccionalEffValues(2) * VSd2t
                         If V1 > V2 Then
                             VSd2 = V1
                         Else
@@ -239,7 +239,7 @@ Partial Module BeamsModule
                     ' Only under DMO is the capacity shear capped by the overstrength combination
                     ' with twice the seismic shear. Example: D=10, L=5, E=8 and VO=40 give 57
                     ' against 33, so 33 is kept.
-                    If FormularioPpal.Settings.CB_DMO.Checked Then
+                    If Settings.CB_DMO.Checked Then
                         Dim VUOmega As Double = 1.2 * VSd2f + 1 * VSd + 2 * VSd2
                         If VUFinal > VUOmega Then VUFinal = VUOmega
                         ShearDesignBeams.SolicitacionesVigasDG_ENV.Rows(5).Cells(((bb - 1) * 11) + j).Value =
@@ -248,7 +248,7 @@ Partial Module BeamsModule
                         ShearDesignBeams.SolicitacionesVigasDG_ENV.Rows(5).Cells(((bb - 1) * 11) + j).Value = "N/A"
                     End If
 
-                    If FormularioPpal.Settings.CB_DMI.Checked Then
+                    If Settings.CB_DMI.Checked Then
                         VUFinal = 0
                     End If
                     If minor Then

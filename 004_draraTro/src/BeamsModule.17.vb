@@ -11,7 +11,7 @@ Partial Module BeamsModule
     ''' Beams are columns and properties are rows. Row 2 of DisBeams and row 3 of Av_Beams hold the
     ''' floor that is compared with the floor picker.
     ''' </summary>
-    Public VigasDelRango As ArrayList
+    Public VigasDelRango As New ArrayList
     Public TextLocations As String(,)
     Public Sub joinBeams()
         Dim FilesArray(0), f1line, line_data_1(), current_beam() As String

@@ -20,6 +20,11 @@ Partial Module BeamsModule
     Public Def_DL_Beam(), Def_LL_Beam(), Def_Dsw_Beam(), Def_DL_LL_Beam() As Double
     Public Def_LargoPlazo_1_Beam(), Def_LargoPlazo_2_Beam() As Double
     Public FillingBeamData As Boolean
+    Public EtabsBeamsSplitCount As Integer ' último trozo de BSheet6.txt escrito por XMLReaderAuto
+    'Modelador: secciones de viga (campos separados por "-") y líneas de extensión de la cota actual
+    Public SeccionesBeamEstructura() As String
+    Public ExtensionLines(2, 1) As Double
+    Public ExtensionLineIndex As Integer
 
     'Dibujo de la viga seleccionada en el panel de diseño
     Public ApoyosDisenoVigasGP() As GraphicsPath
@@ -109,13 +114,37 @@ Partial Module BeamsModule
     End Function
 
     ''' <summary>
-    ''' Factores de cortante del vano número Vano (1, 2, …) de la viga actual: {φ, factor de Vc}.
+    ''' Factores de cortante del vano número Vano (1, 2, …) de la viga actual, de luz libre L (m),
+    ''' ancho b y altura efectiva d (mm): {φ, factor de Vc}. φ es phi1TB, salvo en DMO y DES cuando la
+    ''' resistencia nominal a cortante en los extremos es menor que el cortante que desarrolla la
+    ''' resistencia nominal a flexión, (Mn izquierdo + Mn derecho)/L: entonces phi2TB (C.9.3.4 a).
     ''' El factor de Vc es φ, o 0.01 cuando en DES el cortante sísmico del vano es al menos la mitad
     ''' del cortante máximo de diseño (C.21.5.4.2, Vc = 0). Vanos de menos de 0.40 m no se revisan.
     ''' </summary>
     Public Function ShearPhiBeams(Vano As Integer, L As Double, b As Double, d As Double, fc As Double, fy As Double) As Double()
         Dim phi As Double = CDbl(My.Forms.Settings.phi1TB.Value)
         Dim FactorVc As Double = phi
+        Dim Sismico As Boolean = My.Forms.Settings.CB_DMO.Checked Or My.Forms.Settings.CB_DES.Checked
+        Dim Torsion() As Double = TorsionValue.Clone()
+        Try
+            If Sismico And L >= 0.4 Then
+                GetBeamSpans()
+                Dim Xi As Double = BeamSpans(Vano - 1, 1) + 0.05, Xf As Double = BeamSpans(Vano - 1, 1) + BeamSpans(Vano - 1, 2) - 0.05
+                Dim Vp As Double = Math.Max(MnExtremoViga(Xi, True, b, d, fc, fy) + MnExtremoViga(Xf, False, b, d, fc, fy),
+                                            MnExtremoViga(Xi, False, b, d, fc, fy) + MnExtremoViga(Xf, True, b, d, fc, fy)) / (L * 1000) / 10000
+                Dim Vn As Double = Double.MaxValue
+                For Each X In {Xi, Xf}
+                    Dim Av() As Double = GetShearAs(X, False)
+                    Vn = Math.Min(Vn, BeamShearResistance(b, d, fy, fc, Av(0), Av(1), 1, 1, 1))
+                Next
+                If Vn < Vp Then phi = CDbl(My.Forms.Settings.phi2TB.Value)
+                FactorVc = phi
+            End If
+        Catch ex As Exception
+            My.Forms.FormularioPpal.Consola.AppendText("No fue posible revisar el cortante por capacidad del vano " & Vano & vbNewLine)
+        End Try
+        ' GetShearAs deja en TorsionValue los datos de la abscisa consultada; el llamador usa los suyos.
+        TorsionValue = Torsion
         Try
             If My.Forms.Settings.CB_DES.Checked And L >= 0.4 Then
                 Dim Ve, Vu As Double
@@ -135,6 +164,15 @@ Partial Module BeamsModule
             My.Forms.FormularioPpal.Consola.AppendText("No fue posible revisar el cortante sísmico del vano " & Vano & vbNewLine)
         End Try
         Return New Double() {phi, FactorVc}
+    End Function
+
+    ''' <summary>Mn (N·mm) en X con la cara superior (Superior = True) o inferior a tracción y d dado.</summary>
+    Private Function MnExtremoViga(X As Double, Superior As Boolean, b As Double, d As Double, fc As Double, fy As Double) As Double
+        Dim Traccion() As Double = If(Superior, GetTopSteel(X), GetBottomSteel(X))
+        Dim Compresion() As Double = If(Superior, GetBottomSteel(X), GetTopSteel(X))
+        If Traccion(1) <= 0 Then Return 0
+        Dim dc As Double = If(Double.IsNaN(Compresion(2)), 0, Compresion(2))
+        Return BeamMnResistance(b, d, dc, fy, 200000, fc, Traccion(1), Compresion(1), 0.003)(0)
     End Function
 
     ''' <summary>
@@ -158,6 +196,19 @@ Partial Module BeamsModule
         If s <= 0 Or g(3) <= 0 Then Return 0
         Dim Tn As Double = Math.Min(2 * g(4) * At * fy / s, 2 * g(4) * Al * fy / g(3))
         Return CDbl(My.Forms.Settings.phi1TB.Value) * Tn / 10000000
+    End Function
+
+    ''' <summary>
+    ''' Área de acero a tracción (mm²) para el momento Mu (tf·m) con φ = 0.90 y bloque rectangular:
+    ''' As = 0.85·fc·b·d/fy·(1 - √(1 - 2·Mu/(φ·0.85·fc·b·d²))). Devuelve 0 para Mu = 0 y el acero
+    ''' balanceado reducido (ρ = 0.75·ρb) cuando la sección no alcanza.
+    ''' </summary>
+    Public Function AceroRequeridoViga(Mu As Double, b As Double, d As Double, fc As Double, fy As Double) As Double
+        If Mu <= 0 Then Return 0
+        Dim Rn As Double = Mu * 10000000 / (0.9 * b * d ^ 2)
+        Dim q As Double = 1 - 2 * Rn / (0.85 * fc)
+        If q < 0 Then Return 0.75 * 0.85 * Beta1Viga(fc) * fc / fy * 600 / (600 + fy) * b * d
+        Return 0.85 * fc * b * d / fy * (1 - Math.Sqrt(q))
     End Function
 
 #End Region

@@ -52,13 +52,13 @@ Partial Module BeamsModule
                 Dim result As DialogResult = EQ_Select.ShowDialog
             End If
         Else
-            Dim oStream As New System.IO.StreamReader(SysVar(10) & "BSheet4.txt")
+            Dim oStream As New System.IO.StreamReader(CStr(SysVar(10)) & "BSheet4.txt")
             BSheet52 = New Object(CSheetRange(5) + 1, 7) {}
             BSheet42 = New Object(CSheetRange(4) + 1, 3) {}
             ' SAP22 frames are the distinct first fields of BSheet7. They size DisBeams and filter
             ' the connectivity rows.
             If SAP22 = True Then
-                oStream = New System.IO.StreamReader(SysVar(10) & "BSheet7.txt")
+                oStream = New System.IO.StreamReader(CStr(SysVar(10)) & "BSheet7.txt")
                 Do While oStream.Peek <> -1
                     ' Appending vbCrLf leaves the line break on the last field of each row.
                     aline = oStream.ReadLine() & vbCrLf
@@ -69,7 +69,7 @@ Partial Module BeamsModule
                 Loop
             End If
 
-            oStream = New System.IO.StreamReader(SysVar(10) & "BSheet4.txt")
+            oStream = New System.IO.StreamReader(CStr(SysVar(10)) & "BSheet4.txt")
             'Modelo
             Do While oStream.Peek <> -1
                 aline = oStream.ReadLine() & vbCrLf
@@ -89,7 +89,7 @@ Partial Module BeamsModule
             Loop
 
             BSheet4ic = 1
-            oStream = New System.IO.StreamReader(SysVar(10) & "BSheet5.txt")
+            oStream = New System.IO.StreamReader(CStr(SysVar(10)) & "BSheet5.txt")
             Do While oStream.Peek <> -1
                 aline = oStream.ReadLine() & vbCrLf
                 pArray = Split(aline, vbTab)
@@ -146,7 +146,7 @@ Partial Module BeamsModule
                 GC.WaitForPendingFinalizers()
                 Dim j As Long = 0
 
-                oStream = New System.IO.StreamReader(SysVar(10) & "BSheet6.txt")
+                oStream = New System.IO.StreamReader(CStr(SysVar(10)) & "BSheet6.txt")
                 Do While oStream.Peek <> -1
                     aline = oStream.ReadLine()
                     ReDim Preserve BeamStories(j)
@@ -289,7 +289,7 @@ Partial Module BeamsModule
             End If
 
 
-            oStream = New System.IO.StreamReader(SysVar(10) & "BSheet2.txt")
+            oStream = New System.IO.StreamReader(CStr(SysVar(10)) & "BSheet2.txt")
             BSheet4ic = 1
             Do While oStream.Peek <> -1
                 aline = oStream.ReadLine() & vbCrLf
@@ -329,7 +329,7 @@ Partial Module BeamsModule
             Loop
             ' Beam columns start at 0, unlike the tables above, which leave row 0 empty.
             BSheet4ic = 0
-            oStream = New System.IO.StreamReader(SysVar(10) & "BSheet3.txt")
+            oStream = New System.IO.StreamReader(CStr(SysVar(10)) & "BSheet3.txt")
             Do While oStream.Peek <> -1
                 aline = oStream.ReadLine() & vbCrLf
                 pArray = Split(aline, vbTab)

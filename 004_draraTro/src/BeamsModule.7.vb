@@ -5,12 +5,12 @@ Imports draftingDemo
 
 Module BeamsModule
 
-    Public BeamGraphicPath() As Object, DisBeams(,) As Object
-    Public XBeam() As Double, YBeam() As Double
+    Public BeamGraphicPath() As Object, DisBeams(33, 0) As Object
+    Public XBeam(2) As Double, YBeam(2) As Double
 
-    Public Av_Beams(,) As Object
+    Public Av_Beams(17, 0) As Object
 
-    Public XYBeamPlanLoc() As Double
+    Public XYBeamPlanLoc(1) As Double
 
     Sub FixEtabsSheet(FileName As String)
         Try

@@ -26,7 +26,7 @@ Imports devDept.Geometry.Base
 
 Partial Module BeamsModule
 
-    Public CrearViga_Data() As Object
+    Public CrearViga_Data(6) As Object
     Public CustomBeamAdded As Boolean
     Public DrawDeflection As Boolean
     Public Sub CrearViga2()

@@ -8,7 +8,7 @@ Partial Module BeamsModule
 
 
     Public BeamLenght As Double
-    Public TorsionValue() As Double
+    Public TorsionValue(4) As Double
 
     Public Function GetShearAs(X As Double, SEEKTORSION As Boolean)
         'Obtener la informacion de los estribos. Solo sirve para vigas con estribos uniformes y espaciados constantes
@@ -18,8 +18,6 @@ Partial Module BeamsModule
         Dim H As Double
         Dim Nstirrups As Integer
         Dim Ramas As Integer
-        ' TorsionValue needs at least five slots. These resets run outside the Try, so a shorter
-        ' array throws to the caller.
         TorsionValue(1) = 0
         TorsionValue(2) = 0
         Try

@@ -3,7 +3,6 @@ Imports devDept.Eyeshot.Entities
 Imports devDept.Geometry
 Imports devDept.Graphics
 Imports System.Math
-Imports WallFunctions.ModConstants
 
 
 Partial Module ColumnsModule
@@ -528,5 +527,26 @@ Final:
                 Continue For
             End If
         Next
+    End Sub
+    ''' <summary>
+    ''' Lee de vuelta al editor de datos un libro de Excel exportado con ExportToExcel("DATA", 3): la
+    ''' fila 1 de la hoja DATA son los encabezados y la fila i + 2 vuelve a la fila i de la tabla.
+    ''' </summary>
+    Public Sub ReadFromExcel()
+        Dim Abrir As New OpenFileDialog With {.Filter = "Libro de Excel (*.xlsx)|*.xlsx"}
+        If Abrir.ShowDialog() <> DialogResult.OK Then Exit Sub
+        Dim objXLApp As Microsoft.Office.Interop.Excel.Application = CreateObject("Excel.Application")
+        Dim objWB As Microsoft.Office.Interop.Excel.Workbook = objXLApp.Workbooks.Open(Abrir.FileName)
+        Try
+            Dim objWS As Microsoft.Office.Interop.Excel.Worksheet = objWB.Sheets("DATA")
+            For i = 0 To EditorDinamicoDatos.EditorDG.RowCount - 1
+                For j = 0 To EditorDinamicoDatos.EditorDG.ColumnCount - 1
+                    EditorDinamicoDatos.EditorDG.Rows(i).Cells(j).Value = objWS.Cells(i + 2, j + 1).Value
+                Next
+            Next
+        Catch ex As Exception
+            FormularioPpal.Consola.AppendText("Error al importar los datos. " & ex.Message & vbNewLine)
+        End Try
+        objWB.Close(False)
     End Sub
 End Module

@@ -601,7 +601,7 @@ Salir:
                         ' runs and written to the row before it afterwards.
                         Dim col_txt_raft As String = FormularioPpal.ColGeomDG.Rows(i + 1).Cells(0).Value
                         FormularioPpal.ColGeomDG.CurrentCell = FormularioPpal.ColGeomDG.Rows(i).Cells(1)
-                        FormularioPpal.RemoveCol_Beam_Floor_Click(FormularioPpal.RemoveFloor, System.EventArgs.Empty)
+                        FormularioPpal.RemoveCol_Beam_Floor_Click(FormularioPpal.ToolStripEliminarPisoCol, System.EventArgs.Empty)
                         FormularioPpal.ColGeomDG.Rows(i - 1).Cells(0).Value = col_txt_raft
                     Else
                         FormularioPpal.ColGeomDG.Rows(i).Cells(1).Value = 1

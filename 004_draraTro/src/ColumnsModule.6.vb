@@ -45,7 +45,7 @@ Partial Module ColumnsModule
                     End If
 
                     Mensaje4 = Nothing
-                    Mensaje4 = ZZZ_Otros_parametros.AlertaConfinamientoRec(CStr(H) & "x" & CStr(Bw), DisCol(j, 6), DisCol(j, 2), DisCol(j, 11), DisCol(j, 10), DisCol(j, 5))
+                    Mensaje4 = DibujoRefuerzo.AlertaConfinamientoRec(CStr(H) & "x" & CStr(Bw), DisCol(j, 6), DisCol(j, 2), DisCol(j, 11), DisCol(j, 10), DisCol(j, 5))
                     ' While the alert returns "*", the spacing drops by 1 down to 7.5. A spacing
                     ' of exactly 3 moves to bar row 4 and restarts at 15. Any other result,
                     ' including "*" at another spacing of 7.5 or less, ends the loop.
@@ -99,7 +99,7 @@ Partial Module ColumnsModule
                     H = Bw
 
                     Mensaje4 = Nothing
-                    Mensaje4 = ZZZ_Otros_parametros.AlertaConfinamientoCirc(CDbl(Sec(DisCol(j, 3), 3)), DisCol(j, 6), DisCol(j, 11) + DisCol(j, 10), DisCol(j, 6), DisCol(j, 5))
+                    Mensaje4 = DibujoRefuerzo.AlertaConfinamientoCirc(CDbl(Sec(DisCol(j, 3), 3)), DisCol(j, 2), DisCol(j, 11) + DisCol(j, 10), DisCol(j, 6), DisCol(j, 5))
                     If Mensaje4 = "*" And DisCol(j, 6) > 7.5 Then
                         DisCol(j, 6) -= 1
                     ElseIf Mensaje4 = "*" And DisCol(j, 6) <= 7.5 And DisCol(j, 6) = 3 Then

@@ -121,7 +121,7 @@ Public Class ConsolaForm
                 joinBeams()
             ElseIf lastline = "update" Then
                 Dim updaterProcess As New Process()
-                FormularioPpal.webView.Dispose()
+                FormularioPpal.WebView21.Dispose()
                 updaterProcess.StartInfo.FileName = Application.StartupPath & "\CheckForUp.exe"
                 updaterProcess.Start()
                 Accesovb.Close()

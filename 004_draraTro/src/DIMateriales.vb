@@ -78,12 +78,12 @@ Public Class DIMateriales
             ' Stored in MPa. The labels convert back to display units.
             FC = Convert.ToDouble(T1.Value) / IDUnitsConv(5)
             Fy = Convert.ToDouble(T5.Value) / IDUnitsConv(5)
-            E = Convert.ToDouble(T6.Value) / IDUnitsConv(5)
+            Interaction_diagram_code.E = Convert.ToDouble(T6.Value) / IDUnitsConv(5)
             B1 = Convert.ToDouble(T1A.Value)
             I_DIAG.ConcreteFC_Label.Text = "F'c = " & FC * IDUnitsConv(5) & " " & IDUnits(5)
             I_DIAG.SteelStress_label.Text = "Fy = " & Fy * IDUnitsConv(5) & " " & IDUnits(5)
             I_DIAG.Beta1_label.Text = "β1 = " & B1
-            I_DIAG.E_label.Text = LANG_M(268, 4) & E * IDUnitsConv(5) & " " & IDUnits(5)
+            I_DIAG.E_label.Text = LANG_M(268, 4) & Interaction_diagram_code.E * IDUnitsConv(5) & " " & IDUnits(5)
             'Actualización de datos de Mander
             Mander(1) = Convert.ToDouble(T1.Value) / IDUnitsConv(5)
             Mander(2) = T1A.Value

@@ -51,6 +51,7 @@ ColumnaEncontrada:
         ' False draws on screen, True writes DXF, and any other value draws locally. The three
         ' loops match except for the drawing calls.
         If isDXF = False Then
+            If Acadapp Is Nothing Then Acadapp = CreateObject("AutoCAD.Application")
             ' For example, 12 grid columns with a ToleranciaF of 4 give 4 bar groups. A fractional
             ' bound such as 3.5 stops the loop after k = 3.
             For k = 1 To (DrawReBarDG.ColumnCount - ToleranciaF) / 2

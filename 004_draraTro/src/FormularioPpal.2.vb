@@ -218,7 +218,7 @@ Partial Public Class FormularioPpal
                 CotaReforzado1 += 1
             Next
 
-            e.Graphics.DrawLine(Pens.Black, AnchoGrafico, 30, AnchoGrafico, ColumnLength * EscalaColumnas + 30)
+            e.Graphics.DrawLine(Pens.Black, AnchoGrafico, 30, AnchoGrafico, CSng(ColumnLength * EscalaColumnas + 30))
 
             '___ Dibuja texto
 

@@ -29,7 +29,7 @@ Partial Public Class FormularioPpal
     ''' bars with splices and hooks, stirrup blocks, then warning markers. It also writes values
     ''' back to grids and edit controls for the selected bar and stirrup group.
     ''' </summary>
-    Private Sub DisenoColumnas_Paint(sender As Object, e As Windows.Forms.PaintEventArgs)
+    Private Sub DisenoColumnas_Paint(sender As Object, e As Windows.Forms.PaintEventArgs) Handles DisenoColumnaPanel.Paint
         ' Nothing is drawn during the side panel animation, without a current column, or without
         ' geometry rows.
         If LateralPanelAnimation = True Then Exit Sub
@@ -136,7 +136,7 @@ Partial Public Class FormularioPpal
             Dim RectApoyo As Rectangle
             ' Heights are converted with IDUnitsConv(0). Each support starts below the previous
             ' support plus the odd row that follows it.
-            For fila = 0 To ColGeomDG.RowCount - 1 Step 2
+            For fila As Integer = 0 To ColGeomDG.RowCount - 1 Step 2
                 ApoyosDisenoColGP(Apoyoindex) = New Drawing2D.GraphicsPath
                 If fila = 0 Then
                     RectApoyo.Y = 30
@@ -183,10 +183,10 @@ Partial Public Class FormularioPpal
                 'MOSTRAR TIPOLOGIAS
                 For tip = 0 To CInt(MaxNumTipCol / 2 + 0.1) - 1
 
-                    e.Graphics.DrawLine(Drawing.Pens.Gainsboro, dSeparacionPanel + tip * dSeparacionPanel, 30,
-                                        dSeparacionPanel + tip * dSeparacionPanel, 30 + (ColumnLength * EscalaColumnas))
+                    e.Graphics.DrawLine(System.Drawing.Pens.Gainsboro, dSeparacionPanel + tip * dSeparacionPanel, 30,
+                                        dSeparacionPanel + tip * dSeparacionPanel, CSng(30 + (ColumnLength * EscalaColumnas)))
 
-                    e.Graphics.DrawString("T" & dDiblyn, NumberFont, Drawing.Brushes.Black,
+                    e.Graphics.DrawString("T" & dDiblyn, NumberFont, System.Drawing.Brushes.Black,
                                           dSeparacionPanel + tip * dSeparacionPanel - 5, 18)
                     VectorXCol(dDiblyn) = dSeparacionPanel + tip * dSeparacionPanel
                     dDiblyn += 1
@@ -204,9 +204,9 @@ Partial Public Class FormularioPpal
                 ' 50, four typologies give 50, 100, 300 and 350.
                 If MaxNumTipCol Mod 2 = 0 Then
                     For tip = CInt(MaxNumTipCol / 2) - 1 To 0 Step -1
-                        e.Graphics.DrawLine(Drawing.Pens.Gainsboro, DisenoColumnaPanel.Width - (dSeparacionPanel + tip * dSeparacionPanel),
-                                            30, DisenoColumnaPanel.Width - (dSeparacionPanel + tip * dSeparacionPanel), 30 + (ColumnLength * EscalaColumnas))
-                        e.Graphics.DrawString("T" & dDiblyn, NumberFont, Drawing.Brushes.Black,
+                        e.Graphics.DrawLine(System.Drawing.Pens.Gainsboro, DisenoColumnaPanel.Width - (dSeparacionPanel + tip * dSeparacionPanel),
+                                            30, DisenoColumnaPanel.Width - (dSeparacionPanel + tip * dSeparacionPanel), CSng(30 + (ColumnLength * EscalaColumnas)))
+                        e.Graphics.DrawString("T" & dDiblyn, NumberFont, System.Drawing.Brushes.Black,
                                               DisenoColumnaPanel.Width - (dSeparacionPanel + tip * dSeparacionPanel) - 5, 18)
                         VectorXCol(dDiblyn) = DisenoColumnaPanel.Width - (dSeparacionPanel + tip * dSeparacionPanel)
                         dDiblyn += 1
@@ -219,9 +219,9 @@ Partial Public Class FormularioPpal
                     ' 320.
                     dDiblyn = 0
                     For tip = MaxNumTipCol - CInt(MaxNumTipCol / 2 + 0.1) To 1 Step -1
-                        e.Graphics.DrawLine(Drawing.Pens.Gainsboro, DisenoColumnaPanel.Width - (dSeparacionPanel + tip * dSeparacionPanel),
-                                            30, DisenoColumnaPanel.Width - (dSeparacionPanel + tip * dSeparacionPanel), 30 + (ColumnLength * EscalaColumnas))
-                        e.Graphics.DrawString("T" & dDiblyn + dPosTdafrRect_cont, NumberFont, Drawing.Brushes.Black,
+                        e.Graphics.DrawLine(System.Drawing.Pens.Gainsboro, DisenoColumnaPanel.Width - (dSeparacionPanel + tip * dSeparacionPanel),
+                                            30, DisenoColumnaPanel.Width - (dSeparacionPanel + tip * dSeparacionPanel), CSng(30 + (ColumnLength * EscalaColumnas)))
+                        e.Graphics.DrawString("T" & dDiblyn + dPosTdafrRect_cont, NumberFont, System.Drawing.Brushes.Black,
                                               DisenoColumnaPanel.Width - (dSeparacionPanel + tip * dSeparacionPanel) - 5, 18)
 
                         VectorXCol(dDiblyn + dPosTdafrRect_cont) = DisenoColumnaPanel.Width - (dSeparacionPanel + tip * dSeparacionPanel)
@@ -243,11 +243,11 @@ Partial Public Class FormularioPpal
                 ' VectorXCol use the numbers stored in TipologiasMuro, not the position.
                 For tip = 0 To CInt(TipologiasMuro.Count / 2) - 1
 
-                    e.Graphics.DrawLine(Drawing.Pens.Gainsboro, dSeparacionPanel + tip * dSeparacionPanel,
-                                        30, dSeparacionPanel + tip * dSeparacionPanel, 30 + (ColumnLength * EscalaColumnas))
+                    e.Graphics.DrawLine(System.Drawing.Pens.Gainsboro, dSeparacionPanel + tip * dSeparacionPanel,
+                                        30, dSeparacionPanel + tip * dSeparacionPanel, CSng(30 + (ColumnLength * EscalaColumnas)))
 
 
-                    e.Graphics.DrawString("T" & TipologiasMuro(dDiblyn), NumberFont, Drawing.Brushes.Black,
+                    e.Graphics.DrawString("T" & TipologiasMuro(dDiblyn), NumberFont, System.Drawing.Brushes.Black,
                                          dSeparacionPanel + tip * dSeparacionPanel - 5, 18)
 
                     VectorXCol(TipologiasMuro(dDiblyn)) = dSeparacionPanel + tip * dSeparacionPanel
@@ -265,11 +265,11 @@ Partial Public Class FormularioPpal
 
                     For tip = CInt(TipologiasMuro.Count / 2) - 1 To 0 Step -1
 
-                        e.Graphics.DrawLine(Drawing.Pens.Gainsboro, DisenoColumnaPanel.Width - Rect_contWidth - (dSeparacionPanel + tip * dSeparacionPanel),
-                                            30, DisenoColumnaPanel.Width - Rect_contWidth - (dSeparacionPanel + tip * dSeparacionPanel), 30 + (ColumnLength * EscalaColumnas))
+                        e.Graphics.DrawLine(System.Drawing.Pens.Gainsboro, DisenoColumnaPanel.Width - Rect_contWidth - (dSeparacionPanel + tip * dSeparacionPanel),
+                                            30, DisenoColumnaPanel.Width - Rect_contWidth - (dSeparacionPanel + tip * dSeparacionPanel), CSng(30 + (ColumnLength * EscalaColumnas)))
 
 
-                        e.Graphics.DrawString("T" & TipologiasMuro(dDiblyn), NumberFont, Drawing.Brushes.Black,
+                        e.Graphics.DrawString("T" & TipologiasMuro(dDiblyn), NumberFont, System.Drawing.Brushes.Black,
                                               DisenoColumnaPanel.Width - Rect_contWidth - (dSeparacionPanel + tip * dSeparacionPanel) - 5, 18)
 
                         VectorXCol(TipologiasMuro(dDiblyn)) = DisenoColumnaPanel.Width - Rect_contWidth - (dSeparacionPanel + tip * dSeparacionPanel)
@@ -283,11 +283,11 @@ Partial Public Class FormularioPpal
 
                     For tip = TipologiasMuro.Count - CInt(TipologiasMuro.Count / 2) To 1 Step -1
 
-                        e.Graphics.DrawLine(Drawing.Pens.Gainsboro, DisenoColumnaPanel.Width - Rect_contWidth - (dSeparacionPanel + (tip - 1) * dSeparacionPanel),
-                                            30, DisenoColumnaPanel.Width - Rect_contWidth - (dSeparacionPanel + (tip - 1) * dSeparacionPanel), 30 + (ColumnLength * EscalaColumnas))
+                        e.Graphics.DrawLine(System.Drawing.Pens.Gainsboro, DisenoColumnaPanel.Width - Rect_contWidth - (dSeparacionPanel + (tip - 1) * dSeparacionPanel),
+                                            30, DisenoColumnaPanel.Width - Rect_contWidth - (dSeparacionPanel + (tip - 1) * dSeparacionPanel), CSng(30 + (ColumnLength * EscalaColumnas)))
 
 
-                        e.Graphics.DrawString("T" & TipologiasMuro(dDiblyn + dPosTdafrRect_cont), NumberFont, Drawing.Brushes.Black,
+                        e.Graphics.DrawString("T" & TipologiasMuro(dDiblyn + dPosTdafrRect_cont), NumberFont, System.Drawing.Brushes.Black,
                                               DisenoColumnaPanel.Width - Rect_contWidth - (dSeparacionPanel + (tip - 1) * dSeparacionPanel) - 5, 18)
 
                         VectorXCol(TipologiasMuro(dDiblyn + dPosTdafrRect_cont)) = DisenoColumnaPanel.Width - Rect_contWidth -
@@ -304,7 +304,7 @@ Partial Public Class FormularioPpal
                     TYat = VectorXCol(TipologiasMuro(dPosTdafrRect_cont))
                 End If
 
-                e.Graphics.DrawLine(Drawing.Pens.Black, DisenoColumnaPanel.Width - Rect_contWidth, 0, DisenoColumnaPanel.Width - Rect_contWidth, DisenoColumnaPanel.Height)
+                e.Graphics.DrawLine(System.Drawing.Pens.Black, DisenoColumnaPanel.Width - Rect_contWidth, 0, DisenoColumnaPanel.Width - Rect_contWidth, DisenoColumnaPanel.Height)
 
                 Dim hvec_col() As String = Split(Av_Vertical(21, ColumnIndex), ",")
 

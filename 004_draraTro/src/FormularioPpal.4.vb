@@ -17,7 +17,7 @@ Partial Public Class FormularioPpal
     ''' Paints the column plan onto ColumnPlan: grid, optional axis bubbles, each column outline,
     ''' its highlight colour and optional name. Any exception ends this paint pass silently.
     ''' </summary>
-    Private Sub ColumnPlan_Paint(sender As Object, e As PaintEventArgs)
+    Private Sub ColumnPlan_Paint(sender As Object, e As PaintEventArgs) Handles ColumnPlan.Paint
         Try 'Cuando se atornilla o se corta el ribbonPanal el evento Paint no puede ser ejecutado
             If LateralPanelAnimation = True Then
                 Exit Sub
@@ -46,7 +46,7 @@ Partial Public Class FormularioPpal
                 ColScale(2) = ColumnPlan.Height / (CYmax - CYmin) * InsetSize
                 If ColScale(1) = 0 Or Double.IsInfinity(ColScale(1)) Then ColScale(1) = 50
                 If ColScale(2) = 0 Or Double.IsInfinity(ColScale(2)) Then ColScale(2) = 50
-                e.Graphics.TextRenderingHint = Drawing.Text.TextRenderingHint.ClearTypeGridFit
+                e.Graphics.TextRenderingHint = System.Drawing.Text.TextRenderingHint.ClearTypeGridFit
                 e.Graphics.SmoothingMode = Drawing2D.SmoothingMode.AntiAlias
                 If Abs(CXmax - CXmin) > Abs(CYmax - CYmin) Then
                     DrwScale = ColScale(1)
@@ -307,7 +307,7 @@ Partial Public Class FormularioPpal
     ''' names and also calls ES_ColumnPlan. sender.name is late bound, so this needs Option Strict
     ''' Off.
     ''' </summary>
-    Private Sub EscalaDeformadaToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub EscalaDeformadaToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles EscalaDeformadaToolStripMenuItem.Click, OcultarNombresToolStripMenuItem.Click
 
         Try
             If sender.name = "EscalaDeformadaToolStripMenuItem" Then

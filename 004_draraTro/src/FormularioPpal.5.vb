@@ -18,7 +18,7 @@ Partial Public Class FormularioPpal
     Friend WithEvents UbicarInf_estribo As System.Windows.Forms.Button
     Friend WithEvents CentrarEstribosCol As System.Windows.Forms.Button
 
-    Public Sub EstribosCol_TS_Click(sender As Object, e As EventArgs) Handles MostrarOcultarBordesDeEstribosTSCol.Click, MostrarEstriboColToolStrip.Click, CentrarEstriboColToolStrip.Click, UbicarArribaEstriboColToolStrip.Click, UbicarAbajoEstriboColToolStrip.Click
+    Public Sub EstribosCol_TS_Click(sender As Object, e As EventArgs) Handles MostrarOcultarBordesDeEstribosTSCol.Click, MostrarEstriboColToolStrip.Click, CentrarEstriboColToolStrip.Click, UbicarArribaEstriboColToolStrip.Click, UbicarAbajoEstriboColToolStrip.Click, UbicarSup_estribo.Click, UbicarInf_estribo.Click, CentrarEstribosCol.Click
         Try
             If EstribosColumnasDG.RowCount = 0 Then MsgBox("Sin estribos", MsgBoxStyle.Exclamation) : Exit Sub
 

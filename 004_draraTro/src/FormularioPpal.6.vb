@@ -19,7 +19,7 @@ Partial Public Class FormularioPpal
     Friend WithEvents RibbonVigaActual As System.Windows.Forms.RibbonComboBox
 
 
-    Public Sub MomentosVigaPanel_Paint(sender As Object, e As PaintEventArgs)
+    Public Sub MomentosVigaPanel_Paint(sender As Object, e As PaintEventArgs) Handles MomentosVigaPanel.Paint
 
 
         If LateralPanelAnimation Then
@@ -286,7 +286,7 @@ NoTouchyPlease:
                 BeamCountR = BeamCountR + 1
             Next
 
-            e.Graphics.DrawLine(temp1, 70, sender.Height / 2, 70 + (BeamLenght * Mu_EN_Zoom), sender.Height / 2)
+            e.Graphics.DrawLine(temp1, 70, sender.Height / 2, CSng(70 + (BeamLenght * Mu_EN_Zoom)), sender.Height / 2)
 
             Dim MuTopY As Single
             Dim MuBotY As Single

@@ -3,7 +3,7 @@ Imports System.Math
 Partial Public Class FormularioPpal
     Inherits Form
 
-    Public Sub DisenoVigaPanel_Paint(sender As Object, e As PaintEventArgs)
+    Public Sub DisenoVigaPanel_Paint(sender As Object, e As PaintEventArgs) Handles DisenoVigaPanel.Paint
 
         ' Nothing is drawn while the side panel animates, when no beam is selected in the ribbon,
         ' or when the geometry grid is empty.
@@ -139,11 +139,11 @@ Partial Public Class FormularioPpal
 
             'dibujar un esquema de renglones.
             For alto = 0 To CInt(My.Forms.Settings.RenglonesUpDown.Value) - 1
-                e.Graphics.DrawLine(Pens.Gainsboro, 70, Offset + alto * Offset, 70 + (BeamLenght * EscalaVigas), Offset + alto * Offset)
+                e.Graphics.DrawLine(Pens.Gainsboro, 70, Offset + alto * Offset, CSng(70 + (BeamLenght * EscalaVigas)), Offset + alto * Offset)
                 e.Graphics.DrawString("R" & alto + 1, f, Brushes.Black, 55, Offset + alto * Offset - 5)
 
                 'Dibujar renglones en el margen inferior de la viga
-                e.Graphics.DrawLine(Pens.Gainsboro, 70, sender.Height - (Offset + alto * Offset), 70 + (BeamLenght * EscalaVigas), sender.Height - (Offset + alto * Offset))
+                e.Graphics.DrawLine(Pens.Gainsboro, 70, sender.Height - (Offset + alto * Offset), CSng(70 + (BeamLenght * EscalaVigas)), sender.Height - (Offset + alto * Offset))
                 e.Graphics.DrawString("R" & alto + 1, f, Brushes.Black, 55, sender.Height - (Offset + alto * Offset) - 5)
             Next
 

@@ -40,7 +40,7 @@ Partial Public Class FormularioPpal
             If MultiSelectionBeams.SeleccionPisoMultiple = True Then
                 ' Only cupr takes this value. span0 has already been computed, and SpanAvB reads
                 ' the grid's current cell.
-                cupr = ParametrosCreacionVigasMultiples(0)
+                cupr = MultiSelectionBeams.ParametrosCreacionVigasMultiples(0)
             End If
 
             For n = 0 To BeamGeomDG.ColumnCount - 1

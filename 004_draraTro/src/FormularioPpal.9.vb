@@ -169,7 +169,7 @@ FindFiles:
     ''' <summary>Propietario del proyecto de "Proyecto actual" ("Nombre.EXCP (correo)"), o "" sin proyecto.</summary>
     Private Function PropietarioProyecto() As String
         Dim txt As String() = Split(RibbonProyectosCB.TextBoxText, " (")
-        If UBound(txt) <> 1 Then Return ""
+        If UBound(txt) <> 1 OrElse Not txt(1).EndsWith(")") Then Return ""
         Return txt(1).Remove(txt(1).Length - 1)
     End Function
 
@@ -179,6 +179,7 @@ FindFiles:
     ''' </summary>
     Public Sub RibbonProyectosCB_TextBoxTextChanged(sender As Object, e As EventArgs) Handles RibbonProyectosCB.TextBoxTextChanged
         CloudFileView_Project.Items.Clear()
+        JoinProject.ParametrosProyectoActual = New String(3) {}
         Dim propietario As String = PropietarioProyecto()
         If propietario = "" Then Exit Sub
         Dim lineas() As String = Accesovb.LeerProyecto(propietario, Split(RibbonProyectosCB.TextBoxText, " (")(0))

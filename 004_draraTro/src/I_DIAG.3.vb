@@ -40,16 +40,16 @@ Partial Public Class I_DIAG
             ' The grid uses Col_Scale as it stands when painting starts, before the fit below
             ' recomputes it.
             For i = 1 To Math.Round(Cpanel.Width / SubGrid / Col_Scale, 0) - 1
-                e.Graphics.DrawLine(Pens.Gainsboro, i * SubGrid * Col_Scale, 0, i * SubGrid * Col_Scale, Cpanel.Height)
+                e.Graphics.DrawLine(Pens.Gainsboro, CSng(i * SubGrid * Col_Scale), CSng(0), CSng(i * SubGrid * Col_Scale), CSng(Cpanel.Height))
             Next
             For i = 1 To Math.Round(Cpanel.Height / SubGrid / Col_Scale, 0) - 1
-                e.Graphics.DrawLine(Pens.Gainsboro, 0, i * SubGrid * Col_Scale, Cpanel.Width, i * SubGrid * Col_Scale)
+                e.Graphics.DrawLine(Pens.Gainsboro, CSng(0), CSng(i * SubGrid * Col_Scale), CSng(Cpanel.Width), CSng(i * SubGrid * Col_Scale))
             Next
             For i = 1 To Math.Round(Cpanel.Width / Grid / Col_Scale, 0) - 1
-                e.Graphics.DrawLine(Pens.CadetBlue, i * Grid * Col_Scale, 0, i * Grid * Col_Scale, Cpanel.Height)
+                e.Graphics.DrawLine(Pens.CadetBlue, CSng(i * Grid * Col_Scale), CSng(0), CSng(i * Grid * Col_Scale), CSng(Cpanel.Height))
             Next
             For i = 1 To Math.Round(Cpanel.Height / Grid / Col_Scale, 0) - 1
-                e.Graphics.DrawLine(Pens.CadetBlue, 0, i * Grid * Col_Scale, Cpanel.Width, i * Grid * Col_Scale)
+                e.Graphics.DrawLine(Pens.CadetBlue, CSng(0), CSng(i * Grid * Col_Scale), CSng(Cpanel.Width), CSng(i * Grid * Col_Scale))
             Next
 
             If DrawOnCol_Panel Then
@@ -117,12 +117,12 @@ Partial Public Class I_DIAG
                     e.Graphics.DrawLine(Pens.Black, PcsInX, PcsInY, epfX, epfY)
                     PickPointEdges(j) = New GraphicsPath
                     ' The pick circle has a diameter of 0.05 section units at any zoom.
-                    PickPointEdges(j).AddEllipse(PcsInX - 0.05 * Col_Scale / 2, PcsInY - 0.05 * Col_Scale / 2, 0.05 * Col_Scale, 0.05 * Col_Scale)
+                    PickPointEdges(j).AddEllipse(CSng(PcsInX - 0.05 * Col_Scale / 2), CSng(PcsInY - 0.05 * Col_Scale / 2), CSng(0.05 * Col_Scale), CSng(0.05 * Col_Scale))
                     ' SelectedEdge may hold fewer rows than SidesInfo, so rows past its end are
                     ' not read.
                     If j <= UBound(SelectedEdge) Then
                         If SelectedEdge(j, 0) = True Then
-                            e.Graphics.DrawEllipse(RtbPenA, SelectedEdge(j, 1).x - 0.05 * Col_Scale / 2, SelectedEdge(j, 1).y - 0.05 * Col_Scale / 2, 0.05 * Col_Scale, 0.05 * Col_Scale)
+                            e.Graphics.DrawEllipse(RtbPenA, CSng(SelectedEdge(j, 1).x - 0.05 * Col_Scale / 2), CSng(SelectedEdge(j, 1).y - 0.05 * Col_Scale / 2), CSng(0.05 * Col_Scale), CSng(0.05 * Col_Scale))
                             MoverPuntosSeleccionado.Enabled = True
                         End If
                     End If
@@ -158,30 +158,30 @@ Partial Public Class I_DIAG
                     ' so the chain sits 1.25 half text heights below it.
                     e.Graphics.DrawLine(Pens.Black, myCollx(i), Cpanel.Height - MinYf + SizeLen.Height / 2 * 125 / 100, myCollx(i + 1), Cpanel.Height - MinYf + SizeLen.Height / 2 * 125 / 100)
                     e.Graphics.DrawString(tx, Dfont, Brushes.Black, (myCollx(i) + myCollx(i + 1)) / 2 - SizeLen.Width / 2, Cpanel.Height - MinYf + SizeLen.Height * 1.25)
-                    e.Graphics.FillEllipse(Brushes.Black, myCollx(i) - Col_Scale / 80, Cpanel.Height - MinYf + SizeLen.Height / 2 * 125 / 100 - Col_Scale / 40 / 2, Col_Scale / 40, Col_Scale / 40)
-                    e.Graphics.FillEllipse(Brushes.Black, myCollx(i + 1) - Col_Scale / 80, Cpanel.Height - MinYf + SizeLen.Height / 2 * 125 / 100 - Col_Scale / 40 / 2, Col_Scale / 40, Col_Scale / 40)
+                    e.Graphics.FillEllipse(Brushes.Black, CSng(myCollx(i) - Col_Scale / 80), CSng(Cpanel.Height - MinYf + SizeLen.Height / 2 * 125 / 100 - Col_Scale / 40 / 2), CSng(Col_Scale / 40), CSng(Col_Scale / 40))
+                    e.Graphics.FillEllipse(Brushes.Black, CSng(myCollx(i + 1) - Col_Scale / 80), CSng(Cpanel.Height - MinYf + SizeLen.Height / 2 * 125 / 100 - Col_Scale / 40 / 2), CSng(Col_Scale / 40), CSng(Col_Scale / 40))
                 Next
 
                 For i = 0 To myColly.Count - 2
                     ty = Math.Round(Math.Abs(myColly(i + 1) - myColly(i)) / Col_Scale * IDUnitsConv(9), 2)
                     If Len(ty) = 1 Then ty = ty & ".00"
                     Dim SizeLen = e.Graphics.MeasureString(ty, Dfont)
-                    e.Graphics.DrawLine(Pens.Black, MinXf - Col_Scale / 30, myColly(i), MinXf - Col_Scale / 30, myColly(i + 1))
+                    e.Graphics.DrawLine(Pens.Black, CSng(MinXf - Col_Scale / 30), CSng(myColly(i)), CSng(MinXf - Col_Scale / 30), CSng(myColly(i + 1)))
                     ' Text is drawn in a frame rotated -90 degrees, where x is minus the screen Y.
                     ' The frame must be turned back before the tick dots are drawn.
                     e.Graphics.RotateTransform(-90)
                     e.Graphics.DrawString(ty, Dfont, Brushes.Black, -((myColly(i) + myColly(i + 1)) / 2) - SizeLen.Width / 2, MinXf - SizeLen.Height - Col_Scale / 30)
                     e.Graphics.RotateTransform(90)
-                    e.Graphics.FillEllipse(Brushes.Black, MinXf - Col_Scale / 30 - Col_Scale / 80, myColly(i) - Col_Scale / 80, Col_Scale / 40, Col_Scale / 40)
-                    e.Graphics.FillEllipse(Brushes.Black, MinXf - Col_Scale / 30 - Col_Scale / 80, myColly(i + 1) - Col_Scale / 80, Col_Scale / 40, Col_Scale / 40)
+                    e.Graphics.FillEllipse(Brushes.Black, CSng(MinXf - Col_Scale / 30 - Col_Scale / 80), CSng(myColly(i) - Col_Scale / 80), CSng(Col_Scale / 40), CSng(Col_Scale / 40))
+                    e.Graphics.FillEllipse(Brushes.Black, CSng(MinXf - Col_Scale / 30 - Col_Scale / 80), CSng(myColly(i + 1) - Col_Scale / 80), CSng(Col_Scale / 40), CSng(Col_Scale / 40))
                 Next
 
             End If
 
             ' Red X and green Y axis marks, 50 px long, are drawn at the bottom-left corner of the
             ' b x h box.
-            myPath2.AddLine(Cpanel.Width / 2 - b * Col_Scale / 2, Cpanel.Height - (Cpanel.Height / 2 - h * Col_Scale / 2), Cpanel.Width / 2 - b * Col_Scale / 2 + 50, Cpanel.Height - (Cpanel.Height / 2 - h * Col_Scale / 2))
-            myPath3.AddLine(Cpanel.Width / 2 - b * Col_Scale / 2, Cpanel.Height - (Cpanel.Height / 2 - h * Col_Scale / 2), Cpanel.Width / 2 - b * Col_Scale / 2, Cpanel.Height - (Cpanel.Height / 2 - h * Col_Scale / 2) - 50)
+            myPath2.AddLine(CSng(Cpanel.Width / 2 - b * Col_Scale / 2), CSng(Cpanel.Height - (Cpanel.Height / 2 - h * Col_Scale / 2)), CSng(Cpanel.Width / 2 - b * Col_Scale / 2 + 50), CSng(Cpanel.Height - (Cpanel.Height / 2 - h * Col_Scale / 2)))
+            myPath3.AddLine(CSng(Cpanel.Width / 2 - b * Col_Scale / 2), CSng(Cpanel.Height - (Cpanel.Height / 2 - h * Col_Scale / 2)), CSng(Cpanel.Width / 2 - b * Col_Scale / 2), CSng(Cpanel.Height - (Cpanel.Height / 2 - h * Col_Scale / 2) - 50))
 
             e.Graphics.DrawPath(RtbPenR, myPath2)
             e.Graphics.DrawPath(RtbPenV, myPath3)

@@ -41,17 +41,17 @@ Public Class PlantaVerticales
                 ColScale(1) = FZoomX : ColScale(2) = FZoomX
                 'Draw plan grid subdiv
                 For CNS As Double = 1 To Math.Round((ColumnPlan.Width / FormularioPpal.PlanSubGrid) / FZoomX, 0) - 1
-                    e.Graphics.DrawLine(Pens.Gainsboro, CNS * FormularioPpal.PlanSubGrid * ColScale(1), 0, CNS * FormularioPpal.PlanSubGrid * ColScale(1), ColumnPlan.Height)
+                    e.Graphics.DrawLine(Pens.Gainsboro, CSng(CNS * FormularioPpal.PlanSubGrid * ColScale(1)), CSng(0), CSng(CNS * FormularioPpal.PlanSubGrid * ColScale(1)), CSng(ColumnPlan.Height))
                 Next
                 For CNS As Double = 1 To Math.Round((ColumnPlan.Height / FormularioPpal.PlanSubGrid) / FZoomX, 0) - 1
-                    e.Graphics.DrawLine(Pens.Gainsboro, 0, CNS * FormularioPpal.PlanSubGrid * ColScale(2), ColumnPlan.Width, CNS * FormularioPpal.PlanSubGrid * ColScale(2))
+                    e.Graphics.DrawLine(Pens.Gainsboro, CSng(0), CSng(CNS * FormularioPpal.PlanSubGrid * ColScale(2)), CSng(ColumnPlan.Width), CSng(CNS * FormularioPpal.PlanSubGrid * ColScale(2)))
                 Next
                 'Draw plan grid
                 For CNS As Double = 1 To Math.Round((ColumnPlan.Width / FormularioPpal.PlanGrid) / FZoomX, 0)
-                    e.Graphics.DrawLine(Pens.Green, CNS * FormularioPpal.PlanGrid * ColScale(1), 0, CNS * FormularioPpal.PlanGrid * ColScale(1), ColumnPlan.Height)
+                    e.Graphics.DrawLine(Pens.Green, CSng(CNS * FormularioPpal.PlanGrid * ColScale(1)), CSng(0), CSng(CNS * FormularioPpal.PlanGrid * ColScale(1)), CSng(ColumnPlan.Height))
                 Next
                 For CNS As Double = 1 To Math.Round((ColumnPlan.Height / FormularioPpal.PlanGrid) / FZoomX, 0)
-                    e.Graphics.DrawLine(Pens.Green, 0, CNS * FormularioPpal.PlanGrid * ColScale(2), ColumnPlan.Width, CNS * FormularioPpal.PlanGrid * ColScale(2))
+                    e.Graphics.DrawLine(Pens.Green, CSng(0), CSng(CNS * FormularioPpal.PlanGrid * ColScale(2)), CSng(ColumnPlan.Width), CSng(CNS * FormularioPpal.PlanGrid * ColScale(2)))
                 Next
                 ' CS centres the plan vertically in pixels, using half of the unused height.
                 If CYmax - CYmin = 0 Then CS = 0 Else CS = (ColumnPlan.Height - (CYmax - CYmin) * ColScale(2)) / 2
@@ -76,9 +76,9 @@ Public Class PlantaVerticales
                             Dim tSize As Single
                             ' The bubble radius is half the larger text dimension plus 5%.
                             If stringSize.Width > stringSize.Height Then tSize = stringSize.Width / 2 * 1.05 Else tSize = stringSize.Height / 2 * 1.05
-                            e.Graphics.DrawLine(blackPen, CDbl(temp(1)) * ColScale(1), ColumnPlan.Height * 0.065, CDbl(temp(1)) * ColScale(1), ColumnPlan.Height * 0.95)
+                            e.Graphics.DrawLine(blackPen, CSng(CDbl(temp(1)) * ColScale(1)), CSng(ColumnPlan.Height * 0.065), CSng(CDbl(temp(1)) * ColScale(1)), CSng(ColumnPlan.Height * 0.95))
                             e.Graphics.DrawString(temp(0), AxisFont, Brushes.Maroon, CDbl(temp(1)) * ColScale(1) - stringSize.Width / 2, ColumnPlan.Height * 0.065 - stringSize.Height / 2 - tSize / 1.05)
-                            e.Graphics.DrawEllipse(Pens.Maroon, CDbl(temp(1)) * ColScale(1) - tSize, ColumnPlan.Height * 0.065 - (tSize * 2), tSize * 2, tSize * 2)
+                            e.Graphics.DrawEllipse(Pens.Maroon, CSng(CDbl(temp(1)) * ColScale(1) - tSize), CSng(ColumnPlan.Height * 0.065 - (tSize * 2)), CSng(tSize * 2), CSng(tSize * 2))
                         End If
                     Next
                 End If
@@ -94,9 +94,9 @@ Public Class PlantaVerticales
 
                             Dim tSize As Single
                             If stringSize.Width > stringSize.Height Then tSize = stringSize.Width / 2 * 1.05 Else tSize = stringSize.Height / 2 * 1.05
-                            e.Graphics.DrawLine(blackPen, ColumnPlan.Width * 0.065, ColumnPlan.Height - CDbl(temp(1)) * ColScale(2) - CS, ColumnPlan.Width * 0.95, ColumnPlan.Height - CDbl(temp(1)) * ColScale(2) - CS)
+                            e.Graphics.DrawLine(blackPen, CSng(ColumnPlan.Width * 0.065), CSng(ColumnPlan.Height - CDbl(temp(1)) * ColScale(2) - CS), CSng(ColumnPlan.Width * 0.95), CSng(ColumnPlan.Height - CDbl(temp(1)) * ColScale(2) - CS))
                             e.Graphics.DrawString(temp(0), AxisFont, Brushes.Maroon, ColumnPlan.Width * 0.065 - stringSize.Width / 2 - tSize / 1.05, ColumnPlan.Height - CDbl(temp(1)) * ColScale(2) - CS - stringSize.Height / 2)
-                            e.Graphics.DrawEllipse(Pens.Maroon, ColumnPlan.Width * 0.065 - (tSize * 2), ColumnPlan.Height - CDbl(temp(1)) * ColScale(2) - CS - tSize, tSize * 2, tSize * 2)
+                            e.Graphics.DrawEllipse(Pens.Maroon, CSng(ColumnPlan.Width * 0.065 - (tSize * 2)), CSng(ColumnPlan.Height - CDbl(temp(1)) * ColScale(2) - CS - tSize), CSng(tSize * 2), CSng(tSize * 2))
                         End If
                     Next
                 End If

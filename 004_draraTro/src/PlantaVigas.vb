@@ -55,7 +55,7 @@ Public Class PlantaVigas
                 PlanYGridLabelX = BeamPlan.Width * (1 - PlanLabelScale) / (2 * BeamScale(1))
                 PlanXGridLabelY = BeamPlan.Height * (1 - PlanLabelScale) / (2 * BeamScale(2))
 
-                e.Graphics.TextRenderingHint = Drawing.Text.TextRenderingHint.ClearTypeGridFit
+                e.Graphics.TextRenderingHint = System.Drawing.Text.TextRenderingHint.ClearTypeGridFit
                 e.Graphics.SmoothingMode = Drawing2D.SmoothingMode.AntiAlias
 
                 ' The loop count is the number of subgrid spacings across the panel, rounded,

@@ -291,6 +291,7 @@ FillGrosores:
                 Loop Until UBound(S9) <> 0 Or S9(0) <> ""
             End If
 
+            SectionIndex = -1 'Las tablas aún no tienen sección cargada
             SeccionesCB2.Items.Clear() 'Limpia el combobox de secciones para que no aparezcan secciones duplicadas
 
             'Guarda los datos de las secciones, haciendo una corrección de las particularidades del documento

@@ -127,7 +127,7 @@ salirbar:
                 Catch ex As Exception
                     ' This runs before the message, so the notice appears after it has finished.
                     ' AddBarsToUD is not reached on this path.
-                    ZZZ_Otros_parametros.Ganchos_Traslapos()
+                    DibujoRefuerzo.Ganchos_Traslapos()
                     MsgBox("No fue posible cargar la tabla de notaciones y longitudes de refuerzo (Puede ocurrir por el cambio de versión)", MsgBoxStyle.Critical)
                 End Try
             ElseIf FullFile(i) = "SETTINGS_PAGE2_ACAD_INFO" Then

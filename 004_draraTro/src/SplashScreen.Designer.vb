@@ -28,7 +28,7 @@ Partial Class SplashScreen
         '
         'ApplicationTitle
         '
-        Me.ApplicationTitle.Font = New System.Drawing.Font("Microsoft Sans Serif", 20.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.ApplicationTitle.Font = New System.Drawing.Font("Microsoft Sans Serif", 15.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.ApplicationTitle.ForeColor = System.Drawing.Color.White
         Me.ApplicationTitle.Location = New System.Drawing.Point(20, 80)
         Me.ApplicationTitle.Name = "ApplicationTitle"

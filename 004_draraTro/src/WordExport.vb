@@ -142,6 +142,86 @@ Module WordExport
         ' Word is shown only after the document is built. The document is left open and unsaved.
         enyWord.Visible = True
     End Sub
+    ''' <summary>
+    ''' Memoria de cálculo de vigas en texto: por cada viga con refuerzo, su geometría, solicitaciones,
+    ''' refuerzo y estribos tal como los muestran las tablas de la ventana principal. Un Nivel vacío
+    ''' reporta todos los pisos; otro valor, solo el piso de ese nombre.
+    ''' </summary>
+    Public Sub BeamReport(ByVal Nivel As String)
+        Dim enyWord As Word.Application = CreateObject("Word.Application")
+        Dim nodoc As Word.Document = enyWord.Documents.Add()
+        Dim enParrafo As Word.Paragraph
+        nodoc.PageSetup.Orientation = WdOrientation.wdOrientLandscape
+        nodoc.PageSetup.LeftMargin = 25
+        nodoc.PageSetup.RightMargin = 25
+        For x As Integer = 0 To FormularioPpal.RibbonPisoViga.DropDownItems.Count - 1
+            If Nivel <> "" AndAlso FormularioPpal.RibbonPisoViga.DropDownItems(x).Text <> Nivel Then Continue For
+            FormularioPpal.RibbonPisoViga.SelectedIndex = x
+            For X1 As Integer = 0 To FormularioPpal.RibbonVigaActual.DropDownItems.Count - 1
+                FormularioPpal.RibbonVigaActual.SelectedIndex = X1
+                If FormularioPpal.RefuerzoColocadoDG.RowCount = 0 Then
+                    Continue For
+                End If
+                enParrafo = nodoc.Content.Paragraphs.Add()
+                enParrafo.Range.Text = "ELEMENTO " & FormularioPpal.RibbonVigaActual.TextBoxText & " " & "NIVEL " & FormularioPpal.RibbonPisoViga.TextBoxText
+                TablaReporte(nodoc, "GEOMETRÍA", FormularioPpal.BeamGeomDG)
+                TablaReporte(nodoc, "SOLICITACIONES", FormularioPpal.SolicitacionesVigasDG)
+                TablaReporte(nodoc, "REFUERZO LONGITUDINAL", FormularioPpal.RefuerzoColocadoDG)
+                TablaReporte(nodoc, "ESTRIBOS", FormularioPpal.EstribosVigasDG)
+                enParrafo = nodoc.Content.Paragraphs.Add()
+                enParrafo.Range.InsertBreak()
+            Next
+        Next
+        nodoc.Sections(1).Headers(WdHeaderFooterIndex.wdHeaderFooterPrimary).Range.Text = "MEMORIA DE CÁLCULO DE VIGAS"
+        enyWord.Visible = True
+    End Sub
+    ''' <summary>
+    ''' Reporte columna fuerte - viga débil de BC_TABLE: la tabla de nudos y las listas de columnas sin
+    ''' solicitaciones y de columnas que no cumplen.
+    ''' </summary>
+    Public Sub ColumnaVigaReport()
+        Dim enyWord As Word.Application = CreateObject("Word.Application")
+        Dim nodoc As Word.Document = enyWord.Documents.Add()
+        Dim enParrafo As Word.Paragraph
+        nodoc.PageSetup.Orientation = WdOrientation.wdOrientLandscape
+        nodoc.PageSetup.LeftMargin = 25
+        nodoc.PageSetup.RightMargin = 25
+        TablaReporte(nodoc, BC_TABLE.GroupBox1.Text, BC_TABLE.ResultsDGTop)
+        For Each Lista As ListBox In {BC_TABLE.No_BC, BC_TABLE.No_BC2}
+            enParrafo = nodoc.Content.Paragraphs.Add()
+            enParrafo.Range.Text = Lista.Parent.Text
+            For Each Columna As Object In Lista.Items
+                enParrafo = nodoc.Content.Paragraphs.Add()
+                enParrafo.Range.Text = CStr(Columna)
+            Next
+        Next
+        nodoc.Sections(1).Headers(WdHeaderFooterIndex.wdHeaderFooterPrimary).Range.Text = BC_TABLE.Text
+        enyWord.Visible = True
+    End Sub
+    ''' <summary>
+    ''' Escribe una tabla de la pantalla como párrafos: el título, los encabezados y una línea por fila,
+    ''' con las celdas separadas por tabulaciones.
+    ''' </summary>
+    Private Sub TablaReporte(nodoc As Word.Document, Titulo As String, Tabla As DataGridView)
+        Dim enParrafo As Word.Paragraph = nodoc.Content.Paragraphs.Add()
+        enParrafo.Range.Text = Titulo
+        Dim Linea As New List(Of String) From {""}
+        For Each Columna As DataGridViewColumn In Tabla.Columns
+            Linea.Add(Columna.HeaderText)
+        Next
+        enParrafo = nodoc.Content.Paragraphs.Add()
+        enParrafo.Range.Text = String.Join(vbTab, Linea)
+        For Each Fila As DataGridViewRow In Tabla.Rows
+            If Fila.IsNewRow Then Continue For
+            Linea = New List(Of String) From {CStr(Fila.HeaderCell.Value)}
+            For Each Celda As DataGridViewCell In Fila.Cells
+                Linea.Add(CStr(Celda.Value))
+            Next
+            enParrafo = nodoc.Content.Paragraphs.Add()
+            enParrafo.Range.Text = String.Join(vbTab, Linea)
+        Next
+        nodoc.Content.Paragraphs.Add()
+    End Sub
     Public Sub ClearPics()
         ' A missing file does not throw. Any other failure stops the remaining deletes and is
         ' ignored.

@@ -12,7 +12,7 @@ static class Program
     static void Main()
     {
         MessageBox.Show("No hay actualizaciones disponibles. La versión instalada está al día.", "CheckForUp");
-        string programa = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "draraTro.exe");
+        string programa = Path.Combine(Application.StartupPath, "draraTro.exe");
         if (File.Exists(programa)) Process.Start(programa);
     }
 }

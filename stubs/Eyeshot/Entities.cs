@@ -11,7 +11,7 @@ namespace devDept.Eyeshot.Entities
 {
     public enum colorMethodType { byLayer, byEntity, byParent }
 
-    public abstract class Entity : ICloneable
+    public abstract class Entity
     {
         /// <summary>Defining points; transforms and the bounding box work on them.</summary>
         public Point3D[] Vertices { get; set; } = new Point3D[0];
@@ -21,9 +21,8 @@ namespace devDept.Eyeshot.Entities
         public colorMethodType ColorMethod { get; set; } = colorMethodType.byLayer;
         public bool Selected { get; set; }
         public bool Visible { get; set; } = true;
-        public object EntityData { get; set; }
         public List<KeyValuePair<short, object>> XData { get; set; }
-        public float LineWeight { get; set; } = 1;
+        public float LineTypeScale { get; set; } = 1;
 
         public Point3D BoxMin => Box(Enumerable.Min);
         public Point3D BoxMax => Box(Enumerable.Max);
@@ -35,18 +34,8 @@ namespace devDept.Eyeshot.Entities
 
         public virtual void TransformBy(Transformation t) { foreach (var p in Vertices) p?.TransformBy(t); }
         public void Translate(double dx, double dy, double dz = 0) => TransformBy(new Translation(dx, dy, dz));
-        public void Translate(Vector3D v) => TransformBy(new Translation(v));
         public void Rotate(double angle, Vector3D axis) => TransformBy(new Rotation(angle, axis));
-        public void Rotate(double angle, Vector3D axis, Point3D center) => TransformBy(new Rotation(angle, axis, center));
-        public void Scale(double factor) => TransformBy(new Transformation { Matrix = { [0, 0] = factor, [1, 1] = factor, [2, 2] = factor } });
         public virtual void Regen(double tolerance = 0) { }
-        public virtual object Clone()
-        {
-            var e = (Entity)MemberwiseClone();
-            e.Vertices = Vertices.Select(p => (Point3D)p.Clone()).ToArray();
-            if (XData != null) e.XData = new List<KeyValuePair<short, object>>(XData);
-            return e;
-        }
     }
 
     public class EntityList : List<Entity>
@@ -55,7 +44,6 @@ namespace devDept.Eyeshot.Entities
         public Point3D BoxMax { get; private set; } = new Point3D();
         public void Add(Entity e, Color color) { e.Color = color; e.ColorMethod = colorMethodType.byEntity; Add(e); }
         public void Add(Entity e, string layerName) { e.LayerName = layerName; Add(e); }
-        public void Add(Entity e, string layerName, Color color) { e.LayerName = layerName; Add(e, color); }
         public void Regen() { foreach (var e in this) e.Regen(); }
         /// <summary>Recomputes the scene's bounding box from the visible entities.</summary>
         public void UpdateBoundingBox()
@@ -65,7 +53,6 @@ namespace devDept.Eyeshot.Entities
             BoxMin = new Point3D(pts.Min(p => p.X), pts.Min(p => p.Y), pts.Min(p => p.Z));
             BoxMax = new Point3D(pts.Max(p => p.X), pts.Max(p => p.Y), pts.Max(p => p.Z));
         }
-        public void ClearSelection() { foreach (var e in this) e.Selected = false; }
     }
 
     public class Line : Entity
@@ -75,13 +62,6 @@ namespace devDept.Eyeshot.Entities
         public Line(double x1, double y1, double z1, double x2, double y2, double z2) : this(new Point3D(x1, y1, z1), new Point3D(x2, y2, z2)) { }
         public Point3D StartPoint => Vertices[0];
         public Point3D EndPoint => Vertices[1];
-        public double Length() => StartPoint.DistanceTo(EndPoint);
-    }
-
-    public class LinearPath : Entity
-    {
-        public LinearPath(params Point3D[] points) { Vertices = points; }
-        public double Length() { double l = 0; for (int i = 1; i < Vertices.Length; i++) l += Vertices[i - 1].DistanceTo(Vertices[i]); return l; }
     }
 
     /// <summary>Circle kept as centre plus two points on its plane's axes, so rotations move its plane.</summary>
@@ -96,9 +76,9 @@ namespace devDept.Eyeshot.Entities
         }
         public Circle(double x, double y, double z, double radius) : this(new Point3D(x, y, z), radius) { }
         public Point3D Center => Vertices[0];
-        public double Area() => Math.PI * Radius * Radius;
     }
 
+    /// <summary>Arc in the XY plane from startAngle to endAngle (radians, counter-clockwise).</summary>
     public class Arc : Entity
     {
         public double Radius { get; }
@@ -120,7 +100,6 @@ namespace devDept.Eyeshot.Entities
         public string StyleName { get; set; }
         public Text(double x, double y, double z, string text, double height) { Vertices = new[] { new Point3D(x, y, z) }; TextString = text; Height = height; }
         public Text(double x, double y, string text, double height) : this(x, y, 0, text, height) { }
-        public Text(Point3D insertion, string text, double height) : this(insertion.X, insertion.Y, insertion.Z, text, height) { }
         public Point3D InsertionPoint => Vertices[0];
     }
 
@@ -129,13 +108,10 @@ namespace devDept.Eyeshot.Entities
     {
         public Plane Plane { get; }
         public double TextHeight { get; set; }
-        public string TextPrefix { get; set; }
-        public string TextSuffix { get; set; }
         public LinearDim(Plane plane, Point3D p1, Point3D p2, Point3D dimLinePoint, double textHeight)
         {
             Plane = plane; TextHeight = textHeight; Vertices = new[] { p1, p2, dimLinePoint };
         }
-        public double Value => Vertices[0].DistanceTo(Vertices[1]);
     }
 
     /// <summary>Closed planar contour(s); the first is the outer one, any others are holes.</summary>
@@ -143,17 +119,6 @@ namespace devDept.Eyeshot.Entities
     {
         public List<Point3D[]> ContourList { get; } = new List<Point3D[]>();
         public Region(params Point3D[][] contours) { ContourList.AddRange(contours); Vertices = contours.SelectMany(c => c).ToArray(); }
-        /// <summary>Net area in the XY plane: outer contour less holes.</summary>
-        public double Area()
-        {
-            double a = 0;
-            for (int k = 0; k < ContourList.Count; k++)
-            {
-                var c = ContourList[k].Select(p => new Point2D(p.X, p.Y)).ToArray();
-                a += (k == 0 ? 1 : -1) * Math.Abs(Utility.PolygonArea(c));
-            }
-            return a;
-        }
     }
 
     /// <summary>Triangle mesh: vertices plus index triples.</summary>
@@ -161,11 +126,10 @@ namespace devDept.Eyeshot.Entities
     {
         public enum natureType { Plain, Smooth, RichPlain, RichSmooth }
         public enum edgeStyleType { None, Sharp, Free, Boundaries }
-        public natureType MeshNature { get; set; }
         public edgeStyleType EdgeStyle { get; set; }
         public int[][] Triangles { get; set; } = new int[0][];
         public Mesh() { }
-        public Mesh(Point3D[] vertices, int[][] triangles, natureType nature) { Vertices = vertices; Triangles = triangles; MeshNature = nature; }
+        public Mesh(Point3D[] vertices, int[][] triangles, natureType nature) { Vertices = vertices; Triangles = triangles; }
 
         /// <summary>Arrow along +X: a cylindrical shaft (radius, length) and a cone head (radius, length), n-sided.</summary>
         public static Mesh CreateArrow(double shaftRadius, double shaftLength, double headRadius, double headLength, int slices, natureType nature)
@@ -189,13 +153,12 @@ namespace devDept.Eyeshot.Entities
         }
     }
 
-    public class Solid : Mesh { }
-
     public class BlockReference : Entity
     {
         public string BlockName { get; set; }
         public BlockReference(Point3D insertion, string blockName, double rotation) { Vertices = new[] { insertion }; BlockName = blockName; }
-        public BlockReference(string blockName) : this(new Point3D(), blockName, 0) { }
         public Point3D InsertionPoint => Vertices[0];
+        /// <summary>The block's name: the program reads the element's kind and name from it ("x_BeamE_name_…").</summary>
+        public override string ToString() => BlockName;
     }
 }

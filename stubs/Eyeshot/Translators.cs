@@ -1,5 +1,5 @@
 // Stand-in for devDept Eyeshot (a CAD/3D control that can't be had here): its file writers.
-// WriteAutodesk writes the model's lines, polylines, circles, arcs and texts as plain ASCII DXF
+// WriteAutodesk writes the model's lines, circles, arcs, texts, meshes (3DFACE) and block references as ASCII DXF
 // (DWG is a closed binary format: a .dwg name gets DXF content under a .dxf name). WritePDF has no
 // renderer to draw with and says so.
 using System;
@@ -49,19 +49,29 @@ namespace devDept.Eyeshot.Translators
             void G(int code, object v) => sb.Append(code).Append('\n').Append(Convert.ToString(v, CultureInfo.InvariantCulture)).Append('\n');
             void P(int code, Geometry.Point3D pt) { G(code, pt.X); G(code + 10, pt.Y); G(code + 20, pt.Z); }
             G(0, "SECTION"); G(2, "ENTITIES");
-            foreach (var e in p.Model.Entities.Where(x => x.Visible))
+            void W(Entity e, Geometry.Point3D o)
             {
+                Geometry.Point3D Q(Geometry.Point3D v) => new Geometry.Point3D(v.X + o.X, v.Y + o.Y, v.Z + o.Z);
                 switch (e)
                 {
-                    case Line l: G(0, "LINE"); G(8, e.LayerName); P(10, l.StartPoint); P(11, l.EndPoint); break;
-                    case Circle c: G(0, "CIRCLE"); G(8, e.LayerName); P(10, c.Center); G(40, c.Radius); break;
-                    case Arc a: G(0, "ARC"); G(8, e.LayerName); P(10, a.Center); G(40, a.Radius); G(50, a.StartAngle * 180 / Math.PI); G(51, a.EndAngle * 180 / Math.PI); break;
-                    case Text t: G(0, "TEXT"); G(8, e.LayerName); P(10, t.InsertionPoint); G(40, t.Height); G(1, t.TextString); break;
-                    case LinearPath lp:
-                        for (int i = 1; i < lp.Vertices.Length; i++) { G(0, "LINE"); G(8, e.LayerName); P(10, lp.Vertices[i - 1]); P(11, lp.Vertices[i]); }
+                    case Line l: G(0, "LINE"); G(8, e.LayerName); P(10, Q(l.StartPoint)); P(11, Q(l.EndPoint)); break;
+                    case Circle c: G(0, "CIRCLE"); G(8, e.LayerName); P(10, Q(c.Center)); G(40, c.Radius); break;
+                    case Arc a: G(0, "ARC"); G(8, e.LayerName); P(10, Q(a.Center)); G(40, a.Radius); G(50, a.StartAngle * 180 / Math.PI); G(51, a.EndAngle * 180 / Math.PI); break;
+                    case Text t: G(0, "TEXT"); G(8, e.LayerName); P(10, Q(t.InsertionPoint)); G(40, t.Height); G(1, t.TextString); break;
+                    case Mesh m:
+                        foreach (var tr in m.Triangles)
+                        {
+                            G(0, "3DFACE"); G(8, e.LayerName);
+                            for (int i = 0; i < 4; i++) P(10 + i, Q(m.Vertices[tr[Math.Min(i, 2)]]));
+                        }
+                        break;
+                    case BlockReference r:
+                        var b = p.Model.Blocks[r.BlockName];
+                        if (b != null) foreach (var be in b.Entities) W(be, Q(r.InsertionPoint));
                         break;
                 }
             }
+            foreach (var e in p.Model.Entities.Where(x => x.Visible)) W(e, new Geometry.Point3D());
             G(0, "ENDSEC"); G(0, "EOF");
             File.WriteAllText(FileName, sb.ToString());
         }

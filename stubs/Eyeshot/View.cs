@@ -1,7 +1,7 @@
 // Stand-in for devDept Eyeshot (a CAD/3D control that can't be had here): the view controls.
 // Model and Simulation are plain WinForms panels that hold what the program puts in them
-// (entities, labels, blocks, layers, materials, viewports) and draw nothing; the designers'
-// settings objects keep their values. StartWork runs a work unit (solver, file writer) at once.
+// (entities, labels, blocks, materials, viewports) and draw nothing; the designers' settings
+// objects keep their values. StartWork runs a work unit (solver, file writer) at once.
 using System;
 using System.Collections.Generic;
 using System.ComponentModel;
@@ -42,7 +42,6 @@ namespace devDept.Eyeshot
         public EntityList Entities { get; } = new EntityList();
         public List<Labels.Label> Labels { get; } = new List<Labels.Label>();
         public BlockKeyedCollection Blocks { get; } = new BlockKeyedCollection();
-        public NamedList<Layer> Layers { get; } = new NamedList<Layer>(l => l.Name);
         public NamedList<Graphics.Material> Materials { get; } = new NamedList<Graphics.Material>(m => m.Name);
         public List<Viewport> Viewports { get; } = new List<Viewport>();
         public ProgressBar ProgressBar { get; set; }
@@ -50,7 +49,7 @@ namespace devDept.Eyeshot
         public bool AutoHideLabels { get; set; }
         public bool ShowVertices { get; set; }
         public bool AnimateCamera { get; set; }
-        public ViewportBorder ViewportBorder { get; set; } = new ViewportBorder();
+        public BorderSettings ViewportBorder { get; set; }
         public HiddenLinesSettings HiddenLines { get; } = new HiddenLinesSettings();
         public ClippingPlane ClippingPlane1 { get; } = new ClippingPlane();
         public event EventHandler<WorkCompletedEventArgs> WorkCompleted;
@@ -78,13 +77,18 @@ namespace devDept.Eyeshot
         public void ZoomOut(int amount) { }
         public void StopAnimation() { }
 
-        /// <summary>Runs the work unit now (no renderer thread here) and raises WorkCompleted.</summary>
+        /// <summary>
+        /// Runs the work unit now, then raises WorkCompleted as a background worker would: posted to
+        /// the message loop once the caller returns (at once when the control has no window yet).
+        /// </summary>
         public void StartWork(WorkUnit work)
         {
             if (work == null) return;
             try { work.DoWork(); }
             catch (Exception ex) { MessageBox.Show(ex.Message, "Eyeshot", MessageBoxButtons.OK, MessageBoxIcon.Warning); return; }
-            WorkCompleted?.Invoke(this, new WorkCompletedEventArgs(work));
+            var args = new WorkCompletedEventArgs(work);
+            if (IsHandleCreated) BeginInvoke((Action)(() => WorkCompleted?.Invoke(this, args)));
+            else WorkCompleted?.Invoke(this, args);
         }
     }
 
@@ -97,14 +101,15 @@ namespace devDept.Eyeshot
     }
 
     /// <summary>List of named items where adding an existing name replaces it.</summary>
-    public class NamedList<T> : List<T>
+    public class NamedList<T> : System.Collections.ObjectModel.Collection<T>
     {
         readonly Func<T, string> name;
         public NamedList(Func<T, string> name) { this.name = name; }
-        public new void Add(T item)
+        protected override void InsertItem(int index, T item)
         {
-            int i = FindIndex(x => string.Equals(name(x), name(item), StringComparison.OrdinalIgnoreCase));
-            if (i >= 0) this[i] = item; else base.Add(item);
+            for (int i = 0; i < Count; i++)
+                if (string.Equals(name(this[i]), name(item), StringComparison.OrdinalIgnoreCase)) { SetItem(i, item); return; }
+            base.InsertItem(index, item);
         }
         public T this[string key] => this.FirstOrDefault(x => string.Equals(name(x), key, StringComparison.OrdinalIgnoreCase));
         public bool Contains(string key) => this[key] != null;
@@ -113,15 +118,6 @@ namespace devDept.Eyeshot
     public class BlockKeyedCollection : NamedList<Block>
     {
         public BlockKeyedCollection() : base(b => b.Name) { }
-    }
-
-    public class Layer
-    {
-        public string Name;
-        public Color Color = Color.Black;
-        public bool Visible = true;
-        public Layer(string name) { Name = name; }
-        public Layer(string name, Color color) { Name = name; Color = color; }
     }
 
     public class Block
@@ -140,21 +136,13 @@ namespace devDept.Eyeshot
 
     public class ClippingPlane
     {
-        public Plane Plane { get; private set; }
         public Color CappingColor { get; set; }
         public bool Active { get; private set; }
         public void Edit(object color) { Active = true; }
         public void Cancel() { Active = false; }
     }
 
-    public class ViewportBorder
-    {
-        public Color Color { get; set; }
-        public int Thickness { get; set; }
-        public ViewportBorder(params object[] args) { }
-    }
-
-    public class BorderSettings : ViewportBorder { public BorderSettings(params object[] args) { } }
+    public class BorderSettings { public BorderSettings(params object[] args) { } }
 
     public class Viewport
     {
@@ -167,7 +155,6 @@ namespace devDept.Eyeshot
         public CoordinateSystemIcon CoordinateSystemIcon { get; set; }
         public OriginSymbol OriginSymbol { get; set; }
         public ViewCubeIcon ViewCubeIcon { get; set; }
-        public ToolBar[] ToolBars = new ToolBar[0];
         public Viewport() { }
         /// <summary>Designer form: location, size, background, camera, toolbars, display mode, …, grids, …, view.</summary>
         public Viewport(params object[] args)
@@ -176,7 +163,6 @@ namespace devDept.Eyeshot
             {
                 if (a is Camera c) Camera = c;
                 else if (a is Grid[] g && g.Length > 0) Grid = g[0];
-                else if (a is ToolBar[] t) ToolBars = t;
                 else if (a is NavigationSettings n) Navigation = n;
                 else if (a is displayType d) DisplayMode = d;
                 else if (a is viewType v) ViewType = v;
@@ -262,15 +248,13 @@ namespace devDept.Eyeshot
     public class ToolBar
     {
         public enum positionType { TopLeft, TopCenter, TopRight, Right, Left, HorizontalTopCenter, VerticalMiddleRight }
-        public ToolBarButton[] Buttons;
-        public ToolBar(positionType position, bool visible, ToolBarButton[] buttons) { Buttons = buttons; }
+        public ToolBar(positionType position, bool visible, ToolBarButton[] buttons) { }
     }
 
     public class ToolBarButton
     {
         public enum styleType { Button, PushButton, ToggleButton, DropDownButton, OnlyImage, OnlyGlyph }
-        public string ToolTipText;
-        public ToolBarButton(string toolTip, styleType style, bool visible, bool enabled) { ToolTipText = toolTip; }
+        public ToolBarButton(string toolTip, styleType style, bool visible, bool enabled) { }
     }
     public class CancelToolBarButton : ToolBarButton { public CancelToolBarButton(string t, styleType s, bool v, bool e) : base(t, s, v, e) { } }
     public class HomeToolBarButton : ToolBarButton { public HomeToolBarButton(string t, styleType s, bool v, bool e) : base(t, s, v, e) { } }
@@ -286,4 +270,10 @@ namespace devDept.Eyeshot
         public enum styleType { Linear, LinearDetail, Circular, PercentageAndText }
         public ProgressBar(params object[] args) { }
     }
+}
+
+namespace devDept.Controls.Wpf
+{
+    /// <summary>The WPF save-file add-on of the 3D view (WPF does not run here): a declared field only.</summary>
+    public class SaveFileAddOn { }
 }

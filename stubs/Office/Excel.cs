@@ -1,7 +1,7 @@
 // Stand-in for Microsoft Excel's COM automation (Microsoft.Office.Interop.Excel): there is no Excel here.
 // CreateObject("Excel.Application") finds Application by its ProgId. The workbooks keep the cells the
 // program writes; when the program shows Excel (Visible = True) each open workbook is saved as an .xlsx
-// through ClosedXML in OfficeFiles.Folder, so an export can be read back.
+// through ClosedXML in OfficeFiles.Folder, so an export can be read back. Workbooks.Open reads an .xlsx.
 using System;
 using System.Collections.Generic;
 using System.IO;
@@ -42,6 +42,29 @@ namespace Microsoft.Office.Interop.Excel
         public Workbook Add(object Template = null)
         {
             var wb = new Workbook(this, "Book" + ++OfficeFiles.Counter);
+            Items.Add(wb);
+            return wb;
+        }
+
+        /// <summary>Opens an .xlsx file: its sheets and the values of their cells.</summary>
+        public Workbook Open(string Filename, object UpdateLinks = null, object ReadOnly = null)
+        {
+            var wb = new Workbook(this, Path.GetFileNameWithoutExtension(Filename));
+            wb.Sheets.Items.Clear();
+            using (var book = new XLWorkbook(Filename))
+            {
+                foreach (var sheet in book.Worksheets)
+                {
+                    var ws = new Worksheet(wb.Sheets) { Name = sheet.Name };
+                    foreach (var cell in sheet.CellsUsed())
+                    {
+                        var v = cell.Value;
+                        ws.Values[Tuple.Create(cell.Address.RowNumber, cell.Address.ColumnNumber)] =
+                            v.IsNumber ? v.GetNumber() : v.IsBoolean ? v.GetBoolean() : v.IsDateTime ? v.GetDateTime() : (object)v.ToString();
+                    }
+                    wb.Sheets.Items.Add(ws);
+                }
+            }
             Items.Add(wb);
             return wb;
         }

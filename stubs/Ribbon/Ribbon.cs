@@ -29,7 +29,10 @@ namespace System.Windows.Forms
 
     public class Ribbon : Control
     {
-        internal const int HeaderHeight = 26, BodyHeight = 94;
+        internal const int HeaderHeight = 26;
+        /// <summary>Height of a large item: a 32-pixel image and two lines of text.</summary>
+        internal static int LargeHeight(Font f) => 44 + 2 * LineHeight(f);
+        internal static int LineHeight(Font f) => (int)Math.Ceiling(f.GetHeight()) + 1;
         readonly List<Rectangle> _tabRects = new List<Rectangle>();
         Rectangle _orbRect;
         RibbonTab _active;
@@ -45,7 +48,7 @@ namespace System.Windows.Forms
             OrbDropDown = new RibbonOrbDropDown();
             QuickAccessToolbar = new RibbonQuickAccessToolbar(this);
             Dock = DockStyle.Top;
-            Height = HeaderHeight + BodyHeight;
+            Height = 0;
         }
 
         public RibbonCollection<RibbonTab> Tabs { get; }
@@ -64,11 +67,14 @@ namespace System.Windows.Forms
         }
 
         protected override void SetBoundsCore(int x, int y, int width, int height, BoundsSpecified specified)
-            => base.SetBoundsCore(x, y, width, _minimized ? HeaderHeight : HeaderHeight + BodyHeight, specified);
+            => base.SetBoundsCore(x, y, width, _minimized ? HeaderHeight : HeaderHeight + LargeHeight(Font) + 30, specified);
+
+        protected override void OnFontChanged(EventArgs e) { base.OnFontChanged(e); Height = 0; }
 
         /// <summary>Puts the active tab's panels in the body.</summary>
         internal void ShowTab()
         {
+            if (_active != null && !Tabs.Contains(_active)) _active = Tabs.Count > 0 ? Tabs[0] : null;
             SuspendLayout();
             for (int i = Controls.Count - 1; i >= 0; i--)
                 if (Controls[i] is PanelHost) Controls.RemoveAt(i);
@@ -94,9 +100,10 @@ namespace System.Windows.Forms
             {
                 var h = it.Host;
                 if (h == null) continue;
-                h.Visible = QuickAccessToolbar.Visible && it.Visible;
+                bool shown = QuickAccessToolbar.Visible && it.Visible;
+                h.Visible = shown;
                 h.Enabled = QuickAccessToolbar.Enabled && it.Enabled;
-                if (!h.Visible) continue;
+                if (!shown) continue;
                 h.Location = new Point(x, 2);
                 x += h.Width + 1;
             }
@@ -199,7 +206,7 @@ namespace System.Windows.Forms
     /// <summary>Shows a panel: its items in columns (large items take a column, small ones stack by three) and its caption.</summary>
     class PanelHost : Control
     {
-        const int ItemsHeight = 66;
+        int ItemsHeight => Ribbon.LargeHeight(Font);
         readonly RibbonPanel _panel;
 
         public PanelHost(RibbonPanel panel)
@@ -375,6 +382,7 @@ namespace System.Windows.Forms
         Image _small, _large;
         RibbonButtonStyle _style;
         RibbonArrowDirection _arrow = RibbonArrowDirection.Down;
+        ContextMenuStrip _menu;
 
         public RibbonButton() { DropDownItems = new RibbonCollection<RibbonItem> { Changed = Changed }; }
         public RibbonCollection<RibbonItem> DropDownItems { get; }
@@ -392,7 +400,7 @@ namespace System.Windows.Forms
             int tw = TextWidth(Text, h.Font), arrow = HasDropDown ? 10 : 0;
             switch (h.Mode)
             {
-                case RibbonElementSizeMode.Large: return new Size(Math.Max(44, Math.Min(tw, 80) + 10), 66);
+                case RibbonElementSizeMode.Large: return new Size(Math.Max(44, Math.Min(tw, 80) + 10), Ribbon.LargeHeight(h.Font));
                 case RibbonElementSizeMode.Medium: return new Size((Small != null ? 24 : 6) + tw + arrow + 4, 22);
                 default: return Small == null && tw > 0 ? new Size(tw + 8 + arrow, 22) : new Size(22 + arrow, 22);
             }
@@ -405,9 +413,10 @@ namespace System.Windows.Forms
             {
                 var img = _large ?? Image ?? _small;
                 if (img != null) g.DrawImage(img, new Rectangle((h.Width - 32) / 2, 3, 32, 32));
-                TextRenderer.DrawText(g, Text, h.Font, new Rectangle(1, 37, h.Width - 2, HasDropDown ? 22 : 28), color,
-                    TextFormatFlags.HorizontalCenter | TextFormatFlags.WordBreak | TextFormatFlags.EndEllipsis);
-                if (HasDropDown) DrawArrow(g, h.Width / 2, h.Height - 5, color);
+                using (var b = new SolidBrush(color))
+                using (var f = new StringFormat { Alignment = StringAlignment.Center, Trimming = StringTrimming.EllipsisWord, FormatFlags = StringFormatFlags.LineLimit })
+                    g.DrawString(Text, h.Font, b, new RectangleF(1, 37, h.Width - 2, 2 * Ribbon.LineHeight(h.Font) + 1), f);
+                if (HasDropDown) DrawArrow(g, h.Width / 2, h.Height - 4, color);
                 return;
             }
             int x = 3, arrow = HasDropDown ? 10 : 0;
@@ -431,14 +440,15 @@ namespace System.Windows.Forms
 
         internal override void HostClicked(ItemHost h, Point p)
         {
-            bool onArrow = h.Mode == RibbonElementSizeMode.Large ? p.Y > 52 : p.X > h.Width - 12;
+            bool onArrow = h.Mode == RibbonElementSizeMode.Large ? p.Y > h.Height - 12 : p.X > h.Width - 12;
             if (HasDropDown && (_style != RibbonButtonStyle.SplitDropDown || onArrow)) ShowDropDown(h);
             else PerformClick();
         }
 
         void ShowDropDown(Control h)
         {
-            var menu = new ContextMenuStrip();
+            var menu = _menu ?? (_menu = new ContextMenuStrip());
+            menu.Items.Clear();
             foreach (var it in DropDownItems) if (it.Visible) it.AddToMenu(menu.Items);
             if (menu.Items.Count == 0) return;
             switch (_arrow)
@@ -471,7 +481,7 @@ namespace System.Windows.Forms
 
     public class RibbonSeparator : RibbonItem
     {
-        internal override Size Measure(ItemHost h) => new Size(6, h.Mode == RibbonElementSizeMode.Large ? 66 : 22);
+        internal override Size Measure(ItemHost h) => new Size(6, h.Mode == RibbonElementSizeMode.Large ? Ribbon.LargeHeight(h.Font) : 22);
         internal override void Draw(Graphics g, ItemHost h) => g.DrawLine(Pens.LightGray, 3, 3, 3, h.Height - 4);
         internal override void HostClicked(ItemHost h, Point p) { }
         internal override void AddToMenu(ToolStripItemCollection items) => items.Add(new ToolStripSeparator());

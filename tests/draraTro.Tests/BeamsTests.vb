@@ -1,0 +1,267 @@
+Imports draraTro
+
+''' <summary>
+''' Vigas: diseño de secciones (NSR-10 / ACI 318) contra cálculos a mano, y los trabajos de la viga
+''' actual por el código del programa: selección desde la cinta, refuerzo, resistencias,
+''' historial, eliminación y dibujo DXF. Unidades internas: m, mm en las secciones, tf y tf·m.
+''' </summary>
+Public Class BeamsTests
+
+    Private Shared ReadOnly Areas() As Double = {0, 0, 0.32, 0.71, 1.29, 1.99, 2.84, 3.87, 5.1}
+
+    Private Shared Sub Preparar()
+        For i = 0 To 10
+            Interaction_diagram_code.IDUnitsConv(i) = 1
+            Interaction_diagram_code.IDUnits(i) = "m"
+        Next
+        ColumnsModule.SysVar(12) = 0.0095
+        ColumnsModule.SysVar(13) = 0.05
+        Dim S = draraTro.My.MyProject.Forms.Settings
+        S.RecubrimientoVigasTXT.Value = 0.04D
+        S.FyTB.Value = 420
+        S.phi1TB.Value = 0.75D
+        S.CB_DMO.Checked = True
+        S.DG.Rows.Clear()
+        For i = 0 To 8
+            S.DG.Rows.Add(i, "#" & i, Areas(i), 0.5, 0.4, 0.2, 0.15, 0.25, 0.3)
+        Next
+    End Sub
+
+    ''' <summary>Viga "V-1" del piso "P1" como la crea CrearViga2: apoyos de 0.4 m, luz 5 m, 0.3 x 0.5 m, f'c 21.</summary>
+    Private Shared Sub CrearVigaDeUnVano()
+        ColumnsModule.Num_Combos(2) = 4
+        ReDim BeamsModule.Av_Beams(25, 1)
+        BeamsModule.DisBeams = New Object(33, 0) {}
+        Dim Once As String = String.Join(",", Enumerable.Repeat("1", 11))
+        Dim Fila() As String = {":::", "V-1", "CUSTOM1", "P1", "CUSTOM1", "", "0.4,5,0.4", ",0.3,", ",0.5,", "", "", ",21,", "", "",
+                                String.Join(",", Enumerable.Repeat("-1", 11)), Once, Once, Once}
+        For r = 0 To 25
+            BeamsModule.Av_Beams(r, 1) = If(r <= 17, Fila(r), Once)
+        Next
+        Dim F = draraTro.My.MyProject.Forms.FormularioPpal
+        F.RibbonPisoViga.TextBoxText = "P1"
+        F.RibbonVigaActual.TextBoxText = "V-1"
+    End Sub
+
+    ''' <summary>
+    ''' b 300, d 450, f'c 21, fy 420, As 1520 mm²: a = 638 400/5355 = 119.2, c = 140.25, εt = 0.0066
+    ''' → φ 0.90; Mn = 638 400·(450 − 59.6) = 249.2·10⁶ N·mm, φMn = 22.43 tf·m. As 4000 mm² no fluye:
+    ''' 4551.75·c² + 2.4·10⁶·c − 1.08·10⁹ = 0 → c = 290.2, εt = 0.00165 &lt; εy → φ 0.65, φMn = 28.05.
+    ''' </summary>
+    <Fact>
+    Public Sub Flexion_BloqueRectangularYFactorPhi()
+        Dim Mn() As Double = BeamsModule.BeamMnResistance(300, 450, 50, 420, 200000, 21, 1520, 0, 0.003)
+        Assert.Equal(140.3, Mn(1), 1)
+        Assert.Equal(249.2, Mn(0) / 1000000.0, 1)
+        Assert.Equal(22.43, BeamsModule.BeamMuResistance(300, 450, 50, 420, 200000, 21, 1520, 0, 0.003), 2)
+        Mn = BeamsModule.BeamMnResistance(300, 450, 50, 420, 200000, 21, 4000, 0, 0.003)
+        Assert.Equal(290.2, Mn(1), 1)
+        Assert.Equal(28.05, BeamsModule.BeamMuResistance(300, 450, 50, 420, 200000, 21, 4000, 0, 0.003), 2)
+        ' f'c 35: β1 = 0.85 − 0.05·7/7 = 0.80; con f'c 70 no baja de 0.65.
+        Assert.Equal(0.8, BeamsModule.Beta1Viga(35), 3)
+        Assert.Equal(0.65, BeamsModule.Beta1Viga(70), 3)
+        ' El acero requerido para φMn = 22.43 tf·m devuelve los 1520 mm².
+        Assert.Equal(1520, BeamsModule.AceroRequeridoViga(22.43, 300, 450, 21, 420), 0)
+    End Sub
+
+    ''' <summary>
+    ''' b 300, d 450, f'c 21: Vc = 0.17·√21·300·450 = 105 170 N. 2 ramas #3 (1.42 cm²) a 0.15 m:
+    ''' Vs = 142·420·450/150 = 178 920 N; φ 0.75 → 21.31 tf. Con la mitad de los estribos a torsión,
+    ''' Vs = 89 460 → 14.60 tf. Vs se limita a 0.66·√21·300·450 = 408 300 N → φVs = 30.62 tf.
+    ''' </summary>
+    <Fact>
+    Public Sub Cortante_VcMasVsYLimite()
+        Assert.Equal(21.31, BeamsModule.BeamShearResistance(300, 450, 420, 21, 1.42, 0.15, 0.75, 0.75, 1), 2)
+        Assert.Equal(14.6, BeamsModule.BeamShearResistance(300, 450, 420, 21, 1.42, 0.15, 0.75, 0.75, 0.5), 2)
+        Assert.Equal(7.89, BeamsModule.BeamShearResistance(300, 450, 420, 21, 0, 100, 0, 0.75, 1), 2)
+        Assert.Equal(30.62, BeamsModule.BeamShearResistance(300, 450, 420, 21, 10, 0.1, 0.75, 0, 1), 2)
+    End Sub
+
+    ''' <summary>
+    ''' 300 x 500, recubrimiento 40 mm + medio estribo 4.75: x1 = 210.5, y1 = 410.5, Aoh = 86 410,
+    ''' Ao = 73 449, ph = 1242. At 71 mm² a 150 mm: 2·Ao·At·fy/s = 29.2·10⁶; Al 516 mm²:
+    ''' 2·Ao·Al·fy/ph = 25.6·10⁶ (gobierna) → φTn = 0.75·25.6·10⁶ = 1.92 tf·m.
+    ''' </summary>
+    <Fact>
+    Public Sub Torsion_EstriboCerradoYLongitudinal()
+        Preparar()
+        Dim g() As Double = BeamsModule.BeamTorsionResistance_Alpha(300, 500, 516, 71, 150, 21, 420)
+        Assert.Equal(86410, g(2), 0)
+        Assert.Equal(1242, g(3), 0)
+        Assert.Equal(1.92, BeamsModule.BeamTorsionResistance_1(300, 500, 516, 71, 150, 21, 420), 2)
+        Assert.Equal(2.19, BeamsModule.BeamTorsionResistance_1(300, 500, 5000, 71, 150, 21, 420), 2)
+        Assert.Equal(0, BeamsModule.BeamTorsionResistance_1(300, 500, 516, 71, 0, 21, 420))
+    End Sub
+
+    ''' <summary>
+    ''' DES (C.21.5.4.2): Vc = 0 en el vano cuando el cortante sísmico es al menos la mitad del máximo
+    ''' de diseño. DMO (C.9.3.4 a): 3#8 arriba y abajo (As 1530 mm², d 430) dan Mn ≈ 245·10⁶ N·mm en
+    ''' cada extremo; con estribos 2#3 a 0.30, Vn = 100 500 + 85 480 N = 18.6 tf. Luz de 1 m:
+    ''' Vp = 2·245·10⁶/1000 ≈ 49 tf > Vn → φ = 0.60; luz de 5 m: Vp ≈ 9.8 tf → φ = 0.75.
+    ''' </summary>
+    <Fact>
+    Public Sub FactoresDeCortante_VcNuloEnDESYPhiPorCapacidad()
+        Preparar()
+        CrearVigaDeUnVano()
+        Dim F = draraTro.My.MyProject.Forms.FormularioPpal
+        Dim S = draraTro.My.MyProject.Forms.Settings
+        EQ_Select.SeismicSpecial_Viga = {0, 0, 1, 2, 3, 0}
+        For c = 0 To 10
+            F.SolicitacionesVigasDG_ENV.Rows(3).Cells(c).Value = 10
+            F.SolicitacionesVigasDG.Rows(6).Cells(c).Value = 6
+        Next
+        S.CB_DES.Checked = True
+        Assert.Equal({0.75, 0.01}, BeamsModule.ShearPhiBeams(1, 5, 300, 430, 21, 420))
+        For c = 0 To 10
+            F.SolicitacionesVigasDG.Rows(6).Cells(c).Value = 4
+        Next
+        Assert.Equal({0.75, 0.75}, BeamsModule.ShearPhiBeams(1, 5, 300, 430, 21, 420))
+
+        S.CB_DMO.Checked = True
+        F.RefuerzoColocadoDG.Rows.Add(3, 8, 5.7, 0.05, "0", "0", "Inferior", 1, 1, 0)
+        F.RefuerzoColocadoDG.Rows.Add(3, 8, 5.7, 0.05, "0", "0", "Superior", 1, 1, 0)
+        F.EstribosVigasDG.Rows.Add(17, 3, 0.3, 2, 3, 0.45, "Borde", 5.25, 0)
+        Assert.Equal({0.6, 0.6}, BeamsModule.ShearPhiBeams(1, 1, 300, 430, 21, 420))
+        Assert.Equal({0.75, 0.75}, BeamsModule.ShearPhiBeams(1, 5, 300, 430, 21, 420))
+    End Sub
+
+    ''' <summary>
+    ''' La viga elegida en la cinta llena las grillas; el refuerzo se guarda en Av_Beams y da las
+    ''' resistencias. Centro del vano (x 2.9): 3#6 abajo, As 852 mm² a 59.0 mm, d = 441:
+    ''' φMn ≈ 0.9·852·420·(441 − 33.4) = 13.1 tf·m. Estribos 2#3 a 0.20: d = 430, Vc = 100 500 N,
+    ''' Vs = 128 230 N, φ(Vc + Vs) = 17.15 tf.
+    ''' </summary>
+    <Fact>
+    Public Sub VigaActual_SeleccionRefuerzoYResistencias()
+        Preparar()
+        CrearVigaDeUnVano()
+        Dim F = draraTro.My.MyProject.Forms.FormularioPpal
+        Assert.Equal(1, BeamsModule.BeamIndex)
+        Assert.Equal(3, F.BeamGeomDG.ColumnCount)
+        Assert.Equal(0.3, CDbl(F.BeamGeomDG.Rows(1).Cells(1).Value))
+        Assert.Equal(21, CDbl(F.BeamGeomDG.Rows(5).Cells(1).Value))
+        Assert.Equal(-1, CDbl(F.SolicitacionesVigasDG_ENV.Rows(1).Cells(10).Value))
+
+        F.RefuerzoColocadoDG.Rows.Add(3, 6, 5.0, 0.4, "0", "0", "Inferior", 1, 1, 0)
+        F.RefuerzoColocadoDG.Rows.Add(2, 5, 5.8, 0, "0", "0", "Superior", 1, 1, 0)
+        F.EstribosVigasDG.Rows.Add(20, 3, 0.2, 2, 3, 0.45, "Borde", 4.25, 0)
+        BeamsModule.WriteBeamGeom()
+        Assert.Equal("3,6,5,0.4,0,0,Inferior,1,1,0,2,5,5.8,0,0,0,Superior,1,1,0", BeamsModule.Av_Beams(12, 1))
+        Assert.Equal("20,3,0.2,2,3,0.45,Borde,4.25,0", BeamsModule.Av_Beams(13, 1))
+
+        Dim Inferior() As Double = BeamsModule.GetBottomSteel(2.9)
+        Assert.Equal(3, Inferior(0))
+        Assert.Equal(852, Inferior(1), 3)
+        Assert.Equal(59.0, Inferior(2), 1)
+        Assert.True(Double.IsNaN(BeamsModule.GetTopSteel(6)(2)))
+
+        BeamsModule.RefreshAllBeam()
+        Dim Mu As Double = Double.NaN
+        For j = 1 To BeamsModule.BeamMuBottom.GetUpperBound(0)
+            If Math.Abs(BeamsModule.BeamMuBottom(j, 1) - 2.9) < 0.001 Then Mu = BeamsModule.BeamMuBottom(j, 2)
+        Next
+        Assert.InRange(Mu, 13.0, 13.4)
+        Dim Vmax As Double = 0
+        For j = 1 To BeamsModule.BeamVu.GetUpperBound(0)
+            Vmax = Math.Max(Vmax, BeamsModule.BeamVu(j, 2))
+        Next
+        Assert.Equal(17.15, Vmax, 1)
+
+        ' Se vuelve a leer de Av_Beams al elegir la viga otra vez.
+        F.RibbonVigaActual.TextBoxText = ""
+        F.RibbonVigaActual.TextBoxText = "V-1"
+        Assert.Equal(2, F.RefuerzoColocadoDG.RowCount - If(F.RefuerzoColocadoDG.AllowUserToAddRows, 1, 0))
+    End Sub
+
+    ''' <summary>Cambios_Beam guarda el estado; Deshacer_Beam lo restituye y Rehacer_Beam vuelve al cambio.</summary>
+    <Fact>
+    Public Sub Historial_DeshacerYRehacer()
+        Preparar()
+        CrearVigaDeUnVano()
+        BeamsModule.UndoB = New Object(0) {}
+        BeamsModule.CurrentUndo_Beam = 0
+        BeamsModule.Cambios_Beam()
+        BeamsModule.Av_Beams(6, 1) = "0.4,6,0.4"
+        BeamsModule.Deshacer_Beam()
+        Assert.Equal("0.4,5,0.4", BeamsModule.Av_Beams(6, 1))
+        BeamsModule.Rehacer_Beam()
+        Assert.Equal("0.4,6,0.4", BeamsModule.Av_Beams(6, 1))
+    End Sub
+
+    ''' <summary>DeleteBeam quita la columna de Av_Beams y deja libres sus tramos en DisBeams.</summary>
+    <Fact>
+    Public Sub EliminarViga_LiberaSusTramos()
+        Preparar()
+        CrearVigaDeUnVano()
+        BeamsModule.DisBeams = New Object(33, 1) {}
+        BeamsModule.DisBeams(1, 0) = "CUSTOM1" : BeamsModule.DisBeams(2, 0) = "P1" : BeamsModule.DisBeams(33, 0) = 1
+        BeamsModule.DisBeams(1, 1) = "CUSTOM1" : BeamsModule.DisBeams(2, 1) = "P2" : BeamsModule.DisBeams(33, 1) = 1
+        BeamsModule.DeleteBeam(BeamsModule.Av_Beams, False, 1)
+        Assert.Equal(0, BeamsModule.Av_Beams.GetUpperBound(1))
+        Assert.Equal(0, CInt(BeamsModule.DisBeams(33, 0)))
+        Assert.Equal(1, CInt(BeamsModule.DisBeams(33, 1)))
+    End Sub
+
+    ''' <summary>La sección a mitad del vano ubica las 3 barras inferiores y las 2 superiores, y el estribo cerrado.</summary>
+    <Fact>
+    Public Sub SeccionTransversal_BarrasYEstribo()
+        Preparar()
+        CrearVigaDeUnVano()
+        Dim F = draraTro.My.MyProject.Forms
+        F.FormularioPpal.RefuerzoColocadoDG.Rows.Add(3, 6, 5.0, 0.4, "0", "0", "Inferior", 1, 1, 0)
+        F.FormularioPpal.RefuerzoColocadoDG.Rows.Add(2, 5, 5.8, 0, "0", "0", "Superior", 1, 1, 0)
+        F.FormularioPpal.EstribosVigasDG.Rows.Add(20, 3, 0.2, 2, 3, 0.45, "Borde", 4.25, 0)
+        F.BeamSection.DrawSection(2.9, 0.3, 0.5, 1)
+        Assert.Equal("1", F.BeamSection.BeamSectionHookCoordinates(0))
+        Assert.Equal(6, F.BeamSection.BeamSectionBarCoordinates.Length)
+        Assert.Contains(F.BeamSection.BeamSectionBarCoordinates, Function(p) p = "0.059,0.059")
+    End Sub
+
+    ''' <summary>Los pasos de dibujo de PrintDXFBeams dejan en el DXF la caja de la viga, las barras (#6, #5) y los estribos (#3).</summary>
+    <Fact>
+    Public Sub DibujoDXF_DeLaVigaActual()
+        Preparar()
+        CrearVigaDeUnVano()
+        Dim F = draraTro.My.MyProject.Forms.FormularioPpal
+        F.RefuerzoColocadoDG.Rows.Add(3, 6, 5.0, 0.4, "0", "0", "Inferior", 1, 1, 0)
+        F.RefuerzoColocadoDG.Rows.Add(2, 5, 5.8, 0, "0", "0", "Superior", 1, 1, 0)
+        F.EstribosVigasDG.Rows.Add(20, 3, 0.2, 2, 3, 0.45, "Borde", 4.25, 0)
+        BeamsModule.WriteBeamGeom()
+        ColumnsModule.DxfEntities.Clear()
+        BeamDrawing.DrawBeamBoxAndSupports(0, 0)
+        BeamDrawing.DrawBeamLongReinf(0, 0, False)
+        BeamDrawing.DrawBeamLongReinf(0, 0, True)
+        BeamDrawing.StirrupDraw(0, 0)
+        Dim Dxf As String = ColumnsModule.DxfEntities.Text
+        Assert.Contains("LINE", Dxf)
+        Assert.Contains("#6", Dxf)
+        Assert.Contains("#5", Dxf)
+        Assert.Contains("#3", Dxf)
+    End Sub
+
+    ''' <summary>
+    ''' Análisis de la viga de un vano (luz entre ejes 5.4 m, apoyos articulados) con D = 2 y L = 1
+    ''' tf/m en la combinación 1.2D + 1.6L: w = 4 tf/m, M centro = 4·5.4²/8 = 14.58 tf·m,
+    ''' V apoyo = 4·5.4/2 = 10.8 tf.
+    ''' </summary>
+    <Fact>
+    Public Sub Analisis_VigaSimplementeApoyada()
+        Preparar()
+        CrearVigaDeUnVano()
+        Dim A = draraTro.My.MyProject.Forms.BeamAnalisys
+        A.Show()
+        System.Windows.Forms.Application.DoEvents()
+        Try
+            Assert.Equal(1, A.DG1.RowCount)
+            A.DG1.Rows(0).Cells(1).Value = 2
+            A.DG1.Rows(0).Cells(2).Value = 1
+            A.Run(1)
+            Dim fm = BeamAnalisys.fm
+            Assert.Equal(14.58, Math.Abs(DirectCast(fm.Elements(5), devDept.Eyeshot.Fem.Beam2D).BendingMoment(0)) / 10000, 2)
+            Assert.Equal(10.8, Math.Abs(DirectCast(fm.Elements(0), devDept.Eyeshot.Fem.Beam2D).ShearForce(0)) / 10000, 2)
+        Finally
+            A.Close()
+        End Try
+    End Sub
+
+End Class

@@ -1,0 +1,218 @@
+Imports draraTro
+Imports devDept.Geometry
+Imports System.Windows.Forms
+
+''' <summary>
+''' Cantidades de acero, cimentaciones (presión del suelo, dimensionado, combinaciones de
+''' servicio), modelador de estructura y vista 3D, por el código del programa. Unidades: m, tonf.
+''' </summary>
+Public Class QuantitiesFoundationsTests
+
+    Private Shared ReadOnly Areas() As Double = {0, 0, 0.32, 0.71, 1.29, 1.99, 2.84}
+
+    ''' <summary>Tabla de barras: área (cm²), Ld tracción 0.5 m, ganchos 0.2 / 0.15 / 0.25 m.</summary>
+    Private Shared Sub Preparar()
+        Unidades()
+        Dim S = draraTro.My.MyProject.Forms.Settings
+        S.DG.Rows.Clear()
+        For i = 0 To 6
+            S.DG.Rows.Add(i, "#" & i, Areas(i), 0.5, 0.4, 0.2, 0.15, 0.25, 0.3)
+        Next
+        S.SuplementarioMaxUD.Value = 12
+    End Sub
+
+    Private Shared Sub Unidades()
+        For i = 0 To 10
+            Interaction_diagram_code.IDUnitsConv(i) = 1
+        Next
+    End Sub
+
+    ''' <summary>Columna "C1" con un tramo de 3 m, 4 casos de carga y barras longitudinales.</summary>
+    Private Shared Sub CrearColumna()
+        ReDim ColumnsModule.Av_Vertical(ColumnsModule.AvLimit, 0)
+        ColumnsModule.Av_Vertical(3, 0) = "C1"
+        ColumnsModule.Av_Vertical(6, 0) = "0,2.5,0.5"
+        ColumnsModule.Av_Vertical(8, 0) = "1"
+        ColumnsModule.Av_Vertical(9, 0) = "1"
+        ColumnsModule.Av_Vertical(11, 0) = "Concrete Rectangular"
+        ColumnsModule.Av_Vertical(14, 0) = "40x50"
+        ColumnsModule.Av_Vertical(26, 0) = "2"
+        ColumnsModule.Av_Vertical(27, 0) = "3"
+        ' 4 #5 de 3.0 m y 2 #4 de 2.5 m (registros de 7 campos).
+        ColumnsModule.Av_Vertical(33, 0) = "4,5,3.0,0,90,90,0,2,4,2.5,0,0,0,0"
+        ' Casos DL, LL, EQx, EQy en la base: P, V2, V3, M2 (Mx), M3 (My).
+        ColumnsModule.Av_Vertical(40, 0) = "60,20,5,3_1,1,1,1"
+        ColumnsModule.Av_Vertical(41, 0) = "0,0,3,0"
+        ColumnsModule.Av_Vertical(42, 0) = "0,0,0,4"
+        ColumnsModule.Av_Vertical(44, 0) = "2,1,10,0"
+        ColumnsModule.Av_Vertical(45, 0) = "1,0.5,0,8"
+    End Sub
+
+    ''' <summary>
+    ''' Peso de las barras = área × 7850 × longitud × cantidad, redondeado por barra:
+    ''' 4 × round(1.99e-4·7850·3.0) = 4 × 4.69 = 18.76; 2 × round(1.29e-4·7850·2.5) = 2 × 2.53 = 5.06.
+    ''' </summary>
+    <Fact>
+    Public Sub PesoRefuerzoColumna_ContraConteoAMano()
+        Preparar()
+        CrearColumna()
+        Dim C As New CantidadElementos With {.TipoElemento = "Columna", .IndexOnly = 0}
+        Dim Total As Double = C.ObtenerCantidades()
+        Assert.Equal(18.76, CDbl(C.DG1.Rows(0).Cells(3).Value), 2)
+        Assert.Equal(5.06, CDbl(C.DG1.Rows(1).Cells(3).Value), 2)
+        Assert.Equal(23.82, CDbl(C.DG1.Rows(2).Cells(3).Value), 2)
+        Assert.True(Total >= 23.82 - 0.001)
+        ' Volumen: 0.4 × 0.5 × 3.0 = 0.6 m³.
+        Assert.Equal(0.6, C.VolumenConcreto(), 3)
+        ' El botón Actualizar de la cinta muestra el peso del elemento vertical actual.
+        Dim F = draraTro.My.MyProject.Forms.FormularioPpal
+        ColumnsModule.ColumnIndex = 0
+        BeamsModule.BeamIndex = -1
+        F.RibbonActualizarPeso_Click(F.RibbonActualizarPeso1, EventArgs.Empty)
+        Assert.StartsWith("23.82", F.RibbonPeso2.Text)
+    End Sub
+
+    ''' <summary>
+    ''' Suplementario de 15 m con máximo 12 m y traslapo 0.5 m: dos barras de (15 + 0.5)/2 = 7.75 m,
+    ''' la primera con el gancho inicial de 0.2 m; a 11 m cabe en una barra con los dos ganchos.
+    ''' </summary>
+    <Fact>
+    Public Sub Suplementario_SeParteConTraslapo()
+        Preparar()
+        Dim Supl = {"2", "4", "0.2", "90°", "NO", "0.2", "0"}
+        Dim C As New CantidadElementos
+        Assert.Equal(2, C.GetBarrasEnPlanta(Supl, "", 15))
+        Dim Barras = C.ObtenerSuplementario(Supl, "", 15, 10)
+        Assert.Equal(7.95, CDbl(Barras(2, 1)), 2)
+        Assert.Equal(7.75, CDbl(Barras(2, 2)), 2)
+        Assert.Equal(0.5, CDbl(Barras(7, 2)), 2)
+        Assert.Equal("L", CStr(Barras(3, 1)))
+        Assert.Equal(1, C.GetBarrasEnPlanta(Supl, "", 11))
+    End Sub
+
+    ''' <summary>
+    ''' Zapata 2 × 2, P = 100: dentro del núcleo q = 25·(1 + 6·0.2/2) = 40 y, biaxial, 25·(1 + 0.3 +
+    ''' 0.3) = 40; fuera (ex = 0.5) q = 2P/(3·Ly·(Lx/2 − e)) = 66.7 con 3·(Lx/2 − e) = 1.5 m en contacto;
+    ''' con la resultante fuera de la base, volcamiento.
+    ''' </summary>
+    <Fact>
+    Public Sub PresionSuelo_ContraResultadoAMano()
+        Assert.Equal(40, CimModule.FootingPressure(2, 2, 0.2, 0, 100, 0), 6)
+        Assert.Equal(10, CimModule.FootingPressure(2, 2, 0.2, 0, 100, 1), 6)
+        Assert.Equal(40, CimModule.FootingPressure(2, 2, 0.1, 0.1, 100, 0), 6)
+        Assert.InRange(CimModule.FootingPressure(2, 2, 0.5, 0, 100, 0), 66.0, 67.4)
+        Assert.InRange(CimModule.FootingPressure(2, 2, 0.5, 0, 100, 2), 0.74, 0.76)
+        Dim Biaxial = CimModule.FootingPressure(2, 2, 0.3, 0.3, 100, 0)
+        Assert.True(Biaxial > 25 * (1 + 0.9 + 0.9) * 0.99)
+        Assert.Equal(-1, CimModule.FootingPressure(2, 2, 1.0, 0, 100, 0))
+    End Sub
+
+    ''' <summary>
+    ''' P = 100, H = 0.5, Df = 1.5, qa = 20: peso 0.5·2.4 + 1.0·1.8 = 3 tonf/m², B² ≥ 100/17 →
+    ''' B = 2.45 m; un momento equilibrado por las vigas no cambia la presión.
+    ''' </summary>
+    <Fact>
+    Public Sub Zapata_DimensionadoYEquilibrio()
+        Dim Combos As New List(Of Double()) From {New Double() {1, 100, 0, 0, 0}}
+        Assert.Equal(2.45, CimModule.DimensionarZapata(0.5, 1.5, Combos, New List(Of Double) From {20}, 0, 0), 6)
+        Dim Filas = CimModule.PresionesZapata(2, 2, 0.5, 1.5, New List(Of Double()) From {New Double() {1, 100, 5, 0, 0}}, 5, 0)
+        Assert.Equal(112, Filas(0)(7), 6)
+        Assert.Equal(0, Filas(0)(5), 6)
+        Assert.Equal(28, Filas(0)(10), 6)
+    End Sub
+
+    ''' <summary>
+    ''' Pestaña de cimentación: zapata asignada con el registro por defecto de AsgnarCim y base 0;
+    ''' Aplicar la dimensiona con las combinaciones de servicio, revisa presiones y guarda B y L.
+    ''' </summary>
+    <Fact>
+    Public Sub Zapata_AplicarEnLaPestaña()
+        Preparar()
+        CrearColumna()
+        ColumnsModule.ColumnIndex = 0
+        CimModule.Zapatas = {"20,1.5,33"}
+        ColumnsModule.Av_Vertical(24, 0) = "Zapatas 0_21_21_0:False,0:False_0_2_3_0.45_6_0.3_2@0.15_2@0.15_2@0.15_2@0.15_0_0_0_2_3_0_0.05_" & CimModule.CimSoli(0)
+        CimModule.LoadServiceFactors_Fun()
+        Dim F = draraTro.My.MyProject.Forms.FormularioPpal
+        F.CargarCimentacion()
+        Dim Llamar = Sub(Nombre As String) GetType(FormularioPpal).GetMethod(Nombre, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(F, {Nothing, EventArgs.Empty})
+        Llamar("RestComboZAP_Click")
+        Assert.Equal(9, F.DGZ.RowCount)
+        Llamar("AplicarZap_Click")
+        Dim B As Double = F.BaseZapUD.Value
+        Assert.True(B >= 2.05)
+        Dim Registro = Split(CStr(ColumnsModule.Av_Vertical(24, 0)), "_")
+        Assert.Equal(B, Val(Registro(14)), 6)
+        Assert.Equal(B, Val(Registro(15)), 6)
+        ' D + L: P = 80 + B²·(0.45·2.4 + 1.05·1.8) con Mx = 3 y My = 1.5.
+        Dim Pz As Double = 80 + B * B * (0.45 * 2.4 + 1.05 * 1.8)
+        Assert.Equal(Math.Round(Pz, 3), CDbl(F.DGZ.Rows(0).Cells(7).Value), 3)
+        Assert.Equal(Math.Round(CimModule.FootingPressure(B, B, 1.5 / Pz, 3 / Pz, Pz), 3), CDbl(F.DGZ.Rows(0).Cells(10).Value), 3)
+        Assert.Contains("Cumple", F.EsfuerzosZapLB.Text)
+    End Sub
+
+    ''' <summary>Servicio D + L y D + 0.7EQx en la base de la columna, con la tabla por defecto.</summary>
+    <Fact>
+    Public Sub CombinacionesServicio_DesdeCasosDeLaBase()
+        CrearColumna()
+        CimModule.LoadServiceFactors_Fun()
+        Dim Combos = CimModule.CombinacionesServicio(0)
+        Assert.Equal(9, Combos.Count)
+        Assert.Equal(80, Combos(0)(1), 6)     ' 60 + 20
+        Assert.Equal(3, Combos(0)(2), 6)      ' Mx 2 + 1
+        Assert.Equal(63.5, Combos(1)(1), 6)   ' 60 + 0.7·5
+        Assert.Equal(9, Combos(1)(2), 6)      ' 2 + 0.7·10
+        Assert.Equal(2.1, Combos(1)(4), 6)    ' V 0.7·3
+    End Sub
+
+    ''' <summary>
+    ''' Modelador: "addbeam" con dos puntos escritos agrega la viga a DisBeams y su eje al modelo;
+    ''' la vista 3D de la estructura tiene un sólido por viga y por tramo de columna.
+    ''' </summary>
+    <Fact>
+    Public Sub Modelador_AgregaVigaY_Vista3D()
+        Unidades()
+        CrearColumna()
+        BeamsModule.DisBeams = New Object(33, 0) {}
+        Dim F = draraTro.My.MyProject.Forms.FormularioPpal
+        F.MyModel1.Entities.Clear()
+        PlanStructureModule.ComandoEstructura = "addbeam"
+        For Each P In {New Point3D(0, 0, 3), New Point3D(5, 0, 3), New Point3D(5, 0, 3), New Point3D(5, 4, 3), New Point3D(0, 0, 3), New Point3D(0, 4, 3)}
+            PlanStructureModule.PointSpecified = P
+            F.MyModel1.VirtualLeftClick()
+        Next
+        Assert.Equal(2, UBound(BeamsModule.DisBeams, 2))
+        Assert.Equal(5.0, CDbl(BeamsModule.DisBeams(3, 0)), 6)
+        Assert.Equal(4.0, CDbl(BeamsModule.DisBeams(24, 1)), 6)
+        Assert.Equal(3, F.MyModel1.Entities.Count)
+        Assert.Equal("Beam", CStr(F.MyModel1.Entities(0).XData(1).Value))
+        F.Vista3DEstructura(F.MyModel1)
+        Assert.Equal(4, F.MyModel1.Entities.OfType(Of devDept.Eyeshot.Entities.Mesh).Count())
+    End Sub
+
+    ''' <summary>
+    ''' Consola: un comando desconocido se informa; "setvalue;i" pendiente asigna el valor escrito a
+    ''' SysVar(i) y "cnl" lo cancela.
+    ''' </summary>
+    <Fact>
+    Public Sub Consola_ComandosYAsignacionDeVariables()
+        Dim Antes = ColumnsModule.SysVar(3)
+        Dim C As New ConsolaForm
+        Dim Texto As New RichTextBox
+        Dim Enter = Sub(Linea As String)
+                        Texto.AppendText(vbLf & Linea)
+                        C.RTB_KeyDown(Texto, New KeyEventArgs(Keys.Enter))
+                    End Sub
+        Enter("xyz")
+        Assert.Contains("Comando no reconocido", Texto.Text)
+        C.lastline2 = "setvalue;3"
+        Enter("0.07")
+        Assert.Equal("0.07", CStr(ColumnsModule.SysVar(3)))
+        Assert.Equal("", C.lastline2)
+        C.lastline2 = "setvalue;3"
+        Enter("cnl")
+        Assert.Equal("0.07", CStr(ColumnsModule.SysVar(3)))
+        Assert.Contains("Cancelado", Texto.Text)
+        ColumnsModule.SysVar(3) = Antes
+    End Sub
+End Class
