@@ -91,7 +91,7 @@ Partial Module BeamsModule
         Dim SeleccionComponentes As New ArrayList
         Dim pisoselect As New ArrayList
 
-        ' VigasDelRango must already exist. It is rebuilt on every call.
+        ' VigasDelRango is rebuilt on every call.
         VigasDelRango.Clear()
         For i = 0 To UBound(MultiSelectionBeams.SeleccionPisoMultiple_Vals)
             If MultiSelectionBeams.SeleccionPisoMultiple_Vals(i) = 1 Then

@@ -16,7 +16,8 @@ Public Class CrearColumnas
             DialogResult = DialogResult.None
             Exit Sub
         End If
-        For i = 0 To UBound(Av_Vertical, 2)
+        'Sin elementos Av_Vertical aún no tiene sus filas
+        For i = 0 To If(UBound(Av_Vertical, 1) >= 3, UBound(Av_Vertical, 2), -1)
             If CStr(Av_Vertical(3, i)) = NombreCol Then
                 MsgBox("Ya existe un elemento con el nombre " & NombreCol, vbExclamation)
                 DialogResult = DialogResult.None

@@ -58,7 +58,7 @@ Public Class EQ_Select
         Dim Especiales() As ComboBox = {Nothing, VivaCB, MuertaCB, SismoXCB, SismoYCB}
         For k = 1 To 4
             For i = 0 To n - 1
-                Especiales(k).Items.Add(Nom(i))
+                Especiales(k).Items.Add(Nom(i) & "")
             Next
             If Arr(1) IsNot Nothing AndAlso UBound(Arr(1)) >= k AndAlso Arr(1)(k) < n Then Especiales(k).SelectedIndex = Arr(1)(k)
         Next

@@ -100,7 +100,7 @@ Partial Public Class FormularioPpal
 
                     Using wb As New WebClient()
                         wb.Proxy = Nothing
-                        wb.DownloadFile(Accesovb.CloudFiles(1, index), "CloudFile1.EXC")
+                        wb.DownloadFile(Accesovb.CloudFiles(1, index), Application.StartupPath & "\CloudFile1.EXC")
                     End Using
                     OpenSavedFile = Application.StartupPath & "\" & "CloudFile1.EXC"
 
@@ -119,14 +119,14 @@ Partial Public Class FormularioPpal
                 ElseIf System.IO.Path.GetExtension(Accesovb.CloudFiles(3, index)) = ".pdf" Then
                     Using wb As New WebClient()
                         wb.Proxy = Nothing
-                        wb.DownloadFile(Accesovb.CloudFiles(1, index), "PdfFile1.pdf")
+                        wb.DownloadFile(Accesovb.CloudFiles(1, index), Application.StartupPath & "\PdfFile1.pdf")
                     End Using
                     Process.Start(Application.StartupPath & "\" & "PdfFile1.pdf")
                 ElseIf System.IO.Path.GetExtension(Accesovb.CloudFiles(3, index)) = ".dwg" Or System.IO.Path.GetExtension(Accesovb.CloudFiles(3, index)) = ".dxf" Then
                     Dim extension As String = System.IO.Path.GetExtension(Accesovb.CloudFiles(3, index))
                     Using wb As New WebClient()
                         wb.Proxy = Nothing
-                        wb.DownloadFile(Accesovb.CloudFiles(1, index), "DrawingFile1" & extension)
+                        wb.DownloadFile(Accesovb.CloudFiles(1, index), Application.StartupPath & "\DrawingFile1" & extension)
                     End Using
 
                     Dim OpenDrawing As New DraftingDemo.Form1
@@ -188,7 +188,7 @@ Partial Public Class FormularioPpal
                     Next
 
                     Dim url As String = Accesovb.CloudFiles(1, index2)
-                    Dim Direccion As String = SpEmailP(0)
+                    Dim Direccion As String = Application.StartupPath & "\" & SpEmailP(0)
                     ServicePointManager.SecurityProtocol = SecurityProtocolType.Tls12
 
                     Using wb As New WebClient()
@@ -278,7 +278,7 @@ Partial Public Class FormularioPpal
                                     Dim TEMP() As String = Split(Accesovb.CloudFiles(3, i), SpEmailP(1))
                                     If TEMP(1) = SpEmailP(0) Then
                                         Dim url As String = Accesovb.CloudFiles(1, i)
-                                        Dim Direccion As String = SpEmailP(0)
+                                        Dim Direccion As String = Application.StartupPath & "\" & SpEmailP(0)
                                         ServicePointManager.SecurityProtocol = SecurityProtocolType.Tls12
 
                                         Using wb As New WebClient()

@@ -1688,14 +1688,17 @@ Partial Class FormularioPpal
         'RibbonButtonDownload
         '
         Me.RibbonButtonDownload.Text = "Descargar"
+        Me.RibbonButtonDownload.Name = "RibbonButtonDownload"
         '
         'RibbonButtonAbrirCloud
         '
         Me.RibbonButtonAbrirCloud.Text = "Abrir"
+        Me.RibbonButtonAbrirCloud.Name = "RibbonButtonAbrirCloud"
         '
         'RibbonButtonDeleteCloud
         '
         Me.RibbonButtonDeleteCloud.Text = "Eliminar"
+        Me.RibbonButtonDeleteCloud.Name = "RibbonButtonDeleteCloud"
         '
         'RibbonButtonShare
         '
@@ -1707,6 +1710,7 @@ Partial Class FormularioPpal
         'RibbonButtonUpload
         '
         Me.RibbonButtonUpload.Text = "Subir"
+        Me.RibbonButtonUpload.Name = "RibbonButtonUpload"
         '
         'RibbonButtonRefreshCloud
         '

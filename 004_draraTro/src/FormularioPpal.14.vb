@@ -18,7 +18,7 @@ Partial Public Class FormularioPpal
 
     Private Sub FormularioPpal_Shown(sender As Object, e As EventArgs) Handles Me.Shown
         Settings.CargarConfiguracionInicial()
-        RibbonVersionLabel.Text = "Versión " & Application.ProductVersion
+        RibbonVersionLabel.Text = "Versión " & My.Application.Info.Version.ToString()
         ColumnStatusLabel.Text = "Listo"
     End Sub
 
@@ -106,7 +106,7 @@ Partial Public Class FormularioPpal
     End Sub
 
     Private Sub RibbonVersion_Click(sender As Object, e As EventArgs) Handles RibbonVersion.Click
-        MsgBox("Versión " & Application.ProductVersion, MsgBoxStyle.Information)
+        MsgBox("Versión " & My.Application.Info.Version.ToString(), MsgBoxStyle.Information)
     End Sub
 
     ''' <summary>

@@ -261,6 +261,8 @@ Partial Public Class FormularioPpal
 
             'Calcular coordenadas de las barras con empalmes
             ReDim BarrasVigas(0)
+            ' Posiciones de los textos agrupadas por cara y renglón (las mismas del dibujo DXF).
+            FixTextPosition(RefuerzoColocadoDG, 6, 7)
             Me.UbicacionInferiorToolStripMenuItem.Checked = False
             Me.UbicacionSuperiorToolStripMenuItem.Checked = False
 

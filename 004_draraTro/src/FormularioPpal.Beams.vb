@@ -535,6 +535,111 @@ Partial Public Class FormularioPpal
         RefreshAllBeam()
     End Sub
 
+    ''' <summary>Agrega una barra con los valores de la cinta (cantidad, barra, cara, renglón, fila, abscisas).</summary>
+    Private Sub AgregarBarra_Click(sender As Object, e As EventArgs) Handles AddBeamR.Click
+        If BeamIndex < 0 Then Exit Sub
+        GetBeamLenght()
+        Dim X0 As Double = Abscisa1.Value / IDUnitsConv(0), X1 As Double = Abscisa2.Value / IDUnitsConv(0)
+        If X1 <= X0 Then X0 = 0.05 : X1 = BeamLenght - 0.05
+        Cambios_Beam()
+        RefuerzoColocadoDG.Rows.Add(Math.Max(1, CantidadUD.Value), If(BarraUD.SelectedIndex > 0, BarraUD.SelectedIndex, 4), Math.Round((X1 - X0) * IDUnitsConv(8), 3), Math.Round(X0 * IDUnitsConv(0), 3),
+                                    "0", "0", If(SuperiorRB.Checked, "Superior", "Inferior"), Math.Max(1, RenglonBeamUpDown.Value), Math.Max(1, FilaRBeamUpDown.Value), If(UseRLTorsionCB.Checked, 1, 0))
+        RefuerzoColocadoDG.CurrentCell = RefuerzoColocadoDG.Rows(RefuerzoColocadoDG.RowCount - 1).Cells(0)
+        WriteBeamGeom()
+        RefreshAllBeam()
+    End Sub
+
+    Private Sub EliminarBarra_Click(sender As Object, e As EventArgs) Handles RemoveBeamR.Click, RemoveBeamBarTS.Click
+        Dim i As Integer = FilaBarra()
+        If i < 0 Then Exit Sub
+        Cambios_Beam()
+        RefuerzoColocadoDG.Rows.RemoveAt(i)
+        If RefuerzoColocadoDG.RowCount > 0 Then RefuerzoColocadoDG.CurrentCell = RefuerzoColocadoDG.Rows(Math.Min(i, RefuerzoColocadoDG.RowCount - 1)).Cells(0)
+        WriteBeamGeom()
+        RefreshAllBeam()
+    End Sub
+
+    ''' <summary>Copia la barra actual en el renglón siguiente.</summary>
+    Private Sub DuplicarBarra_Click(sender As Object, e As EventArgs) Handles DuplicarToolStripMenuItem.Click
+        Dim i As Integer = FilaBarra()
+        If i < 0 Then Exit Sub
+        Cambios_Beam()
+        Dim Valores(9) As Object
+        For k = 0 To 9
+            Valores(k) = RefuerzoColocadoDG.Rows(i).Cells(k).Value
+        Next
+        Valores(7) = Math.Min(Val(Valores(7)) + 1, Settings.RenglonesUpDown.Value)
+        RefuerzoColocadoDG.Rows.Add(Valores)
+        RefuerzoColocadoDG.CurrentCell = RefuerzoColocadoDG.Rows(RefuerzoColocadoDG.RowCount - 1).Cells(0)
+        WriteBeamGeom()
+        RefreshAllBeam()
+    End Sub
+
+    ''' <summary>Centra la barra actual en el vano que contiene su punto medio, o la lleva a un extremo de la viga.</summary>
+    Private Sub UbicarBarra_Click(sender As Object, e As EventArgs) Handles CentrarToolStripMenuItem.Click, AnclarALaIzquierdaToolStripMenuItem.Click, AnclarALaDerechaToolStripMenuItem.Click
+        Dim i As Integer = FilaBarra()
+        If i < 0 Then Exit Sub
+        GetBeamLenght()
+        Dim Ganchos As Double = GanchosBarra(i)
+        Dim X0 As Double = RefuerzoColocadoDG.Rows(i).Cells(3).Value / IDUnitsConv(0)
+        Dim Recto As Double = RefuerzoColocadoDG.Rows(i).Cells(2).Value / IDUnitsConv(8) - Ganchos
+        Cambios_Beam()
+        If sender Is CentrarToolStripMenuItem Then
+            Dim Vano() As Double = VanoDe(X0 + Recto / 2)
+            RefuerzoColocadoDG.Rows(i).Cells(3).Value = Math.Round((Vano(0) + Vano(1) - Recto) / 2 * IDUnitsConv(0), 3)
+        ElseIf sender Is AnclarALaIzquierdaToolStripMenuItem Then
+            RefuerzoColocadoDG.Rows(i).Cells(3).Value = Math.Round(0.05 * IDUnitsConv(0), 3)
+            RefuerzoColocadoDG.Rows(i).Cells(2).Value = Math.Round((X0 + Recto - 0.05 + Ganchos) * IDUnitsConv(8), 3)
+        Else
+            RefuerzoColocadoDG.Rows(i).Cells(2).Value = Math.Round((BeamLenght - 0.05 - X0 + Ganchos) * IDUnitsConv(8), 3)
+        End If
+        WriteBeamGeom()
+        RefreshAllBeam()
+    End Sub
+
+    ''' <summary>Pone o quita el gancho de 90° en un extremo conservando el tramo recto de la barra.</summary>
+    Private Sub Gancho90Barra_Click(sender As Object, e As EventArgs) Handles Gancho90IzquierdoToolStripMenuItem.Click, Gancho90DerechoToolStripMenuItem.Click
+        Dim i As Integer = FilaBarra()
+        If i < 0 Then Exit Sub
+        Dim Celda As Integer = If(sender Is Gancho90IzquierdoToolStripMenuItem, 4, 5)
+        CambiarGancho(i, Celda, If(CStr(RefuerzoColocadoDG.Rows(i).Cells(Celda).Value) = "90", "0", "90"))
+    End Sub
+
+    Private Sub GanchoBarra_CheckedChanged(sender As Object, e As EventArgs) Handles Gancho1IzqRB.CheckedChanged, Gancho2IzqRB.CheckedChanged, Gancho3IzqRB.CheckedChanged, Gancho4IzqRB.CheckedChanged,
+                                                                                   Gancho1DerRB.CheckedChanged, Gancho2DerRB.CheckedChanged, Gancho3DerRB.CheckedChanged, Gancho4DerRB.CheckedChanged, Gancho5DerRB.CheckedChanged
+        Dim i As Integer = FilaBarra()
+        If DrawingRebar Or i < 0 Or Not sender.Checked Then Exit Sub
+        Dim Nombre As String = sender.Name
+        CambiarGancho(i, If(Nombre.Contains("Izq"), 4, 5), {"0", "90", "180", "Cabeza", "Mecánico"}(Val(Nombre.Substring(6, 1)) - 1))
+    End Sub
+
+    Private Sub CambiarGancho(i As Integer, Celda As Integer, Tipo As String)
+        If CStr(RefuerzoColocadoDG.Rows(i).Cells(Celda).Value) = Tipo Then Exit Sub
+        Dim Recto As Double = RefuerzoColocadoDG.Rows(i).Cells(2).Value / IDUnitsConv(8) - GanchosBarra(i)
+        Cambios_Beam()
+        RefuerzoColocadoDG.Rows(i).Cells(Celda).Value = Tipo
+        RefuerzoColocadoDG.Rows(i).Cells(2).Value = Math.Round((Recto + GanchosBarra(i)) * IDUnitsConv(8), 3)
+        WriteBeamGeom()
+        RefreshAllBeam()
+    End Sub
+
+    Private Sub UbicacionBarraMenu_Click(sender As Object, e As EventArgs) Handles UbicacionInferiorToolStripMenuItem.Click, UbicacionSuperiorToolStripMenuItem.Click
+        CambiarBarra(6, If(sender Is UbicacionSuperiorToolStripMenuItem, "Superior", "Inferior"))
+    End Sub
+
+    Private Sub MostrarEnCuadroDeRefuerzo_Click(sender As Object, e As EventArgs) Handles MostrarEnCuadroDeRefuerzoToolStripMenuItem.Click
+        Dim i As Integer = FilaBarra()
+        If i < 0 Then Exit Sub
+        RefuerzoColocadoDG.FirstDisplayedScrollingRowIndex = i
+        RefuerzoColocadoDG.Rows(i).Selected = True
+        RefuerzoColocadoDG.Focus()
+    End Sub
+
+    Private Sub OcultarAdvertencias_Click(sender As Object, e As EventArgs) Handles OcultarAdvertenciasToolStripMenuItem.Click
+        OcultarAdvertenciasToolStripMenuItem.Checked = Not OcultarAdvertenciasToolStripMenuItem.Checked
+        DisenoVigaPanel.Refresh()
+    End Sub
+
     ''' <summary>Desplaza todas las barras (o todos los estribos) la distancia que se indique.</summary>
     Private Sub MoverTodo_Click(sender As Object, e As EventArgs) Handles MoveAllRBeams.Click, MoverEstribosViga.Click
         If BeamIndex < 0 Then Exit Sub
@@ -588,8 +693,19 @@ Partial Public Class FormularioPpal
         If CStr(EstribosVigasDG.Rows(i).Cells(Celda).Value) = CStr(Valor) Then Exit Sub
         Cambios_Beam()
         EstribosVigasDG.Rows(i).Cells(Celda).Value = Valor
+        FijarFinEstribo(i)
         WriteBeamGeom()
         RefreshAllBeam()
+    End Sub
+
+    Private Sub DatosEstribo_ValueChanged(sender As Object, e As EventArgs) Handles CantidadEstribosUD.ValueChanged, SeparacionEstribosUD.ValueChanged, RamasEstribosUD.ValueChanged,
+                                                                                 Abscisa_EstribosUD.ValueChanged, TorsionUD.ValueChanged, TipoEstriboCB.SelectedIndexChanged
+        If sender Is TipoEstriboCB Then
+            If TipoEstriboCB.Text <> "" Then CambiarEstribo(6, TipoEstriboCB.Text)
+        Else
+            Dim Celda As Integer = If(sender Is CantidadEstribosUD, 0, If(sender Is SeparacionEstribosUD, 2, If(sender Is RamasEstribosUD, 3, If(sender Is Abscisa_EstribosUD, 5, 8))))
+            If Celda <> 2 Or sender.Value > 0 Then CambiarEstribo(Celda, sender.Value)
+        End If
     End Sub
 
     Private Sub DiametroEstriboUD_TextChanged(sender As Object, e As EventArgs) Handles DiametroEstriboUD.TextChanged
@@ -609,8 +725,8 @@ Partial Public Class FormularioPpal
         If BeamIndex < 0 Then Exit Sub
         Dim Vano() As Double = VanoDe(-1)
         Cambios_Beam()
-        EstribosVigasDG.Rows.Add(Math.Max(2, CantidadEstribosUD.Value), Math.Max(0, DiametroEstriboUD.SelectedIndex), If(SeparacionEstribosUD.Value > 0, SeparacionEstribosUD.Value, 0.1 * IDUnitsConv(7)),
-                                 Math.Max(1, RamasEstribosUD.Value), Math.Max(0, DiametroGanchosUD.SelectedIndex), (Vano(0) + 0.05) * IDUnitsConv(0), If(TipoEstriboCB.Text = "", "Borde", TipoEstriboCB.Text), 0, TorsionUD.Value)
+        EstribosVigasDG.Rows.Add(Math.Max(2, CantidadEstribosUD.Value), BarraEstribo(), If(SeparacionEstribosUD.Value > 0, SeparacionEstribosUD.Value, 0.1 * IDUnitsConv(7)),
+                                 Math.Max(1, RamasEstribosUD.Value), If(DiametroGanchosUD.SelectedIndex > 0, DiametroGanchosUD.SelectedIndex, BarraEstribo()), (Vano(0) + 0.05) * IDUnitsConv(0), If(TipoEstriboCB.Text = "", "Borde", TipoEstriboCB.Text), 0, TorsionUD.Value)
         EstribosVigasDG.CurrentCell = EstribosVigasDG.Rows(EstribosVigasDG.RowCount - 1).Cells(0)
         FijarFinEstribo(EstribosVigasDG.RowCount - 1)
         WriteBeamGeom()
@@ -700,7 +816,7 @@ Partial Public Class FormularioPpal
         Dim Vano() As Double = VanoDe(-1)
         Dim Col As Integer = 2 * CInt(Vano(2)) + 1
         Dim h As Double = BeamGeomDG.Rows(2).Cells(Col).Value / IDUnitsConv(9)
-        Dim Barra As Integer = Math.Max(0, DiametroEstriboUD.SelectedIndex)
+        Dim Barra As Integer = BarraEstribo()
         Dim s() As Double = SeparacionesEstribos(h, Barra, Vano(0) + (Vano(1) - Vano(0)) / 2)
         Dim Izq As Boolean = sender IsNot CentroToolStripMenuItem And sender IsNot CentroBordeToolStripMenuItem
         Dim Der As Boolean = sender IsNot CentroToolStripMenuItem And sender IsNot BordeCentroToolStripMenuItem
@@ -737,7 +853,13 @@ Partial Public Class FormularioPpal
         Return {Math.Floor(s1 * 100) / 100, Math.Floor(d / 2 * 100) / 100}
     End Function
 
+    ''' <summary>Barra de estribo de la cinta, o la #3 (fila 3 de Settings.DG) si no hay una elegida.</summary>
+    Private Function BarraEstribo() As Integer
+        Return If(DiametroEstriboUD.SelectedIndex > 0, DiametroEstriboUD.SelectedIndex, 3)
+    End Function
+
     Private Sub AgregarZonaEstribos(X0 As Double, X1 As Double, s As Double, Barra As Integer, Tipo As String)
+        If s <= 0 Then Exit Sub
         Dim n As Integer = Math.Floor((X1 - X0) / s + 0.0001) + If(Tipo = "Borde", 1, -1)
         If n < 1 Then Exit Sub
         EstribosVigasDG.Rows.Add(n, Barra, s * IDUnitsConv(7), 2, Barra, Math.Round(X0 * IDUnitsConv(0), 3), Tipo, 0, 0)
@@ -831,7 +953,7 @@ Partial Public Class FormularioPpal
             For k = 0 To UBound(BeamSpans, 1)
                 BeamGeomDG.CurrentCell = BeamGeomDG.Rows(0).Cells(2 * k + 1)
                 Dim h As Double = BeamGeomDG.Rows(2).Cells(2 * k + 1).Value / IDUnitsConv(9)
-                Dim Barra2 As Integer = Math.Max(0, DiametroEstriboUD.SelectedIndex)
+                Dim Barra2 As Integer = BarraEstribo()
                 Dim s() As Double = SeparacionesEstribos(h, Barra2, BeamSpans(k, 1) + BeamSpans(k, 2) / 2)
                 Dim a As Double = BeamSpans(k, 1) + 0.05, z As Double = BeamSpans(k, 1) + BeamSpans(k, 2) - 0.05
                 Dim Lc As Double = Math.Min(2 * h, (z - a) / 2)

@@ -272,11 +272,11 @@ Partial Class FormularioPpal
         Try
             If BeamIndex >= 0 And BeamIndex <= UBound(Av_Beams, 2) Then
                 Calculo.TipoElemento = "Viga" : Calculo.IndexOnly = BeamIndex
-                RibbonPeso1.Text = Math.Round(CDbl(Calculo.ObtenerCantidades()), 2) & " " & IDUnitsConv(10)
+                RibbonPeso1.Text = Math.Round(CDbl(Calculo.ObtenerCantidades()), 2) & " " & IDUnits(10)
             End If
             If ColumnIndex >= 0 And ColumnIndex <= UBound(Av_Vertical, 2) Then
                 Calculo.TipoElemento = "Columna" : Calculo.IndexOnly = ColumnIndex
-                RibbonPeso2.Text = Math.Round(CDbl(Calculo.ObtenerCantidades()), 2) & " kg"
+                RibbonPeso2.Text = Math.Round(CDbl(Calculo.ObtenerCantidades()), 2) & " " & IDUnits(10)
             End If
         Finally
             Calculo.Dispose()

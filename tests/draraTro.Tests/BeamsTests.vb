@@ -120,7 +120,7 @@ Public Class BeamsTests
         S.CB_DMO.Checked = True
         F.RefuerzoColocadoDG.Rows.Add(3, 8, 5.7, 0.05, "0", "0", "Inferior", 1, 1, 0)
         F.RefuerzoColocadoDG.Rows.Add(3, 8, 5.7, 0.05, "0", "0", "Superior", 1, 1, 0)
-        F.EstribosVigasDG.Rows.Add(17, 3, 0.3, 2, 3, 0.45, "Borde", 5.25, 0)
+        F.EstribosVigasDG.Rows.Add(17, 3, 0.3, 2, 3, 0.45, "Borde", 5.4, 0)
         Assert.Equal({0.6, 0.6}, BeamsModule.ShearPhiBeams(1, 1, 300, 430, 21, 420))
         Assert.Equal({0.75, 0.75}, BeamsModule.ShearPhiBeams(1, 5, 300, 430, 21, 420))
     End Sub
@@ -262,6 +262,40 @@ Public Class BeamsTests
         Finally
             A.Close()
         End Try
+    End Sub
+
+    ''' <summary>
+    ''' Planta: dos tramos del piso P1, (0,0)-(5,0) y (5,0)-(10,0), en un panel de 1000 x 300 px
+    ''' (escala 50 px/m, márgenes 3 m y 0.9 m). Un clic en (275, 255) marca el primer tramo, otro
+    ''' en (525, 255) lo cambia por el segundo, y la caja que los contiene los ordena por distancia.
+    ''' </summary>
+    <Fact>
+    Public Sub Planta_SeleccionPorClicYCaja()
+        Preparar()
+        CrearVigaDeUnVano()
+        BeamsModule.DisBeams = New Object(33, 1) {}
+        For i = 0 To 1
+            BeamsModule.DisBeams(1, i) = "B" & i : BeamsModule.DisBeams(2, i) = "P1"
+            BeamsModule.DisBeams(20, i) = 5.0 * i : BeamsModule.DisBeams(21, i) = 0.0 : BeamsModule.DisBeams(22, i) = 0.0
+            BeamsModule.DisBeams(23, i) = 5.0 * (i + 1) : BeamsModule.DisBeams(24, i) = 0.0 : BeamsModule.DisBeams(25, i) = 0.0
+            BeamsModule.DisBeams(32, i) = 0 : BeamsModule.DisBeams(33, i) = 0
+        Next
+        Dim Panel As New System.Windows.Forms.Panel With {.Width = 1000, .Height = 300}
+        Using g = System.Drawing.Graphics.FromImage(New System.Drawing.Bitmap(1000, 300))
+            BeamsModule.DibujarPlantaVigas(Panel, g)
+        End Using
+        Assert.Equal(50, BeamsModule.BeamScale(1))
+        BeamsModule.ClicPlantaVigas(New System.Drawing.Point(275, 255))
+        Assert.Equal(1, CInt(BeamsModule.DisBeams(32, 0)))
+        BeamsModule.ClicPlantaVigas(New System.Drawing.Point(525, 255))
+        Assert.Equal(0, CInt(BeamsModule.DisBeams(32, 0)))
+        Assert.Equal(1, CInt(BeamsModule.DisBeams(32, 1)))
+        Dim Caja As New System.Drawing.Drawing2D.GraphicsPath
+        Caja.AddRectangle(New System.Drawing.Rectangle(0, 0, 1000, 300))
+        BeamsModule.CajaPlantaVigas(Caja)
+        Assert.Equal(1, CInt(BeamsModule.DisBeams(32, 0)))
+        Assert.Equal(2, CInt(BeamsModule.DisBeams(32, 1)))
+        Assert.Equal(2, BeamsModule.BeamSelectionOrder)
     End Sub
 
 End Class

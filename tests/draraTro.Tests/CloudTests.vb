@@ -12,7 +12,7 @@ Public Class ServiciosFixture
 
     Public Sub New()
         Dim d As String = AppDomain.CurrentDomain.BaseDirectory
-        Do Until File.Exists(Path.Combine(d, "stubs", "servicios.sh"))
+        Do Until d = "/" OrElse File.Exists(Path.Combine(d, "stubs", "servicios.sh"))
             d = Path.GetDirectoryName(d.TrimEnd("/"c))
         Loop
         Script = Path.Combine(d, "stubs", "servicios.sh")
@@ -46,7 +46,7 @@ Public Class CloudTests
         Servicios = s
     End Sub
 
-    ''' <summary>Ejecuta Accion cerrando cada MsgBox que el programa muestre; devuelve sus textos.</summary>
+    ''' <summary>Ejecuta Accion respondiendo Sí / Aceptar a cada MsgBox que el programa muestre; devuelve sus textos.</summary>
     Private Shared Function Mensajes(Accion As Action) As List(Of String)
         Dim textos As New List(Of String)
         Using t As New Timer With {.Interval = 100}
@@ -54,7 +54,7 @@ Public Class CloudTests
                                    For Each f As Form In Application.OpenForms
                                        If f.GetType().Name = "MessageBoxForm" Then
                                            textos.Add(CStr(f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)))
-                                           f.Close()
+                                           f.Controls.OfType(Of Button)().First().PerformClick() ' Sí / Aceptar
                                            Exit For
                                        End If
                                    Next
@@ -65,8 +65,38 @@ Public Class CloudTests
         Return textos
     End Function
 
-    Private Shared Sub Clic(Forma As Object, Metodo As String)
-        Forma.GetType().GetMethod(Metodo, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance).Invoke(Forma, {Nothing, EventArgs.Empty})
+    Private Shared Sub Clic(Forma As Object, Metodo As String, Optional Boton As Object = Nothing)
+        Forma.GetType().GetMethod(Metodo, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance).Invoke(Forma, {Boton, EventArgs.Empty})
+    End Sub
+
+    ''' <summary>Columnas de dos pisos (DisCol por SetColumns, como al importar).</summary>
+    Private Shared Sub Columnas(ParamArray Nombres() As String)
+        ColumnsModule.DisCol = New Object(2 * Nombres.Length + 1, ColumnsModule.DiscolDim) {}
+        Dim m As Integer = 1
+        For Each Nombre In Nombres
+            For piso = 1 To 2
+                ColumnsModule.DisCol(m, 1) = Nombre
+                ColumnsModule.DisCol(m, 2) = 28.0
+                ColumnsModule.DisCol(m, 3) = "SEC40X40"
+                ColumnsModule.DisCol(m, 8) = "0.8 / 1.2"
+                ColumnsModule.DisCol(m, 14) = 3.0
+                ColumnsModule.DisCol(m, 15) = 2.6
+                ColumnsModule.DisCol(m, 16) = "P" & piso
+                m += 1
+            Next
+        Next
+        ColumnsModule.Columnas = New Object() {""}.Concat(Nombres).ToArray()
+        ColumnsModule.MurosDisponibles.Clear()
+        ColumnsModule.SetColumns()
+    End Sub
+
+    ''' <summary>Guarda el proyecto y lo sube comprimido, como RibbonButtonUpload.</summary>
+    Private Sub SubirProyecto(Nombre As String, Nota As String)
+        Dim carpeta = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(carpeta)
+        ColumnsModule.GuardarProyecto(Path.Combine(carpeta, Nombre))
+        ColumnsModule.Compress(carpeta, carpeta & ".EXC")
+        Assert.True(F.Accesovb.UploadFileAlvenex(carpeta & ".EXC", ColumnsModule.email & Nombre, Nota, ColumnsModule.email))
     End Sub
 
     Private Shared Function NuevoCorreo(nombre As String) As String
@@ -114,35 +144,45 @@ Public Class CloudTests
     End Sub
 
     <Fact>
-    Public Sub Nube_SubirListarDescargarEliminar()
+    Public Sub Nube_SubirListarAbrirYEliminar()
         ColumnsModule.email = NuevoCorreo("eva")
-        Dim local = Path.GetTempFileName()
-        File.WriteAllText(local, "FILEID" & vbCrLf & "42")
-        Assert.True(F.Accesovb.UploadFileAlvenex(local, ColumnsModule.email & "Plan.EXC", "Primera versión", ColumnsModule.email))
+        F.FormularioPpal.Show()
+        Columnas("C1")
+        ColumnsModule.LocalFileID = "ORIGEN-1"
+        SubirProyecto("Obra.EXC", "Primera versión")
 
         Dim archivos = F.Accesovb.GetUserFiles(ColumnsModule.email, True)
         Assert.Equal(0, UBound(archivos, 2))
-        Assert.Equal(ColumnsModule.email & "Plan.EXC", archivos(3, 0))
+        Assert.Equal(ColumnsModule.email & "Obra.EXC", archivos(3, 0))
         Assert.Equal("Primera versión", archivos(4, 0))
-        Assert.Equal(CLng(New FileInfo(local).Length), CLng(archivos(5, 0)))
-        Assert.Equal("Plan.EXC", F.FormularioPpal.CloudFileView.Items(0).Text)
-        Using wc As New WebClient
-            Assert.Equal(File.ReadAllText(local), wc.DownloadString(CStr(archivos(1, 0))))
-        End Using
+        Assert.True(CLng(archivos(5, 0)) > 0)
+        Assert.Equal("Obra.EXC", F.FormularioPpal.CloudFileView.Items(0).Text)
 
-        Assert.True(F.Accesovb.DeleteFileAlvenex(archivos(3, 0), archivos(0, 0)))
-        Assert.Equal("", F.Accesovb.GetUserFiles(ColumnsModule.email, True)(1, 0))
+        ' Abrir desde la cinta descarga el archivo y lo abre.
+        ColumnsModule.LocalFileID = ""
+        F.FormularioPpal.CloudFileView.Items(0).Selected = True
+        Mensajes(Sub() Clic(F.FormularioPpal, "RibbonButtonCloud_Click", F.FormularioPpal.RibbonButtonAbrirCloud))
+        Assert.Equal("ORIGEN-1", ColumnsModule.LocalFileID)
+        Assert.Equal(ColumnsModule.email & "Obra.EXC;" & archivos(0, 0), F.Accesovb.CloudFile)
+        Assert.False(F.Accesovb.ReviewMode)
+
+        F.FormularioPpal.CloudFileView.Items(0).Selected = True
+        Dim textos = Mensajes(Sub() Clic(F.FormularioPpal, "RibbonButtonCloud_Click", F.FormularioPpal.RibbonButtonDeleteCloud))
+        Assert.Equal({"Los archivos seleccionados se eliminarán permanentemente ¿continuar?"}, textos)
         Assert.Equal(0, F.FormularioPpal.CloudFileView.Items.Count)
+        Assert.Equal("", F.Accesovb.GetUserFiles(ColumnsModule.email, False)(1, 0))
     End Sub
 
     <Fact>
-    Public Sub Proyecto_MiembroSeUneYVeArchivosConSusPermisos()
+    Public Sub Proyecto_MiembroSeUneAbreYUneSuCambio()
         Dim dueno = NuevoCorreo("dueno"), miembro = NuevoCorreo("miembro")
+        F.FormularioPpal.Show()
         ColumnsModule.email = dueno
-        Dim local = Path.Combine(Path.GetTempPath(), "Plan.EXC")
-        File.WriteAllText(local, "FILEID" & vbCrLf & "7")
-        F.Accesovb.UploadFileAlvenex(local, dueno & "Plan.EXC", "", dueno)
-        F.Accesovb.UploadFileAlvenex(local, dueno & "Otro.EXC", "", dueno)
+        Columnas("C1")
+        ColumnsModule.LocalFileID = ""
+        SubirProyecto("Plan.EXC", "")
+        Dim origen = ColumnsModule.LocalFileID
+        SubirProyecto("Otro.EXC", "")
 
         ' El dueño crea el proyecto con un miembro que solo comenta y un archivo.
         F.NuevoProyectoColab.From = ""
@@ -160,15 +200,36 @@ Public Class CloudTests
         Dim proyecto = "Torre.EXCP (" & dueno & ")"
         Assert.Contains(proyecto, F.FormularioPpal.RibbonProyectosCB.DropDownItems.Cast(Of RibbonItem).Select(Function(i) i.Text))
         F.FormularioPpal.RibbonProyectosCB.TextBoxText = proyecto
-
         Assert.Equal({"Comentar", "True", "False", dueno}, F.JoinProject.ParametrosProyectoActual)
         Assert.Equal({"Plan.EXC"}, F.FormularioPpal.CloudFileView_Project.Items.Cast(Of ListViewItem).Select(Function(i) i.Text))
+
+        ' Lo abre en modo revisión, agrega C2 y sincroniza: CloudMerge une y reemplaza el archivo.
+        ColumnsModule.LocalFileID = ""
+        F.FormularioPpal.CloudFileView_Project.Items(0).Selected = True
+        Mensajes(Sub() Clic(F.FormularioPpal, "RibbonButtonCloud_Click", F.FormularioPpal.RibbonButtonAbrirCloud))
+        Assert.True(F.Accesovb.ReviewMode)
+        Assert.Equal(origen, ColumnsModule.LocalFileID)
+        Columnas("C1", "C2")
+        Mensajes(Sub() Clic(F.FormularioPpal, "RibbonUploadProject1_Click"))
+        Dim archivos = F.Accesovb.GetUserFiles(dueno, False)
+        Dim k = Enumerable.Range(0, UBound(archivos, 2) + 1).First(Function(i) archivos(3, i) = dueno & "Plan.EXC")
+        Assert.StartsWith("Mod: " & miembro, CStr(archivos(4, k)))
+        Dim zip = Path.GetTempFileName()
+        Using wc As New WebClient
+            wc.DownloadFile(CStr(archivos(1, k)), zip)
+        End Using
+        Dim carpeta = zip & "_x"
+        ColumnsModule.Extract(zip, carpeta)
+        Dim texto = File.ReadAllText(Directory.GetFiles(carpeta)(0))
+        Assert.Contains(vbCrLf & "C2" & vbCrLf, texto)
+        Assert.Contains(origen, texto)
 
         ' Quien no es miembro no ve el proyecto.
         ColumnsModule.email = NuevoCorreo("otro")
         Dim textos = Mensajes(Sub() F.FormularioPpal.RibbonProyectosCB_TextBoxTextChanged(Nothing, EventArgs.Empty))
         Assert.Equal({"No tiene acceso a este proyecto"}, textos)
         Assert.Equal(0, F.FormularioPpal.CloudFileView_Project.Items.Count)
+        F.Accesovb.RestaurarModoRevision()
     End Sub
 
     <Fact>

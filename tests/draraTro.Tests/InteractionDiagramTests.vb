@@ -19,7 +19,7 @@ Public Class InteractionDiagramTests
 
     ''' <summary>
     ''' 0.40 x 0.40 m, f'c 28 MPa, fy 420 MPa, 4 barras de 5.07 cm² a 0.05 m de los bordes.
-    ''' Po = 0.85·2800·(0.16 − 0.002028) + 42000·0.002028 = 461.15. Balanceado (εcu 0.003, εy
+    ''' Po = 0.85·2800·(0.16 − 0.002028) + 42000·0.002028 = 461.149. Balanceado (εcu 0.003, εy
     ''' 0.0021): c = 0.35·0.003/0.0051 = 0.2059, a = 0.175; Cc = 166.60, Cs = 0.001014·(42000 −
     ''' 2380) = 40.17, T = 42.59 → Pb = 164.19; Mb = 166.60·0.1125 + 40.17·0.15 + 42.59·0.15 = 31.16.
     ''' </summary>
@@ -45,7 +45,7 @@ Public Class InteractionDiagramTests
             F.I_DIAG.RDataGrid.Rows.Add(0.35, 0.35, 5.07)
             F.I_DIAG.FullDiagram_Click(Nothing, EventArgs.Empty)
 
-            Assert.Equal(461.15, Interaction_diagram_code.Pmax, 1)
+            Assert.Equal(461.149, Interaction_diagram_code.Pmax, 2)
 
             Interaction_diagram_code.AngleCut(0, "nophi")
             Dim M_P = Interaction_diagram_code.M_P
@@ -83,9 +83,14 @@ Public Class InteractionDiagramTests
         S.FyTB.Value = 420
         Interaction_diagram_code.phi1 = 0.65
         S.LoadSettings(File.ReadAllLines(Archivo))
-
-        Assert.Equal(500D, S.FyTB.Value)
-        Assert.Equal(0.7, Interaction_diagram_code.phi1)
-        Assert.Equal("1/4""", CStr(S.DG.Rows(0).Cells(1).Value))
+        Try
+            Assert.Equal(500D, S.FyTB.Value)
+            Assert.Equal(0.7, Interaction_diagram_code.phi1)
+            Assert.Equal("1/4""", CStr(S.DG.Rows(0).Cells(1).Value))
+        Finally
+            S.DefaultBarDG("1")
+            S.FyTB.Value = 420
+            Interaction_diagram_code.phi1 = 0.65
+        End Try
     End Sub
 End Class
