@@ -50,6 +50,11 @@ Partial Module VerticalDrawing
 
     Public Sub VerticalR_Draw(ByVal Tipologia As Integer)
         Dim [sepchar] As String = Settings.NotacionDiamTB.Text
+        ' The design panel's paint fills VOffsetTracker; a column printed before that panel was
+        ' painted gets no offsets.
+        If VOffsetTracker Is Nothing OrElse UBound(VOffsetTracker) < FormularioPpal.ColRefuerzoColocadoDG.RowCount - 1 Then
+            ReDim Preserve VOffsetTracker(FormularioPpal.ColRefuerzoColocadoDG.RowCount - 1)
+        End If
 
         Dim AngleTotalLenght, AngleTotalHeight, RefuerzoTotalii As Double
         Dim BarCoord(3) As Double

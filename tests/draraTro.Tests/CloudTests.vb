@@ -112,7 +112,14 @@ Public Class CloudTests
     <Fact>
     Public Sub Ingreso_CuentaNueva_AbrePrincipalComoCuentaSinPago()
         Dim correo = NuevoCorreo("ana")
-        Assert.Contains("""Status"":true", Registrar(correo))
+        ' Registro desde "Crear cuenta".
+        Dim R = F.RegistroUsuario
+        R.Show()
+        R.txtname.Text = "Ana" : R.txtprofile.Text = "Ingeniera" : R.txtemail.Text = correo : R.txtphone.Text = "1"
+        R.txtusername.Text = "ana" : R.txtpassword.Text = "clave1" : R.txtpasswordconfirm.Text = "clave1"
+        Assert.Equal({"Usuario creado correctamente."}, Mensajes(Sub() Clic(R, "SignUp_click")))
+        Assert.Equal("5", ColumnsModule.rol)
+
         F.Accesovb.Show()
         F.Accesovb.CorreoTB.Text = correo
         F.Accesovb.ContrasenaTB.Text = "clave1"
@@ -147,6 +154,7 @@ Public Class CloudTests
     Public Sub Nube_SubirListarAbrirYEliminar()
         ColumnsModule.email = NuevoCorreo("eva")
         F.FormularioPpal.Show()
+        F.FormularioPpal.RibbonProyectosCB.TextBoxText = ""
         Columnas("C1")
         ColumnsModule.LocalFileID = "ORIGEN-1"
         SubirProyecto("Obra.EXC", "Primera versión")
@@ -220,9 +228,9 @@ Public Class CloudTests
         End Using
         Dim carpeta = zip & "_x"
         ColumnsModule.Extract(zip, carpeta)
-        Dim texto = File.ReadAllText(Directory.GetFiles(carpeta)(0))
-        Assert.Contains(vbCrLf & "C2" & vbCrLf, texto)
-        Assert.Contains(origen, texto)
+        Dim lineas = File.ReadAllLines(Directory.GetFiles(carpeta)(0))
+        Assert.Contains("C2", lineas)
+        Assert.Equal(origen, lineas(1))
 
         ' Quien no es miembro no ve el proyecto.
         ColumnsModule.email = NuevoCorreo("otro")
