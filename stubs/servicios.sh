@@ -7,7 +7,7 @@ here="$(cd "$(dirname "$0")" && pwd)"
 dir="${SERVICIOS_DIR:-/tmp/draratro-servicios}"
 mkdir -p "$dir"
 if [ "$1" = stop ]; then
-  for p in "$dir"/*.pid; do [ -f "$p" ] && kill "$(cat "$p")" 2>/dev/null; rm -f "$p"; done
+  for p in "$dir"/*.pid; do [ -f "$p" ] && { kill "$(cat "$p")" 2>/dev/null || true; rm -f "$p"; }; done
   exit 0
 fi
 [ -x "$here/node_modules/.bin/azurite-blob" ] || (cd "$here" && npm install --no-audit --no-fund --silent)

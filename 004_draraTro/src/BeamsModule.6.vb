@@ -483,8 +483,8 @@ Partial Module BeamsModule
                     If EnvParts(0) = DisBeams(2, bm) And EnvParts(1) = DisBeams(1, bm) Then
                         For sc = 0 To UBound(BSheet52, 1)
                             If BSheet52(sc, 1) = EnvParts(2) Then
-                                DisBeams(5, bm) = BSheet52(sc, 4) / Unidades(10)
-                                DisBeams(9, bm) = BSheet52(sc, 3) / Unidades(10)
+                                DisBeams(5, bm) = BSheet52(sc, 4) / 100
+                                DisBeams(9, bm) = BSheet52(sc, 3) / 100
                                 DisBeams(10, bm) = BSheet52(sc, 5)
                                 Exit For
                             End If

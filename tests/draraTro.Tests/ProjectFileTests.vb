@@ -15,7 +15,7 @@ Public Class ProjectFileTests
         For m = 1 To 2
             ColumnsModule.DisCol(m, 1) = "C1"
             ColumnsModule.DisCol(m, 2) = 28.0
-            ColumnsModule.DisCol(m, 3) = "SEC40X40"
+            ColumnsModule.DisCol(m, 3) = 1
             ColumnsModule.DisCol(m, 8) = "0.8 / 1.2"
             ColumnsModule.DisCol(m, 14) = 3.0
             ColumnsModule.DisCol(m, 15) = 2.6
@@ -24,6 +24,7 @@ Public Class ProjectFileTests
                 ColumnsModule.DisCol(m, 74 + k) = k + 0.5
             Next
         Next
+        ColumnsModule.Sec(1, 1) = "C40X40" : ColumnsModule.Sec(1, 2) = "Concrete Rectangular" : ColumnsModule.Sec(1, 3) = 0.4 : ColumnsModule.Sec(1, 4) = 0.4
         ColumnsModule.Columnas = New Object() {"", "C1"}
         ColumnsModule.MurosDisponibles.Clear()
         ColumnsModule.SetColumns()
