@@ -26,6 +26,15 @@ Partial Module ColumnsModule
                         Num_Combos(0) = 4
                         MsgBox("Se usarán 4 casos de carga", vbExclamation)
                     End If
+                    ' Las combinaciones creadas aquí se nombran y tienen su selección en EQ_Select,
+                    ' como las de un archivo importado.
+                    NameRCB_Combos()
+                    EQ_Select.NonSeismicCases_Col = New Integer(Num_Combos(0) - 1) {}
+                    EQ_Select.UnusedCombo_Col = New Integer(Num_Combos(0) - 1) {}
+                    EQ_Select.SeismicSpecial_Col = New Integer(5) {}
+                    EQ_Select.NonSeismicCases_Muro = New Integer(Num_Combos(0) - 1) {}
+                    EQ_Select.UnusedCombo_Muro = New Integer(Num_Combos(0) - 1) {}
+                    EQ_Select.SeismicSpecial_Muro = New Integer(5) {}
                 End If
             End If
             Dim PhiF_Column As Double = 0.25

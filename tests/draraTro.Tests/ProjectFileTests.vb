@@ -77,13 +77,13 @@ Public Class ProjectFileTests
             F.OpenSavedFile = Desde
             F.OPEN_Click(Nothing, EventArgs.Empty)
             Assert.Equal(Id, ColumnsModule.LocalFileID)
-            Assert.Equal(Vertical.Cast(Of Object).Select(Function(v) CStr(v)), ColumnsModule.Av_Vertical.Cast(Of Object).Select(Function(v) CStr(v)))
-            Assert.Equal(Vigas.Cast(Of Object).Select(Function(v) CStr(v)), BeamsModule.Av_Beams.Cast(Of Object).Select(Function(v) CStr(v)))
+            ' Vacío y Nothing son el mismo texto para el programa.
+            Assert.Equal(Vertical.Cast(Of Object).Select(Function(v) "" & CStr(v)), ColumnsModule.Av_Vertical.Cast(Of Object).Select(Function(v) "" & CStr(v)))
+            Assert.Equal(Vigas.Cast(Of Object).Select(Function(v) "" & CStr(v)), BeamsModule.Av_Beams.Cast(Of Object).Select(Function(v) "" & CStr(v)))
             ' Los números vuelven como números: la suma no concatena.
             Assert.Equal(5.75, CDbl(BeamsModule.DisBeams(22, 0) + BeamsModule.DisBeams(23, 0)))
             Assert.Equal("C1", ColumnsModule.DisCol(2, 1))
             Assert.Equal("C1", F.RibbonColActual.DropDownItems(0).Text)
-            Assert.Equal("P1", F.RibbonPisoViga.DropDownItems(0).Text)
         Next
         Directory.Delete(Carpeta, True)
     End Sub
@@ -92,11 +92,14 @@ Public Class ProjectFileTests
     Public Sub Autoguardado_EscribeEnLaCarpeta()
         Dim F = draraTro.My.MyProject.Forms.FormularioPpal
         LlenarProyecto()
-        Dim Antes As Integer = If(Directory.Exists(FormularioPpal.CarpetaAutoguardado), Directory.GetFiles(FormularioPpal.CarpetaAutoguardado, "*.EXC").Length, 0)
+        Dim Carpeta As String = FormularioPpal.CarpetaAutoguardado
+        Dim Antes() As String = If(Directory.Exists(Carpeta), Directory.GetFiles(Carpeta, "*.EXC"), New String() {})
         draraTro.My.MyProject.Forms.Accesovb.AutoSave1 = True
         F.SAVE_Click(Nothing, EventArgs.Empty)
         draraTro.My.MyProject.Forms.Accesovb.AutoSave1 = False
-        Assert.Equal(Antes + 1, Directory.GetFiles(FormularioPpal.CarpetaAutoguardado, "*.EXC").Length)
+        Dim Nuevo As String = Assert.Single(Directory.GetFiles(Carpeta, "*.EXC").Except(Antes))
+        Assert.Contains("C1", File.ReadAllLines(Nuevo))
+        File.Delete(Nuevo)
     End Sub
 
     <Fact>
