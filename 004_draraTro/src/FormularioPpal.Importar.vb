@@ -36,8 +36,10 @@ Partial Public Class FormularioPpal
         ColumnsModule.Etabs19 = Version = 19
         ColumnsModule.Etabs20 = Version = 20
         ColumnsModule.SAP22 = Version = 22
-        ' Los lectores agregan cada combinación nueva a estas listas: se empieza un proyecto nuevo
+        ' Se empieza un proyecto nuevo: los lectores agregan cada combinación nueva a estas listas
+        ' y cuentan las filas de las tablas (SAP2000 no trae muros: sin esto quedarían los del archivo anterior)
         ReDim Col_ComboNames(0) : ReDim Muro_ComboNames(0)
+        ReDim CSheetRange(7) : ReDim WSheetRange(6)
         Select Case Version
             Case 17 : ETABS1317DataExtractionXML(Archivo)
             Case 22 : SAP22DataExtractionXML(Archivo)
