@@ -8,7 +8,7 @@ Imports System.Drawing.Drawing2D
 ''' </summary>
 Partial Module BeamsModule
 
-    Public BeamIndex As Integer
+    Public BeamIndex As Integer = -1
     Public BeamTu(,) As Double
     Public BeamMuTop(,) As Double
     Public BeamMuBottom(,) As Double

@@ -877,7 +877,7 @@ Partial Module ColumnsModule
             Interaction_diagram_code.MMlocation = 0
 
             MsgBox("Error al construir la sección, verifique el refuerzo.", MsgBoxStyle.Exclamation)
-            FormularioPpal.Consola.AppendText(ex.ToString & vbCrLf) 'TMPDBG
+            FormularioPpal.Consola.AppendText(ex.Message & vbCrLf)
             PlasticSh = False
             GenerandoMemorias = False
             Designing = False

@@ -18,4 +18,40 @@ Public Class CustomUD
             If value >= 0 And value < Items.Count Then SelectedIndex = CInt(value)
         End Set
     End Property
+
+    ''' <summary>
+    ''' Items as the callers use them (Add, Clear, Count). Mono's DomainUpDown keeps SelectedIndex
+    ''' through Items.Clear and moves it up on each later Add, past the end of the list, so the
+    ''' next SelectedIndex throws; Clear drops the selection first.
+    ''' </summary>
+    Public Shadows ReadOnly Property Items As ListaUD
+        Get
+            Return New ListaUD(Me)
+        End Get
+    End Property
+
+    Public Class ListaUD
+        Private ReadOnly UD As CustomUD
+        Private ReadOnly Base As DomainUpDownItemCollection
+
+        Friend Sub New(Lista As CustomUD)
+            UD = Lista
+            Base = DirectCast(Lista, DomainUpDown).Items
+        End Sub
+
+        Public ReadOnly Property Count As Integer
+            Get
+                Return Base.Count
+            End Get
+        End Property
+
+        Public Function Add(Item As Object) As Integer
+            Return Base.Add(Item)
+        End Function
+
+        Public Sub Clear()
+            If UD.SelectedIndex >= 0 Then UD.SelectedIndex = -1
+            Base.Clear()
+        End Sub
+    End Class
 End Class

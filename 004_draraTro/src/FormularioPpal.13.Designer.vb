@@ -4,108 +4,33 @@ Partial Class FormularioPpal
     Inherits System.Windows.Forms.Form
 
     Friend WithEvents BeamMainTab As System.Windows.Forms.TabControl
-    Friend WithEvents BeamGTab As System.Windows.Forms.TabPage
-    Friend WithEvents CopyBeamGeom As System.Windows.Forms.Button
-    Friend WithEvents DataGridViewTextBoxColumn15 As System.Windows.Forms.DataGridViewTextBoxColumn
-    Friend WithEvents DataGridViewTextBoxColumn16 As System.Windows.Forms.DataGridViewTextBoxColumn
-    Friend WithEvents DataGridViewTextBoxColumn17 As System.Windows.Forms.DataGridViewTextBoxColumn
-    Friend WithEvents BeamActualR As System.Windows.Forms.TabPage
-    Friend WithEvents Panel3 As System.Windows.Forms.Panel
-    Friend WithEvents GroupBox25 As System.Windows.Forms.GroupBox
-    Friend WithEvents MoverBeamDer As System.Windows.Forms.Button
-    Friend WithEvents GroupBox34 As System.Windows.Forms.GroupBox
     Friend WithEvents Gancho5DerRB As System.Windows.Forms.RadioButton
     Friend WithEvents Gancho4DerRB As System.Windows.Forms.RadioButton
     Friend WithEvents Gancho3DerRB As System.Windows.Forms.RadioButton
     Friend WithEvents Gancho2DerRB As System.Windows.Forms.RadioButton
-    Friend WithEvents AnclarBeam2 As System.Windows.Forms.Button
     Friend WithEvents Gancho1DerRB As System.Windows.Forms.RadioButton
-    Friend WithEvents AmpliarBeamDer As System.Windows.Forms.Button
     Friend WithEvents RightDataBeamTB As System.Windows.Forms.TextBox
-    Friend WithEvents Panel2 As System.Windows.Forms.Panel
-    Friend WithEvents GroupBox24 As System.Windows.Forms.GroupBox
-    Friend WithEvents MoverBeamIzq As System.Windows.Forms.Button
-    Friend WithEvents AmpliarBeamIzq As System.Windows.Forms.Button
     Friend WithEvents LeftDataBeamTB As System.Windows.Forms.TextBox
-    Friend WithEvents GroupBox33 As System.Windows.Forms.GroupBox
     Friend WithEvents Gancho4IzqRB As System.Windows.Forms.RadioButton
     Friend WithEvents Gancho3IzqRB As System.Windows.Forms.RadioButton
     Friend WithEvents Gancho2IzqRB As System.Windows.Forms.RadioButton
     Friend WithEvents Gancho1IzqRB As System.Windows.Forms.RadioButton
-    Friend WithEvents AnclarBeam1 As System.Windows.Forms.Button
-    Friend WithEvents Panel1 As System.Windows.Forms.Panel
-    Friend WithEvents RoundBeamBar As System.Windows.Forms.Button
-    Friend WithEvents DuplicarBarra As System.Windows.Forms.Button
     Friend WithEvents UseRLTorsionCB As System.Windows.Forms.CheckBox
-    Friend WithEvents CentrarBarra As System.Windows.Forms.Button
-    Friend WithEvents EliminarBarra As System.Windows.Forms.Button
-    Friend WithEvents ModifyRLenghtBeam As System.Windows.Forms.Button
-    Friend WithEvents ModifyLRight As System.Windows.Forms.Button
-    Friend WithEvents Label61 As System.Windows.Forms.Label
-    Friend WithEvents ModifyLLeft As System.Windows.Forms.Button
-    Friend WithEvents Label62 As System.Windows.Forms.Label
     Friend WithEvents Long_Barra_Hori_Lb As System.Windows.Forms.Label
     Friend WithEvents BarLenghtBeamTB As System.Windows.Forms.TextBox
-    Friend WithEvents GroupBox36 As System.Windows.Forms.GroupBox
-    Friend WithEvents Label76 As System.Windows.Forms.Label
-    Friend WithEvents TorsionRbarTB As System.Windows.Forms.TextBox
     Friend WithEvents TipoEstriboCB As System.Windows.Forms.ComboBox
     Friend WithEvents AreaAceroTorsionLb As System.Windows.Forms.Label
-    Friend WithEvents TorsionHelp As System.Windows.Forms.Button
-    Friend WithEvents Label82 As System.Windows.Forms.Label
     Friend WithEvents TorsionUD As System.Windows.Forms.NumericUpDown
     Friend WithEvents GroupBox35 As System.Windows.Forms.GroupBox
     Friend WithEvents Label84 As System.Windows.Forms.Label
-    Friend WithEvents Label80 As System.Windows.Forms.Label
-    Friend WithEvents UbicarIZQ_estribo As System.Windows.Forms.Button
     Friend WithEvents Abscisa_EstribosUD As System.Windows.Forms.NumericUpDown
-    Friend WithEvents Label79 As System.Windows.Forms.Label
-    Friend WithEvents CentrarEstribos As System.Windows.Forms.Button
-    Friend WithEvents UbicarDER_estribo As System.Windows.Forms.Button
-    Friend WithEvents Label81 As System.Windows.Forms.Label
-    Friend WithEvents DuplicarEstribo As System.Windows.Forms.Button
-    Friend WithEvents Label78 As System.Windows.Forms.Label
-    Friend WithEvents EliminarEstribo As System.Windows.Forms.Button
     Friend WithEvents RamasEstribosUD As System.Windows.Forms.NumericUpDown
     Friend WithEvents SeparacionE_Hori_LB As System.Windows.Forms.Label
     Friend WithEvents SeparacionEstribosUD As System.Windows.Forms.NumericUpDown
     Friend WithEvents CantidadEstribosUD As System.Windows.Forms.NumericUpDown
-    Friend WithEvents BeamLR As System.Windows.Forms.TabPage
-    Friend WithEvents CopyBeamBar As System.Windows.Forms.Button
-    Friend WithEvents ActualizarRefLongVigas As System.Windows.Forms.Button
     Friend WithEvents RemoveBeamR As System.Windows.Forms.Button
     Friend WithEvents AddBeamR As System.Windows.Forms.Button
-    Friend WithEvents BeamStirrups As System.Windows.Forms.TabPage
-    Friend WithEvents CopyBeamST As System.Windows.Forms.Button
-    Friend WithEvents ActualizarRefTransVigas As System.Windows.Forms.Button
     Friend WithEvents EstribosVigasDG As System.Windows.Forms.DataGridView
-    Friend WithEvents BeamForces As System.Windows.Forms.TabPage
-    Friend WithEvents SOLICITACIONESTAB As System.Windows.Forms.TabControl
-    Friend WithEvents Env_Tab As System.Windows.Forms.TabPage
-    Friend WithEvents UpdateGrapLB As System.Windows.Forms.LinkLabel
-    Friend WithEvents x_1 As System.Windows.Forms.DataGridViewTextBoxColumn
-    Friend WithEvents x_2 As System.Windows.Forms.DataGridViewTextBoxColumn
-    Friend WithEvents x_3 As System.Windows.Forms.DataGridViewTextBoxColumn
-    Friend WithEvents x_4 As System.Windows.Forms.DataGridViewTextBoxColumn
-    Friend WithEvents x_5 As System.Windows.Forms.DataGridViewTextBoxColumn
-    Friend WithEvents x_6 As System.Windows.Forms.DataGridViewTextBoxColumn
-    Friend WithEvents x_7 As System.Windows.Forms.DataGridViewTextBoxColumn
-    Friend WithEvents x_8 As System.Windows.Forms.DataGridViewTextBoxColumn
-    Friend WithEvents x_9 As System.Windows.Forms.DataGridViewTextBoxColumn
-    Friend WithEvents x_10 As System.Windows.Forms.DataGridViewTextBoxColumn
-    Friend WithEvents x11 As System.Windows.Forms.DataGridViewTextBoxColumn
-    Friend WithEvents Solo_Comb As System.Windows.Forms.TabPage
-    Friend WithEvents DataGridViewTextBoxColumn22 As System.Windows.Forms.DataGridViewTextBoxColumn
-    Friend WithEvents DataGridViewTextBoxColumn23 As System.Windows.Forms.DataGridViewTextBoxColumn
-    Friend WithEvents DataGridViewTextBoxColumn24 As System.Windows.Forms.DataGridViewTextBoxColumn
-    Friend WithEvents DataGridViewTextBoxColumn25 As System.Windows.Forms.DataGridViewTextBoxColumn
-    Friend WithEvents DataGridViewTextBoxColumn26 As System.Windows.Forms.DataGridViewTextBoxColumn
-    Friend WithEvents DataGridViewTextBoxColumn27 As System.Windows.Forms.DataGridViewTextBoxColumn
-    Friend WithEvents DataGridViewTextBoxColumn28 As System.Windows.Forms.DataGridViewTextBoxColumn
-    Friend WithEvents DataGridViewTextBoxColumn29 As System.Windows.Forms.DataGridViewTextBoxColumn
-    Friend WithEvents DataGridViewTextBoxColumn30 As System.Windows.Forms.DataGridViewTextBoxColumn
-    Friend WithEvents DataGridViewTextBoxColumn31 As System.Windows.Forms.DataGridViewTextBoxColumn
-    Friend WithEvents DataGridViewTextBoxColumn32 As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents MainTab As System.Windows.Forms.TabControl
     Friend WithEvents InicioTab As System.Windows.Forms.TabPage
     Friend WithEvents EstructuraTab As System.Windows.Forms.TabPage

@@ -478,6 +478,7 @@ Partial Public Class FormularioPpal
 
     Private Sub RibbonDisCortanteCol_Click(sender As Object, e As EventArgs) Handles RibbonDisCortanteCol.Click
         If RibbonColActual.TextBoxText = "" Then Exit Sub
+        GetColCoordinates(ColumnIndex)
         If Av_Vertical(1, ColumnIndex) = "" Then VerificarCortante() Else VerificarCortanteMuro()
     End Sub
 

@@ -76,6 +76,8 @@ Partial Public Class FormularioPpal
 
     'Listas de vigas y paneles tras importar
     Private Sub FinImportacion()
+        RibbonColActual.TextBoxText = ""
+        RibbonVigaActual.TextBoxText = ""
         FillVigasCB()
         DisableUndoCol = False
         RefreshAllColumns()

@@ -22,6 +22,7 @@ Partial Public Class Settings
     ''' de configuración si existe. Se llama al abrir la ventana principal.
     ''' </summary>
     Public Sub CargarConfiguracionInicial()
+        VariablesInternas()
         UNITS.SetDefaultUnits()
         Strain.DefaultVal_Click(Nothing, EventArgs.Empty)
         DibujoRefuerzo.Ganchos_Traslapos()
@@ -32,7 +33,26 @@ Partial Public Class Settings
             SetListBoxes()
             AddBarsToUD()
         End If
+        ' Sin archivo de configuración, los temporales (y LANG.txt) van a TEMPEXA junto al programa.
+        If RutaSysvar.Text = "" Then RutaSysvar.Text = Path.Combine(Application.StartupPath, "TEMPEXA")
         If CStr(SysVar(10)) = "" And RutaSysvar.Text <> "" Then Actualizar_Click(Nothing, EventArgs.Empty)
+    End Sub
+
+    ''' <summary>
+    ''' Variables internas de diseño (SysVar) con su descripción; la consola (comando sysvar) las
+    ''' muestra y cambia. La carpeta temporal, SysVar(10), viene de RutaSysvar.
+    ''' </summary>
+    Private Sub VariablesInternas()
+        SysVar(0) = 1 : DescriptionSys(0) = "0: relación máxima entre el confinamiento requerido y el colocado"
+        SysVar(3) = 10 : DescriptionSys(3) = "3: descuento de b y h para el núcleo confinado (cm)"
+        SysVar(4) = 15 : DescriptionSys(4) = "4: separación máxima entre ramas de estribo (cm)"
+        SysVar(7) = 50 : DescriptionSys(7) = "7: tamaño inicial de las tablas de secciones y materiales"
+        SysVar(9) = 15 : DescriptionSys(9) = "9: separación entre barras longitudinales con soporte lateral (cm)"
+        DescriptionSys(10) = "10: carpeta de archivos temporales"
+        DescriptionSys(11) = "11: tamaño de fibra del diagrama momento-curvatura (m)"
+        SysVar(12) = 0.0095 : DescriptionSys(12) = "12: diámetro del estribo de vigas (m)"
+        SysVar(13) = 0.05 : DescriptionSys(13) = "13: separación entre capas de refuerzo de vigas (m)"
+        SysVar(16) = False : DescriptionSys(16) = "16: mensajes de avance del dibujo en la consola (True/False)"
     End Sub
 
     'Campos separados por ";" como los lee LoadSettings
@@ -164,7 +184,7 @@ Partial Public Class Settings
     End Sub
 
     ''' <summary>
-    ''' Tabla de barras: "1" octavos de pulgada (#2 a #18), "2" métrica (6M a 50M), "3" pulgadas,
+    ''' Tabla de barras: "1" octavos de pulgada (2 a 18, rotulados #2 a #18), "2" métrica (6M a 50M), "3" pulgadas,
     ''' "4" milimetradas. Área en cm²; longitudes en m: desarrollo a tracción 48 db (60 db sobre
     ''' 19 mm), a compresión 22 db, ganchos de 90° 12 db, 135° 6 db (mín. 0.075), 180° 4 db (mín.
     ''' 0.065) y gancho estándar 20 db (mín. 0.15).
@@ -184,7 +204,8 @@ Partial Public Class Settings
                 Nombres = Diametros.Select(Function(d) "Ø" & d & "mm").ToArray()
             Case Else
                 Dim Octavos() As Double = {2, 3, 4, 5, 6, 7, 8, 9, 10, 11, 12, 13, 14, 16, 18}
-                Nombres = Octavos.Select(Function(n) "#" & n).ToArray()
+                ' Sin el prefijo: los rótulos anteponen NotacionDiamTB ("#") al nombre
+                Nombres = Octavos.Select(Function(n) CStr(n)).ToArray()
                 Diametros = Octavos.Select(Function(n) n / 8 * 25.4).ToArray()
         End Select
         DG.RowCount = Nombres.Length
