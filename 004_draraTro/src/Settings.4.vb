@@ -55,6 +55,17 @@ Partial Public Class Settings
         SysVar(16) = False : DescriptionSys(16) = "16: mensajes de avance del dibujo en la consola (True/False)"
     End Sub
 
+    ''' <summary>
+    ''' La ventana guarda la configuración en uso (tabla de barras, recubrimientos, capas): al
+    ''' cerrarla se oculta en lugar de descartarse con esos valores.
+    ''' </summary>
+    Private Sub Settings_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
+        If e.CloseReason = CloseReason.UserClosing Then
+            e.Cancel = True
+            Hide()
+        End If
+    End Sub
+
     'Campos separados por ";" como los lee LoadSettings
     Private Function Unir(ParamArray Valores() As Object) As String
         Return String.Join(";", Valores.Select(Function(v) CStr(v)))
