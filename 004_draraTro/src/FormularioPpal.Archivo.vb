@@ -152,7 +152,7 @@ Partial Public Class FormularioPpal
     End Sub
 
 #Region "Autoguardado"
-    Private Sub IniciarAutoguardado(sender As Object, e As EventArgs) Handles Me.Shown
+    Friend Sub IniciarAutoguardado(sender As Object, e As EventArgs) Handles Me.Shown
         TemporizadorAutoguardado.Interval = CInt(My.Forms.Settings.AutoSaveInterval.Value) * 60000
         TemporizadorAutoguardado.Start()
     End Sub

@@ -478,6 +478,19 @@ Partial Public Class FormularioPpal
         RefreshAllBeam()
     End Sub
 
+    ''' <summary>Desplaza los ejes de la viga actual (fila 4 de BeamGeomDG) la distancia que se indique.</summary>
+    Private Sub MoveAxis_Click(sender As Object, e As EventArgs) Handles MoveAxis.Click
+        If BeamIndex < 0 Then Exit Sub
+        Dim Texto As String = InputBox("Distancia a desplazar los ejes (" & IDUnits(0) & "), positiva hacia la derecha", "Desplazar ejes", "0")
+        If Not IsNumeric(Texto) Then Exit Sub
+        Cambios_Beam()
+        For c = 0 To BeamGeomDG.ColumnCount - 1
+            If IsNumeric(BeamGeomDG.Rows(4).Cells(c).Value) Then BeamGeomDG.Rows(4).Cells(c).Value = CDbl(BeamGeomDG.Rows(4).Cells(c).Value) + CDbl(Texto)
+        Next
+        WriteBeamGeom()
+        RefreshAllBeam()
+    End Sub
+
 #End Region
 
 #Region "Barras longitudinales"

@@ -581,6 +581,24 @@ Partial Public Class FormularioPpal
         PlantaVerticales.Show()
     End Sub
 
+    ''' <summary>Pisos y coordenadas del elemento actual en cada piso (CoordenadasPisos).</summary>
+    Private Sub EditarCoordenadasCol_Click(sender As Object, e As EventArgs) Handles EditarCoordenadasToolStripMenuItem.Click, EditarPisoToolStripMenuItem.Click
+        CoordenadasPisos.ShowDialog()
+        ColumnPlan.Refresh()
+    End Sub
+
+    Private Sub EditarEjesCol_Click(sender As Object, e As EventArgs) Handles EditarEjesToolStripMenuItem1.Click
+        Ejes.ShowDialog()
+        ColumnPlan.Refresh()
+    End Sub
+
+    ''' <summary>Los dos "Ocultar ejes" de la planta cambian juntos el que lee ColumnPlan_Paint.</summary>
+    Private Sub OcultarEjesCol_Click(sender As Object, e As EventArgs) Handles OcultarEjesToolStripMenuItem.Click, OcultarEjesToolStripMenuItem1.Click
+        OcultarEjesToolStripMenuItem.Checked = Not OcultarEjesToolStripMenuItem.Checked
+        OcultarEjesToolStripMenuItem1.Checked = OcultarEjesToolStripMenuItem.Checked
+        ColumnPlan.Refresh()
+    End Sub
+
     '------------------------- Dibujos DXF -------------------------
 
     Private Sub RibbonPrintCol_Click(sender As Object, e As EventArgs) Handles RibbonPrintCol.Click

@@ -178,6 +178,13 @@ Partial Public Class Settings
         If Dialogo.ShowDialog() = DialogResult.OK Then LoadSettings(File.ReadAllLines(Dialogo.FileName))
     End Sub
 
+    'El intervalo nuevo rige desde ahora en la ventana principal abierta
+    Private Sub AutoSaveInterval_ValueChanged(sender As Object, e As EventArgs) Handles AutoSaveInterval.ValueChanged
+        For Each Ventana In Application.OpenForms.OfType(Of FormularioPpal)()
+            Ventana.IniciarAutoguardado(Nothing, EventArgs.Empty)
+        Next
+    End Sub
+
     ''' <summary>
     ''' Aplica la tabla de barras (listas de la ventana principal y colores) y guarda la configuración
     ''' para el próximo inicio.
