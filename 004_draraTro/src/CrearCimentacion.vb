@@ -31,10 +31,10 @@ Public Class CrearCimentacion
         If sender.name = "AgregarZ" Then
             DGZ.Rows.Add()
             ' The header shows the zero-based row index.
-            DGZ.Rows.Item(DGZ.RowCount - 1).HeaderCell.Value = CDbl(DGZ.RowCount.ToString()) - 1
+            DGZ.Rows.Item(DGZ.RowCount - 1).HeaderCell.Value = CStr(DGZ.RowCount - 1)
         ElseIf sender.name = "AgregarC" Then
             DGC.Rows.Add()
-            DGC.Rows.Item(DGC.RowCount - 1).HeaderCell.Value = CDbl(DGC.RowCount.ToString()) - 1
+            DGC.Rows.Item(DGC.RowCount - 1).HeaderCell.Value = CStr(DGC.RowCount - 1)
         End If
     End Sub
 
