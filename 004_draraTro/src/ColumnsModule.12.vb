@@ -159,6 +159,7 @@ Partial Module ColumnsModule
                     Else
                         cmro1 = MurosDisponibles.Item(i)
                         Av_Vertical(3, idxAv) = cmro1
+                        Av_Vertical(1, idxAv) = cmro1 'Muro: el campo 1 lleva su nombre
                         Av_Vertical(6, idxAv) = My.Forms.Settings.AnclajeF.Value & ","
                         Dirt.Clear()
                         For m = 1 To UBound(WallMain, 2)
@@ -219,12 +220,15 @@ Partial Module ColumnsModule
                                     Av_Vertical(23, idxAv) = Av_Vertical(23, idxAv) & "0,0,"
                                 End If
                                 Av_Vertical(25, idxAv) = Av_Vertical(25, idxAv) & zh & ","
-                                ' The midpoint is written twice, to 26/27 and to 28/29. Ends
-                                ' (0,0)-(4,1) give 2 and 0.5.
+                                ' The midpoint is written to 26/27, 28/29 and 19/20 (the centre
+                                ' per storey that the wall routines read). Ends (0,0)-(4,1) give
+                                ' 2 and 0.5.
                                 Av_Vertical(26, idxAv) = Av_Vertical(26, idxAv) & Math.Round((CDbl(WallMain(16, m)) + CDbl(WallMain(14, m))) / 2, 2) & ","
                                 Av_Vertical(27, idxAv) = Av_Vertical(27, idxAv) & Math.Round((CDbl(WallMain(17, m)) + CDbl(WallMain(15, m))) / 2, 2) & ","
                                 Av_Vertical(28, idxAv) = Av_Vertical(28, idxAv) & Math.Round((CDbl(WallMain(16, m)) + CDbl(WallMain(14, m))) / 2, 2) & ","
                                 Av_Vertical(29, idxAv) = Av_Vertical(29, idxAv) & Math.Round((CDbl(WallMain(17, m)) + CDbl(WallMain(15, m))) / 2, 2) & ","
+                                Av_Vertical(19, idxAv) = Av_Vertical(19, idxAv) & Math.Round((CDbl(WallMain(16, m)) + CDbl(WallMain(14, m))) / 2, 2) & ","
+                                Av_Vertical(20, idxAv) = Av_Vertical(20, idxAv) & Math.Round((CDbl(WallMain(17, m)) + CDbl(WallMain(15, m))) / 2, 2) & ","
                                 Av_Vertical(30, idxAv) = Av_Vertical(30, idxAv) & CDbl(WallMain(18, m)) & ","
                                 Av_Vertical(35, idxAv) = Av_Vertical(35, idxAv) & WallMain(26, m) & "," & WallMain(29, m) & ","
                                 Av_Vertical(36, idxAv) = Av_Vertical(36, idxAv) & WallMain(25, m) & ","
@@ -284,10 +288,10 @@ Partial Module ColumnsModule
                             Av_Vertical(18, idxAv) = Av_Vertical(18, idxAv) & "-" 'Recu
                             Av_Vertical(46, idxAv) = Av_Vertical(46, idxAv) & "-"
                         Next
-                        ' Fields 4-8 end in "," and 9-18 in "-". A wall name with no matching
+                        ' Fields 4-8 and 19-20 end in "," and 9-18 in "-". A wall name with no matching
                         ' WallMain column leaves these Nothing, so Remove throws and the Catch
                         ' reports it.
-                        For k = 4 To 18
+                        For k = 4 To 20
                             Av_Vertical(k, idxAv) = Av_Vertical(k, idxAv).Remove(Av_Vertical(k, idxAv).Length - 1)
                         Next
                         ' Added after trimming, so field 4 has one entry more than the wall has

@@ -178,8 +178,10 @@ Partial Public Class Settings
         If Dialogo.ShowDialog() = DialogResult.OK Then LoadSettings(File.ReadAllLines(Dialogo.FileName))
     End Sub
 
-    'El intervalo nuevo rige desde ahora en la ventana principal abierta
+    'El intervalo nuevo rige desde ahora en la ventana principal abierta. Mientras la ventana se
+    'construye (InitializeComponent fija el mínimo) aún no es la instancia de My.Forms que lee.
     Private Sub AutoSaveInterval_ValueChanged(sender As Object, e As EventArgs) Handles AutoSaveInterval.ValueChanged
+        If My.Forms.Settings Is Nothing Then Exit Sub
         For Each Ventana In Application.OpenForms.OfType(Of FormularioPpal)()
             Ventana.IniciarAutoguardado(Nothing, EventArgs.Empty)
         Next
