@@ -1,7 +1,8 @@
 // Stand-in replacement for the WinForms Office-style ribbon library (System.Windows.Forms.Ribbon*),
 // which no package serves here. It holds only the types and members the program uses and shows them
 // with plain WinForms: a header with the orb, quick-access items and tab captions; the active tab's
-// panels side by side; each panel's items owner-drawn (text boxes and combo boxes host real controls);
+// panels side by side (arrows at the header's right end shift them when they are wider than the
+// ribbon); each panel's items owner-drawn (text boxes and combo boxes host real controls);
 // drop-down items and the orb menu open as context menus.
 using System.Collections.Generic;
 using System.Collections.ObjectModel;
@@ -34,7 +35,8 @@ namespace System.Windows.Forms
         internal static int LargeHeight(Font f) => 44 + 2 * LineHeight(f);
         internal static int LineHeight(Font f) => (int)Math.Ceiling(f.GetHeight()) + 1;
         readonly List<Rectangle> _tabRects = new List<Rectangle>();
-        Rectangle _orbRect;
+        Rectangle _orbRect, _scrollRect;
+        int _scroll;  // panels wider than the ribbon are shifted left by this much (header arrows)
         RibbonTab _active;
         bool _orbVisible = true, _minimized;
         Font _tabFont;
@@ -75,6 +77,7 @@ namespace System.Windows.Forms
         internal void ShowTab()
         {
             if (_active != null && !Tabs.Contains(_active)) _active = Tabs.Count > 0 ? Tabs[0] : null;
+            _scroll = 0;
             SuspendLayout();
             for (int i = Controls.Count - 1; i >= 0; i--)
                 if (Controls[i] is PanelHost) Controls.RemoveAt(i);
@@ -116,7 +119,13 @@ namespace System.Windows.Forms
                 _tabRects.Add(new Rectangle(x, 4, w, HeaderHeight - 4));
                 x += w + _tabSpacing;
             }
-            x = 2;
+            int total = 2;
+            if (_active != null)
+                foreach (var p in _active.Panels)
+                    if (p.GetHost().Parent == this && p.Visible) total += p.GetHost().Width + 2;
+            _scrollRect = total > Width ? new Rectangle(Width - 44, 3, 40, HeaderHeight - 5) : Rectangle.Empty;
+            _scroll = Math.Max(0, Math.Min(_scroll, total - Width));
+            x = 2 - _scroll;
             if (_active != null)
                 foreach (var p in _active.Panels)
                 {
@@ -140,6 +149,8 @@ namespace System.Windows.Forms
                 for (int i = 0; i < 3; i++)
                     g.FillRectangle(Brushes.White, _orbRect.X + 12, _orbRect.Y + 6 + i * 4, _orbRect.Width - 24, 2);
             }
+            if (!_scrollRect.IsEmpty)
+                TextRenderer.DrawText(g, "◀ ▶", Font, _scrollRect, ForeColor, TextFormatFlags.HorizontalCenter | TextFormatFlags.VerticalCenter);
             for (int i = 0; i < Tabs.Count && i < _tabRects.Count; i++)
             {
                 var r = _tabRects[i];
@@ -159,6 +170,13 @@ namespace System.Windows.Forms
             base.OnMouseDown(e);
             if (e.Button != MouseButtons.Left) return;
             if (_orbVisible && _orbRect.Contains(e.Location)) { OrbDropDown.ShowFrom(this, new Point(_orbRect.Left, _orbRect.Bottom)); return; }
+            if (_scrollRect.Contains(e.Location))
+            {
+                _scroll += (e.X < _scrollRect.Left + _scrollRect.Width / 2 ? -1 : 1) * Width / 2;
+                PerformLayout();
+                Invalidate();
+                return;
+            }
             for (int i = 0; i < _tabRects.Count && i < Tabs.Count; i++)
                 if (_tabRects[i].Contains(e.Location)) { ActiveTab = Tabs[i]; return; }
         }
