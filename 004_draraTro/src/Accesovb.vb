@@ -75,7 +75,7 @@ Public Class Accesovb
     End Sub
 
     Private Sub CrearCuenta_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles CrearCuenta.LinkClicked
-        RegistroUsuario.ShowDialog()
+        RegistroUsuario.Show(Me)
     End Sub
 
     Private Function Contenedor() As BlobContainerClient

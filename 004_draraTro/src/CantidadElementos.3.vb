@@ -630,7 +630,7 @@ P_Ext1:
                                 ThickC = CWall - Settings.RecubrimientoMurosTXT.Value * 2
                             End If
 
-                            Dim LeftSEC = Split(RefT(i), "_")
+                            Dim LeftSEC = Split(If(i <= UBound(RefT), RefT(i), ""), "_")
                             Dim Twice() As String
                             ' A storey with no entry in Thick2 falls back to a two-part value
                             ' whose second part is "Ordinario".
@@ -659,7 +659,7 @@ P_Ext1:
 
                             End If
 
-                            Dim T2 = Split(SEC(i), "_")
+                            Dim T2 = Split(If(i <= UBound(SEC), SEC(i), ""), "_")
 
                             If T2(0) <> "" Then
                                 Dim L_B_T As Integer = GetMallasEnPlanta(T2, CWall, Twice(0), ThickC)

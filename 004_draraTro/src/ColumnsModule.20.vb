@@ -426,8 +426,8 @@ Final:
                 If (CYmax < CY(0)) Then
                     CYmax = CY(0)
                 End If
-                PlantaTradicionalDatos(1) = CX(0)
-                PlantaTradicionalDatos(2) = CY(0)
+                Av_Vertical(31, i) = CX(0)
+                Av_Vertical(32, i) = CY(0)
             Next
             'Achieves drawing a row of columns the same column
             If CXmin = CXmax Then
@@ -442,8 +442,8 @@ Final:
             CXmax += 0.5
             CYmax += 0.5
             For i = 0 To UBound(Av_Vertical, 2)
-                PlantaTradicionalDatos(1) -= CXmin
-                PlantaTradicionalDatos(2) -= CYmin
+                Av_Vertical(31, i) -= CXmin
+                Av_Vertical(32, i) -= CYmin
             Next
             'Get object instances for 2D Graphic
             ReDim Shape(FormularioPpal.RibbonColActual.DropDownItems.Count)

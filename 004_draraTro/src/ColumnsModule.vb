@@ -95,34 +95,34 @@ Partial Module ColumnsModule
     Public UbicacionFinal As String
     Public AlturaFinal As Double
 
-    'Capas y estilos de dibujo
-    Public Reinforcementlayer As String
-    Public Reinforcementlayer2 As String
-    Public Boxlayer As String
-    Public hatchlayer As String
-    Public textlayer As String
-    Public HatchBoundaryLayer As String
-    Public Barnotationlayer As String
-    Public ReinfDimlayer As String
-    Public LevelDimlayer As String
-    Public Sdrytextlayer As String
-    Public titlelayer As String
-    Public ExternalDimStyle As String
-    Public InternalDimstyle As String
-    Public StirrupDimStyle As String
-    Public Maintextheight As String
-    Public titletextheight As String
-    Public SectionNmaterialDimStyle As String
-    Public ScdryTextHeight As String
-    Public AxisTextHeight As String
-    Public HookLayer As String
-    Public StirrupLayer As String
-    Public sectionLayer As String
-    Public SectionBarLayer As String
-    Public AxisLayer As String
-    Public AxisTextLayer As String
-    Public TextStyle As String
-    Public patternName As String
+    'Capas y estilos de dibujo (valores de las listas de Settings mientras no se cargue un archivo de configuración)
+    Public Reinforcementlayer As String = "Rbar"
+    Public Reinforcementlayer2 As String = "Rbar2ND"
+    Public Boxlayer As String = "Box"
+    Public hatchlayer As String = "Hatch"
+    Public textlayer As String = "MainTxt"
+    Public HatchBoundaryLayer As String = "FloorLine"
+    Public Barnotationlayer As String = "BarType"
+    Public ReinfDimlayer As String = "RDim"
+    Public LevelDimlayer As String = "LDim"
+    Public Sdrytextlayer As String = "SecTxt"
+    Public titlelayer As String = "TitleTxt"
+    Public ExternalDimStyle As String = "MainDim"
+    Public InternalDimstyle As String = "SecDim"
+    Public StirrupDimStyle As String = "StirrupDim"
+    Public Maintextheight As String = "0.15"
+    Public titletextheight As String = "0.2"
+    Public SectionNmaterialDimStyle As String = "MatAndSec"
+    Public ScdryTextHeight As String = "0.1325"
+    Public AxisTextHeight As String = "0.2"
+    Public HookLayer As String = "Hooks"
+    Public StirrupLayer As String = "Stirrup"
+    Public sectionLayer As String = "Sections"
+    Public SectionBarLayer As String = "SecBar"
+    Public AxisLayer As String = "Axis"
+    Public AxisTextLayer As String = "AxisTxt"
+    Public TextStyle As String = "ROMANS"
+    Public patternName As String = "SOLID"
     Public patterntype As Long
     Public bAssociativity As Boolean
     Public LimiteDePisos As Integer
@@ -131,8 +131,8 @@ Partial Module ColumnsModule
     Public TRWeight() As String
     Public TRWeight2() As String
     Public MtextWidth As Double
-    Public EscalaGeneral As String
-    Public EscalaSeccion As String
+    Public EscalaGeneral As String = "100"
+    Public EscalaSeccion As String = "20"
     Public ScaleX As Double
     Public ScaleY As Double
     Public CXmin As Double

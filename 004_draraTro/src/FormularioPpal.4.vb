@@ -48,7 +48,7 @@ Partial Public Class FormularioPpal
                 If ColScale(2) = 0 Or Double.IsInfinity(ColScale(2)) Then ColScale(2) = 50
                 e.Graphics.TextRenderingHint = System.Drawing.Text.TextRenderingHint.ClearTypeGridFit
                 e.Graphics.SmoothingMode = Drawing2D.SmoothingMode.AntiAlias
-                If Abs(CXmax - CXmin) > Abs(CYmax - CYmin) Then
+                If ColScale(1) < ColScale(2) Then
                     DrwScale = ColScale(1)
                 Else
                     DrwScale = ColScale(2)
@@ -145,6 +145,7 @@ Partial Public Class FormularioPpal
                     Dim TextCoordinateX As Single
                     Dim TextCoordinateY As Single
                     Shape(k) = New GraphicsPath
+                    PlantaTradicionalDatos(1) = Av_Vertical(31, k) : PlantaTradicionalDatos(2) = Av_Vertical(32, k)
                     ' Row k fields used: 11 shape type, 12 polygon coordinates, 14 section size,
                     ' 25 rotation in degrees, 3 name, 1 grouping key.
                     Dim Select1() = Split(Av_Vertical(11, k), "-")

@@ -36,7 +36,7 @@ Public Class PlantaVerticales
                 e.Graphics.TextRenderingHint = System.Drawing.Text.TextRenderingHint.ClearTypeGridFit
                 e.Graphics.SmoothingMode = Drawing2D.SmoothingMode.AntiAlias
                 'Determine uniform scale
-                If Math.Abs(CXmax - CXmin) > Math.Abs(CYmax - CYmin) Then FZoomX = ColScale(1) Else FZoomX = ColScale(2)
+                If ColScale(1) < ColScale(2) Then FZoomX = ColScale(1) Else FZoomX = ColScale(2)
                 If FZoomX <= 0 Then FZoomX = 50
                 ColScale(1) = FZoomX : ColScale(2) = FZoomX
                 'Draw plan grid subdiv
@@ -105,6 +105,7 @@ Public Class PlantaVerticales
                 For i As Integer = 0 To UBound(Av_Vertical, 2)
                     'LLenar lista de columnas
                     Shape(i) = New GraphicsPath
+                    PlantaTradicionalDatos(1) = Av_Vertical(31, i) : PlantaTradicionalDatos(2) = Av_Vertical(32, i)
                     Dim [Ctype]() As String = Split(Av_Vertical(11, i), "-")
                     Dim colw() As String = Split(Av_Vertical(12, i), "-")
                     Dim AvRec() As String = Split(Av_Vertical(14, i), "-")
