@@ -44,6 +44,8 @@ Public Class CloudTests
 
     Public Sub New(s As ServiciosFixture)
         Servicios = s
+        ' Los archivos de la nube se eligen en la pestaña Inicio, como hace el usuario.
+        F.FormularioPpal.MainTab.SelectedTab = F.FormularioPpal.InicioTab
     End Sub
 
     ''' <summary>Ejecuta Accion respondiendo Sí / Aceptar a cada MsgBox que el programa muestre; devuelve sus textos.</summary>
