@@ -156,4 +156,9 @@ Partial Public Class FormularioPpal
         End If
     End Sub
 
+    'Valores de las celdas del renglón Fila, en el orden de las columnas (para duplicar barras y estribos)
+    Private Shared Function ValoresDeFila(DG As DataGridView, Fila As Integer) As Object()
+        Return DG.Rows(Fila).Cells.Cast(Of DataGridViewCell)().Select(Function(c) c.Value).ToArray()
+    End Function
+
 End Class

@@ -577,10 +577,7 @@ Partial Public Class FormularioPpal
         Dim i As Integer = FilaBarra()
         If i < 0 Then Exit Sub
         Cambios_Beam()
-        Dim Valores(9) As Object
-        For k = 0 To 9
-            Valores(k) = RefuerzoColocadoDG.Rows(i).Cells(k).Value
-        Next
+        Dim Valores() As Object = ValoresDeFila(RefuerzoColocadoDG, i)
         Valores(7) = Math.Min(Val(Valores(7)) + 1, Settings.RenglonesUpDown.Value)
         RefuerzoColocadoDG.Rows.Add(Valores)
         RefuerzoColocadoDG.CurrentCell = RefuerzoColocadoDG.Rows(RefuerzoColocadoDG.RowCount - 1).Cells(0)
@@ -754,10 +751,7 @@ Partial Public Class FormularioPpal
         Dim i As Integer = FilaEstribo()
         If i < 0 Then Exit Sub
         Cambios_Beam()
-        Dim Valores(8) As Object
-        For k = 0 To 8
-            Valores(k) = EstribosVigasDG.Rows(i).Cells(k).Value
-        Next
+        Dim Valores() As Object = ValoresDeFila(EstribosVigasDG, i)
         Valores(5) = CDbl(Valores(7)) + CDbl(Valores(2)) / IDUnitsConv(7) * IDUnitsConv(0)
         EstribosVigasDG.Rows.Add(Valores)
         FijarFinEstribo(EstribosVigasDG.RowCount - 1)

@@ -187,11 +187,7 @@ Partial Public Class FormularioPpal
     Private Sub DuplicarRefColToolStrip_Click(sender As Object, e As EventArgs) Handles DuplicarRefColToolStrip.Click
         Dim f As Integer = FilaRefCol()
         If f < 0 Then Exit Sub
-        Dim Valores(ColRefuerzoColocadoDG.ColumnCount - 1) As Object
-        For c = 0 To UBound(Valores)
-            Valores(c) = ColRefuerzoColocadoDG.Rows(f).Cells(c).Value
-        Next
-        ColRefuerzoColocadoDG.Rows.Add(Valores)
+        ColRefuerzoColocadoDG.Rows.Add(ValoresDeFila(ColRefuerzoColocadoDG, f))
         ActualizarRefCol()
     End Sub
 
@@ -305,11 +301,7 @@ Partial Public Class FormularioPpal
     Private Sub DuplicarEstriboColToolStrip_Click(sender As Object, e As EventArgs) Handles DuplicarEstriboColToolStrip.Click
         Dim f As Integer = FilaEstCol()
         If f < 0 Then Exit Sub
-        Dim Valores(EstribosColumnasDG.ColumnCount - 1) As Object
-        For c = 0 To UBound(Valores)
-            Valores(c) = EstribosColumnasDG.Rows(f).Cells(c).Value
-        Next
-        EstribosColumnasDG.Rows.Add(Valores)
+        EstribosColumnasDG.Rows.Add(ValoresDeFila(EstribosColumnasDG, f))
         ActualizarEstCol()
     End Sub
 
