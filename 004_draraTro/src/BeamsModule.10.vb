@@ -39,24 +39,7 @@ Partial Module BeamsModule
             ' Stays set while lists and selection refresh, and is cleared again on both the normal
             ' and the error path.
             DisableUndoBeams = True
-            If UBound(DisBeams, 2) > 0 Then
-                For i = 0 To UBound(DisBeams, 2)
-                    DisBeams(33, i) = 0
-                    For j = 0 To UBound(Av_Beams, 2)
-                        Dim Prods() As String = Split(Av_Beams(2, j), ",")
-                        For kk = 0 To UBound(Prods, 1)
-                            ' Entry i is in use when its field 1 matches any comma-separated item
-                            ' of Av_Beams(2, j), e.g. "B" in "A,B", and field 2 equals Av_Beams(3,
-                            ' j).
-                            If DisBeams(1, i) = Prods(kk) And DisBeams(2, i) = Av_Beams(3, j) Then
-                                DisBeams(33, i) = 1
-                                GoTo SiguienteViga
-                            End If
-                        Next
-                    Next
-SiguienteViga:
-                Next
-            End If
+            MarcarTramosUsados()
 
 
             FillVigasCB()
@@ -70,6 +53,28 @@ SiguienteViga:
         End Try
     End Sub
 
+    ''' <summary>Marca en DisBeams (fila 33) los tramos que usa alguna viga de Av_Beams.</summary>
+    Private Sub MarcarTramosUsados()
+        If UBound(DisBeams, 2) > 0 Then
+            For i = 0 To UBound(DisBeams, 2)
+                DisBeams(33, i) = 0
+                For j = 0 To UBound(Av_Beams, 2)
+                    Dim Prods() As String = Split(Av_Beams(2, j), ",")
+                    For kk = 0 To UBound(Prods, 1)
+                        ' Entry i is in use when its field 1 matches any comma-separated item
+                        ' of Av_Beams(2, j), e.g. "B" in "A,B", and field 2 equals Av_Beams(3,
+                        ' j).
+                        If DisBeams(1, i) = Prods(kk) And DisBeams(2, i) = Av_Beams(3, j) Then
+                            DisBeams(33, i) = 1
+                            GoTo SiguienteViga
+                        End If
+                    Next
+                Next
+SiguienteViga:
+            Next
+        End If
+    End Sub
+
     Sub Rehacer_Beam()
         Try
             ' Redo stops at the last saved slot.
@@ -78,8 +83,10 @@ SiguienteViga:
                 Av_Beams = UndoB(CurrentUndo_Beam)
                 RedoBeam = True
                 DisableUndoBeams = True
+                MarcarTramosUsados()
                 FillVigasCB()
                 SelectBeam()
+                FormularioPpal.BeamPlan.Refresh()
                 DisableUndoBeams = False
             End If
         Catch ex As Exception

@@ -91,7 +91,7 @@ Partial Module BeamsModule
             My.Forms.MPhiBeams.EsfuerzoVuLB.Text = Math.Round((Esf_Vu * 10000) / b / (h - (My.Forms.Settings.RecubrimientoVigasTXT.Value * 1000) - 20), 2)
             My.Forms.MPhiBeams.EsfuerzoTuLB.Text = Math.Round(Esf_Tn * TorsionResMembers(1) * 10000000, 2)
             My.Forms.MPhiBeams.EsfuerzoResLB.Text = Math.Round((((Esf_Vu * 10000) / b / (h - (My.Forms.Settings.RecubrimientoVigasTXT.Value * 1000) - 20)) ^ 2 + (Esf_Tn * TorsionResMembers(1) * 10000000) ^ 2) ^ 0.5, 2)
-            My.Forms.MPhiBeams.EsfuerzoLímite.Text = Math.Round(CDbl(My.Forms.Settings.phi1TB.Value) * ((Esf_Vc_Max) / (b) / (h - (My.Forms.Settings.RecubrimientoVigasTXT.Value * 1000) - 20) + 0.66 * fc ^ 0.5), 2)
+            My.Forms.MPhiBeams.EsfuerzoLímite.Text = Math.Round(CDbl(My.Forms.Settings.phi1TB.Value) * ((Esf_Vc_Max * 10000) / (b) / (h - (My.Forms.Settings.RecubrimientoVigasTXT.Value * 1000) - 20) + 0.66 * fc ^ 0.5), 2)
             ' These defaults run after the shear and torsion labels are filled, so only the
             ' moment–curvature part below uses them.
             If b = 0 Or h = 0 Then

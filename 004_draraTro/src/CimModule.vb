@@ -15,8 +15,7 @@ Module CimModule
 
     ''' <summary>
     ''' Cargas en la base del elemento vertical Indice, por caso de carga guardado (primer tramo,
-    ''' extremo inferior): "P1,P2,…;Mx1,…;My1,…;V1,…". Los casos van en el orden de
-    ''' ComboServicioFun: DL, LL, EQx, EQy.
+    ''' extremo inferior): "P1,P2,…;Mx1,…;My1,…;V1,…", un valor por combinación del análisis.
     ''' </summary>
     Public Function CimSoli(Indice As Integer) As String
         Dim Campos = {40, 44, 45}
@@ -46,24 +45,27 @@ Module CimModule
 
     ''' <summary>
     ''' Combinaciones de servicio en la base del elemento: filas {caso, P, Mx, My, V} con los
-    ''' factores de ComboServicioFun (columnas LL, DL, EQx, EQy) aplicados a los casos DL, LL, EQx,
-    ''' EQy de CimSoli. Un caso que el elemento no tiene cuenta como 0.
+    ''' factores de ComboServicioFun (columnas LL, DL, EQx, EQy) aplicados a las combinaciones de
+    ''' CimSoli elegidas como DL, LL, EQx y EQy en EQ_Select (SeismicSpecial 2, 1, 3, 4; sin
+    ''' elección, las cuatro primeras). Un caso que el elemento no tiene cuenta como 0.
     ''' </summary>
     Public Function CombinacionesServicio(Indice As Integer) As List(Of Double())
         Dim Cargas = Split(CimSoli(Indice), ";")
         Dim Res As New List(Of Double())
         If ComboServicioFun.DG.RowCount = 0 Then LoadServiceFactors_Fun()
+        Dim S = If(If(CStr(Av_Vertical(1, Indice)) <> "", EQ_Select.SeismicSpecial_Muro, EQ_Select.SeismicSpecial_Col), {0, 1, 0, 2, 3})
+        Dim Casos = {S(2), S(1), S(3), S(4)}
         For r = 0 To ComboServicioFun.DG.RowCount - 1
             Dim Fila = ComboServicioFun.DG.Rows(r)
             If Fila.IsNewRow Then Continue For
-            ' Caso k de CimSoli ↔ factor: DL (columna 2), LL (1), EQx (3), EQy (4).
+            ' Combinación Casos(k) de CimSoli ↔ factor: DL (columna 2), LL (1), EQx (3), EQy (4).
             Dim Factores = {Val(Fila.Cells(2).Value), Val(Fila.Cells(1).Value), Val(Fila.Cells(3).Value), Val(Fila.Cells(4).Value)}
             Dim Valores(4) As Double
             Valores(0) = Val(Fila.Cells(0).Value)
             For j = 0 To 3
                 Dim Caso = Split(Cargas(j), ",")
-                For k = 0 To Math.Min(3, UBound(Caso))
-                    Valores(j + 1) += Factores(k) * Val(Caso(k))
+                For k = 0 To 3
+                    If Casos(k) <= UBound(Caso) Then Valores(j + 1) += Factores(k) * Val(Caso(Casos(k)))
                 Next
             Next
             Res.Add(Valores)

@@ -2226,7 +2226,7 @@ Partial Class FormularioPpal
         '
         Me.CloudFileView_Project.Name = "CloudFileView_Project"
         Me.CloudFileView_Project.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.CloudFileView_Project.View = System.Windows.Forms.View.Details
+        Me.CloudFileView_Project.View = System.Windows.Forms.View.List
         Me.CloudFileView_Project.HideSelection = False
         Me.CloudFileView_Project.LargeImageList = Me.ImageListCloud
         Me.CloudFileView_Project.SmallImageList = Me.ImageListCloud
@@ -2258,7 +2258,7 @@ Partial Class FormularioPpal
         '
         Me.CloudFileView.Name = "CloudFileView"
         Me.CloudFileView.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.CloudFileView.View = System.Windows.Forms.View.Details
+        Me.CloudFileView.View = System.Windows.Forms.View.List
         Me.CloudFileView.HideSelection = False
         Me.CloudFileView.LargeImageList = Me.ImageListCloud
         Me.CloudFileView.SmallImageList = Me.ImageListCloud
@@ -3392,14 +3392,14 @@ Partial Class FormularioPpal
         'CortanteZapLB
         '
         Me.CortanteZapLB.Name = "CortanteZapLB"
-        Me.CortanteZapLB.Location = New System.Drawing.Point(148, 20)
+        Me.CortanteZapLB.Location = New System.Drawing.Point(8, 40)
         Me.CortanteZapLB.AutoSize = True
         Me.CortanteZapLB.Text = "Cortante zap lb"
         '
         'PunzonamientoZpLB
         '
         Me.PunzonamientoZpLB.Name = "PunzonamientoZpLB"
-        Me.PunzonamientoZpLB.Location = New System.Drawing.Point(8, 47)
+        Me.PunzonamientoZpLB.Location = New System.Drawing.Point(8, 60)
         Me.PunzonamientoZpLB.AutoSize = True
         Me.PunzonamientoZpLB.Text = "Punzonamiento zp lb"
         '
@@ -3422,7 +3422,7 @@ Partial Class FormularioPpal
         'RefuerzoZapB_LB
         '
         Me.RefuerzoZapB_LB.Name = "RefuerzoZapB_LB"
-        Me.RefuerzoZapB_LB.Location = New System.Drawing.Point(148, 20)
+        Me.RefuerzoZapB_LB.Location = New System.Drawing.Point(8, 42)
         Me.RefuerzoZapB_LB.AutoSize = True
         Me.RefuerzoZapB_LB.Text = "Refuerzo zap b lb"
         '

@@ -8,7 +8,7 @@ Partial Public Class FormularioPpal
 
 #Region "Esquema Acero Columnas"
 
-    Private Sub AceroTColumnasPanel_Paint(sender As Object, e As PaintEventArgs) Handles AceroT2ColumnasPanel.Paint 'Acero Col X
+    Private Sub AceroTColumnasPanel_Paint(sender As Object, e As PaintEventArgs) Handles AceroT1ColumnasPanel.Paint, AceroT2ColumnasPanel.Paint 'Acero Col X
         If LateralPanelAnimation Then Exit Sub
         If LateralPanelAnimation Then Exit Sub
         If RibbonColActual.TextBoxText = "" Then Exit Sub

@@ -602,7 +602,7 @@ Partial Public Class FormularioPpal
                     ' For the selected zone, only the Borde branch draws legs and writes cell 7.
                     For j As Integer = 1 To EstribosVigasDG.Rows(i).Cells(0).Value
                         If EstribosVigasDG.Rows(i).Cells(6).Value = "Borde" Then
-                            e.Graphics.DrawLine(RamasDisplay, AreaEstribos.X + (((j - 1) * AreaEstribos.Width) / (EstribosVigasDG.Rows(i).Cells(0).Value - 1)), AreaEstribos.Y + 2, AreaEstribos.X + (((j - 1) * AreaEstribos.Width) / (EstribosVigasDG.Rows(i).Cells(0).Value - 1)), AreaEstribos.Y + AreaEstribos.Height - 1)
+                            e.Graphics.DrawLine(RamasDisplay, CSng(AreaEstribos.X + (((j - 1) * AreaEstribos.Width) / (EstribosVigasDG.Rows(i).Cells(0).Value - 1))), AreaEstribos.Y + 2, CSng(AreaEstribos.X + (((j - 1) * AreaEstribos.Width) / (EstribosVigasDG.Rows(i).Cells(0).Value - 1))), AreaEstribos.Y + AreaEstribos.Height - 1)
                             'actualizar el valor de longitud desarrollada
                             EstribosVigasDG.Rows(i).Cells(7).Value = EstribosVigasDG.Rows(i).Cells(5).Value + (((EstribosVigasDG.Rows(i).Cells(0).Value - 1) * EstribosVigasDG.Rows(i).Cells(2).Value) / (IDUnitsConv(7)) * IDUnitsConv(0))
                             Me.EstribosDeBordeToolStripMenuItem.Checked = True
@@ -674,11 +674,11 @@ Partial Public Class FormularioPpal
                     'dibuxar las lineas de anchura de los estribos no seleccionados
                     For j As Integer = 1 To EstribosVigasDG.Rows(i).Cells(0).Value
                         If EstribosVigasDG.Rows(i).Cells(6).Value = "Borde" Then
-                            e.Graphics.DrawLine(Pens.SeaGreen, AreaEstribos.X + (((j - 1) * AreaEstribos.Width) / (EstribosVigasDG.Rows(i).Cells(0).Value - 1)), AreaEstribos.Y + 2, AreaEstribos.X + (((j - 1) * AreaEstribos.Width) / (EstribosVigasDG.Rows(i).Cells(0).Value - 1)), AreaEstribos.Y + AreaEstribos.Height - 1)
+                            e.Graphics.DrawLine(Pens.SeaGreen, CSng(AreaEstribos.X + (((j - 1) * AreaEstribos.Width) / (EstribosVigasDG.Rows(i).Cells(0).Value - 1))), AreaEstribos.Y + 2, CSng(AreaEstribos.X + (((j - 1) * AreaEstribos.Width) / (EstribosVigasDG.Rows(i).Cells(0).Value - 1))), AreaEstribos.Y + AreaEstribos.Height - 1)
                             'actualizar el valor de longitud desarrollada
                             EstribosVigasDG.Rows(i).Cells(7).Value = EstribosVigasDG.Rows(i).Cells(5).Value + (((EstribosVigasDG.Rows(i).Cells(0).Value - 1) * EstribosVigasDG.Rows(i).Cells(2).Value) / (IDUnitsConv(7)) * IDUnitsConv(0))
                         Else
-                            e.Graphics.DrawLine(Pens.RoyalBlue, AreaEstribos.X + (((j) * AreaEstribos.Width) / (EstribosVigasDG.Rows(i).Cells(0).Value + 1)), AreaEstribos.Y + 2, AreaEstribos.X + (((j) * AreaEstribos.Width) / (EstribosVigasDG.Rows(i).Cells(0).Value + 1)), AreaEstribos.Y + AreaEstribos.Height - 1)
+                            e.Graphics.DrawLine(Pens.RoyalBlue, CSng(AreaEstribos.X + (((j) * AreaEstribos.Width) / (EstribosVigasDG.Rows(i).Cells(0).Value + 1))), AreaEstribos.Y + 2, CSng(AreaEstribos.X + (((j) * AreaEstribos.Width) / (EstribosVigasDG.Rows(i).Cells(0).Value + 1))), AreaEstribos.Y + AreaEstribos.Height - 1)
                             'actualizar el valor de longitud desarrollada
                             EstribosVigasDG.Rows(i).Cells(7).Value = EstribosVigasDG.Rows(i).Cells(5).Value + (((EstribosVigasDG.Rows(i).Cells(0).Value + 1) * EstribosVigasDG.Rows(i).Cells(2).Value) / (IDUnitsConv(7)) * IDUnitsConv(0))
                         End If

@@ -860,9 +860,9 @@ Partial Public Class FormularioPpal
         Return {Math.Floor(s1 * 100) / 100, Math.Floor(d / 2 * 100) / 100}
     End Function
 
-    ''' <summary>Barra de estribo de la cinta, o la #3 (fila 3 de Settings.DG) si no hay una elegida.</summary>
+    ''' <summary>Barra de estribo de la cinta, o la #3 (fila 1 de Settings.DG, que empieza en la #2) si no hay una elegida.</summary>
     Private Function BarraEstribo() As Integer
-        Return If(DiametroEstriboUD.SelectedIndex > 0, DiametroEstriboUD.SelectedIndex, 3)
+        Return If(DiametroEstriboUD.SelectedIndex > 0, DiametroEstriboUD.SelectedIndex, 1)
     End Function
 
     Private Sub AgregarZonaEstribos(X0 As Double, X1 As Double, s As Double, Barra As Integer, Tipo As String)

@@ -4,6 +4,7 @@ Partial Public Class FormularioPpal
 
     ''' <summary>Redibuja los paneles de la columna actual y la planta.</summary>
     Public Sub RefreshAllColumns()
+        ConstruirEsquemaColumnas()
         For Each Panel As Control In {EsquemaColumnasPanel, AceroVColumnasPanel, DisenoColumnaPanel, AceroT1ColumnasPanel, AceroT2ColumnasPanel, ColumnPlan}
             If Panel IsNot Nothing Then Panel.Refresh()
         Next
@@ -59,6 +60,8 @@ Partial Public Class FormularioPpal
         For i = 0 To UBound(Av_Vertical, 2)
             If EsMuro Then
                 If CStr(Av_Vertical(1, i)) = Actual Then Av_Vertical(1, i) = Nuevo
+                'El muro importado lleva su nombre también en el campo 3
+                If CStr(Av_Vertical(3, i)) = Actual Then Av_Vertical(3, i) = Nuevo
             ElseIf i = ColumnIndex Then
                 Av_Vertical(3, i) = Nuevo
             End If
@@ -412,6 +415,70 @@ Partial Public Class FormularioPpal
         RefreshAllColumns()
     End Sub
 
+    '------------------------- Esquema -------------------------
+
+    ''' <summary>
+    ''' Trayectorias del esquema con la escala y el margen (30 px) del panel de diseño, de arriba
+    ''' hacia abajo: una por viga (filas pares de ColGeomDG, la fundación 0.2 más alta) y una por
+    ''' entrepiso (filas impares). Wall_T guarda por entrepiso el espesor de su sección (cm) y el
+    ''' sentido de su lado mayor (1 o 2), que usan los paneles de acero transversal.
+    ''' </summary>
+    Public Sub ConstruirEsquemaColumnas()
+        If ColGeomDG.RowCount < 3 Or RibbonColActual.TextBoxText = "" Then Exit Sub
+        ColumnLength = ColLenght()
+        If ColumnLength <= 0 Then Exit Sub
+        Try
+            EscalaColumnas = (EsquemaColumnasPanel.Height - 30 - 30) / ColumnLength
+            ReDim ApoyosEsquemaColGP(ColGeomDG.RowCount \ 2)
+            ReDim VanosEsquemaColGP(ColGeomDG.RowCount \ 2 - 1)
+            ReDim Wall_T(ColGeomDG.RowCount \ 2 - 1, 1)
+            Dim Secciones() As String = Split(Av_Vertical(14, ColumnIndex), "-")
+            Dim Y As Single = 30
+            For fila As Integer = 0 To ColGeomDG.RowCount - 1
+                Dim H As Single = ColGeomDG.Rows(fila).Cells(1).Value / IDUnitsConv(0) * EscalaColumnas
+                If fila = ColGeomDG.RowCount - 1 Then H += 0.2 * EscalaColumnas
+                Dim Trayectoria As New Drawing2D.GraphicsPath
+                If fila Mod 2 = 0 Then
+                    Trayectoria.AddRectangle(New RectangleF(0, Y, EsquemaColumnasPanel.Width, H))
+                    ApoyosEsquemaColGP(fila \ 2) = Trayectoria
+                Else
+                    Trayectoria.AddRectangle(New RectangleF(10, Y, 20, H))
+                    VanosEsquemaColGP(fila \ 2) = Trayectoria
+                    'Sección "n AxB" (o "n ɸD"): n es la posición en el campo 14, en cm
+                    Dim Lados() As String = Split(Replace(Secciones(Split(ColGeomDG.Rows(fila).Cells(3).Value, " ")(0) - 1), "ɸ", ""), "x")
+                    Wall_T(fila \ 2, 0) = Math.Min(CDbl(Lados(0)), CDbl(Lados(UBound(Lados))))
+                    Wall_T(fila \ 2, 1) = If(CDbl(Lados(0)) > CDbl(Lados(UBound(Lados))), 1, 2)
+                End If
+                Y += H
+            Next
+        Catch ex As Exception
+            Consola.AppendText("Error al construir el esquema de la columna: " & ex.Message & vbNewLine)
+        End Try
+    End Sub
+
+    ''' <summary>Esquema del elemento actual: vigas y fundación con su nombre, y entrepisos con su altura y sección.</summary>
+    Private Sub EsquemaColumnasPanel_Paint(sender As Object, e As PaintEventArgs) Handles EsquemaColumnasPanel.Paint
+        If LateralPanelAnimation Or RibbonColActual.TextBoxText = "" Or ColGeomDG.RowCount < 3 Then Exit Sub
+        Try
+            ConstruirEsquemaColumnas()
+            Dim f As New Font("Microsoft Sans Serif", 7)
+            For fila As Integer = 0 To ColGeomDG.RowCount - 1
+                Dim Trayectoria As Drawing2D.GraphicsPath = If(fila Mod 2 = 0, ApoyosEsquemaColGP(fila \ 2), VanosEsquemaColGP(fila \ 2))
+                If fila Mod 2 = 0 Then e.Graphics.FillPath(Brushes.LightGray, Trayectoria)
+                e.Graphics.DrawPath(Pens.Black, Trayectoria)
+                If Trayectoria.PointCount = 0 Then Continue For
+                Dim R As RectangleF = Trayectoria.GetBounds()
+                If fila Mod 2 = 0 Then
+                    e.Graphics.DrawString(CStr(ColGeomDG.Rows(fila).Cells(0).Value), f, Brushes.Black, 33, R.Y)
+                Else
+                    e.Graphics.DrawString(Math.Round(ColGeomDG.Rows(fila).Cells(1).Value, 2) & " " & IDUnits(0) & vbNewLine & ColGeomDG.Rows(fila).Cells(3).Value, f, Brushes.Navy, 33, R.Y + R.Height / 2 - 11)
+                End If
+            Next
+        Catch ex As Exception
+            Consola.AppendText("Error al dibujar el esquema de la columna: " & ex.Message & vbNewLine)
+        End Try
+    End Sub
+
     '------------------------- Diseño -------------------------
 
     'Filas de entrepisos de ColGeomDG, de abajo hacia arriba
@@ -554,7 +621,7 @@ Partial Public Class FormularioPpal
         ColumnDataSplitC.Panel2Collapsed = Not ColumnDataSplitC.Panel2Collapsed
     End Sub
 
-    Private Sub ZoomColPlan_Click(sender As Object, e As EventArgs) Handles RibbonZinColPlan.Click, RibbonZoutColPlan.Click, RibbonZextColPlan.Click
+    Private Sub ZoomColPlan_Click(sender As Object, e As EventArgs) Handles RibbonZinColPlan.Click, RibbonZoutColPlan.Click, RibbonZextColPlan.Click, ColumnContainer.SizeChanged
         If sender Is RibbonZinColPlan Then
             ColumnPlan.Width = CInt(ColumnPlan.Width * 1.1)
             ColumnPlan.Height = CInt(ColumnPlan.Height * 1.1)

@@ -58,7 +58,7 @@ Partial Public Class Settings
     Private Sub RestaurarColores_Click(sender As Object, e As EventArgs) Handles RestaurarColores.Click
         SetDefColors()
     End Sub
-    Private Sub Ayuda3_Click(sender As Object, e As EventArgs)
+    Private Sub Ayuda3_Click(sender As Object, e As EventArgs) Handles Ayuda3.Click
         MsgBox("NSR-10 C.10.10.6.5 ACI 318-19 6.6.4.5.4")
     End Sub
 

@@ -173,7 +173,69 @@ Public Class BeamsTests
         Assert.Equal(2, F.RefuerzoColocadoDG.RowCount - If(F.RefuerzoColocadoDG.AllowUserToAddRows, 1, 0))
     End Sub
 
-    ''' <summary>Cambios_Beam guarda el estado; Deshacer_Beam lo restituye y Rehacer_Beam vuelve al cambio.</summary>
+    ''' <summary>El panel de diseño dibuja cada zona de estribos y guarda su trayectoria para elegirla con el ratón.</summary>
+    <Fact>
+    Public Sub PanelDeDiseno_ZonasDeEstribos()
+        Preparar()
+        draraTro.My.MyProject.Forms.Settings.AddBarsToUD()
+        CrearVigaDeUnVano()
+        Dim F = draraTro.My.MyProject.Forms.FormularioPpal
+        F.EstribosVigasDG.Rows.Add(11, 3, 0.1, 2, 3, 0.45, "Borde", 1.45, 0)
+        F.EstribosVigasDG.Rows.Add(11, 3, 0.21, 2, 3, 1.55, "Centro", 4.07, 0)
+        BeamsModule.WriteBeamGeom()
+        F.RibbonVigaActual.TextBoxText = ""
+        F.RibbonVigaActual.TextBoxText = "V-1"
+        Using Imagen As New System.Drawing.Bitmap(800, 300), g = System.Drawing.Graphics.FromImage(Imagen)
+            F.DisenoVigaPanel_Paint(New System.Windows.Forms.Panel With {.Width = 800, .Height = 300}, New System.Windows.Forms.PaintEventArgs(g, New System.Drawing.Rectangle(0, 0, 800, 300)))
+        End Using
+        Assert.Equal(2, UBound(BeamsModule.EstribosVigasBloque))
+    End Sub
+
+    ''' <summary>
+    ''' Estribos borde-centro-borde en el vano de 5 m (h 0.5, d 0.43) con la tabla de barras del
+    ''' programa (fila 0 = #2): estribo #3 (fila 1); confinamiento el menor de d/4 = 0.107 y 8 db
+    ''' (#4 sin barras, 0.102) en 2h = 1 m desde cada cara: 11 a 0.10; centro d/2: 0.21.
+    ''' </summary>
+    <Fact>
+    Public Sub Estribos_DistribucionBordeCentroBorde()
+        Preparar()
+        draraTro.My.MyProject.Forms.Settings.DefaultBarDG("1")
+        CrearVigaDeUnVano()
+        Dim F = draraTro.My.MyProject.Forms.FormularioPpal
+        Try
+            F.DiametroEstriboUD.SelectedIndex = -1
+            F.BeamGeomDG.CurrentCell = F.BeamGeomDG.Rows(0).Cells(1)
+            F.BordeCentroBordeToolStripMenuItem.PerformClick()
+            Assert.Equal(3, F.EstribosVigasDG.RowCount - If(F.EstribosVigasDG.AllowUserToAddRows, 1, 0))
+            Dim Borde = F.EstribosVigasDG.Rows(0)
+            Assert.Equal({11.0, 1, 0.1, 0.45}, {CDbl(Borde.Cells(0).Value), CDbl(Borde.Cells(1).Value), CDbl(Borde.Cells(2).Value), CDbl(Borde.Cells(5).Value)})
+            Assert.Equal(0.21, CDbl(F.EstribosVigasDG.Rows(2).Cells(2).Value))
+        Finally
+            Preparar()
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Momento-curvatura a mitad del vano: límite de C.11.5.3.1, φ(Vc/(b·d) + 0.66·√f'c) con
+    ''' Vc = 0.17·√21·300·430 = 100 500 N y d = 440 mm: 0.75·(0.761 + 3.025) = 2.84 MPa.
+    ''' </summary>
+    <Fact>
+    Public Sub MomentoCurvatura_LimiteDeCortanteYTorsion()
+        Preparar()
+        CrearVigaDeUnVano()
+        Dim M = draraTro.My.MyProject.Forms.MPhiBeams
+        M.Show()
+        Try
+            Assert.Equal(2.84, CDbl(M.EsfuerzoLímite.Text), 2)
+        Finally
+            M.Close()
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Cambios_Beam guarda el estado; Deshacer_Beam lo restituye y Rehacer_Beam vuelve al cambio. Al
+    ''' deshacer y rehacer la eliminación de la viga, su tramo queda ocupado y luego libre otra vez.
+    ''' </summary>
     <Fact>
     Public Sub Historial_DeshacerYRehacer()
         Preparar()
@@ -186,6 +248,15 @@ Public Class BeamsTests
         Assert.Equal("0.4,5,0.4", BeamsModule.Av_Beams(6, 1))
         BeamsModule.Rehacer_Beam()
         Assert.Equal("0.4,6,0.4", BeamsModule.Av_Beams(6, 1))
+
+        BeamsModule.DisBeams = New Object(33, 1) {}
+        BeamsModule.DisBeams(1, 0) = "CUSTOM1" : BeamsModule.DisBeams(2, 0) = "P1" : BeamsModule.DisBeams(33, 0) = 1
+        BeamsModule.Cambios_Beam()
+        BeamsModule.DeleteBeam(BeamsModule.Av_Beams, False, 1)
+        BeamsModule.Deshacer_Beam()
+        Assert.Equal(1, CInt(BeamsModule.DisBeams(33, 0)))
+        BeamsModule.Rehacer_Beam()
+        Assert.Equal(0, CInt(BeamsModule.DisBeams(33, 0)))
     End Sub
 
     ''' <summary>DeleteBeam quita la columna de Av_Beams y deja libres sus tramos en DisBeams.</summary>

@@ -65,4 +65,14 @@ Public Class MainWindowTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub ListasDeLaNubeMuestranSusArchivos()
+        Using f As New FormularioPpal()
+            f.Show()
+            For Each Lista In {f.CloudFileView, f.CloudFileView_Project}
+                Assert.True(Lista.Items.Add("Proyecto.EXC").Bounds.Width > 0)
+            Next
+        End Using
+    End Sub
+
 End Class

@@ -46,6 +46,8 @@ Public Class QuantitiesFoundationsTests
         ColumnsModule.Av_Vertical(42, 0) = "0,0,0,4"
         ColumnsModule.Av_Vertical(44, 0) = "2,1,10,0"
         ColumnsModule.Av_Vertical(45, 0) = "1,0.5,0,8"
+        ' Combinaciones elegidas en EQ_Select: LL = 1, DL = 0, EQx = 2, EQy = 3.
+        EQ_Select.SeismicSpecial_Col = {0, 1, 0, 2, 3, 0}
     End Sub
 
     ''' <summary>
@@ -151,7 +153,10 @@ Public Class QuantitiesFoundationsTests
         Assert.Contains("Cumple", F.EsfuerzosZapLB.Text)
     End Sub
 
-    ''' <summary>Servicio D + L y D + 0.7EQx en la base de la columna, con la tabla por defecto.</summary>
+    ''' <summary>
+    ''' Servicio D + L y D + 0.7EQx en la base de la columna, con la tabla por defecto, sobre las
+    ''' combinaciones que EQ_Select marca como DL, LL, EQx y EQy.
+    ''' </summary>
     <Fact>
     Public Sub CombinacionesServicio_DesdeCasosDeLaBase()
         CrearColumna()
@@ -163,6 +168,9 @@ Public Class QuantitiesFoundationsTests
         Assert.Equal(63.5, Combos(1)(1), 6)   ' 60 + 0.7·5
         Assert.Equal(9, Combos(1)(2), 6)      ' 2 + 0.7·10
         Assert.Equal(2.1, Combos(1)(4), 6)    ' V 0.7·3
+        ' LL = 0, DL = 1, EQx = 3: D + 0.7EQx = 20 + 0.7·3.
+        EQ_Select.SeismicSpecial_Col = {0, 0, 1, 3, 2, 0}
+        Assert.Equal(22.1, CimModule.CombinacionesServicio(0)(1)(1), 6)
     End Sub
 
     ''' <summary>
