@@ -152,6 +152,8 @@ Partial Module ColumnsModule
                     Av_Vertical(19, i) = Av_Vertical(19, i) & "-" 'array de vertices del poligono 
                     Av_Vertical(20, i) = Av_Vertical(20, i) & "-"
                     Av_Vertical(21, i) = Av_Vertical(21, i) & "-"
+                    ' Cotas de la sección, vacías (";;"), como las deja el editor de secciones y las lee SectionDraw.
+                    Av_Vertical(46, i) = Av_Vertical(46, i) & ";;-"
 
                 Next
 
@@ -162,6 +164,7 @@ Partial Module ColumnsModule
                         Av_Vertical(t, i) = Av_Vertical(t, i).Remove(Av_Vertical(t, i).Length() - 1)
                     End If
                 Next
+                If Av_Vertical(46, i) <> Nothing Then Av_Vertical(46, i) = Av_Vertical(46, i).Remove(Av_Vertical(46, i).Length() - 1)
             Next
         Catch ex As Exception
             FormularioPpal.Consola.AppendText("Error al ejecutar la operación(10) " & ex.Message & vbNewLine)

@@ -17,7 +17,7 @@ Partial Module ColumnsModule
 
     ''' <summary>
     ''' Runs on the UI thread and stops at the first failed table, logging to the console; the unit
-    ''' factors and report below are then skipped, so Unidades and CurrentUndo keep their earlier
+    ''' factors and report below are then skipped, so Unidades and CurrentUndo_Col keep their earlier
     ''' values. File1 is late bound and must expose FileName.
     ''' </summary>
     Public Sub ETABS1317DataExtractionXML(File1)    'Lee los archivos .xml y crea los archivos del programa(.txt) con la informacion del proyecto
@@ -119,7 +119,7 @@ Partial Module ColumnsModule
             Exit Sub
         End Try
 
-        ' Failures from here on are only logged; the title, level controls and CurrentUndo are not
+        ' Failures from here on are only logged; the title, level controls and CurrentUndo_Col are not
         ' updated.
         Try
 
@@ -143,7 +143,7 @@ Partial Module ColumnsModule
             Settings.Niveles1.Enabled = True
             Settings.Niveles2.Enabled = True
 
-            CurrentUndo = 0
+            CurrentUndo_Col = 0
 
         Catch ex As Exception
             FormularioPpal.ColumnStatusLabel.Text = "Listo"
@@ -277,7 +277,7 @@ Partial Module ColumnsModule
         Settings.Niveles1.Enabled = True
         Settings.Niveles2.Enabled = True
 
-        CurrentUndo = 0
+        CurrentUndo_Col = 0
 
     End Sub
 
@@ -363,7 +363,7 @@ Partial Module ColumnsModule
         Settings.Niveles1.Enabled = True
         Settings.Niveles2.Enabled = True
 
-        CurrentUndo = 0
+        CurrentUndo_Col = 0
 
     End Sub
 

@@ -308,6 +308,8 @@ Public Class DIMateriales
 
     Public Sub DIMateriales_Shown(sender As Object, e As EventArgs) Handles Me.Shown
         Try
+            ' Tabla de f'cc/f'co que BuildMander lee para las zonas rectangulares
+            CuadroMander()
             'CARGA DE CASILLA DE LISTA
             ZonasConfinadasCB.Items.Clear()
             For z = 0 To UBound(ZonasConfinadas, 1)

@@ -1016,6 +1016,7 @@ Partial Class FormularioPpal
         '
         Me.RibbonCambiarNombreCol.Text = "Cambiar nombre"
         Me.RibbonPanel22.Items.Add(Me.RibbonAddCol)
+        Me.RibbonPanel22.Items.Add(Me.RibbonAddOnTop)
         '
         'RibbonPanel22
         '
@@ -1239,7 +1240,6 @@ Partial Class FormularioPpal
         Me.RibbonPanel4.Items.Add(Me.RibbonSeparator25)
         Me.RibbonPanel4.Items.Add(Me.RibbonBeamAutoDesign)
         Me.RibbonPanel4.Items.Add(Me.RibbonBeamAnalysis)
-        Me.RibbonPanel4.Items.Add(Me.RibbonAddOnTop)
         Me.RibbonPanel4.Items.Add(Me.RibbonSeparator26)
         Me.RibbonPanel4.Items.Add(Me.RibbonEspacioDeTrabajoVigas)
         Me.RibbonPanel4.Items.Add(Me.RibbonReplicarEspacioDeTrabajo)

@@ -62,7 +62,7 @@ Partial Public Class FormularioPpal
         End Try
     End Sub
 
-    Public Sub Extender_Zoom_PlantaVigas_Click(sender As Object, e As EventArgs) Handles RibbonZextBeam.Click
+    Public Sub Extender_Zoom_PlantaVigas_Click(sender As Object, e As EventArgs) Handles RibbonZextBeam.Click, BeamContainer.SizeChanged
         BeamPlan.Width = BeamContainer.Width - 7
         BeamPlan.Height = BeamContainer.Height - 7
         BeamPlan.Refresh()

@@ -26,7 +26,8 @@ Public Class PuntosDiagrama
 
     ''' <summary>
     ''' Pasa las filas a Punto3D ("Mx;My;P;Vx;Vy" en unidades internas), calcula esfuerzos y
-    ''' D/C sobre la superficie y redibuja el corte.
+    ''' D/C sobre la superficie y redibuja el corte. Con el botón Aplicar se rehace el diagrama,
+    ''' que da a cada solicitación su eje neutro y sus momentos resistentes (RESULTS_ID).
     ''' </summary>
     Public Sub AplicarPtos3D_Click(sender As Object, e As EventArgs) Handles AplicarPtos3D.Click
         Dim n As Integer = Points3DDG.RowCount
@@ -36,7 +37,9 @@ Public Class PuntosDiagrama
             Dim c = Points3DDG.Rows(i).Cells
             Punto3D(i) = Val(CStr(c(0).Value)) / IDUnitsConv(4) & ";" & Val(CStr(c(1).Value)) / IDUnitsConv(4) & ";" & Val(CStr(c(2).Value)) / IDUnitsConv(3) & ";" & Val(CStr(c(3).Value)) / IDUnitsConv(3) & ";" & Val(CStr(c(4).Value)) / IDUnitsConv(3)
         Next
-        If UBound(DMatrix, 1) > 0 Then
+        If UBound(DMatrix, 1) > 0 And sender IsNot Nothing Then
+            I_DIAG.FullDiagram_Click(Nothing, EventArgs.Empty)
+        ElseIf UBound(DMatrix, 1) > 0 Then
             Stress1()
             Diagrama3D()
             I_DIAG.DibujarCorte()

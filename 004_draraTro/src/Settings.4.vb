@@ -272,7 +272,8 @@ Partial Public Class Settings
 
     ''' <summary>
     ''' Llena las listas: capas (0 a 16), estilos (17 a 22) y alturas y escalas (23 a 28) de dibujo;
-    ''' traslapos por barra con la clase A (1.0 ld) o B (1.3 ld) de columnas y de vigas; y ganchos de
+    ''' traslapos por barra con la clase A (1.0 ld) o B (1.3 ld) de columnas y de vigas (la clase queda en
+    ''' ClaseTraslapoC y ClaseTraslapoV para los alzados); y ganchos de
     ''' 90°, 135° y 180° de la tabla de barras.
     ''' </summary>
     Public Sub SetListBoxes()
@@ -285,6 +286,7 @@ Partial Public Class Settings
             Next
         Next
         Dim ClaseCol As Double = If(TipoACol.Checked, 1.0, 1.3), ClaseVigas As Double = If(TipoAVigas.Checked, 1.0, 1.3)
+        ClaseTraslapoC = ClaseCol : ClaseTraslapoV = ClaseVigas
         For Each Lista In {EMPALMES1LB, EMPALMES2LB, EMPALMES3LB, GANCHOS2LB, GANCHOS_E2LB, GANCHOS_180_2LB}
             Lista.Items.Clear()
         Next

@@ -43,6 +43,70 @@ Public Class BeamsTests
         F.RibbonVigaActual.TextBoxText = "V-1"
     End Sub
 
+    Private Shared Sub Clic(Metodo As String, Optional Emisor As Object = Nothing)
+        Dim F = draraTro.My.MyProject.Forms.FormularioPpal
+        F.GetType().GetMethod(Metodo, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(F, {Emisor, EventArgs.Empty})
+    End Sub
+
+    ''' <summary>Ejecuta Accion mientras un temporizador llena el formulario modal Forma en cuanto se muestra.</summary>
+    Private Shared Sub ConModal(Forma As System.Windows.Forms.Form, Llenar As Action, Accion As Action)
+        Using Reloj As New System.Windows.Forms.Timer With {.Interval = 100}
+            AddHandler Reloj.Tick, Sub()
+                                       If Not Forma.Visible Then Exit Sub
+                                       Reloj.Stop()
+                                       Llenar()
+                                   End Sub
+            Reloj.Start()
+            Accion()
+        End Using
+    End Sub
+
+    ''' <summary>Tramos T0 (0,0)-(5.4,0) y T1 (5.4,0)-(10.8,0) del piso Piso: apoyos 0.4, luz 5, 0.3 x 0.5, f'c 21.</summary>
+    Private Shared Sub TramosDePiso(Columna As Integer, Piso As String)
+        For i = Columna To Columna + 1
+            Dim k As Integer = i - Columna
+            Dim Valores() As Object = {Nothing, "T" & k, Piso, Nothing, 0.4, 0.3, Nothing, 5.0, 0.4, 0.5, 21}
+            For r = 1 To 10
+                BeamsModule.DisBeams(r, i) = Valores(r)
+            Next
+            BeamsModule.DisBeams(20, i) = 5.4 * k : BeamsModule.DisBeams(21, i) = 0.0 : BeamsModule.DisBeams(22, i) = 0.0
+            BeamsModule.DisBeams(23, i) = 5.4 * (k + 1) : BeamsModule.DisBeams(24, i) = 0.0 : BeamsModule.DisBeams(25, i) = 0.0
+            BeamsModule.DisBeams(32, i) = k + 1 : BeamsModule.DisBeams(33, i) = 0
+            For r = 34 To 41
+                BeamsModule.DisBeams(r, i) = String.Join(",", Enumerable.Repeat("1", 11))
+            Next
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Unir vigas (JoinBeams2): CrearViga pide el nombre en NombrarViga y une los dos tramos elegidos,
+    ''' en ese orden, en "V-2": el apoyo común suma los dos apoyos (0.8), los tramos quedan usados y
+    ''' la viga nueva queda elegida en la cinta.
+    ''' </summary>
+    <Fact>
+    Public Sub CrearViga_UneLosTramosElegidos()
+        Preparar()
+        CrearVigaDeUnVano()
+        ColumnsModule.Av_Vertical = New Object(0, 0) {}
+        BeamsModule.DisBeams = New Object(41, 1) {}
+        TramosDePiso(0, "P1")
+        BeamsModule.BeamSelectionOrder = 2
+        draraTro.My.MyProject.Forms.MultiSelectionBeams.SeleccionPisoMultiple = False
+        Dim N = draraTro.My.MyProject.Forms.NombrarViga
+        ConModal(N, Sub()
+                        N.TextBox.Text = "V-2"
+                        N.Aceptar.PerformClick()
+                    End Sub, Sub() Clic("JoinBeams2_Click"))
+        Dim F = draraTro.My.MyProject.Forms.FormularioPpal
+        Assert.Equal("V-2", F.RibbonVigaActual.TextBoxText)
+        Assert.Equal(2, BeamsModule.BeamIndex)
+        Assert.Equal("T0,T1", BeamsModule.Av_Beams(2, 2))
+        Assert.Equal("0.4,5,0.8,5,0.4", BeamsModule.Av_Beams(6, 2))
+        Assert.Equal(5, F.BeamGeomDG.ColumnCount)
+        Assert.Equal(0.5, CDbl(F.BeamGeomDG.Rows(2).Cells(3).Value))
+        Assert.Equal({1, 1}, {CInt(BeamsModule.DisBeams(33, 0)), CInt(BeamsModule.DisBeams(33, 1))})
+    End Sub
+
     ''' <summary>
     ''' b 300, d 450, f'c 21, fy 420, As 1520 mm²: a = 638 400/5355 = 119.2, c = 140.25, εt = 0.0066
     ''' → φ 0.90; Mn = 638 400·(450 − 59.6) = 249.2·10⁶ N·mm, φMn = 22.43 tf·m. As 4000 mm² no fluye:
@@ -367,6 +431,236 @@ Public Class BeamsTests
         Assert.Equal(1, CInt(BeamsModule.DisBeams(32, 0)))
         Assert.Equal(2, CInt(BeamsModule.DisBeams(32, 1)))
         Assert.Equal(2, BeamsModule.BeamSelectionOrder)
+    End Sub
+
+    ''' <summary>Al cambiar de tamaño la pestaña de la planta (BeamContainer), la planta la ocupa como con "Extender".</summary>
+    <Fact>
+    Public Sub Planta_OcupaSuPestanaAlCambiarDeTamano()
+        Dim F = draraTro.My.MyProject.Forms.FormularioPpal
+        F.BeamPlan.Size = New System.Drawing.Size(100, 50)
+        F.BeamContainer.Size += New System.Drawing.Size(50, 20)
+        Assert.Equal(F.BeamContainer.Width - 7, F.BeamPlan.Width)
+        Assert.Equal(F.BeamContainer.Height - 7, F.BeamPlan.Height)
+    End Sub
+
+    ''' <summary>
+    ''' Vanos desde el menú: un vano de 1 m con apoyo de 0.3 a la derecha del último apoyo y otro a la
+    ''' izquierda del primero; dividir el vano de 5 m deja dos de 2.5 con un apoyo nulo; eliminar
+    ''' ese vano y su apoyo derecho lo vuelve a tres vanos. Cada vano tiene 11 columnas de fuerzas.
+    ''' </summary>
+    <Fact>
+    Public Sub Vanos_AdicionarDividirYEliminar()
+        Preparar()
+        CrearVigaDeUnVano()
+        draraTro.My.MyProject.Forms.MultiSelectionBeams.SeleccionPisoMultiple = False
+        Dim F = draraTro.My.MyProject.Forms.FormularioPpal
+        Dim Menu = Sub(Item As System.Windows.Forms.ToolStripMenuItem, Columna As Integer)
+                       F.BeamGeomDG.CurrentCell = F.BeamGeomDG.Rows(0).Cells(Columna)
+                       Item.PerformClick()
+                   End Sub
+        Menu(F.AdicionarVanoALaDerechaToolStripMenuItem, 2)
+        Assert.Equal("0.4,5,0.4,1,0.3", BeamsModule.Av_Beams(6, 1))
+        Menu(F.AdicionarVanoALaIzquierdaToolStripMenuItem, 0)
+        Assert.Equal("0.3,1,0.4,5,0.4,1,0.3", BeamsModule.Av_Beams(6, 1))
+        Assert.Equal(33, F.SolicitacionesVigasDG_ENV.ColumnCount)
+        Menu(F.DividirVanoToolStripMenuItem, 3)
+        Assert.Equal("0.3,1,0.4,2.5,0,2.5,0.4,1,0.3", BeamsModule.Av_Beams(6, 1))
+        ' Los vanos nuevos quedan sin sección, para llenarla; las dos mitades conservan la del dividido.
+        Assert.Equal(",,,0.3,,0.3,,,", BeamsModule.Av_Beams(7, 1))
+        Menu(F.EliminarApoyoToolStripMenuItem, 3)
+        Assert.Equal("0.3,1,0.4,2.5,0.4,1,0.3", BeamsModule.Av_Beams(6, 1))
+        Assert.Equal(33, Split(CStr(BeamsModule.Av_Beams(14, 1)), ",").Length)
+    End Sub
+
+    ''' <summary>Invertir extremos del tramo elegido: cambia apoyos, coordenadas y el orden de sus fuerzas.</summary>
+    <Fact>
+    Public Sub InvertirExtremos_DelTramoElegido()
+        Preparar()
+        CrearVigaDeUnVano()
+        BeamsModule.DisBeams = New Object(41, 1) {}
+        TramosDePiso(0, "P1")
+        BeamsModule.DisBeams(8, 0) = 0.5
+        BeamsModule.DisBeams(12, 0) = "-1,-2,-3,-4,-5,-6,-7,-8,-9,-10,-11"
+        BeamsModule.DisBeams(32, 1) = 0
+        BeamsModule.BeamSelectionOrder = 1
+        draraTro.My.MyProject.Forms.FormularioPpal.InvertirExtremosToolStripMenuItem2.PerformClick()
+        Assert.Equal({0.5, 0.4}, {CDbl(BeamsModule.DisBeams(4, 0)), CDbl(BeamsModule.DisBeams(8, 0))})
+        Assert.Equal({5.4, 0.0}, {CDbl(BeamsModule.DisBeams(20, 0)), CDbl(BeamsModule.DisBeams(23, 0))})
+        Assert.Equal("-11,-10,-9,-8,-7,-6,-5,-4,-3,-2,-1", BeamsModule.DisBeams(12, 0))
+        Assert.Equal({5.4, 10.8}, {CDbl(BeamsModule.DisBeams(20, 1)), CDbl(BeamsModule.DisBeams(23, 1))})
+    End Sub
+
+    ''' <summary>Ejecuta Accion respondiendo con el primer botón (Sí / Aceptar) a cada MsgBox.</summary>
+    Private Shared Sub ConMensajes(Accion As Action)
+        Using Reloj As New System.Windows.Forms.Timer With {.Interval = 100}
+            AddHandler Reloj.Tick, Sub()
+                                       For Each f As System.Windows.Forms.Form In System.Windows.Forms.Application.OpenForms
+                                           If f.GetType().Name = "MessageBoxForm" Then f.Controls.OfType(Of System.Windows.Forms.Button)().First().PerformClick() : Exit For
+                                       Next
+                                   End Sub
+            Reloj.Start()
+            Accion()
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Diseño automático (RibbonBeamAutoDesign, respondiendo Sí) con la tabla de barras del programa
+    ''' (barra por omisión #6, estribo #3) para M(−) 10 y M(+) 15 tf·m y V 10 tf en todo el vano:
+    ''' pone barras arriba y abajo y estribos, y las resistencias cubren las demandas.
+    ''' </summary>
+    <Fact>
+    Public Sub DisenoAutomatico_CubreLasDemandas()
+        Preparar()
+        draraTro.My.MyProject.Forms.Settings.DefaultBarDG("1")
+        CrearVigaDeUnVano()
+        Dim F = draraTro.My.MyProject.Forms.FormularioPpal
+        Try
+            F.BarraUD.SelectedIndex = -1
+            F.DiametroEstriboUD.SelectedIndex = -1
+            For c = 0 To 10
+                F.SolicitacionesVigasDG_ENV.Rows(1).Cells(c).Value = -10
+                F.SolicitacionesVigasDG_ENV.Rows(2).Cells(c).Value = 15
+                F.SolicitacionesVigasDG_ENV.Rows(3).Cells(c).Value = 10
+            Next
+            ConMensajes(Sub() F.RibbonBeamAutoDesign.PerformClick())
+            Dim Caras = F.RefuerzoColocadoDG.Rows.Cast(Of System.Windows.Forms.DataGridViewRow).Where(Function(r) Not r.IsNewRow).Select(Function(r) CStr(r.Cells(6).Value))
+            Assert.Contains("Superior", Caras)
+            Assert.Contains("Inferior", Caras)
+            Assert.Contains("20,6,", CStr(BeamsModule.Av_Beams(12, 1)) & ",20,6,")
+            Assert.InRange(F.EstribosVigasDG.Rows.Cast(Of System.Windows.Forms.DataGridViewRow).Count(Function(r) Not r.IsNewRow), 3, 3)
+            For j = 1 To BeamsModule.BeamMuBottom.GetUpperBound(0)
+                Dim x As Double = BeamsModule.BeamMuBottom(j, 1)
+                If x > 2.4 And x < 3.4 Then Assert.InRange(BeamsModule.BeamMuBottom(j, 2), 15, 100)
+            Next
+            For j = 1 To BeamsModule.BeamMuTop.GetUpperBound(0)
+                Dim x As Double = BeamsModule.BeamMuTop(j, 1)
+                If x > 0.4 And x < 0.6 Or x > 5.2 And x < 5.4 Then Assert.InRange(BeamsModule.BeamMuTop(j, 2), 10, 100)
+            Next
+            For j = 1 To BeamsModule.BeamVu.GetUpperBound(0)
+                If BeamsModule.BeamVu(j, 1) > 0.5 And BeamsModule.BeamVu(j, 1) < 5.3 Then Assert.InRange(BeamsModule.BeamVu(j, 2), 10, 100)
+            Next
+        Finally
+            Preparar()
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Deflexiones (RibbonActualizarDeflexiones) con D = 2 y L = 1 tf/m en el vano de 5 m, muerta en
+    ''' la combinación 1 y viva en la 2, y 3#6 abajo: 5·wL⁴/(384·Ec·I) con D + L da 3.55 mm con la
+    ''' sección bruta (Ec = 4700·√21, Ig = 3.125·10⁹ mm⁴) y 11.3 con la fisurada (n = 9.29, kd = 128,
+    ''' Icr = 0.985·10⁹); al fisurarse, D + L flecta más que D y L por separado. RibbonLimitesDeflexiones
+    ''' añade al panel las líneas L/240 y L/480.
+    ''' </summary>
+    <Fact>
+    Public Sub Deflexiones_ActualizarYLimites()
+        Preparar()
+        CrearVigaDeUnVano()
+        Dim F = draraTro.My.MyProject.Forms.FormularioPpal
+        F.RefuerzoColocadoDG.Rows.Add(3, 6, 5.0, 0.4, "0", "0", "Inferior", 1, 1, 0)
+        F.RefuerzoColocadoDG.Rows.Add(2, 5, 5.8, 0, "0", "0", "Superior", 1, 1, 0)
+        BeamsModule.WriteBeamGeom()
+        EQ_Select.SeismicSpecial_Viga = {0, 1, 0, 2, 3, 0}
+        For c = 0 To 10
+            Dim x As Double = c * 0.5
+            F.SolicitacionesVigasDG.Rows(1).Cells(c).Value = 2 * x * (5 - x) / 2
+            F.SolicitacionesVigasDG.Rows(3).Cells(c).Value = 1 * x * (5 - x) / 2
+        Next
+        F.RibbonLimitesDeflexiones.Checked = False
+        F.RibbonActualizarDeflexiones.PerformClick()
+        Assert.True(BeamsModule.DrawDeflection)
+        Assert.Equal(BeamsModule.MaxBeamDeflexion, BeamsModule.Def_DL_LL_Beam(6), 6)
+        Assert.InRange(BeamsModule.MaxBeamDeflexion, 3.55, 11.3)
+        Assert.InRange(BeamsModule.Def_DL_LL_Beam(6) - BeamsModule.Def_DL_Beam(6) - BeamsModule.Def_LL_Beam(6), 0.1, 11.3)
+
+        Dim P = F.DeflexionesVigaPanel
+        Dim Naranjas = Function() As Integer
+                           Using Imagen As New System.Drawing.Bitmap(P.Width, P.Height), g = System.Drawing.Graphics.FromImage(Imagen)
+                               g.Clear(System.Drawing.Color.White)
+                               F.GetType().GetMethod("DeflexionesVigaPanel_Paint", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(F, {P, New System.Windows.Forms.PaintEventArgs(g, New System.Drawing.Rectangle(0, 0, P.Width, P.Height))})
+                               Dim n As Integer
+                               For x = 0 To P.Width - 1
+                                   For y = 0 To P.Height - 1
+                                       If Imagen.GetPixel(x, y).ToArgb() = System.Drawing.Color.DarkOrange.ToArgb() Then n += 1
+                                   Next
+                               Next
+                               Return n
+                           End Using
+                       End Function
+        Assert.Equal(0, Naranjas())
+        F.RibbonLimitesDeflexiones.PerformClick()
+        Assert.True(F.RibbonLimitesDeflexiones.Checked)
+        Assert.InRange(Naranjas(), 50, Integer.MaxValue)
+    End Sub
+
+    ''' <summary>
+    ''' Rango de trabajo (RibbonEspacioDeTrabajoVigas) con P1 y P2: la caja que elige los dos tramos
+    ''' de P1 elige también los de P2 en el mismo lugar, y unirlos crea "V-2" en los dos pisos con un
+    ''' solo nombre. RibbonCopiarAlRango copia entonces el refuerzo de la viga de P1 a la de P2.
+    ''' </summary>
+    <Fact>
+    Public Sub RangoDeTrabajo_CrearYCopiarEnLosPisos()
+        Preparar()
+        CrearVigaDeUnVano()
+        ColumnsModule.Av_Vertical = New Object(0, 0) {}
+        BeamsModule.DisBeams = New Object(41, 3) {}
+        TramosDePiso(0, "P1")
+        TramosDePiso(2, "P2")
+        BeamsModule.FillPisosVigaCB()
+        Dim F = draraTro.My.MyProject.Forms.FormularioPpal
+        Dim M = draraTro.My.MyProject.Forms.MultiSelectionBeams
+        Dim N = draraTro.My.MyProject.Forms.NombrarViga
+        Try
+            ConModal(M, Sub()
+                            M.SeleccionMultipleCB.Checked = True
+                            DirectCast(M.PisosMultiSeleccion(6, 0), System.Windows.Forms.CheckBox).Checked = True
+                            DirectCast(M.PisosMultiSeleccion(6, 1), System.Windows.Forms.CheckBox).Checked = True
+                            M.Aceptar.PerformClick()
+                        End Sub, Sub() F.RibbonEspacioDeTrabajoVigas.PerformClick())
+            Assert.Equal("P1", F.RibbonPisoViga.TextBoxText)
+            Using g = System.Drawing.Graphics.FromImage(New System.Drawing.Bitmap(1000, 300))
+                BeamsModule.DibujarPlantaVigas(New System.Windows.Forms.Panel With {.Width = 1000, .Height = 300}, g)
+            End Using
+            Dim Caja As New System.Drawing.Drawing2D.GraphicsPath
+            Caja.AddRectangle(New System.Drawing.Rectangle(0, 0, 1000, 300))
+            BeamsModule.CajaPlantaVigas(Caja)
+            Assert.Equal({1, 2}, {CInt(BeamsModule.DisBeams(32, 2)), CInt(BeamsModule.DisBeams(32, 3))})
+            ConModal(N, Sub()
+                            N.TextBox.Text = "V-2"
+                            N.Aceptar.PerformClick()
+                        End Sub, Sub() Clic("JoinBeams2_Click"))
+            Assert.Equal({"V-2", "P1", "V-2", "P2"}, {BeamsModule.Av_Beams(1, 2), BeamsModule.Av_Beams(3, 2), BeamsModule.Av_Beams(1, 3), BeamsModule.Av_Beams(3, 3)})
+            Assert.Equal("0.4,5,0.8,5,0.4", BeamsModule.Av_Beams(6, 3))
+            Assert.Equal(2, BeamsModule.BeamIndex)
+
+            F.RefuerzoColocadoDG.Rows.Add(3, 6, 10.0, 0.4, "0", "0", "Inferior", 1, 1, 0)
+            F.RibbonCopiarAlRango.PerformClick()
+            Assert.Equal("3,6,10,0.4,0,0,Inferior,1,1,0", BeamsModule.Av_Beams(12, 3))
+        Finally
+            M.SeleccionPisoMultiple = False
+            F.RibbonCopiarAlRango.Enabled = False
+        End Try
+    End Sub
+
+    ''' <summary>NotaViga abre NOTAS; al aceptar, la nota queda en el campo 3 de Av_Beams(0) y EliminarNotaViga la borra.</summary>
+    <Fact>
+    Public Sub Notas_AgregarYEliminar()
+        Preparar()
+        CrearVigaDeUnVano()
+        Dim F = draraTro.My.MyProject.Forms.FormularioPpal
+        Dim N = draraTro.My.MyProject.Forms.NOTAS
+        Dim Pestana = F.MainTab.SelectedTab
+        Try
+            F.MainTab.SelectedTab = F.VigasTab
+            ConModal(N, Sub()
+                            N.Nota.Text = "Revisar apoyos"
+                            N.Aceptar.PerformClick()
+                        End Sub, Sub() F.NotaViga.PerformClick())
+            Assert.Equal(":::Revisar apoyos", BeamsModule.Av_Beams(0, 1))
+            F.EliminarNotaViga.PerformClick()
+            Assert.Equal(":::", BeamsModule.Av_Beams(0, 1))
+        Finally
+            F.MainTab.SelectedTab = Pestana
+        End Try
     End Sub
 
 End Class

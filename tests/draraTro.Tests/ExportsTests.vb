@@ -55,4 +55,22 @@ Public Class ExportsTests
         Assert.Equal(2 * Math.Sqrt(2) * 0.0535, CDbl(Entidades(2).Length), 6)
         Assert.All(Entidades, Sub(e) Assert.Equal("CAJA", CStr(e.Layer)))
     End Sub
+
+    ' Alzado de columna: con la clase B de Configuración el traslapo de dos barras No. 5 (f'c 21) es 1.3 x 0.7 + 0.02.
+    <Fact>
+    Public Sub InfoAlturas_TraslapoConLaClaseDeConfiguracion()
+        Dim Config = draraTro.My.MyProject.Forms.Settings
+        Config.TipoACol.Checked = False : Config.TipoBCol.Checked = True
+        DibujoRefuerzo.Ganchos_Traslapos()
+        draraTro.My.MyProject.Forms.FormularioPpal.Tr_fc.Checked = False
+        Dim Geom As New Windows.Forms.DataGridView With {.AllowUserToAddRows = False, .ColumnCount = 4}
+        Dim Refuerzo As New Windows.Forms.DataGridView With {.AllowUserToAddRows = False, .ColumnCount = 2}
+        For Each Barra In {6, 6, 5, 5}
+            Geom.Rows.Add("P", 3, 0.5, 21) : Refuerzo.Rows.Add(4, Barra)
+        Next
+        DibujoRefuerzo.InfoAlturas("todos", 0, Refuerzo, Geom)
+        Config.TipoBCol.Checked = False : Config.TipoACol.Checked = True
+        Assert.Equal(1.3 * 0.7 + 0.02, ColumnsModule.Tausar(1), 6)
+        Assert.Equal(1.3 * 0.85 + 0.02, ColumnsModule.Tausar(2), 6)
+    End Sub
 End Class
