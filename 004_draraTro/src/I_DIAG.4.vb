@@ -251,7 +251,12 @@ Partial Public Class I_DIAG
     '*************** Materiales, unidades, zonas
     '**************************************
 
-    Private Sub Materials_Click(sender As Object, e As EventArgs) Handles Materials.Click, Materials2.Click
+    ' La barra abre el cuadro rápido (f'c, fy, E; su botón Avanzado abre DIMateriales); la cinta, el completo.
+    Private Sub Materials_Click(sender As Object, e As EventArgs) Handles Materials.Click
+        DIMateriales_Qck.ShowDialog()
+    End Sub
+
+    Private Sub Materials2_Click(sender As Object, e As EventArgs) Handles Materials2.Click
         DIMateriales.ShowDialog()
     End Sub
 

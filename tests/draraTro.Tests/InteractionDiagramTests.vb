@@ -234,6 +234,27 @@ Public Class InteractionDiagramTests
             D.Close()
         End Try
     End Sub
+    ''' <summary>Materiales de la barra: el cuadro rápido fija f'c y β1 (35 MPa → 0.85 − 0.05 = 0.80).</summary>
+    <Fact>
+    Public Sub MaterialesRapidos_FcYBeta1()
+        Dim D = Seccion(0.4, 0.4)
+        Using t As New Timer With {.Interval = 100}
+            AddHandler t.Tick, Sub()
+                                   Dim Q = draraTro.My.MyProject.Forms.DIMateriales_Qck
+                                   If Not Q.Visible Then Exit Sub
+                                   t.Stop()
+                                   Q.T1.Value = 35D
+                                   Q.Aceptar.PerformClick()
+                                   If Q.Visible Then Q.Close()
+                               End Sub
+            t.Start()
+            D.Materials.PerformClick()
+        End Using
+        Assert.Equal(35.0, Interaction_diagram_code.FC)
+        Assert.Equal(0.8, Interaction_diagram_code.B1, 6)
+        D.Close()
+    End Sub
+
     ''' <summary>
     ''' Materiales (Mander), zona guardada con el botón de la ventana, f'c 28 y fy 420. Rectangular
     ''' 0.30 x 0.30, s = 0.10, 2 ramas + 1 gancho de 0.71 cm² por lado, ρ 1.5 %: ρx = ρy = 2.13/300
