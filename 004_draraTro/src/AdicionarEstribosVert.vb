@@ -90,7 +90,7 @@ Public Class AdicionarEstribosVert
                     For J = 0 To UBound(Coord)
                         CoordString += Coord(J) / IDUnitsConv(9) & ","
                     Next
-                    SeccionElementoVertical.S13(SeccionElementoVertical.SeccionesCB2.SelectedIndex) = SeccionElementoVertical.S13(SeccionElementoVertical.SeccionesCB2.SelectedIndex) + CoordString + "_"
+                    SeccionElementoVertical.S13(SeccionElementoVertical.SeccionesCB2.SelectedIndex) = SeccionElementoVertical.S13(SeccionElementoVertical.SeccionesCB2.SelectedIndex) + CoordString.Remove(CoordString.Length - 1) + "_"
                 Next
 
                 ' Drops the trailing "_". If no rows remain, the entry stays empty.

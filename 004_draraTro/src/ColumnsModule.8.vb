@@ -202,7 +202,7 @@ Algo:
                             If Sc > IndicesEntrePisos(t, MaxNumTipCol + 6) - 0.15 Then
                                 If Refs(0) / 100 > IndicesEntrePisos(t, MaxNumTipCol + 6) Then
                                     Sc = Refs(0) / 100 * 1.05
-                                ElseIf Refs(1) > IndicesEntrePisos(t, MaxNumTipCol + 6) Then
+                                ElseIf Refs(1) / 100 > IndicesEntrePisos(t, MaxNumTipCol + 6) Then
                                     Sc = Refs(1) / 100 * 1.05
                                 End If
                             End If

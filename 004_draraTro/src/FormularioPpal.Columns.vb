@@ -324,8 +324,8 @@ Partial Public Class FormularioPpal
 
     ''' <summary>
     ''' Distribuye estribos en cada entrepiso con la separación indicada: en toda su altura
-    ''' (Centro), o en zonas de borde de longitud max(Lu/6, 0.45 m) con esa separación y el centro
-    ''' al doble (Borde-centro-borde).
+    ''' (Centro), o en zonas de borde con esa separación y el centro al doble (Borde-centro-borde).
+    ''' Cada zona de borde cubre lo que pide Consistencia: el lado mayor de la sección, h/6 y 0.50 m.
     ''' </summary>
     Private Sub DistribuirEstribosCol_Click(sender As Object, e As EventArgs) Handles BordeCentroBordeColToolStripMenuItem.Click, CentroColToolStripMenuItem.Click
         Try
@@ -340,8 +340,9 @@ Partial Public Class FormularioPpal
                     If sender Is CentroColToolStripMenuItem Then
                         AgregarGrupoEstribos(Int(Lu / s + 0.000001) + 1, s, Yo)
                     Else
-                        Dim Lo As Double = Math.Min(Math.Max(h / 6, 0.45), Lu / 2)
-                        Dim n As Integer = Int(Lo / s + 0.000001) + 1
+                        Dim Lados() As String = Split(Replace(Split(Av_Vertical(14, ColumnIndex), "-")(Split(ColGeomDG.Rows(i).Cells(3).Value, " ")(0) - 1), "ɸ", ""), "x")
+                        Dim Lo As Double = Math.Min(Math.Max(Math.Max(CDbl(Lados(0)), CDbl(Lados(UBound(Lados)))) / 100, Math.Max(h / 6, 0.5)), Lu / 2)
+                        Dim n As Integer = -Int(-Lo / s + 0.000001) + 1
                         AgregarGrupoEstribos(n, s, Yo)
                         Dim Centro As Double = Lu - 2 * (n - 1) * s
                         Dim nc As Integer = Int(Centro / (2 * s) + 0.000001) - 1

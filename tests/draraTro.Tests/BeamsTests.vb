@@ -663,4 +663,176 @@ Public Class BeamsTests
         End Try
     End Sub
 
+    ''' <summary>
+    ''' Editar ejes (EditarEjesToolStripMenuItem2): Ejes muestra AxisX y guarda al aceptar las filas
+    ''' con nombre y coordenada numérica; la fila sin coordenada válida no queda.
+    ''' </summary>
+    <Fact>
+    Public Sub Ejes_EditarYGuardar()
+        Dim F = draraTro.My.MyProject.Forms.FormularioPpal
+        Dim E = draraTro.My.MyProject.Forms.Ejes
+        ColumnsModule.AxisX.Clear() : ColumnsModule.AxisX.AddRange({"A,0", "B,5"})
+        ColumnsModule.AxisY.Clear()
+        Dim Filas As Integer
+        ConModal(E, Sub()
+                        Filas = E.EjesXDG.Rows.Cast(Of System.Windows.Forms.DataGridViewRow).Count(Function(r) Not r.IsNewRow)
+                        E.EjesXDG.Rows(1).Cells(1).Value = "6.5"
+                        E.EjesXDG.Rows.Add("C", "x")
+                        E.Aceptar.PerformClick()
+                    End Sub, Sub() F.EditarEjesToolStripMenuItem2.PerformClick())
+        Assert.Equal(2, Filas)
+        Assert.Equal({"A,0", "B,6.5"}, ColumnsModule.AxisX.Cast(Of String))
+    End Sub
+
+    ''' <summary>
+    ''' "Editar coordenadas de este piso": FixBeamMissingNodes lista solo los tramos de P1; el final
+    ''' de T1 movido a x 11 queda en DisBeams y los tramos de P2 no cambian.
+    ''' </summary>
+    <Fact>
+    Public Sub CoordenadasDeTramos_EditarLasDelPiso()
+        Preparar()
+        CrearVigaDeUnVano()
+        BeamsModule.DisBeams = New Object(41, 3) {}
+        TramosDePiso(0, "P1")
+        TramosDePiso(2, "P2")
+        Dim F = draraTro.My.MyProject.Forms.FormularioPpal
+        Dim D = draraTro.My.MyProject.Forms.FixBeamMissingNodes
+        Dim Filas As Integer
+        ConModal(D, Sub()
+                        Filas = D.Points.RowCount
+                        D.Points.Rows(1).Cells(5).Value = "11"
+                        D.Aceptar.PerformClick()
+                    End Sub, Sub() F.EditarCoordenadasDeEstePisoToolStripMenuItem.PerformClick())
+        Assert.Equal(2, Filas)
+        Assert.Equal(11.0, CDbl(BeamsModule.DisBeams(23, 1)))
+        Assert.Equal(10.8, CDbl(BeamsModule.DisBeams(23, 3)))
+    End Sub
+
+    ''' <summary>"Editar piso de viga seleccionada" (EditarPisoViga) pasa el tramo elegido de P1 a P2; el otro queda.</summary>
+    <Fact>
+    Public Sub EditarPisoDeTramo_PasaElElegido()
+        Preparar()
+        CrearVigaDeUnVano()
+        BeamsModule.DisBeams = New Object(41, 3) {}
+        TramosDePiso(0, "P1")
+        TramosDePiso(2, "P2")
+        BeamsModule.FillPisosVigaCB()
+        Dim F = draraTro.My.MyProject.Forms.FormularioPpal
+        F.RibbonPisoViga.TextBoxText = "P1"
+        BeamsModule.DisBeams(32, 0) = 1
+        BeamsModule.BeamSelectionOrder = 1
+        Dim E = draraTro.My.MyProject.Forms.EditarPisoViga
+        ConModal(E, Sub()
+                        E.ListaPisos.Text = "P2"
+                        E.Aceptar.PerformClick()
+                    End Sub, Sub() F.EditarPisoDeVigaSeleccionadaToolStripMenuItem.PerformClick())
+        Assert.Equal({"P2", "P1"}, {CStr(BeamsModule.DisBeams(2, 0)), CStr(BeamsModule.DisBeams(2, 1))})
+    End Sub
+
+    ''' <summary>
+    ''' "Editar coordenadas" de la planta de columnas (CoordenadasPisos): lista los pisos del elemento
+    ''' actual y guarda X, Y y rotación de cada uno (X e Y también como nodo inferior, filas 28 y 29).
+    ''' </summary>
+    <Fact>
+    Public Sub CoordenadasPisos_DelElementoActual()
+        Preparar()
+        Dim F = draraTro.My.MyProject.Forms.FormularioPpal
+        Dim C = draraTro.My.MyProject.Forms.CoordenadasPisos
+        ColumnsModule.Av_Vertical = New Object(72, 0) {}
+        Dim Filas() As String = {"C1", "1,2", "0,0", "1,1", "2,2"}
+        Dim k As Integer = 0
+        For Each r In {3, 4, 25, 26, 27}
+            ColumnsModule.Av_Vertical(r, 0) = Filas(k) : k += 1
+        Next
+        Try
+            F.RibbonColActual.TextBoxText = "C1"
+            ColumnsModule.ColumnIndex = 0
+            Dim Piso As String = ""
+            ConModal(C, Sub()
+                            Piso = CStr(C.DG.Rows(1).Cells(0).Value)
+                            C.DG.Rows(1).Cells(1).Value = 1.5
+                            C.DG.Rows(1).Cells(3).Value = 90
+                            C.Aceptar.PerformClick()
+                        End Sub, Sub() F.EditarCoordenadasToolStripMenuItem.PerformClick())
+            Assert.Equal("2", Piso)
+            Assert.Equal({"1,1.5", "2,2", "0,90", "1,1.5"}, {ColumnsModule.Av_Vertical(26, 0), ColumnsModule.Av_Vertical(27, 0), ColumnsModule.Av_Vertical(25, 0), ColumnsModule.Av_Vertical(28, 0)})
+        Finally
+            F.RibbonColActual.TextBoxText = ""
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' "Adicionar ejes centrados" nombra 1 y 2 los apoyos de V-1 con el eje en su centro: 0.2 y
+    ''' 0.4 + 5 + 0.2; "Desplazar ejes" (MoveAxis) los mueve los 0.1 que se escriben.
+    ''' </summary>
+    <Fact>
+    Public Sub EjesDeLaViga_CentrarYDesplazar()
+        Preparar()
+        CrearVigaDeUnVano()
+        Dim F = draraTro.My.MyProject.Forms.FormularioPpal
+        F.AdicionarEjesCentradosToolStripMenuItem.PerformClick()
+        Assert.Equal("1,,2", BeamsModule.Av_Beams(9, 1))
+        Assert.Equal("0.2,,5.6", BeamsModule.Av_Beams(10, 1))
+        Using Reloj As New System.Windows.Forms.Timer With {.Interval = 100}
+            AddHandler Reloj.Tick, Sub()
+                                       For Each V As System.Windows.Forms.Form In System.Windows.Forms.Application.OpenForms
+                                           If V.Text <> "Desplazar ejes" Then Continue For
+                                           Reloj.Stop()
+                                           V.Controls.OfType(Of System.Windows.Forms.TextBox)().First().Text = "0.1"
+                                           V.Controls.OfType(Of System.Windows.Forms.Button)().First(Function(b) b.DialogResult = System.Windows.Forms.DialogResult.OK).PerformClick()
+                                           Exit For
+                                       Next
+                                   End Sub
+            Reloj.Start()
+            Clic("MoveAxis_Click", F.MoveAxis)
+        End Using
+        Assert.Equal("0.3,,5.7", BeamsModule.Av_Beams(10, 1))
+    End Sub
+
+    ''' <summary>
+    ''' Doble clic en el panel de diseño (BeamGeometryForm): en un vano cambia luz, base, altura y f'c;
+    ''' en un apoyo solo su ancho.
+    ''' </summary>
+    <Fact>
+    Public Sub GeometriaDeVanoYApoyo_DobleClic()
+        Preparar()
+        CrearVigaDeUnVano()
+        Dim F = draraTro.My.MyProject.Forms.FormularioPpal
+        Dim G = draraTro.My.MyProject.Forms.BeamGeometryForm
+        Dim Doble = Sub(Columna As Integer, Longitud As Decimal)
+                        F.BeamGeomDG.CurrentCell = F.BeamGeomDG.Rows(0).Cells(Columna)
+                        ConModal(G, Sub()
+                                        G.Longitud.Value = Longitud
+                                        G.Altura.Value = 0.6D
+                                        G.Aplicar.PerformClick()
+                                    End Sub, Sub() F.GetType().GetMethod("DisenoVigaPanel_MouseDoubleClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(F, {F.DisenoVigaPanel, New System.Windows.Forms.MouseEventArgs(System.Windows.Forms.MouseButtons.Left, 2, 10, 10, 0)}))
+                    End Sub
+        Doble(1, 6D)
+        Assert.Equal({"0.4,6,0.4", ",0.6,"}, {BeamsModule.Av_Beams(6, 1), BeamsModule.Av_Beams(8, 1)})
+        Doble(0, 0.5D)
+        Assert.Equal({"0.5,6,0.4", ",0.6,"}, {BeamsModule.Av_Beams(6, 1), BeamsModule.Av_Beams(8, 1)})
+    End Sub
+
+    ''' <summary>Los menús de nombres ponen en Model1 los de los tramos (T0, T1) y quitan los de las vigas creadas (V-1).</summary>
+    <Fact>
+    Public Sub NombresEnLaPlanta_MostrarYOcultar()
+        Preparar()
+        CrearVigaDeUnVano()
+        BeamsModule.DisBeams = New Object(41, 1) {}
+        TramosDePiso(0, "P1")
+        BeamsModule.Av_Beams(2, 1) = "T0,T1"
+        Dim F = draraTro.My.MyProject.Forms.FormularioPpal
+        Dim Textos = Function() F.Model1.Entities.OfType(Of devDept.Eyeshot.Entities.Text).Select(Function(t) t.TextString).ToArray()
+        Try
+            F.MostrarNombresDeVigasSinCrearToolStripMenuItem.PerformClick()
+            Assert.True(F.MostrarNombresDeVigasSinCrearToolStripMenuItem.Checked)
+            Assert.Equal({"T0", "T1", "V-1"}, Textos())
+            F.MostrarNombresDeVigasCreadasToolStripMenuItem.PerformClick()
+            Assert.Equal({"T0", "T1"}, Textos())
+        Finally
+            BeamsModule.MostrarNombresVigasCreadas = True
+            BeamsModule.MostrarNombresVigasSinCrear = False
+        End Try
+    End Sub
+
 End Class
