@@ -215,8 +215,8 @@ Partial Class FormularioPpal
 
     ''' <summary>Vista 3D de la estructura: toda (RibbonButton3D1) o solo el piso de la viga actual (RibbonButton3D2).</summary>
     Private Sub RibbonButton3D_Click(sender As Object, e As EventArgs) Handles RibbonButton3D1.Click, RibbonButton3D2.Click
-        SolidView.PisoSeleccionado = If(sender Is RibbonButton3D2, Math.Max(RibbonPisoViga.SelectedIndex, 0), -1)
         If SolidView.Visible Then SolidView.Close()
+        SolidView.PisoSeleccionado = If(sender Is RibbonButton3D2, Math.Max(RibbonPisoViga.SelectedIndex, 0), -1)
         SolidView.Show()
         SolidView.BringToFront()
     End Sub

@@ -12,9 +12,10 @@ Partial Public Class SolidView
         ModelObject.Invalidate()
     End Sub
 
-    ''' <summary>Vigas de la estructura (todas, o las del nivel dado) como sólidos.</summary>
+    ''' <summary>Vigas de la estructura (todas, o las del nivel dado) como sólidos; en esta ventana se ven los pisos marcados.</summary>
     Public Sub DibujoVigas(ModelObject As Object, Nivel As String)
         DibujoVigaMesh(ModelObject, Nivel, -1)
+        If ModelObject Is Model1 Then CustomClickFloor(Nothing, EventArgs.Empty)
     End Sub
 
     ''' <summary>Elementos verticales de la estructura como sólidos, tramo por tramo.</summary>

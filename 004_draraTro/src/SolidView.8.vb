@@ -202,13 +202,11 @@ Partial Public Class SolidView
 
             If UBound(EyeS_Ent) = 0 Then
                 EyeS_Ent(0) = Value
-                ' Growth is two slots per call. From a one-slot array the first value lands at 0
-                ' (upper bound becomes 2), the next at 2 (bound 4), then at 4 (bound 6). Values
-                ' therefore sit at even indices and the last slot is always empty.
-                ReDim Preserve EyeS_Ent(UBound(EyeS_Ent) + 1 + 1)
+                ' One slot per call, so EyeS_Ent(k) names Entities(k); the last slot is always empty.
+                ReDim Preserve EyeS_Ent(UBound(EyeS_Ent) + 1)
             Else
                 EyeS_Ent(UBound(EyeS_Ent)) = Value
-                ReDim Preserve EyeS_Ent(UBound(EyeS_Ent) + 1 + 1)
+                ReDim Preserve EyeS_Ent(UBound(EyeS_Ent) + 1)
             End If
 
         Else
@@ -223,7 +221,7 @@ Partial Public Class SolidView
         End If
     End Sub
     ''' <summary>
-    ''' Same routing and two-slot growth as AddEnt, applied to the label name arrays.
+    ''' Same routing as AddEnt, applied to the label name arrays, growing two slots per call.
     ''' </summary>
     Sub AddLabel(Value, ModelObject)
         If ModelObject.Parent.Name = "SolidView" Then

@@ -26,8 +26,8 @@ Partial Module VerticalDrawing
         Dim I2 As Integer
         Dim I3 As Integer
 
-        If Av_Vertical(34, Index) = "" Then Exit Sub
         EstribosVerticalNudoSTR = Nothing
+        If Av_Vertical(34, Index) = "" Then Exit Sub
 
         ' The offset applies only when drawing, so stored levels stay relative to the zone
         ' positions.

@@ -437,10 +437,17 @@ Public Class BeamsTests
     <Fact>
     Public Sub Planta_OcupaSuPestanaAlCambiarDeTamano()
         Dim F = draraTro.My.MyProject.Forms.FormularioPpal
+        F.Show()
+        F.MainTab.SelectedTab = F.VigasTab
+        F.BeamPlanTab.SelectedTab = F.BeamContainer
+        System.Windows.Forms.Application.DoEvents()
+        Dim Tamano = F.Size
         F.BeamPlan.Size = New System.Drawing.Size(100, 50)
-        F.BeamContainer.Size += New System.Drawing.Size(50, 20)
+        F.Size += New System.Drawing.Size(50, 20)
+        System.Windows.Forms.Application.DoEvents()
         Assert.Equal(F.BeamContainer.Width - 7, F.BeamPlan.Width)
         Assert.Equal(F.BeamContainer.Height - 7, F.BeamPlan.Height)
+        F.Size = Tamano
     End Sub
 
     ''' <summary>

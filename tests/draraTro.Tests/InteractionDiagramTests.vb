@@ -377,4 +377,137 @@ Public Class InteractionDiagramTests
             D.Close()
         End Try
     End Sub
+
+    'Clic izquierdo sobre el centro de la barra i tal como se dibujó en Cpanel
+    Private Shared Sub ClicEnBarra(D As I_DIAG, i As Integer)
+        Dim r = Interaction_diagram_code.Bar(i).GetBounds()
+        Dim Clic = GetType(Control).GetMethod("OnMouseClick", BindingFlags.NonPublic Or BindingFlags.Instance)
+        Clic.Invoke(D.Cpanel, {New MouseEventArgs(MouseButtons.Left, 1, CInt(r.X + r.Width / 2), CInt(r.Y + r.Height / 2), 0)})
+    End Sub
+
+    ''' <summary>
+    ''' Barra elegida en el dibujo (un clic la selecciona, el segundo abre ModifyDeleteBar): la
+    ''' segunda barra (0.35, 0.05) pasa a x = 0.30 con 2.84 cm², y luego se borra la primera.
+    ''' </summary>
+    <Fact>
+    Public Sub BarraDelDibujo_ModificarYBorrar()
+        Dim D = Seccion(0.4, 0.4)
+        Dim M = draraTro.My.MyProject.Forms.ModifyDeleteBar
+        Dim Boton As Button = M.ApplyBar
+        Using t As New Timer With {.Interval = 100}
+            AddHandler t.Tick, Sub()
+                                   For Each f As Form In Application.OpenForms
+                                       If f.Modal And f IsNot M Then f.Close() : Exit Sub
+                                   Next
+                                   If Not M.Visible Then Exit Sub
+                                   M.Xbartxtbox.Text = "0.30" : M.BarDiametertextbox.Text = "2.84"
+                                   Boton.PerformClick()
+                                   If M.Visible Then M.Close()
+                               End Sub
+            t.Start()
+            Try
+                D.Update_R_Click(Nothing, EventArgs.Empty)
+                Mostrar(D, Function() Interaction_diagram_code.Bar(2) IsNot Nothing)
+                ClicEnBarra(D, 2) : ClicEnBarra(D, 2)
+                Assert.Equal(0.3, CDbl(D.RDataGrid.Rows(1).Cells(0).Value), 6)
+                Assert.Equal(0.05, CDbl(D.RDataGrid.Rows(1).Cells(1).Value), 6)
+                Assert.Equal(2.84, CDbl(D.RDataGrid.Rows(1).Cells(2).Value), 6)
+                Assert.Equal(0.3, CDbl(Split(Interaction_diagram_code.Rbar(2), ";")(0)), 6)
+
+                Boton = M.DeleteBar
+                D.Cpanel.Refresh()
+                ClicEnBarra(D, 1) : ClicEnBarra(D, 1)
+                Assert.Equal(3, D.RDataGrid.RowCount)
+                Assert.Equal(0.3, CDbl(D.RDataGrid.Rows(0).Cells(0).Value), 6)
+                Assert.Equal(3, UBound(Interaction_diagram_code.Rbar))
+            Finally
+                D.Close()
+            End Try
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Menú Circular con radio 0.25 (polígono de 36 lados: A = 18·0.25²·sen 10° = 0.195352,
+    ''' centro 0.25, 0.25), guardada con el botón Guardar y abierta de nuevo sobre otra sección.
+    ''' </summary>
+    <Fact>
+    Public Sub SeccionCircular_GuardarYAbrir()
+        Dim D = Seccion(0.4, 0.4)
+        Dim Archivo = Path.Combine(Path.GetTempPath(), "draraTroID", "circular.sec")
+        File.Delete(Archivo)
+        Using t As New Timer With {.Interval = 100}
+            AddHandler t.Tick, Sub()
+                                   For Each f As Form In Application.OpenForms
+                                       If f.GetType().Name = "DialogForm" AndAlso f.Visible Then
+                                           Dim Dialogo = f.GetType().GetField("owner", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)
+                                           Dim Campo = Function(Nombre As String) GetType(FileDialog).GetField(Nombre, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(Dialogo)
+                                           DirectCast(Campo("fileNameComboBox"), ComboBox).Text = Archivo
+                                           DirectCast(Campo("openSaveButton"), Button).PerformClick()
+                                           Exit For
+                                       ElseIf f.Modal AndAlso f.AcceptButton IsNot Nothing AndAlso f.Controls.OfType(Of TextBox).Any() Then
+                                           f.Controls.OfType(Of TextBox).First().Text = "0.25"
+                                           f.AcceptButton.PerformClick()
+                                           Exit For
+                                       ElseIf f.Modal Then
+                                           f.Close()
+                                           Exit For
+                                       End If
+                                   Next
+                               End Sub
+            t.Start()
+            Try
+                D.CircularToolStripMenuItem.PerformClick()
+                Assert.Equal("Circular", Interaction_diagram_code.SectionType)
+                Assert.Equal(0.195352, Interaction_diagram_code.Atotal, 5)
+                Assert.Equal(0.25, Interaction_diagram_code.Xcentroid, 6)
+                D.Update_R_Click(Nothing, EventArgs.Empty)
+                D.Save.PerformClick()
+
+                draraTro.My.MyProject.Forms.SeccionesPredeterminadas.Rectangular_section_Click(Nothing, Nothing)
+                D.RDataGrid.Rows.Clear()
+                D.AbrirSeccion(Archivo)
+                Assert.Equal("Circular", Interaction_diagram_code.SectionType)
+                Assert.Equal(0.195352, Interaction_diagram_code.Atotal, 5)
+                Assert.Equal(4, D.RDataGrid.RowCount)
+                Assert.Equal(5.07, CDbl(D.RDataGrid.Rows(3).Cells(2).Value), 6)
+            Finally
+                D.Close()
+            End Try
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Librería de barras (botón de la configuración), barras métricas: la tabla pasa a 6M … 50M,
+    ''' Aplicar llena las listas de la ventana principal y guarda el archivo que se lee al iniciar.
+    ''' </summary>
+    <Fact>
+    Public Sub LibreriaBarras_MetricasAplicadasYGuardadas()
+        Preparar()
+        Dim F = draraTro.My.MyProject.Forms
+        Dim S = F.Settings
+        Dim Archivo = draraTro.Settings.ArchivoConfiguracion
+        Dim Previo As String() = If(File.Exists(Archivo), File.ReadAllLines(Archivo), Nothing)
+        Using t As New Timer With {.Interval = 100}
+            AddHandler t.Tick, Sub()
+                                   If F.LibreriaBarras.Visible Then F.LibreriaBarras.Metrico.PerformClick()
+                                   If F.LibreriaBarras.Visible Then F.LibreriaBarras.Close()
+                               End Sub
+            t.Start()
+            Try
+                S.Show()
+                S.Libreria.PerformClick()
+                Assert.Equal(15, S.DG.RowCount)
+                Assert.Equal("50M", CStr(S.DG.Rows(14).Cells(1).Value))
+                Assert.Equal("50M", CStr(DirectCast(F.FormularioPpal.BarraUD, DomainUpDown).Items(14)))
+                S.DefaultBarDG("1")
+                S.LoadSettings(File.ReadAllLines(Archivo))
+                Assert.Equal("6M", CStr(S.DG.Rows(0).Cells(1).Value))
+            Finally
+                If Previo Is Nothing Then File.Delete(Archivo) Else File.WriteAllLines(Archivo, Previo)
+                S.DefaultBarDG("1")
+                S.AddBarsToUD()
+                S.Hide()
+            End Try
+        End Using
+    End Sub
 End Class

@@ -223,4 +223,122 @@ Public Class QuantitiesFoundationsTests
         Assert.Contains("Cancelado", Texto.Text)
         ColumnsModule.SysVar(3) = Antes
     End Sub
+    ''' <summary>Columna C1 en (2, 3), de z = 0 a 3, y tres vigas: B1 y B2 en el nivel P1 (z = 3), B3 en P2 (z = 6).</summary>
+    Private Shared Sub CrearEstructura()
+        Unidades()
+        CrearColumna()
+        ColumnsModule.Av_Vertical(25, 0) = "0" : ColumnsModule.Av_Vertical(28, 0) = "2" : ColumnsModule.Av_Vertical(29, 0) = "3" : ColumnsModule.Av_Vertical(30, 0) = "0"
+        ZZZ_Otros_parametros.NivelesEstructurales = {"P1,3", "P2,6"}
+        BeamsModule.DisBeams = New Object(33, 0) {}
+        BeamsModule.Av_Beams = New Object(17, 0) {}
+        PlanStructureModule.AgregarVigaEstructura(New Point3D(0, 0, 3), New Point3D(5, 0, 3))
+        PlanStructureModule.AgregarVigaEstructura(New Point3D(0, 3, 3), New Point3D(5, 3, 3))
+        PlanStructureModule.AgregarVigaEstructura(New Point3D(0, 0, 6), New Point3D(0, 4, 6))
+        FillPisosVigaCB()
+    End Sub
+
+    ''' <summary>Ejecuta Accion; un reloj hace Aceptar en Vistas_Planta_Alzado con la cota 3 y cierra cualquier otro modal (un MsgBox).</summary>
+    Private Shared Function ConDialogos(Accion As Action) As List(Of String)
+        Dim Otros As New List(Of String)
+        Using Reloj As New Timer With {.Interval = 100}
+            AddHandler Reloj.Tick, Sub()
+                                       For Each f As Form In Application.OpenForms
+                                           If TypeOf f Is Vistas_Planta_Alzado AndAlso f.Visible Then
+                                               DirectCast(f, Vistas_Planta_Alzado).Coordenada.Value = 3
+                                               DirectCast(f, Vistas_Planta_Alzado).Aceptar.PerformClick() : Exit For
+                                           ElseIf f.Modal Then
+                                               Otros.Add(f.GetType().Name) : f.Close() : Exit For
+                                           End If
+                                       Next
+                                   End Sub
+            Reloj.Start()
+            Accion()
+        End Using
+        Return Otros
+    End Function
+
+    Private Shared Function Sólidos(M As devDept.Eyeshot.Model, Tipo As String, Optional SoloVisibles As Boolean = False) As Integer
+        Return M.Entities.OfType(Of devDept.Eyeshot.Entities.Mesh).Count(Function(x) CStr(x.XData(1).Value) = Tipo And (x.Visible Or Not SoloVisibles))
+    End Function
+
+    ''' <summary>
+    ''' Vista 3D (SolidView): el menú la abre con toda la estructura (3 vigas, 1 tramo de columna) y
+    ''' Ver > Elementos verticales oculta solo la columna; el botón 3D del piso P2, con la ventana
+    ''' abierta, deja visible solo la viga de P2 y sin columnas; el botón 3D de todo la redibuja completa.
+    ''' </summary>
+    <Fact>
+    Public Sub Vista3D_MenuYBotonesDeLaCinta()
+        CrearEstructura()
+        Dim F = draraTro.My.MyProject.Forms.FormularioPpal
+        Dim Llamar = Sub(Nombre As String, Emisor As Object) GetType(FormularioPpal).GetMethod(Nombre, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(F, {Emisor, EventArgs.Empty})
+        Dim Vista = Function() draraTro.My.MyProject.Forms.SolidView
+        Dim Otros = ConDialogos(Sub()
+                                    If Vista().Visible Then Vista().Close()
+                                    Llamar("VistaTradicional3D_Click", F.VistaTradicional3DToolStripMenuItem)
+                                    Assert.Equal(3, Sólidos(Vista().Model1, "Beam"))
+                                    Assert.Equal(1, Sólidos(Vista().Model1, "Column", True))
+                                    Vista().ElementosVerticalesToolStripMenuItem.PerformClick()
+                                    Assert.Equal(0, Sólidos(Vista().Model1, "Column", True))
+                                    Assert.Equal(3, Sólidos(Vista().Model1, "Beam", True))
+                                    F.RibbonPisoViga.SelectedIndex = 1
+                                    Llamar("RibbonButton3D_Click", F.RibbonButton3D2)
+                                    Assert.Equal(0, Sólidos(Vista().Model1, "Column"))
+                                    Dim Visibles = Vista().Model1.Entities.OfType(Of devDept.Eyeshot.Entities.Mesh).Where(Function(x) x.Visible).ToList()
+                                    Assert.Single(Visibles)
+                                    Assert.Equal(2, CInt(Visibles(0).XData(0).Value))
+                                    Llamar("RibbonButton3D_Click", F.RibbonButton3D1)
+                                    Assert.Equal(3, Sólidos(Vista().Model1, "Beam", True))
+                                    Assert.Equal(1, Sólidos(Vista().Model1, "Column", True))
+                                    Vista().Close()
+                                End Sub)
+        Assert.Empty(Otros)
+    End Sub
+
+    ''' <summary>
+    ''' Planta y alzado del modelador a la cota 3: la planta Z = 3 tiene la planta y el eje de B1 y
+    ''' B2 y la columna C1 centrada en (2, 3); el alzado Y = 3 tiene los sólidos y ejes de B2 y C1.
+    ''' </summary>
+    <Fact>
+    Public Sub PlantaYAlzado_DelModelador()
+        CrearEstructura()
+        Dim F = draraTro.My.MyProject.Forms.FormularioPpal
+        Dim M = F.MyModel1
+        Dim Capa = Function(Nombre As String) M.Entities.Where(Function(x) x.LayerName = Nombre).ToList()
+        Assert.Empty(ConDialogos(Sub() F.RibbonStruc_Comand(F.RibbonStrucplanview, EventArgs.Empty)))
+        Assert.Equal("Z = 3    P1", F.TS_LabelStruc_General.Text)
+        Assert.Equal({0, 1}, Capa("BEAMS-PLAN").Select(Function(x) CInt(x.XData(0).Value)))
+        Assert.Equal({0, 1}, Capa("FRAME-BEAMS").Select(Function(x) CInt(x.XData(0).Value)))
+        Dim Columna = Assert.Single(Capa("COLUMNS-PLAN"))
+        Assert.Equal(2.0, (Columna.BoxMin.X + Columna.BoxMax.X) / 2, 6)
+        Assert.Equal(0.5, Columna.BoxMax.Y - Columna.BoxMin.Y, 6)
+        Assert.Empty(ConDialogos(Sub() F.RibbonStruc_Comand(F.RibbonStrucelevationview, EventArgs.Empty)))
+        Assert.Equal("Y = 3", F.TS_LabelStruc_General.Text)
+        Assert.Equal(1, CInt(Assert.Single(Capa("S-BEAMS")).XData(0).Value))
+        Assert.Equal(1, Capa("S-COLUMNS").Count)
+        Assert.Equal(1, Capa("FRAME-BEAMS").Count)
+        Assert.Equal(1, Capa("FRAME-COLUMNS").Count)
+    End Sub
+    ''' <summary>
+    ''' Ver en vista tradicional: la planta de vigas del piso P1 en su ventana, con el panel inferior
+    ''' recogido; pinta B1 y B2 (B2, en y = 3, más arriba) y no B3, de P2; al cerrar vuelve el panel.
+    ''' </summary>
+    <Fact>
+    Public Sub PlantaDeVigas_VistaTradicional()
+        CrearEstructura()
+        Dim F = draraTro.My.MyProject.Forms.FormularioPpal
+        BeamsModule.DrawBeams = True
+        Assert.Empty(ConDialogos(Sub()
+                                     F.RibbonPisoViga.SelectedIndex = 0
+                                     GetType(FormularioPpal).GetMethod("VerEnVistaTradicional_Click", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(F, {Nothing, EventArgs.Empty})
+                                     Application.DoEvents()
+                                 End Sub))
+        Dim P = draraTro.My.MyProject.Forms.PlantaVigas
+        Assert.True(F.PanelInfVigas.Panel2Collapsed)
+        Assert.IsType(Of System.Drawing.Drawing2D.GraphicsPath)(BeamsModule.DisBeams(26, 0))
+        Assert.Null(BeamsModule.DisBeams(26, 2))
+        Dim B2 = CType(BeamsModule.DisBeams(26, 1), System.Drawing.Drawing2D.GraphicsPath).GetBounds()
+        Assert.True(B2.Bottom < CType(BeamsModule.DisBeams(26, 0), System.Drawing.Drawing2D.GraphicsPath).GetBounds().Top)
+        P.Close()
+        Assert.False(F.PanelInfVigas.Panel2Collapsed)
+    End Sub
 End Class
