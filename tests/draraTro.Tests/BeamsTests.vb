@@ -44,8 +44,7 @@ Public Class BeamsTests
     End Sub
 
     Private Shared Sub Clic(Metodo As String, Optional Emisor As Object = Nothing)
-        Dim F = draraTro.My.MyProject.Forms.FormularioPpal
-        F.GetType().GetMethod(Metodo, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(F, {Emisor, EventArgs.Empty})
+        Interfaz.Clic(draraTro.My.MyProject.Forms.FormularioPpal, Metodo, Emisor)
     End Sub
 
     ''' <summary>Ejecuta Accion mientras un temporizador llena el formulario modal Forma en cuanto se muestra.</summary>

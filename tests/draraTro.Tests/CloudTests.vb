@@ -67,10 +67,6 @@ Public Class CloudTests
         Return textos
     End Function
 
-    Private Shared Sub Clic(Forma As Object, Metodo As String, Optional Boton As Object = Nothing)
-        Forma.GetType().GetMethod(Metodo, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance).Invoke(Forma, {Boton, EventArgs.Empty})
-    End Sub
-
     ''' <summary>Columnas de dos pisos (DisCol por SetColumns, como al importar).</summary>
     Private Shared Sub Columnas(ParamArray Nombres() As String)
         ColumnsModule.DisCol = New Object(2 * Nombres.Length + 1, ColumnsModule.DiscolDim) {}

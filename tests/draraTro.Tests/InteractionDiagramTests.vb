@@ -46,22 +46,6 @@ Public Class InteractionDiagramTests
         Return F.I_DIAG
     End Function
 
-    ''' <summary>Ejecuta Accion cerrando cada MsgBox y ventana modal; devuelve los textos de los MsgBox.</summary>
-    Private Shared Function Mensajes(Accion As Action) As List(Of String)
-        Dim Textos As New List(Of String)
-        Using t As New Timer With {.Interval = 100}
-            AddHandler t.Tick, Sub()
-                                   For Each f As Form In Application.OpenForms
-                                       If f.GetType().Name = "MessageBoxForm" Then Textos.Add(CStr(f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)))
-                                       If f.Modal Then f.Close() : Exit For
-                                   Next
-                               End Sub
-            t.Start()
-            Accion()
-        End Using
-        Return Textos
-    End Function
-
     'Muestra la ventana y atiende los eventos hasta que su Shown la haya cargado
     Private Shared Sub Mostrar(Ventana As Form, Cargada As Func(Of Boolean))
         Ventana.Show()

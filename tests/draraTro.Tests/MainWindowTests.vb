@@ -5,11 +5,6 @@ Imports draraTro
 ''' <summary>Ventana principal: sus controles, tablas, menú lateral y páginas de ayuda.</summary>
 Public Class MainWindowTests
 
-    Private Shared Sub Clic(f As FormularioPpal, Metodo As String)
-        f.GetType().GetMethod(Metodo, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).
-            Invoke(f, New Object() {Nothing, EventArgs.Empty})
-    End Sub
-
     <Fact>
     Public Sub CreaTodosLosControlesDeclarados()
         Using f As New FormularioPpal()

@@ -4,11 +4,6 @@ Imports draraTro
 ''' <summary>Archivo del proyecto (.EXC): guardar, limpiar y abrir; la copia zip de la nube; autoguardado; deshacer y rehacer.</summary>
 Public Class ProjectFileTests
 
-    Private Shared Sub Clic(f As FormularioPpal, Metodo As String, Optional sender As Object = Nothing)
-        f.GetType().GetMethod(Metodo, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).
-            Invoke(f, New Object() {sender, EventArgs.Empty})
-    End Sub
-
     ''' <summary>Columna "C1" de dos pisos desde DisCol por SetColumns, y una viga con nota de dos líneas.</summary>
     Private Shared Sub LlenarProyecto()
         ColumnsModule.DisCol = New Object(3, ColumnsModule.DiscolDim) {}
