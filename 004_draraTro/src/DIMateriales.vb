@@ -461,9 +461,10 @@ Public Class DIMateriales
         ' explicitly.
         Rectangular.Checked = ZonasConfinadas(Ui, 1)
         If Rectangular.Checked = False Then Circular.Checked = True
-        BaseE.Value = ZonasConfinadas(Ui, 2) * IDUnitsConv(9)
-        AlturaE.Value = ZonasConfinadas(Ui, 3) * IDUnitsConv(9)
-        Sv.Value = ZonasConfinadas(Ui, 4) * IDUnitsConv(9)
+        ' Unset dimensions (a zone with only its name) take those of the default zone.
+        BaseE.Value = If(ZonasConfinadas(Ui, 2), 0.3) * IDUnitsConv(9)
+        AlturaE.Value = If(ZonasConfinadas(Ui, 3), 0.5) * IDUnitsConv(9)
+        Sv.Value = If(ZonasConfinadas(Ui, 4), 0.15) * IDUnitsConv(9)
         GX.Value = ZonasConfinadas(Ui, 5)
         GY.Value = ZonasConfinadas(Ui, 6)
         ' Zero areas fall back to 0.71 and a zero ratio to 0.01, keeping rows with unset fields

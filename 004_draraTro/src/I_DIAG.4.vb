@@ -348,6 +348,9 @@ Partial Public Class I_DIAG
         Else
             CopyMoveMirror.ModifyType = "TypeBar"
         End If
+        'Las pestañas del cuadro no se ven: se abre la de la orden (desplazamiento, espejo o área). Con el
+        'control ya creado (Handle), Mono oculta también la pestaña anterior al cambiarla
+        If CopyMoveMirror.TabControl1.Handle <> IntPtr.Zero Then CopyMoveMirror.TabControl1.SelectedIndex = If(CopyMoveMirror.ModifyType = "MirrorBar", 1, If(CopyMoveMirror.ModifyType = "TypeBar", 2, 0))
         ReDim Preserve SelectedBars(UBound(Rbar))
         CopyMoveMirror.MainSender = Rbar
         CopyMoveMirror.BarsVector = SelectedBars
@@ -372,8 +375,16 @@ Partial Public Class I_DIAG
         Next
         Rbar = Quedan.ToArray()
         SelectedBars = New Boolean(UBound(Rbar)) {}
+        ComandosDeBarras()
         UpdateDataGridR()
         Update_R_Click(Nothing, EventArgs.Empty)
+    End Sub
+
+    'Copiar, mover, espejo, cambio de área y eliminar (menú contextual y barra) solo con alguna barra seleccionada
+    Private Sub ComandosDeBarras()
+        For Each Item In {CopyBar, MoveBar, MirrorBar, TypeBar, DeleteBar, CopiarRefuerzoToolStripMenuItem, MoverRefuerzoToolStripMenuItem, EspejoDeRefuerzoToolStripMenuItem, CambiarDeBarraToolStripMenuItem, EliminarRefuerzoToolStripMenuItem}
+            Item.Enabled = Array.IndexOf(SelectedBars, True) >= 0
+        Next
     End Sub
 
     Private Sub CambiarTamañoDelTexto_Click(sender As Object, e As EventArgs) Handles CambiarTamañoDelTextoToolStripMenuItem.Click
@@ -439,6 +450,7 @@ Partial Public Class I_DIAG
                 End If
             Next
         End If
+        ComandosDeBarras()
         Cpanel.Refresh()
     End Sub
 
@@ -470,6 +482,7 @@ Partial Public Class I_DIAG
                 Else
                     SelectedBars(i) = True
                 End If
+                ComandosDeBarras()
                 Cpanel.Refresh()
                 Exit Sub
             End If
@@ -517,6 +530,7 @@ Partial Public Class I_DIAG
             Selecting = False
             SelectedBars = New Boolean(UBound(Rbar)) {}
             SelectedEdge = New Object(UBound(SidesInfo), 1) {}
+            ComandosDeBarras()
             IDToolStripStatusLabel.Text = LANG_M(69, 4)
             Cpanel.Refresh()
         ElseIf e.KeyCode = Keys.Delete And Not RDataGrid.Focused Then

@@ -340,7 +340,7 @@ Partial Module Interaction_diagram_code
                         If (MAux(numberPoinsOnCurve, auxa1, 4) > (MAux(numberPoinsOnCurve, auxa2, 4))) Then 'Sort from low to high angle
 
 
-                            For b1 = 0 To 6 'Copy the row to temp
+                            For b1 As Integer = 0 To 6 'Copy the row to temp
 
                                 temp(b1) = MAux(numberPoinsOnCurve, auxa2, b1)
 
@@ -352,7 +352,7 @@ Partial Module Interaction_diagram_code
 
                             Next
 
-                            For d1 = 0 To 6
+                            For d1 As Integer = 0 To 6
 
                                 MAux(numberPoinsOnCurve, auxa1, d1) = temp(d1)
 

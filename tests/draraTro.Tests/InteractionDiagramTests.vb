@@ -494,4 +494,77 @@ Public Class InteractionDiagramTests
             End Try
         End Using
     End Sub
+
+    ''' <summary>
+    ''' Dos diagramas seguidos de la misma sección: el orden por ángulo de AngleCut no toca β1
+    ''' (0.85), y la curva a P = 150 sale igual.
+    ''' </summary>
+    <Fact>
+    Public Sub DosDiagramas_MismoBeta1YMismaCurva()
+        Dim D = Seccion(0.4, 0.5)
+        Try
+            D.FullDiagram_Click(Nothing, EventArgs.Empty)
+            Dim M1 = MomentoEnP(D.Chart1.Series("Cut"), 150)
+            D.FullDiagram_Click(Nothing, EventArgs.Empty)
+            Assert.Equal(0.85, Interaction_diagram_code.B1)
+            Assert.Equal(M1, MomentoEnP(D.Chart1.Series("Cut"), 150), 6)
+        Finally
+            D.Close()
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Los comandos de barras se habilitan al elegir una barra: Copiar refuerzo del menú contextual
+    ''' con dx 0.1 añade la quinta barra, Cambiar área (en su pestaña) la pasa a 5.07 cm²;
+    ''' Eliminar refuerzo quita la elegida y los deshabilita.
+    ''' </summary>
+    <Fact>
+    Public Sub BarraElegida_CopiarCambiarYEliminarDelMenuContextual()
+        Dim D = Seccion(0.4, 0.4)
+        Dim C = draraTro.My.MyProject.Forms.CopyMoveMirror
+        Using t As New Timer With {.Interval = 100}
+            AddHandler t.Tick, Sub()
+                                   If Not C.Visible Then Exit Sub
+                                   If C.Type.Visible And Not C.TabPage1.Visible Then C.Tipologia.Text = "5.07" Else C.DxCopy.Value = 0.1D
+                                   C.Aceptar.PerformClick()
+                               End Sub
+            t.Start()
+            Try
+                D.Update_R_Click(Nothing, EventArgs.Empty)
+                Mostrar(D, Function() Interaction_diagram_code.Bar(1) IsNot Nothing)
+                ClicEnBarra(D, 1)
+                D.CopiarRefuerzoToolStripMenuItem.PerformClick()
+                Assert.Equal(5, D.RDataGrid.RowCount)
+                Assert.Equal(0.15, CDbl(D.RDataGrid.Rows(4).Cells(0).Value), 6)
+                D.CambiarDeBarraToolStripMenuItem.PerformClick()
+                Assert.Equal(5.07, CDbl(D.RDataGrid.Rows(0).Cells(2).Value), 6)
+                D.EliminarRefuerzoToolStripMenuItem.PerformClick()
+                Assert.Equal(4, D.RDataGrid.RowCount)
+                Assert.False(D.CopyBar.Enabled)
+            Finally
+                D.Close()
+            End Try
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Sección abierta con f'c 35 y su zona 1 guardada solo con el nombre: el cuadro completo de
+    ''' materiales muestra f'c 35.
+    ''' </summary>
+    <Fact>
+    Public Sub SeccionAbierta_MaterialesMuestranSuFc()
+        Dim D = Seccion(0.4, 0.4)
+        Dim M = draraTro.My.MyProject.Forms.DIMateriales
+        Dim Archivo = Path.Combine(Path.GetTempPath(), "draraTroID", "fc35.sec")
+        File.WriteAllLines(Archivo, {"SECCION_DI", "Rectangular", "35;420;200000;0.8", ";35;0.8;27806;0.002;0.005;420;550;200000;0.015;0.1;0.15;False;490;540;200000;0.025",
+                                     "LADOS 4", "0;0;0.4;0;", "0.4;0;0.4;0.4;", "0.4;0.4;0;0.4;", "0;0.4;0;0;", "BARRAS 0", "ZONAS 1", "Zona 1;;;;;;;;;;;|;;;;;"})
+        Try
+            D.AbrirSeccion(Archivo)
+            Mostrar(M, Function() M.T1.Value <> 28D)
+            Assert.Equal(35D, M.T1.Value)
+        Finally
+            M.Close()
+            D.Close()
+        End Try
+    End Sub
 End Class
