@@ -13,14 +13,14 @@ Public Class FixBeamMissingNodes
                         MsgBox("Datos no válidos. Revise la celda " & CStr(i) & "," & CStr(j), MsgBoxStyle.Critical, "Error")
                         Exit Sub
                     End If
-                    ' Only X and Y are compared, and by absolute value, so start (2, 5) and end
-                    ' (-2, 5) also count as repeated. Z is not compared.
-                    If Math.Abs(CDbl(Points.Rows(i).Cells(2).Value)) - Math.Abs(CDbl(Points.Rows(i).Cells(5).Value)) = 0 And _
-                    Math.Abs(CDbl(Points.Rows(i).Cells(3).Value)) - Math.Abs(CDbl(Points.Rows(i).Cells(6).Value)) = 0 Then
-                        MsgBox("Coordenadas repetidas. Revise la fila " & CStr(i), MsgBoxStyle.Critical, "Error")
-                        Exit Sub
-                    End If
                 Next
+                ' Only X and Y are compared, and by absolute value, so start (2, 5) and end
+                ' (-2, 5) also count as repeated. Z is not compared.
+                If Math.Abs(CDbl(Points.Rows(i).Cells(2).Value)) - Math.Abs(CDbl(Points.Rows(i).Cells(5).Value)) = 0 And _
+                Math.Abs(CDbl(Points.Rows(i).Cells(3).Value)) - Math.Abs(CDbl(Points.Rows(i).Cells(6).Value)) = 0 Then
+                    MsgBox("Coordenadas repetidas. Revise la fila " & CStr(i), MsgBoxStyle.Critical, "Error")
+                    Exit Sub
+                End If
             Next
 
             ' OK is set only after every row passes. Cancelar and Escape give Cancel instead.

@@ -156,7 +156,7 @@ Partial Public Class FormularioPpal
         ES_BeamPlan(Model1)
     End Sub
 
-    Private Sub InvertirExtremosToolStripMenuItem2_Click(sender As Object, e As EventArgs) Handles InvertirExtremosToolStripMenuItem2.Click
+    Private Sub InvertirExtremosToolStripMenuItem2_Click(sender As Object, e As EventArgs) Handles InvertirExtremosToolStripMenuItem2.Click, InvertirExtremosToolStripMenuItem.Click
         InvertirVigas()
         BeamPlan.Refresh()
     End Sub
@@ -208,7 +208,8 @@ Partial Public Class FormularioPpal
             FixBeamMissingNodes.Points.Rows(k).Cells(0).Value = DisBeams(1, Indices(k))
             FixBeamMissingNodes.Points.Rows(k).Cells(1).Value = DisBeams(2, Indices(k))
             For q = 0 To 5
-                FixBeamMissingNodes.Points.Rows(k).Cells(2 + q).Value = DisBeams(20 + q, Indices(k))
+                ' Como texto: bajo Mono una celda numérica vaciada no queda vacía (se pierde la edición y Aceptar no la revisa).
+                FixBeamMissingNodes.Points.Rows(k).Cells(2 + q).Value = CStr(DisBeams(20 + q, Indices(k)))
             Next
         Next
         If FixBeamMissingNodes.ShowDialog() <> DialogResult.OK Then Exit Sub
@@ -474,7 +475,22 @@ Partial Public Class FormularioPpal
             BeamGeomDG.Rows(r).Cells(c + 1).Value = Nothing
             BeamGeomDG.Rows(r).Cells(c + 2).Value = If(r = 3 Or r = 4, Nothing, BeamGeomDG.Rows(r).Cells(c).Value)
         Next
+        ' Cada mitad lleva su mitad del diagrama: las estaciones 0-5 y 5-10 del vano dividido, repartidas en 11.
+        Dim k0 As Integer = 11 * (c - 1) / 2
+        For Each DG As DataGridView In {SolicitacionesVigasDG, SolicitacionesVigasDG_ENV}
+            For r = 1 To DG.RowCount - 1
+                Dim v(10) As Double
+                For j = 0 To 10
+                    v(j) = Val(DG.Rows(r).Cells(k0 + j).Value)
+                Next
+                For j = 0 To 21
+                    Dim s As Double = 5 * (j \ 11) + (j Mod 11) / 2
+                    DG.Rows(r).Cells(k0 + j).Value = v(Math.Floor(s)) + (s - Math.Floor(s)) * (v(Math.Ceiling(s)) - v(Math.Floor(s)))
+                Next
+            Next
+        Next
         WriteBeamGeom()
+        WriteForces()
         RefreshAllBeam()
     End Sub
 
@@ -640,6 +656,7 @@ Partial Public Class FormularioPpal
     Private Sub MostrarEnCuadroDeRefuerzo_Click(sender As Object, e As EventArgs) Handles MostrarEnCuadroDeRefuerzoToolStripMenuItem.Click
         Dim i As Integer = FilaBarra()
         If i < 0 Then Exit Sub
+        BeamMainTab.SelectedTab = RefuerzoColocadoDG.Parent
         RefuerzoColocadoDG.FirstDisplayedScrollingRowIndex = i
         RefuerzoColocadoDG.Rows(i).Selected = True
         RefuerzoColocadoDG.Focus()
@@ -809,6 +826,7 @@ Partial Public Class FormularioPpal
     Private Sub MostrarEnCuadroDeEstribos_Click(sender As Object, e As EventArgs) Handles MostrarEnCuadroDeEstribosToolStripMenuItem.Click
         Dim i As Integer = FilaEstribo()
         If i < 0 Then Exit Sub
+        BeamMainTab.SelectedTab = EstribosVigasDG.Parent
         EstribosVigasDG.FirstDisplayedScrollingRowIndex = i
         EstribosVigasDG.Rows(i).Selected = True
         EstribosVigasDG.Focus()

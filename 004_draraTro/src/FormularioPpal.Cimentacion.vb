@@ -295,7 +295,7 @@ Partial Class FormularioPpal
         MsgBox(If(Nota = "", "Sin notas", Nota), MsgBoxStyle.Information, "Notas " & CStr(Av_Vertical(3, ColumnIndex)))
     End Sub
 
-    ''' <summary>Notas de todos los elementos verticales en la consola.</summary>
+    ''' <summary>Notas de todos los elementos verticales y de todas las vigas en la consola.</summary>
     Private Sub RibbonVerTodasLasNotas_Click(sender As Object, e As EventArgs) Handles RibbonVerTodasLasNotas.Click
         Dim Cuenta As Integer = 0
         For i = 0 To UBound(Av_Vertical, 2)
@@ -305,6 +305,7 @@ Partial Class FormularioPpal
             End If
         Next
         Consola.AppendText(Cuenta & " elementos verticales con notas" & vbCrLf)
+        RibbonVerApuntes_Click(sender, e)
     End Sub
 
     ''' <summary>Notas (apuntes) de todas las vigas en la consola.</summary>

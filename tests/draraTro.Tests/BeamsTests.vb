@@ -478,6 +478,25 @@ Public Class BeamsTests
         Assert.Equal(33, Split(CStr(BeamsModule.Av_Beams(14, 1)), ",").Length)
     End Sub
 
+    ''' <summary>Dividir vano: cada mitad lleva su mitad del diagrama (estaciones 0-5 y 5-10 repartidas en 11) en las dos grillas de fuerzas.</summary>
+    <Fact>
+    Public Sub DividirVano_CadaMitadConSuMitadDelDiagrama()
+        Preparar()
+        CrearVigaDeUnVano()
+        draraTro.My.MyProject.Forms.MultiSelectionBeams.SeleccionPisoMultiple = False
+        Dim F = draraTro.My.MyProject.Forms.FormularioPpal
+        Dim M() As Double = {-10, -4, 2, 6, 8, 10, 8, 6, 2, -4, -10}
+        For j = 0 To 10
+            F.SolicitacionesVigasDG_ENV.Rows(1).Cells(j).Value = M(j)
+            F.SolicitacionesVigasDG.Rows(1).Cells(j).Value = M(j)
+        Next
+        F.BeamGeomDG.CurrentCell = F.BeamGeomDG.Rows(0).Cells(1)
+        F.DividirVanoToolStripMenuItem.PerformClick()
+        Dim Mitades As String = "-10,-7,-4,-1,2,4,6,7,8,9,10,10,9,8,7,6,4,2,-1,-4,-7,-10"
+        Assert.Equal(Mitades, BeamsModule.Av_Beams(14, 1))
+        Assert.Equal(Mitades, BeamsModule.Av_Beams(18, 1))
+    End Sub
+
     ''' <summary>Invertir extremos del tramo elegido: cambia apoyos, coordenadas y el orden de sus fuerzas.</summary>
     <Fact>
     Public Sub InvertirExtremos_DelTramoElegido()
@@ -496,18 +515,38 @@ Public Class BeamsTests
         Assert.Equal({5.4, 10.8}, {CDbl(BeamsModule.DisBeams(20, 1)), CDbl(BeamsModule.DisBeams(23, 1))})
     End Sub
 
-    ''' <summary>Ejecuta Accion respondiendo con el primer botón (Sí / Aceptar) a cada MsgBox.</summary>
-    Private Shared Sub ConMensajes(Accion As Action)
+    ''' <summary>"Invertir extremos" del menú del panel de diseño (RefLongVigasMenuStrip) invierte el tramo elegido, como su gemelo de la vista 3D.</summary>
+    <Fact>
+    Public Sub InvertirExtremos_DesdeElPanelDeDiseno()
+        Preparar()
+        CrearVigaDeUnVano()
+        BeamsModule.DisBeams = New Object(41, 1) {}
+        TramosDePiso(0, "P1")
+        BeamsModule.DisBeams(32, 1) = 0
+        BeamsModule.BeamSelectionOrder = 1
+        Dim F = draraTro.My.MyProject.Forms.FormularioPpal
+        F.InvertirExtremosToolStripMenuItem.Enabled = True ' como lo deja la selección en la vista 3D
+        F.InvertirExtremosToolStripMenuItem.PerformClick()
+        Assert.Equal({5.4, 0.0}, {CDbl(BeamsModule.DisBeams(20, 0)), CDbl(BeamsModule.DisBeams(23, 0))})
+    End Sub
+
+    ''' <summary>Ejecuta Accion respondiendo con el primer botón (Sí / Aceptar) a cada MsgBox; devuelve sus textos.</summary>
+    Private Shared Function ConMensajes(Accion As Action) As List(Of String)
+        Dim Textos As New List(Of String)
         Using Reloj As New System.Windows.Forms.Timer With {.Interval = 100}
             AddHandler Reloj.Tick, Sub()
                                        For Each f As System.Windows.Forms.Form In System.Windows.Forms.Application.OpenForms
-                                           If f.GetType().Name = "MessageBoxForm" Then f.Controls.OfType(Of System.Windows.Forms.Button)().First().PerformClick() : Exit For
+                                           If f.GetType().Name = "MessageBoxForm" Then
+                                               Textos.Add(CStr(f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f)))
+                                               f.Controls.OfType(Of System.Windows.Forms.Button)().First().PerformClick() : Exit For
+                                           End If
                                        Next
                                    End Sub
             Reloj.Start()
             Accion()
         End Using
-    End Sub
+        Return Textos
+    End Function
 
     ''' <summary>
     ''' Diseño automático (RibbonBeamAutoDesign, respondiendo Sí) con la tabla de barras del programa
@@ -669,6 +708,21 @@ Public Class BeamsTests
         End Try
     End Sub
 
+    ''' <summary>"Ver todas las notas" pone en la consola las notas de los elementos verticales y también las de las vigas.</summary>
+    <Fact>
+    Public Sub VerTodasLasNotas_IncluyeLasDeVigas()
+        Preparar()
+        CrearVigaDeUnVano()
+        BeamsModule.Av_Beams(0, 1) = ":::Revisar apoyos"
+        ColumnsModule.Av_Vertical = New Object(3, 0) {}
+        ColumnsModule.Av_Vertical(2, 0) = "Revisar traslapos" : ColumnsModule.Av_Vertical(3, 0) = "C1"
+        Dim F = draraTro.My.MyProject.Forms.FormularioPpal
+        F.Consola.Clear()
+        F.RibbonVerTodasLasNotas.PerformClick()
+        Assert.Contains("C1: Revisar traslapos", F.Consola.Text)
+        Assert.Contains("P1 V-1: Revisar apoyos", F.Consola.Text)
+    End Sub
+
     ''' <summary>
     ''' Editar ejes (EditarEjesToolStripMenuItem2): Ejes muestra AxisX y guarda al aceptar las filas
     ''' con nombre y coordenada numérica; la fila sin coordenada válida no queda.
@@ -712,6 +766,35 @@ Public Class BeamsTests
         Assert.Equal(2, Filas)
         Assert.Equal(11.0, CDbl(BeamsModule.DisBeams(23, 1)))
         Assert.Equal(10.8, CDbl(BeamsModule.DisBeams(23, 3)))
+    End Sub
+
+    ''' <summary>
+    ''' Editar coordenadas con "Y final" vaciada: al dejar la grilla por Aceptar la celda queda vacía,
+    ''' sale "Datos no válidos" y el diálogo sigue abierto con lo escrito; DisBeams no cambia.
+    ''' </summary>
+    <Fact>
+    Public Sub CoordenadasDeTramos_CeldaVaciaAvisa()
+        Preparar()
+        CrearVigaDeUnVano()
+        BeamsModule.DisBeams = New Object(41, 1) {}
+        TramosDePiso(0, "P1")
+        Dim F = draraTro.My.MyProject.Forms.FormularioPpal
+        Dim D = draraTro.My.MyProject.Forms.FixBeamMissingNodes
+        Dim Textos As List(Of String) = Nothing, Abierto As Boolean, Celda As Object = 0
+        ConModal(D, Sub()
+                        D.Points.CurrentCell = D.Points.Rows(1).Cells(6)
+                        D.Points.BeginEdit(True)
+                        D.Points.EditingControl.Text = ""
+                        D.Points.EndEdit()
+                        Textos = ConMensajes(Sub() D.Aceptar.PerformClick())
+                        Abierto = D.Visible
+                        Celda = D.Points.Rows(1).Cells(6).Value
+                        D.Cancelar.PerformClick()
+                    End Sub, Sub() F.EditarCoordenadasDeEstePisoToolStripMenuItem.PerformClick())
+        Assert.Equal({"Datos no válidos. Revise la celda 1,6"}, Textos)
+        Assert.True(Abierto)
+        Assert.Equal("", CStr(Celda))
+        Assert.Equal(0.0, CDbl(BeamsModule.DisBeams(24, 1)))
     End Sub
 
     ''' <summary>"Editar piso de viga seleccionada" (EditarPisoViga) pasa el tramo elegido de P1 a P2; el otro queda.</summary>
