@@ -199,10 +199,9 @@ Partial Public Class FormularioPpal
                     Dim lines As String() = File.ReadAllLines(Application.StartupPath + "\" + SpEmailP(0))
                     Dim templines() As String
                     templines = lines
-                    templines(UBound(templines)) = System.IO.Path.GetFileName(archivo)
 
                     For i As Integer = 0 To UBound(templines)
-                        If InStr(templines(i), "FILES") > 0 Then templines(i + 1) = CInt(templines(i + 1)) - 1 'Actualiza cantidad de archivos 
+                        If InStr(templines(i), "FILES") > 0 Then templines(i + 1) = CInt(templines(i + 1)) - DelColl.Count 'Actualiza cantidad de archivos 
                         If DelColl.Contains(templines(i)) Then templines(i) = ""
                     Next
 

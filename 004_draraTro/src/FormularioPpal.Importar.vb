@@ -74,8 +74,9 @@ Partial Public Class FormularioPpal
         FinImportacion()
     End Sub
 
-    'Listas de vigas y paneles tras importar
+    'Listas de vigas y paneles tras importar; el proyecto nuevo aún no tiene archivo (Guardar lo pide)
     Private Sub FinImportacion()
+        LastSave(1) = Nothing
         RibbonColActual.TextBoxText = ""
         RibbonVigaActual.TextBoxText = ""
         FillVigasCB()

@@ -239,6 +239,35 @@ Public Class CloudTests
     End Sub
 
     <Fact>
+    Public Sub Proyecto_DuenoEliminaUnArchivo_QuedanLosDemas()
+        Dim dueno = NuevoCorreo("rosa"), carpeta = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N"))
+        ColumnsModule.email = dueno
+        F.FormularioPpal.Show()
+        Directory.CreateDirectory(carpeta)
+        Dim nombres = {"RosaObraA.EXC", "RosaObraB.EXC", "rosa_marco.dxf", "luis_nota.txt"}
+        For Each n In nombres
+            File.WriteAllText(Path.Combine(carpeta, n), n)
+            Assert.True(F.Accesovb.UploadFileAlvenex(Path.Combine(carpeta, n), dueno & n, "", dueno))
+        Next
+        F.NuevoProyectoColab.From = ""
+        F.NuevoProyectoColab.Show()
+        F.NuevoProyectoColab.NombreTB.Text = "Rosa"
+        For Each n In nombres
+            F.NuevoProyectoColab.ArchivosCLB.SetItemChecked(F.NuevoProyectoColab.ArchivosCLB.Items.IndexOf(n), True)
+        Next
+        Mensajes(Sub() Clic(F.NuevoProyectoColab, "Guardar_Click"))
+
+        ' El dueño elimina RosaObraB.EXC del proyecto: los otros tres siguen en él.
+        F.FormularioPpal.RibbonProyectosCB.TextBoxText = "Rosa.EXCP (" & dueno & ")"
+        F.FormularioPpal.CloudFileView.SelectedItems.Clear()
+        F.FormularioPpal.CloudFileView_Project.Items(1).Selected = True
+        Mensajes(Sub() Clic(F.FormularioPpal, "RibbonButtonCloud_Click", F.FormularioPpal.RibbonButtonDeleteCloud))
+        Assert.Equal({"RosaObraA.EXC", "luis_nota.txt", "rosa_marco.dxf"}, F.FormularioPpal.CloudFileView_Project.Items.Cast(Of ListViewItem).Select(Function(i) i.Text))
+        Dim lineas = F.Accesovb.LeerProyecto(dueno, "Rosa.EXCP")
+        Assert.Equal("3", lineas(Array.IndexOf(lineas, "FILES") + 1))
+    End Sub
+
+    <Fact>
     Public Sub ModoRevision_DesactivaLaEdicionYSeRestaura()
         F.Accesovb.ModoRevision()
         Assert.True(F.Accesovb.ReviewMode)

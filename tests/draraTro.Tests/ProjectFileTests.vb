@@ -1,4 +1,5 @@
 Imports System.Reflection
+Imports System.Windows.Forms
 Imports draraTro
 
 ''' <summary>Archivo del proyecto (.EXC): guardar, limpiar y abrir; la copia zip de la nube; autoguardado; deshacer y rehacer.</summary>
@@ -81,6 +82,28 @@ Public Class ProjectFileTests
             Assert.Equal("C1", F.RibbonColActual.DropDownItems(0).Text)
         Next
         Directory.Delete(Carpeta, True)
+    End Sub
+
+    <Fact>
+    Public Sub GuardarTrasImportar_PideArchivoYNoSobrescribeElAnterior()
+        Dim F = draraTro.My.MyProject.Forms.FormularioPpal
+        Dim Archivo As String = Path.Combine(Path.GetTempPath(), "exc_" & Guid.NewGuid().ToString("N") & ".EXC")
+        LlenarProyecto()
+        F.LastSave(1) = Archivo
+        F.SAVE_Click(F.RibbonSave, EventArgs.Empty)
+        Dim Anterior As String = File.ReadAllText(Archivo)
+        ' Se importa con la configuración del arranque.
+        draraTro.My.MyProject.Forms.Settings.CargarConfiguracionInicial()
+        Dim d As String = AppDomain.CurrentDomain.BaseDirectory
+        Do Until Directory.Exists(Path.Combine(d, "tests", "draraTro.Tests", "Data"))
+            d = Path.GetDirectoryName(d.TrimEnd("/"c))
+        Loop
+        Mensajes(Sub() F.ImportarXML(New OpenFileDialog With {.FileName = Path.Combine(d, "tests", "draraTro.Tests", "Data", "Etabs18.xml")}, 18))
+        Assert.Equal("[Nuevo proyecto] alvenex CL", F.Text)
+        ' Guardar pide el nombre: Mensajes cierra el diálogo sin elegir archivo.
+        Mensajes(Sub() F.SAVE_Click(F.RibbonSave, EventArgs.Empty))
+        Assert.Equal(Anterior, File.ReadAllText(Archivo))
+        File.Delete(Archivo)
     End Sub
 
     <Fact>
