@@ -3467,7 +3467,7 @@ Partial Class FormularioPpal
         'RestComboZAP
         '
         Me.RestComboZAP.Name = "RestComboZAP"
-        Me.RestComboZAP.Location = New System.Drawing.Point(8, 47)
+        Me.RestComboZAP.Location = New System.Drawing.Point(288, 20)
         Me.RestComboZAP.Size = New System.Drawing.Size(110, 23)
         Me.RestComboZAP.Text = "Restablecer"
         '
@@ -3601,6 +3601,7 @@ Partial Class FormularioPpal
         Me.URLTB.Name = "URLTB"
         Me.URLTB.AutoSize = False
         Me.URLTB.Size = New System.Drawing.Size(400, 25)
+        Me.URLTB.TextBox.MinimumSize = New System.Drawing.Size(400, 0)
         '
         'GOPAGE
         '
@@ -4417,8 +4418,8 @@ Partial Class FormularioPpal
         'MoverEstribosViga
         '
         Me.MoverEstribosViga.Name = "MoverEstribosViga"
-        Me.MoverEstribosViga.Location = New System.Drawing.Point(6, 195)
-        Me.MoverEstribosViga.Size = New System.Drawing.Size(110, 23)
+        Me.MoverEstribosViga.Location = New System.Drawing.Point(6, 143)
+        Me.MoverEstribosViga.Size = New System.Drawing.Size(70, 23)
         Me.MoverEstribosViga.Text = "Mover"
         '
         'DataGridViewTextBoxColumn13

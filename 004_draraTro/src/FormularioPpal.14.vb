@@ -18,6 +18,12 @@ Partial Public Class FormularioPpal
 
     Private Sub FormularioPpal_Shown(sender As Object, e As EventArgs) Handles Me.Shown
         Settings.CargarConfiguracionInicial()
+        ' The dialogs read their texts from LANG_M: filled from LANG.txt in SysVar(10) as the section designer's load does, else in Spanish.
+        Try
+            LanguageID(IO.File.ReadAllLines(SysVar(10) & "LANG.txt")(0))
+        Catch
+            LanguageID("ES")
+        End Try
         RibbonVersionLabel.Text = "Versión " & My.Application.Info.Version.ToString()
         ColumnStatusLabel.Text = "Listo"
     End Sub

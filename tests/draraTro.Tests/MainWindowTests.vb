@@ -70,4 +70,14 @@ Public Class MainWindowTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub AyudaDeOpcionesTieneTextoDesdeElInicio()
+        Array.Clear(Interaction_diagram_code.LANG_M, 0, Interaction_diagram_code.LANG_M.Length)
+        Using f As New FormularioPpal()
+            Clic(f, "FormularioPpal_Shown")
+        End Using
+        Dim Opciones = draraTro.My.MyProject.Forms.Settings
+        Assert.NotEqual(Opciones.OptimizarSecciones.Text & ": ", Mensajes(Sub() Clic(Opciones, "Ayuda1_Click")).Single())
+    End Sub
+
 End Class
