@@ -22,7 +22,7 @@ Partial Module BeamsModule
     Public FillingBeamData As Boolean
     Public EtabsBeamsSplitCount As Integer ' último trozo de BSheet6.txt escrito por XMLReaderAuto
     'Modelador: secciones de viga (campos separados por "-") y líneas de extensión de la cota actual
-    Public SeccionesBeamEstructura() As String
+    Public SeccionesBeamEstructura(7) As String
     Public ExtensionLines(2, 1) As Double
     Public ExtensionLineIndex As Integer
 

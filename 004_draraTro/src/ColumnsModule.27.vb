@@ -4,8 +4,8 @@ Partial Module ColumnsModule
     Public NotacionRefuerzo(20), NotacionRefuerzo1(20), NotacionRefuerzo2(20) As String
 
     'Secciones y materiales del modelador de estructura (PlanStructureModule)
-    Public SeccionesVertEstructura() As String
-    Public MaterialesEstructura() As String
+    Public SeccionesVertEstructura(11) As String
+    Public MaterialesEstructura(10) As String
 
     ''' <summary>
     ''' Acero longitudinal de la viga Av_Beams(.., Z) en la cara "Superior" o "Inferior" que pasa

@@ -93,7 +93,7 @@ Partial Module PlanStructureModule
 
     ''' <summary>Crea una columna (diálogo de CrearCol) en el punto indicado.</summary>
     Public Sub AgregarColumnaEstructura(P As Point3D)
-        Dim Antes As Integer = If(Av_Vertical(3, 0) = Nothing And UBound(Av_Vertical, 2) = 0, -1, UBound(Av_Vertical, 2))
+        Dim Antes As Integer = If(UBound(Av_Vertical) = 0, -1, UBound(Av_Vertical, 2))
         CrearCol_Data(1) = P.X
         CrearCol_Data(2) = P.Y
         CrearCol()
@@ -180,7 +180,7 @@ Partial Module PlanStructureModule
             If TipoVistaStruc = "Z" AndAlso FormularioPpal.TS_LabelStruc_General.Text <> "" AndAlso Math.Abs(CDbl(DisBeams(22, i)) - CotaPlanoTrabajo()) > 0.001 Then Continue For
             SolidView.DrawFrameElements(Modelo, i, -2, "0", "0", -1)
         Next
-        For i = 0 To UBound(Av_Vertical, 2)
+        For i = 0 To If(UBound(Av_Vertical) = 0, -1, UBound(Av_Vertical, 2))
             If Av_Vertical(3, i) = Nothing Then Continue For
             SolidView.DrawFrameElements(Modelo, -2, i, "0", "0", -1)
         Next

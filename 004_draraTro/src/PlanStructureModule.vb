@@ -226,7 +226,7 @@ Module PlanStructureModule
                     ' PointSpecified is cleared to Nothing at the end of this Sub.
                     FormularioPpal.MyModel1.VirtualLeftClick()
 
-                ElseIf UBound(TempCoord) = 0 And CDbl(TempCoord(0)) > 0 And ExtensionLineIndex <> 0 And FormularioPpal.TS_Extension.Checked = True Then
+                ElseIf UBound(TempCoord) = 0 AndAlso IsNumeric(TempCoord(0)) AndAlso CDbl(TempCoord(0)) > 0 And ExtensionLineIndex <> 0 And FormularioPpal.TS_Extension.Checked = True Then
 
                     Dim Xe, Ye As Double, a1, b1, c1, d1, e1 As Double
                     ' A slope beyond ±9999999 marks a vertical extension line. X stays at the base

@@ -20,7 +20,7 @@ Partial Public Class SolidView
 
     ''' <summary>Elementos verticales de la estructura como sólidos, tramo por tramo.</summary>
     Public Sub DibujoColumnas(ModelObject As Object)
-        For i = 0 To UBound(Av_Vertical, 2)
+        For i = 0 To If(UBound(Av_Vertical) = 0, -1, UBound(Av_Vertical, 2))
             If CStr(Av_Vertical(3, i)) <> "" Then DibujoColumnaMesh(ModelObject, i)
         Next
     End Sub

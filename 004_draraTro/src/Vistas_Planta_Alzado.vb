@@ -108,7 +108,7 @@ Public Class Vistas_Planta_Alzado
                 End If
             Next
 
-            For i = 0 To UBound(Av_Vertical, 2)
+            For i = 0 To If(UBound(Av_Vertical) = 0, -1, UBound(Av_Vertical, 2))
                 Dim AV As String() = Split(Av_Vertical(30, i), ",")
                 Dim HV As String() = Split(Av_Vertical(6, i), ",")
                 Dim j As String() = Split(Av_Vertical(28, i), ",")
@@ -196,7 +196,7 @@ Public Class Vistas_Planta_Alzado
                 End If
             Next
 
-            For i = 0 To UBound(Av_Vertical, 2)
+            For i = 0 To If(UBound(Av_Vertical) = 0, -1, UBound(Av_Vertical, 2))
                 Dim IMO As String() = Split(Av_Vertical(27, i), ",")
                 ' Only the first value of field 27 is compared.
                 If Math.Abs((IMO(0) + 0.000001) / (Convert.ToDouble(Coordenada.Value) + 0.000001) - 1) < 0.05 Then
@@ -226,7 +226,7 @@ Public Class Vistas_Planta_Alzado
                     SolidView.DrawFrameElements(FormularioPpal.MyModel1, i, -2, "", "", -1)
                 End If
             Next
-            For i = 0 To UBound(Av_Vertical, 2)
+            For i = 0 To If(UBound(Av_Vertical) = 0, -1, UBound(Av_Vertical, 2))
                 Dim IMO As String() = Split(Av_Vertical(26, i), ",")
                 If Math.Abs((IMO(0) + 0.000001) / (Convert.ToDouble(Coordenada.Value) + 0.000001) - 1) < 0.05 Then
                     SolidView.DibujoColumnaMesh(FormularioPpal.MyModel1, i)

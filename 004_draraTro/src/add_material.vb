@@ -9,7 +9,7 @@ Public Class Add_material
         ' An empty first field means no materials exist, so defaults are created and the row is
         ' read again.
         If TempVar(0) = "" Then
-            DefaultBeamSection()
+            DefaultMaterials()
             TempVar = Split(MaterialesEstructura(0), "-")
         End If
         ListaCB.Items.Clear()

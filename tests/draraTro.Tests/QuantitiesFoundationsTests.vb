@@ -341,4 +341,81 @@ Public Class QuantitiesFoundationsTests
         P.Close()
         Assert.False(F.PanelInfVigas.Panel2Collapsed)
     End Sub
+    ''' <summary>Secciones y materiales del modelador como los tiene el programa al iniciar (leídos en un dominio nuevo).</summary>
+    Private Shared Sub EstadoInicial()
+        AppDomain.CurrentDomain.SetData("M", ColumnsModule.MaterialesEstructura)
+        AppDomain.CurrentDomain.SetData("S", BeamsModule.SeccionesBeamEstructura)
+        AppDomain.CurrentDomain.SetData("V", ColumnsModule.SeccionesVertEstructura)
+    End Sub
+
+    ''' <summary>Modelo nuevo: Materiales, Secciones horizontales / de acero y verticales crean su material y sección por defecto.</summary>
+    <Fact>
+    Public Sub ModeloNuevo_MaterialesYSeccionesPorDefecto()
+        Dim D = AppDomain.CreateDomain("Nuevo", Nothing, AppDomain.CurrentDomain.SetupInformation)
+        D.DoCallBack(AddressOf EstadoInicial)
+        ColumnsModule.MaterialesEstructura = D.GetData("M")
+        BeamsModule.SeccionesBeamEstructura = D.GetData("S")
+        ColumnsModule.SeccionesVertEstructura = D.GetData("V")
+        AppDomain.Unload(D)
+        Dim M As New Add_material, S As New Add_Section_Beam_Steel
+        M._Load(0)
+        S._Load(0)
+        Assert.Equal("fc21", M.ListaCB.Text)
+        Assert.Equal("Bm1 0.4x0.5", S.ListaCB.Text)
+        Assert.Equal("Col 55x165", PlanStructureModule.Get_FirstVerticalSection())
+    End Sub
+
+    ''' <summary>Modelo nuevo (tabla de columnas vacía): "addcolumn" en 0,0 crea C1 allí y la lista de columnas la muestra.</summary>
+    <Fact>
+    Public Sub ModeloNuevo_PrimeraColumna()
+        ColumnsModule.Av_Vertical = New Object(0, 0) {}
+        ColumnsModule.Num_Combos(0) = 4
+        Dim F = draraTro.My.MyProject.Forms.FormularioPpal
+        PlanStructureModule.ComandoEstructura = "addcolumn"
+        PlanStructureModule.PointSpecified = New Point3D(0, 0, 0)
+        Using Reloj As New Timer With {.Interval = 100}
+            AddHandler Reloj.Tick, Sub()
+                                       Dim C = draraTro.My.MyProject.Forms.CrearColumnas
+                                       If Not C.Visible Then Exit Sub
+                                       Reloj.Stop()
+                                       C.Nombre.Text = "C1"
+                                       C.Aceptar.PerformClick()
+                                   End Sub
+            Reloj.Start()
+            F.MyModel1.VirtualLeftClick()
+        End Using
+        Assert.Equal(0, UBound(ColumnsModule.Av_Vertical, 2))
+        Assert.Equal("C1", ColumnsModule.Av_Vertical(3, 0))
+        Assert.Equal("C1", F.RibbonColActual.TextBoxText)
+    End Sub
+
+    ''' <summary>Vigas sin columnas ni ejes (tabla de columnas vacía): Planta, Elevación y 3D dibujan las vigas; Borrar quita una.</summary>
+    <Fact>
+    Public Sub VigasSinColumnas_PlantaElevacionY3D()
+        CrearEstructura()
+        ColumnsModule.Av_Vertical = New Object(0, 0) {}
+        ColumnsModule.AxisX.Clear()
+        ColumnsModule.AxisY.Clear()
+        Dim F = draraTro.My.MyProject.Forms.FormularioPpal
+        Assert.Empty(ConDialogos(Sub() F.RibbonStruc_Comand(F.RibbonStrucplanview, EventArgs.Empty)))
+        Assert.Equal(2, F.MyModel1.Entities.Where(Function(x) x.LayerName = "BEAMS-PLAN").Count())
+        Assert.Empty(ConDialogos(Sub() F.RibbonStruc_Comand(F.RibbonStrucelevationview, EventArgs.Empty)))
+        Assert.Equal(1, Sólidos(F.MyModel1, "Beam"))
+        F.Vista3DEstructura(F.MyModel1)
+        Assert.Equal(3, Sólidos(F.MyModel1, "Beam"))
+        F.MyModel1.Entities(0).Selected = True
+        F.RibbonStruc_Comand(F.RibbonStrucerase, EventArgs.Empty)
+        Assert.Equal(1, UBound(BeamsModule.DisBeams, 2))
+        ' La ventana de vistas queda en la cota 0, como la encuentran las demás pruebas.
+        draraTro.My.MyProject.Forms.Vistas_Planta_Alzado.Coordenada.Value = 0
+    End Sub
+
+    ''' <summary>Una palabra escrita que no es un comando ("axis") solo cierra la entrada.</summary>
+    <Fact>
+    Public Sub EntradaDinamica_PalabraQueNoEsComando()
+        Dim F = draraTro.My.MyProject.Forms.FormularioPpal
+        F.FloatTextCommand("Mostrar", "axis")
+        PlanStructureModule.DynamicInput(F.DynamicControl, New KeyPressEventArgs(Chr(13)))
+        Assert.False(F.DynamicControl.Visible)
+    End Sub
 End Class
