@@ -275,7 +275,7 @@ Partial Public Class CantidadElementos
                     If Av_Vertical(1, c) <> "" And ColsOmit.Contains(Av_Vertical(1, c)) Then Continue For
                     Dim Xdim = Split(Av_Vertical(33, c), ",")
                     'Longitudinal (x2 gchos)
-                    If UBound(Xdim) > 8 Then
+                    If UBound(Xdim) > 4 Then
                         ' Column bar records have 7 fields each. Fields 4 and 5 feed the hook
                         ' convention.
                         For i = 0 To UBound(Xdim) Step 7

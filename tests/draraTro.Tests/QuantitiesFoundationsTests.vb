@@ -72,6 +72,10 @@ Public Class QuantitiesFoundationsTests
         BeamsModule.BeamIndex = -1
         F.RibbonActualizarPeso_Click(F.RibbonActualizarPeso1, EventArgs.Empty)
         Assert.StartsWith("23.82", F.RibbonPeso2.Text)
+        ' Una sola fila de barras (un registro de 7 campos) también pesa.
+        ColumnsModule.Av_Vertical(33, 0) = "4,5,3.0,0,90,90,0"
+        C.ObtenerCantidades()
+        Assert.Equal(18.76, CDbl(C.DG1.Rows(0).Cells(3).Value), 2)
     End Sub
 
     ''' <summary>
