@@ -52,7 +52,7 @@ Partial Module ColumnsModule
             End If
             ' Cancelling here returns before Av_Vertical is resized, so nothing is added.
             Dim Resultado As DialogResult = CrearColumnas.ShowDialog()
-            If Resultado = DialogResult.Cancel Then
+            If Resultado <> DialogResult.OK Then
                 Exit Sub
             Else
                 ' An array whose upper bound is 0 is treated as empty, so it is sized to AvLimit

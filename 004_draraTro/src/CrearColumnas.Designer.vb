@@ -265,7 +265,6 @@ Partial Class CrearColumnas
         'Aceptar
         '
         Me.Aceptar.BackColor = System.Drawing.Color.White
-        Me.Aceptar.DialogResult = System.Windows.Forms.DialogResult.OK
         Me.Aceptar.FlatStyle = System.Windows.Forms.FlatStyle.Popup
         Me.Aceptar.Location = New System.Drawing.Point(175, 304)
         Me.Aceptar.Name = "Aceptar"

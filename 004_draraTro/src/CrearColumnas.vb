@@ -35,6 +35,7 @@ Public Class CrearColumnas
         CrearCol_Data(8) = CDbl(Base.Value)
         CrearCol_Data(9) = CDbl(Altura.Value)
         CrearCol_Data(10) = CDbl(Factor.Value)
+        DialogResult = DialogResult.OK
     End Sub
 
 End Class
