@@ -177,5 +177,6 @@ siguiente: j = j + 1
         Catch ex As Exception
 
         End Try
+        FillingColData = False
     End Sub
 End Class
