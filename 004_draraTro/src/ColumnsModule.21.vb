@@ -876,7 +876,8 @@ Partial Module ColumnsModule
             ' clears all the batch-mode flags, unlike the plain Exit Sub returns above.
             Interaction_diagram_code.MMlocation = 0
 
-            MsgBox("Error al construir la sección, verifique el refuerzo.", MsgBoxStyle.Exclamation)
+            ' An I_DIAG that refused access closed itself in its Load, so Show threw; it already said why.
+            If Not TypeOf ex Is ObjectDisposedException Then MsgBox("Error al construir la sección, verifique el refuerzo.", MsgBoxStyle.Exclamation)
             FormularioPpal.Consola.AppendText(ex.Message & vbCrLf)
             PlasticSh = False
             GenerandoMemorias = False

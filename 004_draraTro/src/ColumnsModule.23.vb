@@ -144,6 +144,7 @@ Partial Module ColumnsModule
                 I_DIAG.Close()
                 DC_Check = True
                 GetInteraction(IND_CI, 0, False, 0, False, 0) 'Crear diagrama de Interacción, d2
+                If Not DC_Check Then Exit Sub 'El Catch de GetInteraction lo apaga (I_DIAG se negó)
                 ' A ratio over 1.05 stops the whole check. Rows already added stay in the grid and
                 ' nothing is written back to Av_Vertical.
                 If DCglobal > 1.05 Then

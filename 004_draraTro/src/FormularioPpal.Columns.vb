@@ -502,6 +502,7 @@ Partial Public Class FormularioPpal
                     I_DIAG.Close()
                     Designing = True
                     GetInteraction(Fila, Ubicacion, False, 0, True, 0)
+                    If Not Designing Then Exit Sub 'El Catch de GetInteraction lo apaga (I_DIAG se negó)
                 Next
             Next
         Finally
