@@ -244,6 +244,7 @@ Partial Module ColumnsModule
             FormularioPpal.ColumnStatusLabel.Text = "Listo"
             FormularioPpal.Cursor = Cursors.Arrow
             DisableUndoCol = False
+            FillingColData = False
         End Try
     End Sub
 End Module

@@ -88,6 +88,13 @@ Partial Public Class SeccionElementoVertical
     Public Sub Approve_Click(sender As Object, e As EventArgs) Handles Approve.Click, Approve2.Click
         Try
             GuardarSeccionActual()
+            'Cada tipología de las barras tiene su valor en S10, como lo deja BarTypes: las nuevas con "0"
+            For k = 0 To UBound(S16)
+                Dim b() As String = Split(S16(k), ",")
+                For i = 2 To UBound(b) Step 3
+                    Do While UBound(Split(S10(k), ",")) + 1 < CInt(b(i)) : S10(k) &= ",0" : Loop
+                Next
+            Next
             If ParentForm = "Columnas" Then
                 Cambios_Col()
                 Dim Filas()() As String = {S9, S10, S11, S12, S13, S14, S15, S16, S17, S18}
