@@ -29,9 +29,10 @@ Public Class AddTop
         Cambios_Col()
         '----------------------------- Altura
         arrayTemp = Split(Av_Vertical(4, ColumnIndex), ",")
-        ' Every current height except the last is kept, and the chosen element's heights follow.
-        ' For example, "3,3,2.5" plus "3,3" gives "3,3,3,3".
-        For i = 0 To UBound(arrayTemp) - 1
+        ' One level name per current storey is kept (a further one, the top beam's as WriteColGeom
+        ' leaves it, is dropped), and the chosen element's names follow. For example, with two
+        ' storeys "1,2" or "1,2,Cubierta" plus "1,2" gives "1,2,1,2".
+        For i = 0 To Math.Min(UBound(arrayTemp), UBound(Split(Av_Vertical(6, ColumnIndex), ",")) \ 2 - 1)
             Final = Final & arrayTemp(i) & ","
         Next
         Av_Vertical(4, ColumnIndex) = Final & Av_Vertical(4, IndexTemp)
@@ -48,16 +49,16 @@ Public Class AddTop
         Final = Final.Remove(Final.Length - 1)
         Av_Vertical(6, ColumnIndex) = Av_Vertical(6, ColumnIndex) & "," & Final
         '----------------------Cantones
-        Av_Vertical(7, ColumnIndex) = Av_Vertical(7, ColumnIndex) & "," & Av_Vertical(7, IndexTemp)
-        ' The current element's last field-8 value is repeated once for each corner entry of the
-        ' chosen element.
+        ' The current element's last field-8 value is repeated once for each field-7 entry (storey)
+        ' of the chosen element, read before field 7 is joined, so an element stacked on itself
+        ' counts its own storeys once.
         arrayTemp = Split(Av_Vertical(8, ColumnIndex), ",")
         Final = arrayTemp(UBound(arrayTemp))
         arrayTemp = Split(Av_Vertical(7, IndexTemp), ",")
         For i = 0 To UBound(arrayTemp)
             Av_Vertical(8, ColumnIndex) = Av_Vertical(8, ColumnIndex) & "," & Final
         Next
-        Av_Vertical(8, ColumnIndex) = Av_Vertical(8, ColumnIndex).Remove(Av_Vertical(8, ColumnIndex).Length - 1)
+        Av_Vertical(7, ColumnIndex) = Av_Vertical(7, ColumnIndex) & "," & Av_Vertical(7, IndexTemp)
         '----------------------------------------Formas
         Av_Vertical(23, ColumnIndex) = Av_Vertical(23, ColumnIndex) & "," & Av_Vertical(23, IndexTemp)
         For i = 25 To 29
