@@ -525,7 +525,7 @@ Public Class InteractionDiagramTests
         Using t As New Timer With {.Interval = 100}
             AddHandler t.Tick, Sub()
                                    If Not C.Visible Then Exit Sub
-                                   If C.Type.Visible And Not C.TabPage1.Visible Then C.Tipologia.Text = "5.07" Else C.DxCopy.Value = 0.1D
+                                   If C.Type.Visible And Not C.TabPage1.Visible Then C.Tipologia.Text = "5.07" Else C.DxCopy.Value = 0.1D : C.NumeroCopias.Value = 1
                                    C.Aceptar.PerformClick()
                                End Sub
             t.Start()
