@@ -56,8 +56,6 @@ Partial Module PlanStructureModule
             n = UBound(DisBeams, 2) + 1
             ReDim Preserve DisBeams(UBound(DisBeams, 1), n)
         End If
-        If SeccionesBeamEstructura Is Nothing Then DefaultBeamSection()
-        If MaterialesEstructura Is Nothing Then DefaultMaterials()
         Dim Seccion As String = Get_FirstBeamSection()
         Dim Material As String = Get_FirstMaterial()
         Dim Nombre As String = "B" & (n + 1)
