@@ -421,12 +421,9 @@ Public Class InteractionDiagramTests
         File.Delete(Archivo)
         Using t As New Timer With {.Interval = 100}
             AddHandler t.Tick, Sub()
-                                   For Each f As Form In Application.OpenForms
+                                   For Each f As Form In Application.OpenForms.Cast(Of Form).OrderBy(Function(g) g.GetType().Name <> "MessageBoxForm")
                                        If f.GetType().Name = "DialogForm" AndAlso f.Visible Then
-                                           Dim Dialogo = f.GetType().GetField("owner", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)
-                                           Dim Campo = Function(Nombre As String) GetType(FileDialog).GetField(Nombre, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(Dialogo)
-                                           DirectCast(Campo("fileNameComboBox"), ComboBox).Text = Archivo
-                                           DirectCast(Campo("openSaveButton"), Button).PerformClick()
+                                           ElegirArchivo(f, Archivo)
                                            Exit For
                                        ElseIf f.Modal AndAlso f.AcceptButton IsNot Nothing AndAlso f.Controls.OfType(Of TextBox).Any() Then
                                            f.Controls.OfType(Of TextBox).First().Text = "0.25"

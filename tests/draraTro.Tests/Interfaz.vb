@@ -25,4 +25,19 @@ Module Interfaz
         End Using
         Return Textos
     End Function
+
+    ''' <summary>
+    ''' En el diálogo de archivo de Mono que muestra f elige, como el usuario, la carpeta de Archivo (si la
+    ''' carpeta que muestra no existe, Mono avisa con un MsgBox y no cierra: una última carpeta borrada
+    ''' pasa al Escritorio) y escribe Archivo; pulsa Abrir o Guardar después del Tick que llama, para que
+    ''' un MsgBox del diálogo no detenga el Timer que lo responde.
+    ''' </summary>
+    Sub ElegirArchivo(f As Form, Archivo As String)
+        Dim Dialogo = f.GetType().GetField("owner", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)
+        Dim Campo = Function(Nombre As String) GetType(FileDialog).GetField(Nombre, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(Dialogo)
+        Dim Vista = Campo("mwfFileView")
+        Vista.GetType().GetMethod("ChangeDirectory", {GetType(Object), GetType(String)}).Invoke(Vista, {Nothing, Path.GetDirectoryName(Archivo)})
+        DirectCast(Campo("fileNameComboBox"), ComboBox).Text = Archivo
+        f.BeginInvoke(New MethodInvoker(AddressOf DirectCast(Campo("openSaveButton"), Button).PerformClick))
+    End Sub
 End Module
