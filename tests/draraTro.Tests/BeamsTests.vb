@@ -415,7 +415,7 @@ Public Class BeamsTests
             BeamsModule.DisBeams(32, i) = 0 : BeamsModule.DisBeams(33, i) = 0
         Next
         Dim Panel As New System.Windows.Forms.Panel With {.Width = 1000, .Height = 300}
-        Using g = System.Drawing.Graphics.FromImage(New System.Drawing.Bitmap(1000, 300))
+        Using Imagen As New System.Drawing.Bitmap(1000, 300), g = System.Drawing.Graphics.FromImage(Imagen)
             BeamsModule.DibujarPlantaVigas(Panel, g)
         End Using
         Assert.Equal(50, BeamsModule.BeamScale(1))
@@ -662,7 +662,7 @@ Public Class BeamsTests
                             M.Aceptar.PerformClick()
                         End Sub, Sub() F.RibbonEspacioDeTrabajoVigas.PerformClick())
             Assert.Equal("P1", F.RibbonPisoViga.TextBoxText)
-            Using g = System.Drawing.Graphics.FromImage(New System.Drawing.Bitmap(1000, 300))
+            Using Imagen As New System.Drawing.Bitmap(1000, 300), g = System.Drawing.Graphics.FromImage(Imagen)
                 BeamsModule.DibujarPlantaVigas(New System.Windows.Forms.Panel With {.Width = 1000, .Height = 300}, g)
             End Using
             Dim Caja As New System.Drawing.Drawing2D.GraphicsPath
