@@ -827,6 +827,7 @@ Partial Public Class FormularioPpal
         Dim i As Integer = FilaEstribo()
         If i < 0 Then Exit Sub
         BeamMainTab.SelectedTab = EstribosVigasDG.Parent
+        EstribosVigasDG.CurrentCell = EstribosVigasDG.Rows(i).Cells(0)
         EstribosVigasDG.FirstDisplayedScrollingRowIndex = i
         EstribosVigasDG.Rows(i).Selected = True
         EstribosVigasDG.Focus()

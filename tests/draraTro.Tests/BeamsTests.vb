@@ -236,6 +236,32 @@ Public Class BeamsTests
         Assert.Equal(2, F.RefuerzoColocadoDG.RowCount - If(F.RefuerzoColocadoDG.AllowUserToAddRows, 1, 0))
     End Sub
 
+    ''' <summary>
+    ''' "Mostrar en cuadro de estribos" con la segunda de dos zonas elegida en el dibujo y la pestaña de
+    ''' estribos nunca mostrada (mostrarla por primera vez devuelve la celda actual a la fila 0):
+    ''' "Eliminar actual" borra la zona mostrada.
+    ''' </summary>
+    <Fact>
+    Public Sub MostrarEnCuadroDeEstribos_EliminarBorraLaMostrada()
+        Preparar()
+        CrearVigaDeUnVano()
+        Dim F = draraTro.My.MyProject.Forms.FormularioPpal
+        F.EstribosVigasDG.Rows.Add(11, 3, 0.1, 2, 3, 0.05, "Borde", 1.05, 0)
+        F.EstribosVigasDG.Rows.Add(11, 3, 0.1, 2, 3, 3.25, "Borde", 4.25, 0)
+        BeamsModule.WriteBeamGeom()
+        F.RibbonVigaActual.TextBoxText = ""
+        F.RibbonVigaActual.TextBoxText = "V-1"
+        F.Show()
+        F.MainTab.SelectedTab = F.VigasTab
+        F.DisenoVigaPanel.Refresh()
+        Dim Zona = BeamsModule.EstribosVigasBloque(2).GetBounds()
+        F.GetType().GetMethod("DisenoVigaPanel_MouseDown", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(F, {F.DisenoVigaPanel, New System.Windows.Forms.MouseEventArgs(System.Windows.Forms.MouseButtons.Right, 1, CInt(Zona.X + Zona.Width / 2), CInt(Zona.Y + Zona.Height / 2), 0)})
+        Clic("MostrarEnCuadroDeEstribos_Click")
+        Assert.True(F.EstribosVigasDG.Rows(1).Selected)
+        Clic("EliminarEstribos_Click")
+        Assert.Equal(0.05, CDbl(F.EstribosVigasDG.Rows(0).Cells(5).Value))
+    End Sub
+
     ''' <summary>El panel de diseño dibuja cada zona de estribos y guarda su trayectoria para elegirla con el ratón.</summary>
     <Fact>
     Public Sub PanelDeDiseno_ZonasDeEstribos()
