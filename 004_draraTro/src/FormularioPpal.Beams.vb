@@ -658,6 +658,7 @@ Partial Public Class FormularioPpal
         If i < 0 Then Exit Sub
         BeamMainTab.SelectedTab = RefuerzoColocadoDG.Parent
         RefuerzoColocadoDG.FirstDisplayedScrollingRowIndex = i
+        RefuerzoColocadoDG.CurrentCell = RefuerzoColocadoDG.Rows(i).Cells(0)
         RefuerzoColocadoDG.Rows(i).Selected = True
         RefuerzoColocadoDG.Focus()
     End Sub

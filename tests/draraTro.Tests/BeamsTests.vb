@@ -281,6 +281,28 @@ Public Class BeamsTests
     End Sub
 
     ''' <summary>
+    ''' "Mostrar en cuadro de refuerzo" con la pestaña de barras nunca mostrada: la segunda barra,
+    ''' elegida con un clic en el panel de diseño, es la que "Eliminar actual" borra después.
+    ''' </summary>
+    <Fact>
+    Public Sub MostrarEnCuadroDeRefuerzo_EliminaLaBarraMostrada()
+        Preparar()
+        CrearVigaDeUnVano()
+        Dim F = draraTro.My.MyProject.Forms.FormularioPpal
+        BeamsModule.Av_Beams(12, 1) = "2,4,1,0.45,0,0,Inferior,1,1,0,2,4,1,3.65,0,0,Inferior,1,1,0"
+        F.RibbonVigaActual.TextBoxText = ""
+        F.RibbonVigaActual.TextBoxText = "V-1"
+        F.Show()
+        F.MainTab.SelectedTab = F.VigasTab
+        F.DisenoVigaPanel.Refresh()
+        Dim Punto = BeamsModule.BarrasVigas(2).PathPoints(2)
+        F.GetType().GetMethod("DisenoVigaPanel_MouseDown", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(F, {F.DisenoVigaPanel, New System.Windows.Forms.MouseEventArgs(System.Windows.Forms.MouseButtons.Left, 1, CInt(Punto.X), CInt(Punto.Y), 0)})
+        Clic("MostrarEnCuadroDeRefuerzo_Click")
+        Clic("EliminarBarra_Click")
+        Assert.Equal("2,4,1,0.45,0,0,Inferior,1,1,0", BeamsModule.Av_Beams(12, 1))
+    End Sub
+
+    ''' <summary>
     ''' Estribos borde-centro-borde en el vano de 5 m (h 0.5, d 0.43) con la tabla de barras del
     ''' programa (fila 0 = #2): estribo #3 (fila 1); confinamiento el menor de d/4 = 0.107 y 8 db
     ''' (#4 sin barras, 0.102) en 2h = 1 m desde cada cara: 11 a 0.10; centro d/2: 0.21.
