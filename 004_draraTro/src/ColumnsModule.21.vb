@@ -491,7 +491,7 @@ Partial Module ColumnsModule
             End If
             vv = 0
             ' The grid is resized only when stored bars exist, so a proposed layout is kept.
-            If UBound(d1, 1) > 0 Then I_DIAG.RDataGrid.RowCount = UBound(d1, 1) + 1
+            If UBound(d1, 1) > 0 Then I_DIAG.RDataGrid.RowCount = (UBound(d1, 1) + 1) \ 3
             If SectionAs = 0 Then
                 For i As Integer = 0 To UBound(d1, 1) Step 3 'Coordenadas del refuerzo longitudinal
                     If UBound(d1, 1) = 0 And d1(0) = "" Then

@@ -151,9 +151,9 @@ Inicio:
             For k = 0 To FormularioPpal.RibbonColActual.DropDownItems.Count - 1
                 FormularioPpal.ColumnStatusLabel.Text = k + 1 & "/" & FormularioPpal.RibbonColActual.DropDownItems.Count
                 FormularioPpal.Refresh()
-                FormularioPpal.Consola.AppendText("Columna " & DirectCast(FormularioPpal.RibbonColActual, RibbonTextBox).TextBoxText & vbCrLf)
                 ' Selecting the item before the click makes each design run on column k.
                 FormularioPpal.RibbonColActual.SelectedItem = FormularioPpal.RibbonColActual.DropDownItems.Item(k)
+                FormularioPpal.Consola.AppendText("Columna " & DirectCast(FormularioPpal.RibbonColActual, RibbonTextBox).TextBoxText & vbCrLf)
                 FormularioPpal.RibbonDisenoColumna_Click(FormularioPpal.RibbonDisenoColumna, EventArgs.Empty)
             Next
             FormularioPpal.ColumnStatusLabel.Text = "Listo"

@@ -503,6 +503,7 @@ Partial Public Class FormularioPpal
                     Designing = True
                     GetInteraction(Fila, Ubicacion, False, 0, True, 0)
                     If Not Designing Then Exit Sub 'El Catch de GetInteraction lo apaga (I_DIAG se negó)
+                    If I_DIAG.SeccionDisenada Then Consola.AppendText(RibbonColActual.TextBoxText & " " & ColGeomDG.Rows(Fila + 1).Cells(0).Value & If(Ubicacion = 0, " abajo", " arriba") & ": " & If(DCglobal > 1, I_DIAG.FailLB.Text, "barra de " & I_DIAG.RDataGrid.Rows(0).Cells(2).Value & " " & IDUnits(1) & ", D/C = " & Math.Round(DCglobal, 3)) & vbNewLine)
                 Next
             Next
         Finally

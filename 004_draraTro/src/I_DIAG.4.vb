@@ -163,6 +163,7 @@ Partial Public Class I_DIAG
         ActualizandoAngulo = False
     End Sub
 
+    Public SeccionDisenada As Boolean 'DesignSection llegó al final: RDataGrid, DCglobal y FailLB dan su resultado
     ''' <summary>
     ''' Diseño del refuerzo: prueba una misma barra en todas las posiciones, de la menor área de la
     ''' tabla de barras (Settings.DG) que cumple la cuantía mínima hacia arriba, hasta que la
@@ -196,6 +197,7 @@ Partial Public Class I_DIAG
                 If DCglobal <= 1 Then Exit For
             Next
             If DCglobal > 1 Then FailLB.Text = LANG_M(110, 4)
+            SeccionDisenada = True
         Finally
             Designing = DisenandoAntes
         End Try
