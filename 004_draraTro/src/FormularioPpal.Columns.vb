@@ -489,6 +489,11 @@ Partial Public Class FormularioPpal
         Next
     End Function
 
+    'Elemento, entrepiso y extremo con que empieza cada línea que el diseño y la D/C escriben en la consola
+    Private Function ExtremoDeEntrepiso(Fila As Integer, Ubicacion As Integer) As String
+        Return RibbonColActual.TextBoxText & " " & ColGeomDG.Rows(Fila + 1).Cells(0).Value & If(Ubicacion = 0, " abajo", " arriba")
+    End Function
+
     ''' <summary>
     ''' Diseña a flexo-compresión el elemento actual: en cada entrepiso, abajo y arriba, construye
     ''' la sección (con una distribución propuesta si no tiene refuerzo) y la diseña en I_DIAG.
@@ -503,7 +508,7 @@ Partial Public Class FormularioPpal
                     Designing = True
                     GetInteraction(Fila, Ubicacion, False, 0, True, 0)
                     If Not Designing Then Exit Sub 'El Catch de GetInteraction lo apaga (I_DIAG se negó)
-                    If I_DIAG.SeccionDisenada Then Consola.AppendText(RibbonColActual.TextBoxText & " " & ColGeomDG.Rows(Fila + 1).Cells(0).Value & If(Ubicacion = 0, " abajo", " arriba") & ": " & If(DCglobal > 1, I_DIAG.FailLB.Text, "barra de " & I_DIAG.RDataGrid.Rows(0).Cells(2).Value & " " & IDUnits(1) & ", D/C = " & Math.Round(DCglobal, 3)) & vbNewLine)
+                    If I_DIAG.SeccionDisenada Then Consola.AppendText(ExtremoDeEntrepiso(Fila, Ubicacion) & ": " & If(DCglobal > 1, I_DIAG.FailLB.Text, "barra de " & I_DIAG.RDataGrid.Rows(0).Cells(2).Value & " " & IDUnits(1) & ", D/C = " & Math.Round(DCglobal, 3)) & vbNewLine)
                 Next
             Next
         Finally
@@ -527,7 +532,7 @@ Partial Public Class FormularioPpal
                     I_DIAG.Close()
                     DC_Check = True
                     GetInteraction(Fila, Ubicacion, False, 0, False, 0)
-                    Consola.AppendText(RibbonColActual.TextBoxText & " " & ColGeomDG.Rows(Fila + 1).Cells(0).Value & If(Ubicacion = 0, " abajo", " arriba") & ": D/C = " & Math.Round(DCglobal, 3) & vbNewLine)
+                    Consola.AppendText(ExtremoDeEntrepiso(Fila, Ubicacion) & ": D/C = " & Math.Round(DCglobal, 3) & vbNewLine)
                     Mayor = Math.Max(Mayor, DCglobal)
                 Next
             Next
