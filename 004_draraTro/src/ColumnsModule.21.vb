@@ -154,7 +154,7 @@ Partial Module ColumnsModule
                     If CoordenadasDeEntrePisos(w, 0) - 0.1 < Math.Round(eccnty, 3) And CoordenadasDeEntrePisos(w, 3) + 0.1 > Math.Round(eccnty, 3) Then
                         BLX = ZId(w)
                         BLY = RefY(w)
-                        vertasd = Split(URef(w), "_")
+                        vertasd = Split(If(w <= UBound(URef), URef(w), ""), "_")
                         For reed As Integer = 0 To UBound(vertasc, 1)
                             ' If the storey's section name is not in field 9, SecIdx keeps its
                             ' earlier value, which is 0 unless set.
