@@ -91,7 +91,13 @@ Public Class ConsolaForm
             ElseIf lastline = "d" Then
                 sender.AppendText(vbNewLine)
             ElseIf lastline = "df" Then
-                sender.AppendText(vbNewLine)
+                FormularioPpal.RibbonDisenoColumna.PerformClick()
+            ElseIf lastline = "dc" Then
+                FormularioPpal.RibbonDCcolumn.PerformClick()
+            ElseIf lastline = "dv" Then
+                FormularioPpal.RibbonDisCortanteCol.PerformClick()
+            ElseIf lastline = "est" Then
+                FormularioPpal.BordeCentroBordeColToolStripMenuItem.PerformClick()
             ElseIf lastline = "pm" Then
                 sender.AppendText(vbNewLine)
             ElseIf lastline = "s" Then
