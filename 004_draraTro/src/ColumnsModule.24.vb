@@ -43,8 +43,8 @@ Partial Module ColumnsModule
                 IndiceCombosMuroFlexocortante = 0
                 IndiceCombosMuroCargaAxial = 0
                 Combosd = Split(CombosCortanteMuro(a), ",")
-                If My.Forms.EQ_Select.UnusedCombo_Muro(a) = 1 Then Combosd(a) = 0
                 For i = 0 To UBound(Combosd, 1)
+                    If My.Forms.EQ_Select.UnusedCombo_Muro(i Mod (UBound(My.Forms.EQ_Select.UnusedCombo_Muro) + 1)) = 1 Then Combosd(i) = 0
                     ' This is a running maximum of absolute values starting from 0. The strict >
                     ' keeps the first position on ties, and it stays 0 when all values are zero.
                     ' The position inside the split list is what the summary reports as the
@@ -55,24 +55,24 @@ Partial Module ColumnsModule
                     End If
                 Next i
                 Combosd = Split(CombosAxialMuro(a), ",")
-                If My.Forms.EQ_Select.UnusedCombo_Muro(a) = 1 Then Combosd(a) = 0
                 For i = 0 To UBound(Combosd, 1)
+                    If My.Forms.EQ_Select.UnusedCombo_Muro(i Mod (UBound(My.Forms.EQ_Select.UnusedCombo_Muro) + 1)) = 1 Then Combosd(i) = 0
                     If Math.Abs(CDbl(Combosd(i))) > CortanteActuanteMuro(a) Then
                         CortanteActuanteMuro(a) = Math.Abs(CDbl(Combosd(i)))
                         IndiceCombosMuroFlexocortante = i
                     End If
                 Next i
                 Combose = Split(CombosCortanteNegMuro(a), ",")
-                If My.Forms.EQ_Select.UnusedCombo_Muro(a) = 1 Then Combose(a) = 0
                 For i = 0 To UBound(Combose, 1)
+                    If My.Forms.EQ_Select.UnusedCombo_Muro(i Mod (UBound(My.Forms.EQ_Select.UnusedCombo_Muro) + 1)) = 1 Then Combose(i) = 0
                     If Math.Abs(CDbl(Combose(i))) > CortanteActuanteNegMuro(a) Then
                         CortanteActuanteNegMuro(a) = Math.Abs(CDbl(Combose(i)))
                         IndiceCombosMuroCargaAxial = i
                     End If
                 Next i
                 Combose = Split(CombosAxialNegMuro(a), ",")
-                If My.Forms.EQ_Select.UnusedCombo_Muro(a) = 1 Then Combose(a) = 0
                 For i = 0 To UBound(Combose, 1)
+                    If My.Forms.EQ_Select.UnusedCombo_Muro(i Mod (UBound(My.Forms.EQ_Select.UnusedCombo_Muro) + 1)) = 1 Then Combose(i) = 0
                     If Math.Abs(CDbl(Combose(i))) > CortanteActuanteNegMuro(a) Then
                         CortanteActuanteNegMuro(a) = Math.Abs(CDbl(Combose(i)))
                         IndiceCombosMuroCargaAxial = i
