@@ -318,7 +318,9 @@ Partial Public Class FormularioPpal
     Private Sub EliminarTodoEstriboColToolStrip_Click(sender As Object, e As EventArgs) Handles EliminarTodoEstriboColToolStrip.Click
         If EstribosColumnasDG.RowCount = 0 Then Exit Sub
         If MsgBox("¿Eliminar todos los estribos del elemento?", MsgBoxStyle.YesNo) = MsgBoxResult.No Then Exit Sub
+        FillingColData = True
         EstribosColumnasDG.Rows.Clear()
+        FillingColData = False
         ActualizarEstCol()
     End Sub
 
@@ -331,7 +333,9 @@ Partial Public Class FormularioPpal
         Try
             Dim s As Double = SeparacionEstribosColUD.Value / IDUnitsConv(7)
             If s <= 0 Or RibbonColActual.TextBoxText = "" Then MsgBox("Indique la separación de los estribos", MsgBoxStyle.Exclamation) : Exit Sub
+            FillingColData = True
             EstribosColumnasDG.Rows.Clear()
+            FillingColData = False
             Dim Abajo As Double = 0
             For i = ColGeomDG.RowCount - 1 To 0 Step -1
                 Dim h As Double = ColGeomDG.Rows(i).Cells(1).Value / IDUnitsConv(0)
