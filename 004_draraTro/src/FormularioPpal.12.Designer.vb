@@ -3997,7 +3997,7 @@ Partial Class FormularioPpal
         'ToolStripMenuItem16
         '
         Me.ToolStripMenuItem16.Name = "ToolStripMenuItem16"
-        Me.ToolStripMenuItem16.Text = ""
+        Me.ToolStripMenuItem16.Text = "Distribuir estribos automaticamente"
         '
         'ToolStripSeparator13
         '
@@ -4011,7 +4011,7 @@ Partial Class FormularioPpal
         'ToolStripMenuItem1
         '
         Me.ToolStripMenuItem1.Name = "ToolStripMenuItem1"
-        Me.ToolStripMenuItem1.Text = ""
+        Me.ToolStripMenuItem1.Text = "Estribos"
         '
         'OcultarAdvertenciasVertical
         '
