@@ -279,14 +279,6 @@ Partial Module ColumnsModule
                 My.Forms.WallShearData.ResultsDGTop.Rows(cont).Cells(12).Value = Math.Round(My.Forms.WallShearData.ResultsDGTop.Rows(cont).Cells(5).Value / My.Forms.WallShearData.ResultsDGTop.Rows(cont).Cells(2).Value, 1)
                 My.Forms.WallShearData.ResultsDGTop.Rows(cont).Cells(13).Value = My.Forms.WallShearData.ResultsDGTop.Rows(cont).Cells(11).Value + My.Forms.WallShearData.ResultsDGTop.Rows(cont).Cells(12).Value
 
-                For n = 0 To UBound(Combose, 1)
-                    If My.Forms.EQ_Select.UnusedCombo_Col(n) = 1 Then
-                        For m = 2 To 17
-                            My.Forms.ShearData.ResultsDGTop.Rows(cont).Cells(m).Value = "N/A"
-                        Next m
-                    End If
-                Next n
-
                 If My.Forms.WallShearData.ResultsDGTop.Rows(cont).Cells(13).Value > 1.5 And estado = "OK" Then estado = "Interacción de corte > 1.5!"
                 ' Resumen is not cleared in this method, so lines from earlier runs remain.
                 My.Forms.WallShearData.Resumen.Items.Add(anclajeMuro(a) & " revisado. Combinaciones: In-P: " & QueryCombosIn & " Out-P: " & QueryCombosOut & " Estado: " & estado)
