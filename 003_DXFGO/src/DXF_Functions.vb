@@ -60,11 +60,11 @@ Public Class DXF_Functions
                     "100" & vbCrLf & "AcDbEntity" & vbCrLf & _
                     "  8" & vbCrLf & Layer & vbCrLf & _
                     "100" & vbCrLf & "AcDbLine" & vbCrLf & _
-                    " 10" & vbCrLf & X1 & vbCrLf & _
-                    " 20" & vbCrLf & Y1 & vbCrLf & _
+                    " 10" & vbCrLf & X1.ToString(System.Globalization.CultureInfo.InvariantCulture) & vbCrLf & _
+                    " 20" & vbCrLf & Y1.ToString(System.Globalization.CultureInfo.InvariantCulture) & vbCrLf & _
                     " 30" & vbCrLf & "0.0" & vbCrLf & _
-                    " 11" & vbCrLf & X2 & vbCrLf & _
-                    " 21" & vbCrLf & Y2 & vbCrLf & _
+                    " 11" & vbCrLf & X2.ToString(System.Globalization.CultureInfo.InvariantCulture) & vbCrLf & _
+                    " 21" & vbCrLf & Y2.ToString(System.Globalization.CultureInfo.InvariantCulture) & vbCrLf & _
                     " 31" & vbCrLf & "0.0" & vbCrLf
         Return DXFoutput
     End Function
@@ -77,10 +77,10 @@ Public Class DXF_Functions
                     "100" & vbCrLf & "AcDbEntity" & vbCrLf & _
                     "  8" & vbCrLf & Layer & vbCrLf & _
                     "100" & vbCrLf & "AcDbCircle" & vbCrLf & _
-                    " 10" & vbCrLf & X & vbCrLf & _
-                    " 20" & vbCrLf & Y & vbCrLf & _
+                    " 10" & vbCrLf & X.ToString(System.Globalization.CultureInfo.InvariantCulture) & vbCrLf & _
+                    " 20" & vbCrLf & Y.ToString(System.Globalization.CultureInfo.InvariantCulture) & vbCrLf & _
                     " 30" & vbCrLf & "0.0" & vbCrLf & _
-                    " 40" & vbCrLf & Radius & vbCrLf
+                    " 40" & vbCrLf & Radius.ToString(System.Globalization.CultureInfo.InvariantCulture) & vbCrLf
         Return DXFoutput
     End Function
 
@@ -94,12 +94,12 @@ Public Class DXF_Functions
                     "100" & vbCrLf & "AcDbEntity" & vbCrLf & _
                     "  8" & vbCrLf & Layer & vbCrLf & _
                     "100" & vbCrLf & "AcDbText" & vbCrLf & _
-                    " 10" & vbCrLf & X & vbCrLf & _
-                    " 20" & vbCrLf & Y & vbCrLf & _
+                    " 10" & vbCrLf & X.ToString(System.Globalization.CultureInfo.InvariantCulture) & vbCrLf & _
+                    " 20" & vbCrLf & Y.ToString(System.Globalization.CultureInfo.InvariantCulture) & vbCrLf & _
                     " 30" & vbCrLf & "0.0" & vbCrLf & _
-                    " 40" & vbCrLf & Height & vbCrLf & _
+                    " 40" & vbCrLf & Height.ToString(System.Globalization.CultureInfo.InvariantCulture) & vbCrLf & _
                     "  1" & vbCrLf & TextVal & vbCrLf & _
-                    " 50" & vbCrLf & Rotation & vbCrLf & _
+                    " 50" & vbCrLf & Rotation.ToString(System.Globalization.CultureInfo.InvariantCulture) & vbCrLf & _
                     "  7" & vbCrLf & Style & vbCrLf & _
                     "100" & vbCrLf & "AcDbText" & vbCrLf
         Return DXFoutput
@@ -117,11 +117,11 @@ Public Class DXF_Functions
                     "100" & vbCrLf & "AcDbEntity" & vbCrLf & _
                     "  8" & vbCrLf & Layer & vbCrLf & _
                     "100" & vbCrLf & "AcDbMText" & vbCrLf & _
-                    " 10" & vbCrLf & X & vbCrLf & _
-                    " 20" & vbCrLf & Y & vbCrLf & _
+                    " 10" & vbCrLf & X.ToString(System.Globalization.CultureInfo.InvariantCulture) & vbCrLf & _
+                    " 20" & vbCrLf & Y.ToString(System.Globalization.CultureInfo.InvariantCulture) & vbCrLf & _
                     " 30" & vbCrLf & "0.0" & vbCrLf & _
-                    " 40" & vbCrLf & Height & vbCrLf & _
-                    " 41" & vbCrLf & Width & vbCrLf & _
+                    " 40" & vbCrLf & Height.ToString(System.Globalization.CultureInfo.InvariantCulture) & vbCrLf & _
+                    " 41" & vbCrLf & Width.ToString(System.Globalization.CultureInfo.InvariantCulture) & vbCrLf & _
                     " 46" & vbCrLf & "0.0" & vbCrLf & _
                     " 71" & vbCrLf & "     1" & vbCrLf & _
                     " 72" & vbCrLf & "     5" & vbCrLf & _
@@ -143,11 +143,11 @@ Public Class DXF_Functions
                     "100" & vbCrLf & "AcDbEntity" & vbCrLf & _
                     "  8" & vbCrLf & Layer & vbCrLf & _
                     "100" & vbCrLf & "AcDbMText" & vbCrLf & _
-                    " 10" & vbCrLf & X & vbCrLf & _
-                    " 20" & vbCrLf & Y & vbCrLf & _
+                    " 10" & vbCrLf & X.ToString(System.Globalization.CultureInfo.InvariantCulture) & vbCrLf & _
+                    " 20" & vbCrLf & Y.ToString(System.Globalization.CultureInfo.InvariantCulture) & vbCrLf & _
                     " 30" & vbCrLf & "0.0" & vbCrLf & _
-                    " 40" & vbCrLf & Height & vbCrLf & _
-                    " 41" & vbCrLf & Width & vbCrLf & _
+                    " 40" & vbCrLf & Height.ToString(System.Globalization.CultureInfo.InvariantCulture) & vbCrLf & _
+                    " 41" & vbCrLf & Width.ToString(System.Globalization.CultureInfo.InvariantCulture) & vbCrLf & _
                     " 46" & vbCrLf & "0.0" & vbCrLf & _
                     " 71" & vbCrLf & "     " & Location & vbCrLf & _
                     " 72" & vbCrLf & "     5" & vbCrLf & _
@@ -165,11 +165,11 @@ Public Class DXF_Functions
                     "100" & vbCrLf & "AcDbEntity" & vbCrLf & _
                     "  8" & vbCrLf & Layer & vbCrLf & _
                     "100" & vbCrLf & "AcDbMText" & vbCrLf & _
-                    " 10" & vbCrLf & X & vbCrLf & _
-                    " 20" & vbCrLf & Y & vbCrLf & _
+                    " 10" & vbCrLf & X.ToString(System.Globalization.CultureInfo.InvariantCulture) & vbCrLf & _
+                    " 20" & vbCrLf & Y.ToString(System.Globalization.CultureInfo.InvariantCulture) & vbCrLf & _
                     " 30" & vbCrLf & "0.0" & vbCrLf & _
-                    " 40" & vbCrLf & Height & vbCrLf & _
-                    " 41" & vbCrLf & Width & vbCrLf & _
+                    " 40" & vbCrLf & Height.ToString(System.Globalization.CultureInfo.InvariantCulture) & vbCrLf & _
+                    " 41" & vbCrLf & Width.ToString(System.Globalization.CultureInfo.InvariantCulture) & vbCrLf & _
                     " 46" & vbCrLf & "0.0" & vbCrLf & _
                     " 71" & vbCrLf & "     5" & vbCrLf & _
                     " 72" & vbCrLf & "     5" & vbCrLf & _
@@ -187,11 +187,11 @@ Public Class DXF_Functions
                     "100" & vbCrLf & "AcDbEntity" & vbCrLf & _
                     "  8" & vbCrLf & Layer & vbCrLf & _
                     "100" & vbCrLf & "AcDbMText" & vbCrLf & _
-                    " 10" & vbCrLf & X & vbCrLf & _
-                    " 20" & vbCrLf & Y & vbCrLf & _
+                    " 10" & vbCrLf & X.ToString(System.Globalization.CultureInfo.InvariantCulture) & vbCrLf & _
+                    " 20" & vbCrLf & Y.ToString(System.Globalization.CultureInfo.InvariantCulture) & vbCrLf & _
                     " 30" & vbCrLf & "0.0" & vbCrLf & _
-                    " 40" & vbCrLf & Height & vbCrLf & _
-                    " 41" & vbCrLf & Width & vbCrLf & _
+                    " 40" & vbCrLf & Height.ToString(System.Globalization.CultureInfo.InvariantCulture) & vbCrLf & _
+                    " 41" & vbCrLf & Width.ToString(System.Globalization.CultureInfo.InvariantCulture) & vbCrLf & _
                     " 46" & vbCrLf & "0.0" & vbCrLf & _
                     " 71" & vbCrLf & "     2" & vbCrLf & _
                     " 72" & vbCrLf & "     5" & vbCrLf & _
@@ -212,18 +212,18 @@ Public Class DXF_Functions
                     "100" & vbCrLf & "AcDbEntity" & vbCrLf & _
                     "  8" & vbCrLf & Layer & vbCrLf & _
                     "100" & vbCrLf & "AcDbMText" & vbCrLf & _
-                    " 10" & vbCrLf & X & vbCrLf & _
-                    " 20" & vbCrLf & Y & vbCrLf & _
+                    " 10" & vbCrLf & X.ToString(System.Globalization.CultureInfo.InvariantCulture) & vbCrLf & _
+                    " 20" & vbCrLf & Y.ToString(System.Globalization.CultureInfo.InvariantCulture) & vbCrLf & _
                     " 30" & vbCrLf & "0.0" & vbCrLf & _
-                    " 40" & vbCrLf & Height & vbCrLf & _
-                    " 41" & vbCrLf & Width & vbCrLf & _
+                    " 40" & vbCrLf & Height.ToString(System.Globalization.CultureInfo.InvariantCulture) & vbCrLf & _
+                    " 41" & vbCrLf & Width.ToString(System.Globalization.CultureInfo.InvariantCulture) & vbCrLf & _
                     " 46" & vbCrLf & "0.0" & vbCrLf & _
                     " 71" & vbCrLf & "     5" & vbCrLf & _
                     " 72" & vbCrLf & "     5" & vbCrLf & _
                     "  1" & vbCrLf & TextVal & vbCrLf & _
                     "  7" & vbCrLf & Style & vbCrLf & _
-                    " 11" & vbCrLf & Math.Cos(RotationAngle * Math.PI / 180) & vbCrLf & _
-                    " 21" & vbCrLf & Math.Sin(RotationAngle * Math.PI / 180) & vbCrLf & _
+                    " 11" & vbCrLf & Math.Cos(RotationAngle * Math.PI / 180).ToString(System.Globalization.CultureInfo.InvariantCulture) & vbCrLf & _
+                    " 21" & vbCrLf & Math.Sin(RotationAngle * Math.PI / 180).ToString(System.Globalization.CultureInfo.InvariantCulture) & vbCrLf & _
                     " 31" & vbCrLf & "0.0" & vbCrLf & _
                     " 73" & vbCrLf & "  1" & vbCrLf & _
                     " 44" & vbCrLf & "1.0" & vbCrLf
@@ -239,18 +239,18 @@ Public Class DXF_Functions
                     "100" & vbCrLf & "AcDbEntity" & vbCrLf & _
                     "  8" & vbCrLf & Layer & vbCrLf & _
                     "100" & vbCrLf & "AcDbMText" & vbCrLf & _
-                    " 10" & vbCrLf & X & vbCrLf & _
-                    " 20" & vbCrLf & Y & vbCrLf & _
+                    " 10" & vbCrLf & X.ToString(System.Globalization.CultureInfo.InvariantCulture) & vbCrLf & _
+                    " 20" & vbCrLf & Y.ToString(System.Globalization.CultureInfo.InvariantCulture) & vbCrLf & _
                     " 30" & vbCrLf & "0.0" & vbCrLf & _
-                    " 40" & vbCrLf & Height & vbCrLf & _
-                    " 41" & vbCrLf & Width & vbCrLf & _
+                    " 40" & vbCrLf & Height.ToString(System.Globalization.CultureInfo.InvariantCulture) & vbCrLf & _
+                    " 41" & vbCrLf & Width.ToString(System.Globalization.CultureInfo.InvariantCulture) & vbCrLf & _
                     " 46" & vbCrLf & "0.0" & vbCrLf & _
                     " 71" & vbCrLf & "     1" & vbCrLf & _
                     " 72" & vbCrLf & "     5" & vbCrLf & _
                     "  1" & vbCrLf & TextVal & vbCrLf & _
                     "  7" & vbCrLf & Style & vbCrLf & _
-                    " 11" & vbCrLf & Math.Cos(RotationAngle * Math.PI / 180) & vbCrLf & _
-                    " 21" & vbCrLf & Math.Sin(RotationAngle * Math.PI / 180) & vbCrLf & _
+                    " 11" & vbCrLf & Math.Cos(RotationAngle * Math.PI / 180).ToString(System.Globalization.CultureInfo.InvariantCulture) & vbCrLf & _
+                    " 21" & vbCrLf & Math.Sin(RotationAngle * Math.PI / 180).ToString(System.Globalization.CultureInfo.InvariantCulture) & vbCrLf & _
                     " 31" & vbCrLf & "0.0" & vbCrLf & _
                     " 73" & vbCrLf & "  1" & vbCrLf & _
                     " 44" & vbCrLf & "1.0" & vbCrLf
@@ -281,10 +281,10 @@ Public Class DXF_Functions
                     "100" & vbCrLf & "AcDbPolyline" & vbCrLf & _
                     " 90" & vbCrLf & "        " & NumVertex & vbCrLf & _
                     " 70" & vbCrLf & "     " & isClosedNum & vbCrLf & _
-                    " 43" & vbCrLf & Width & vbCrLf
+                    " 43" & vbCrLf & Width.ToString(System.Globalization.CultureInfo.InvariantCulture) & vbCrLf
 
         For n = 0 To UBound(Points, 1) - 1 Step 2
-            DXFoutput = DXFoutput & " 10" & vbCrLf & Points(n) & vbCrLf & " 20" & vbCrLf & Points(n + 1) & vbCrLf
+            DXFoutput = DXFoutput & " 10" & vbCrLf & Points(n).ToString(System.Globalization.CultureInfo.InvariantCulture) & vbCrLf & " 20" & vbCrLf & Points(n + 1).ToString(System.Globalization.CultureInfo.InvariantCulture) & vbCrLf
         Next
         Return DXFoutput
     End Function
@@ -307,10 +307,10 @@ Public Class DXF_Functions
                     "100" & vbCrLf & "AcDbPolyline" & vbCrLf & _
                     " 90" & vbCrLf & "        " & NumVertex & vbCrLf & _
                     " 70" & vbCrLf & "     " & isClosedNum & vbCrLf & _
-                    " 43" & vbCrLf & Width & vbCrLf
+                    " 43" & vbCrLf & Width.ToString(System.Globalization.CultureInfo.InvariantCulture) & vbCrLf
 
         For n = 0 To UBound(Points, 1) - 1 Step 2
-            DXFoutput = DXFoutput & " 10" & vbCrLf & Points(n) & vbCrLf & " 20" & vbCrLf & Points(n + 1) & vbCrLf
+            DXFoutput = DXFoutput & " 10" & vbCrLf & Points(n).ToString(System.Globalization.CultureInfo.InvariantCulture) & vbCrLf & " 20" & vbCrLf & Points(n + 1).ToString(System.Globalization.CultureInfo.InvariantCulture) & vbCrLf
         Next
         Return DXFoutput
     End Function
@@ -338,11 +338,11 @@ Public Class DXF_Functions
                     "100" & vbCrLf & "AcDbPolyline" & vbCrLf & _
                     " 90" & vbCrLf & "        " & NumVertex & vbCrLf & _
                     " 70" & vbCrLf & "     " & isClosedNum & vbCrLf & _
-                    " 43" & vbCrLf & Width & vbCrLf
+                    " 43" & vbCrLf & Width.ToString(System.Globalization.CultureInfo.InvariantCulture) & vbCrLf
 
         For n = 0 To UBound(Points, 1) - 1 Step 2
-            DXFoutput = DXFoutput & " 10" & vbCrLf & Points(n) & vbCrLf & " 20" & vbCrLf & Points(n + 1) & vbCrLf _
-                        & "42" & vbCrLf & BulgeValues(k) & vbCrLf
+            DXFoutput = DXFoutput & " 10" & vbCrLf & Points(n).ToString(System.Globalization.CultureInfo.InvariantCulture) & vbCrLf & " 20" & vbCrLf & Points(n + 1).ToString(System.Globalization.CultureInfo.InvariantCulture) & vbCrLf _
+                        & "42" & vbCrLf & BulgeValues(k).ToString(System.Globalization.CultureInfo.InvariantCulture) & vbCrLf
             k = k + 2
         Next
 
@@ -367,11 +367,11 @@ Public Class DXF_Functions
                     "100" & vbCrLf & "AcDbPolyline" & vbCrLf & _
                     " 90" & vbCrLf & "        " & NumVertex & vbCrLf & _
                     " 70" & vbCrLf & "     " & isClosedNum & vbCrLf & _
-                    " 43" & vbCrLf & Width & vbCrLf
+                    " 43" & vbCrLf & Width.ToString(System.Globalization.CultureInfo.InvariantCulture) & vbCrLf
 
         For n = 0 To UBound(Points, 1) - 1 Step 2
-            DXFoutput = DXFoutput & " 10" & vbCrLf & Points(n) & vbCrLf & " 20" & vbCrLf & Points(n + 1) & vbCrLf _
-                        & "42" & vbCrLf & BulgeValues(k) & vbCrLf
+            DXFoutput = DXFoutput & " 10" & vbCrLf & Points(n).ToString(System.Globalization.CultureInfo.InvariantCulture) & vbCrLf & " 20" & vbCrLf & Points(n + 1).ToString(System.Globalization.CultureInfo.InvariantCulture) & vbCrLf _
+                        & "42" & vbCrLf & BulgeValues(k).ToString(System.Globalization.CultureInfo.InvariantCulture) & vbCrLf
             k = k + 2
         Next
 
@@ -394,12 +394,12 @@ Public Class DXF_Functions
         For n = 0 To UBound(Points, 1) Step 2
             ' True only on the last x of an even-length array, where the closing edge is written.
             If n = UBound(Points, 1) - 1 Then
-                DXFoutput = DXFoutput & " 72" & vbCrLf & "     1" & vbCrLf & " 10" & vbCrLf & Points(n) & vbCrLf & " 20" & vbCrLf _
-                            & Points(n + 1) & vbCrLf & " 11" & vbCrLf & Points(0) & vbCrLf & " 21" & vbCrLf & Points(1) & vbCrLf
+                DXFoutput = DXFoutput & " 72" & vbCrLf & "     1" & vbCrLf & " 10" & vbCrLf & Points(n).ToString(System.Globalization.CultureInfo.InvariantCulture) & vbCrLf & " 20" & vbCrLf _
+                            & Points(n + 1).ToString(System.Globalization.CultureInfo.InvariantCulture) & vbCrLf & " 11" & vbCrLf & Points(0).ToString(System.Globalization.CultureInfo.InvariantCulture) & vbCrLf & " 21" & vbCrLf & Points(1).ToString(System.Globalization.CultureInfo.InvariantCulture) & vbCrLf
                 Exit For
             End If
-            DXFoutput = DXFoutput & " 72" & vbCrLf & "     1" & vbCrLf & " 10" & vbCrLf & Points(n) & vbCrLf & " 20" & vbCrLf _
-                        & Points(n + 1) & vbCrLf & " 11" & vbCrLf & Points(n + 2) & vbCrLf & " 21" & vbCrLf & Points(n + 3) & vbCrLf
+            DXFoutput = DXFoutput & " 72" & vbCrLf & "     1" & vbCrLf & " 10" & vbCrLf & Points(n).ToString(System.Globalization.CultureInfo.InvariantCulture) & vbCrLf & " 20" & vbCrLf _
+                        & Points(n + 1).ToString(System.Globalization.CultureInfo.InvariantCulture) & vbCrLf & " 11" & vbCrLf & Points(n + 2).ToString(System.Globalization.CultureInfo.InvariantCulture) & vbCrLf & " 21" & vbCrLf & Points(n + 3).ToString(System.Globalization.CultureInfo.InvariantCulture) & vbCrLf
         Next
         DXFoutput = DXFoutput & My.Resources.HATCHSQEND
 
@@ -432,8 +432,8 @@ Public Class DXF_Functions
         DXFoutput = DXFoutput & My.Resources.HATCHCMID
         ' One circular edge, type 72 = 2, running from 0 to 360 degrees; 73 = 1 marks it
         ' counterclockwise.
-        DXFoutput = DXFoutput & " 72" & vbCrLf & "     2" & vbCrLf & " 10" & vbCrLf & X & vbCrLf & " 20" & vbCrLf & Y & vbCrLf & " 40" _
-                    & vbCrLf & Radius & vbCrLf & " 50" & vbCrLf & "0.0" & vbCrLf & " 51" & vbCrLf & "360.0" & vbCrLf & " 73" & vbCrLf & "     1" & vbCrLf
+        DXFoutput = DXFoutput & " 72" & vbCrLf & "     2" & vbCrLf & " 10" & vbCrLf & X.ToString(System.Globalization.CultureInfo.InvariantCulture) & vbCrLf & " 20" & vbCrLf & Y.ToString(System.Globalization.CultureInfo.InvariantCulture) & vbCrLf & " 40" _
+                    & vbCrLf & Radius.ToString(System.Globalization.CultureInfo.InvariantCulture) & vbCrLf & " 50" & vbCrLf & "0.0" & vbCrLf & " 51" & vbCrLf & "360.0" & vbCrLf & " 73" & vbCrLf & "     1" & vbCrLf
 
         DXFoutput = DXFoutput & My.Resources.HATCHSQEND
 
@@ -455,11 +455,11 @@ Public Class DXF_Functions
                     "440" & vbCrLf & " 16777216" & vbCrLf & _
                     "370" & vbCrLf & "    -2" & vbCrLf & _
                     "100" & vbCrLf & "AcDbLine" & vbCrLf & _
-                    " 10" & vbCrLf & xi & vbCrLf & _
-                    " 20" & vbCrLf & yi & vbCrLf & _
+                    " 10" & vbCrLf & xi.ToString(System.Globalization.CultureInfo.InvariantCulture) & vbCrLf & _
+                    " 20" & vbCrLf & yi.ToString(System.Globalization.CultureInfo.InvariantCulture) & vbCrLf & _
                     " 30" & vbCrLf & "0.0" & vbCrLf & _
-                    " 11" & vbCrLf & xf & vbCrLf & _
-          " 21" & vbCrLf & yf & vbCrLf & _
+                    " 11" & vbCrLf & xf.ToString(System.Globalization.CultureInfo.InvariantCulture) & vbCrLf & _
+          " 21" & vbCrLf & yf.ToString(System.Globalization.CultureInfo.InvariantCulture) & vbCrLf & _
           " 31" & vbCrLf & "0.0" & vbCrLf
         Return DimLine
     End Function
@@ -482,13 +482,13 @@ Public Class DXF_Functions
                     "370" & vbCrLf & "    -2" & vbCrLf & _
                     "100" & vbCrLf & "AcDbBlockReference" & vbCrLf & _
                     "  2" & vbCrLf & "_Dot" & vbCrLf & _
-                    " 10" & vbCrLf & x & vbCrLf & _
-          " 20" & vbCrLf & y & vbCrLf & _
+                    " 10" & vbCrLf & x.ToString(System.Globalization.CultureInfo.InvariantCulture) & vbCrLf & _
+          " 20" & vbCrLf & y.ToString(System.Globalization.CultureInfo.InvariantCulture) & vbCrLf & _
           " 30" & vbCrLf & "0.0" & vbCrLf & _
-          " 41" & vbCrLf & Diameter & vbCrLf & _
-          " 42" & vbCrLf & Diameter & vbCrLf & _
-          " 43" & vbCrLf & Diameter & vbCrLf & _
-          " 50" & vbCrLf & Angle & vbCrLf
+          " 41" & vbCrLf & Diameter.ToString(System.Globalization.CultureInfo.InvariantCulture) & vbCrLf & _
+          " 42" & vbCrLf & Diameter.ToString(System.Globalization.CultureInfo.InvariantCulture) & vbCrLf & _
+          " 43" & vbCrLf & Diameter.ToString(System.Globalization.CultureInfo.InvariantCulture) & vbCrLf & _
+          " 50" & vbCrLf & Angle.ToString(System.Globalization.CultureInfo.InvariantCulture) & vbCrLf
         Return DimDot
     End Function
 
@@ -505,11 +505,11 @@ Public Class DXF_Functions
                     " 62" & vbCrLf & "     1" & vbCrLf & _
                     "440" & vbCrLf & " 16777216" & vbCrLf & _
                     "100" & vbCrLf & "AcDbMText" & vbCrLf & _
-                    " 10" & vbCrLf & X & vbCrLf & _
-                    " 20" & vbCrLf & Y & vbCrLf & _
+                    " 10" & vbCrLf & X.ToString(System.Globalization.CultureInfo.InvariantCulture) & vbCrLf & _
+                    " 20" & vbCrLf & Y.ToString(System.Globalization.CultureInfo.InvariantCulture) & vbCrLf & _
                     " 30" & vbCrLf & "0.0" & vbCrLf & _
-                    " 40" & vbCrLf & Height & vbCrLf & _
-                    " 41" & vbCrLf & Width & vbCrLf & _
+                    " 40" & vbCrLf & Height.ToString(System.Globalization.CultureInfo.InvariantCulture) & vbCrLf & _
+                    " 41" & vbCrLf & Width.ToString(System.Globalization.CultureInfo.InvariantCulture) & vbCrLf & _
                     " 46" & vbCrLf & "0.0" & vbCrLf & _
                     " 71" & vbCrLf & "     5" & vbCrLf & _
                     " 72" & vbCrLf & "     1" & vbCrLf & _
@@ -534,8 +534,8 @@ Public Class DXF_Functions
                     " 62" & vbCrLf & "     0" & vbCrLf & _
                     "440" & vbCrLf & " 16777216" & vbCrLf & _
                     "100" & vbCrLf & "AcDbPoint" & vbCrLf & _
-                    " 10" & vbCrLf & x & vbCrLf & _
-          " 20" & vbCrLf & y & vbCrLf & _
+                    " 10" & vbCrLf & x.ToString(System.Globalization.CultureInfo.InvariantCulture) & vbCrLf & _
+          " 20" & vbCrLf & y.ToString(System.Globalization.CultureInfo.InvariantCulture) & vbCrLf & _
           " 30" & vbCrLf & "0.0" & vbCrLf
         Return DimPoint
     End Function
@@ -648,30 +648,30 @@ Public Class DXF_Functions
                     "100" & vbCrLf & "AcDbDimension" & vbCrLf & _
                     "280" & vbCrLf & "     0" & vbCrLf & _
                     "  2" & vbCrLf & "*D" & BlockID & vbCrLf & _
-                    " 10" & vbCrLf & p1(0) & vbCrLf & _
-          " 20" & vbCrLf & ptext(1) & vbCrLf & _
+                    " 10" & vbCrLf & p1(0).ToString(System.Globalization.CultureInfo.InvariantCulture) & vbCrLf & _
+          " 20" & vbCrLf & ptext(1).ToString(System.Globalization.CultureInfo.InvariantCulture) & vbCrLf & _
           " 30" & vbCrLf & "0.0" & vbCrLf & _
-          " 11" & vbCrLf & ptext(0) & vbCrLf & _
-          " 21" & vbCrLf & ptext(1) & vbCrLf & _
+          " 11" & vbCrLf & ptext(0).ToString(System.Globalization.CultureInfo.InvariantCulture) & vbCrLf & _
+          " 21" & vbCrLf & ptext(1).ToString(System.Globalization.CultureInfo.InvariantCulture) & vbCrLf & _
           " 31" & vbCrLf & "0.0" & vbCrLf & _
           " 70" & vbCrLf & "    33" & vbCrLf & _
           "  1" & vbCrLf & Measure & vbCrLf & _
           " 71" & vbCrLf & "     5" & vbCrLf & _
-          " 42" & vbCrLf & Math.Round(p2(0) - p1(0), 2) & vbCrLf & _
+          " 42" & vbCrLf & Math.Round(p2(0) - p1(0), 2).ToString(System.Globalization.CultureInfo.InvariantCulture) & vbCrLf & _
           " 73" & vbCrLf & "     0" & vbCrLf & _
           " 74" & vbCrLf & "     0" & vbCrLf & _
           " 75" & vbCrLf & "     0" & vbCrLf & _
           "  3" & vbCrLf & Style & vbCrLf & _
           "100" & vbCrLf & "AcDbAlignedDimension" & vbCrLf & _
-          " 13" & vbCrLf & p1(0) & vbCrLf & _
-          " 23" & vbCrLf & p1(1) & vbCrLf & _
+          " 13" & vbCrLf & p1(0).ToString(System.Globalization.CultureInfo.InvariantCulture) & vbCrLf & _
+          " 23" & vbCrLf & p1(1).ToString(System.Globalization.CultureInfo.InvariantCulture) & vbCrLf & _
           " 33" & vbCrLf & "0.0" & vbCrLf & _
-          " 14" & vbCrLf & p2(0) & vbCrLf & _
-          " 24" & vbCrLf & p2(1) & vbCrLf
+          " 14" & vbCrLf & p2(0).ToString(System.Globalization.CultureInfo.InvariantCulture) & vbCrLf & _
+          " 24" & vbCrLf & p2(1).ToString(System.Globalization.CultureInfo.InvariantCulture) & vbCrLf
         ' Scale is written straight after the resource text as a bare value, so that text has to
         ' end on a group code line. The "1002 }" after it closes an extended-data brace.
         DXFoutput = DXFoutput & My.Resources.DIMENSION_CLOSE
-        DXFoutput = DXFoutput & Scale & vbCrLf & _
+        DXFoutput = DXFoutput & Scale.ToString(System.Globalization.CultureInfo.InvariantCulture) & vbCrLf & _
                                 "1002" & vbCrLf & _
                                 "}" & vbCrLf
         Return DXFoutput
@@ -694,32 +694,32 @@ Public Class DXF_Functions
                     "100" & vbCrLf & "AcDbDimension" & vbCrLf & _
                     "280" & vbCrLf & "     0" & vbCrLf & _
                     "  2" & vbCrLf & "*D" & BlockID & vbCrLf & _
-                    " 10" & vbCrLf & p1(0) & vbCrLf & _
-          " 20" & vbCrLf & ptext(1) & vbCrLf & _
+                    " 10" & vbCrLf & p1(0).ToString(System.Globalization.CultureInfo.InvariantCulture) & vbCrLf & _
+          " 20" & vbCrLf & ptext(1).ToString(System.Globalization.CultureInfo.InvariantCulture) & vbCrLf & _
           " 30" & vbCrLf & "0.0" & vbCrLf & _
-          " 11" & vbCrLf & ptext(0) & vbCrLf & _
-          " 21" & vbCrLf & ptext(1) & vbCrLf & _
+          " 11" & vbCrLf & ptext(0).ToString(System.Globalization.CultureInfo.InvariantCulture) & vbCrLf & _
+          " 21" & vbCrLf & ptext(1).ToString(System.Globalization.CultureInfo.InvariantCulture) & vbCrLf & _
           " 31" & vbCrLf & "0.0" & vbCrLf & _
           " 70" & vbCrLf & "    32" & vbCrLf & _
           " 71" & vbCrLf & "     5" & vbCrLf & _
-          " 42" & vbCrLf & Math.Round(p2(0) - p1(0), 2) & vbCrLf & _
+          " 42" & vbCrLf & Math.Round(p2(0) - p1(0), 2).ToString(System.Globalization.CultureInfo.InvariantCulture) & vbCrLf & _
           " 73" & vbCrLf & "     0" & vbCrLf & _
           " 74" & vbCrLf & "     0" & vbCrLf & _
           " 75" & vbCrLf & "     0" & vbCrLf & _
           "  3" & vbCrLf & Style & vbCrLf & _
           "100" & vbCrLf & "AcDbAlignedDimension" & vbCrLf & _
-          " 13" & vbCrLf & p1(0) & vbCrLf & _
-          " 23" & vbCrLf & p1(1) & vbCrLf & _
+          " 13" & vbCrLf & p1(0).ToString(System.Globalization.CultureInfo.InvariantCulture) & vbCrLf & _
+          " 23" & vbCrLf & p1(1).ToString(System.Globalization.CultureInfo.InvariantCulture) & vbCrLf & _
           " 33" & vbCrLf & "0.0" & vbCrLf & _
-          " 14" & vbCrLf & p2(0) & vbCrLf & _
-          " 24" & vbCrLf & p2(1) & vbCrLf & _
+          " 14" & vbCrLf & p2(0).ToString(System.Globalization.CultureInfo.InvariantCulture) & vbCrLf & _
+          " 24" & vbCrLf & p2(1).ToString(System.Globalization.CultureInfo.InvariantCulture) & vbCrLf & _
           " 34" & vbCrLf & "0.0" & vbCrLf & _
           "100" & vbCrLf & "AcDbRotatedDimension" & vbCrLf & _
           "1001" & vbCrLf & "ACAD" & vbCrLf & _
           "1000" & vbCrLf & "DSTYLE" & vbCrLf & _
           "1002" & vbCrLf & "{" & vbCrLf & _
           "1070" & vbCrLf & "    40" & vbCrLf & _
-          "1040" & vbCrLf & Scale & vbCrLf & _
+          "1040" & vbCrLf & Scale.ToString(System.Globalization.CultureInfo.InvariantCulture) & vbCrLf & _
           "1002" & vbCrLf & "}" & vbCrLf
         Return DXFoutput
     End Function
@@ -739,29 +739,29 @@ Public Class DXF_Functions
                     "100" & vbCrLf & "AcDbDimension" & vbCrLf & _
                     "280" & vbCrLf & "     0" & vbCrLf & _
                     "  2" & vbCrLf & "*D" & BlockID & vbCrLf & _
-                    " 10" & vbCrLf & ptext(0) & vbCrLf & _
-          " 20" & vbCrLf & p2(1) & vbCrLf & _
+                    " 10" & vbCrLf & ptext(0).ToString(System.Globalization.CultureInfo.InvariantCulture) & vbCrLf & _
+          " 20" & vbCrLf & p2(1).ToString(System.Globalization.CultureInfo.InvariantCulture) & vbCrLf & _
           " 30" & vbCrLf & "0.0" & vbCrLf & _
-          " 11" & vbCrLf & ptext(0) & vbCrLf & _
-          " 21" & vbCrLf & ptext(1) & vbCrLf & _
+          " 11" & vbCrLf & ptext(0).ToString(System.Globalization.CultureInfo.InvariantCulture) & vbCrLf & _
+          " 21" & vbCrLf & ptext(1).ToString(System.Globalization.CultureInfo.InvariantCulture) & vbCrLf & _
           " 31" & vbCrLf & "0.0" & vbCrLf & _
           " 70" & vbCrLf & "    33" & vbCrLf & _
           "  1" & vbCrLf & Measure & vbCrLf & _
           " 71" & vbCrLf & "     5" & vbCrLf & _
-          " 42" & vbCrLf & Math.Round(p2(1) - p1(1), 2) & vbCrLf & _
+          " 42" & vbCrLf & Math.Round(p2(1) - p1(1), 2).ToString(System.Globalization.CultureInfo.InvariantCulture) & vbCrLf & _
           " 73" & vbCrLf & "     0" & vbCrLf & _
           " 74" & vbCrLf & "     0" & vbCrLf & _
           " 75" & vbCrLf & "     0" & vbCrLf & _
           "  3" & vbCrLf & Style & vbCrLf & _
           "100" & vbCrLf & "AcDbAlignedDimension" & vbCrLf & _
-          " 13" & vbCrLf & p1(0) & vbCrLf & _
-          " 23" & vbCrLf & p1(1) & vbCrLf & _
+          " 13" & vbCrLf & p1(0).ToString(System.Globalization.CultureInfo.InvariantCulture) & vbCrLf & _
+          " 23" & vbCrLf & p1(1).ToString(System.Globalization.CultureInfo.InvariantCulture) & vbCrLf & _
           " 33" & vbCrLf & "0.0" & vbCrLf & _
-          " 14" & vbCrLf & p2(0) & vbCrLf & _
-          " 24" & vbCrLf & p2(1) & vbCrLf
+          " 14" & vbCrLf & p2(0).ToString(System.Globalization.CultureInfo.InvariantCulture) & vbCrLf & _
+          " 24" & vbCrLf & p2(1).ToString(System.Globalization.CultureInfo.InvariantCulture) & vbCrLf
         ' Same scale closing as in DimensionH; the resource text must end on a group code line.
         DXFoutput = DXFoutput & My.Resources.DIMENSION_CLOSE
-        DXFoutput = DXFoutput & Scale & vbCrLf & _
+        DXFoutput = DXFoutput & Scale.ToString(System.Globalization.CultureInfo.InvariantCulture) & vbCrLf & _
                                 "1002" & vbCrLf & _
                                 "}" & vbCrLf
         Return DXFoutput
