@@ -46,8 +46,10 @@ Public Class AddTop
         For i = 1 To UBound(arrayTemp)
             Final = Final & arrayTemp(i) & ","
         Next
-        Final = Final.Remove(Final.Length - 1)
-        Av_Vertical(6, ColumnIndex) = Av_Vertical(6, ColumnIndex) & "," & Final
+        If Final IsNot Nothing Then
+            Final = Final.Remove(Final.Length - 1)
+            Av_Vertical(6, ColumnIndex) = Av_Vertical(6, ColumnIndex) & "," & Final
+        End If
         '----------------------Cantones
         ' The current element's last field-8 value is repeated once for each field-7 entry (storey)
         ' of the chosen element, read before field 7 is joined, so an element stacked on itself
@@ -71,8 +73,10 @@ Public Class AddTop
         For i = 1 To UBound(arrayTemp)
             Final = Final & arrayTemp(i) & ","
         Next
-        Final = Final.Remove(Final.Length - 1)
-        Av_Vertical(30, ColumnIndex) = Av_Vertical(30, ColumnIndex) & "," & Final
+        If Final IsNot Nothing Then
+            Final = Final.Remove(Final.Length - 1)
+            Av_Vertical(30, ColumnIndex) = Av_Vertical(30, ColumnIndex) & "," & Final
+        End If
         '----------------------------------------Vigas principales
         For i = 35 To 39
             Av_Vertical(i, ColumnIndex) = Av_Vertical(i, ColumnIndex) & "," & Av_Vertical(i, IndexTemp)
