@@ -19,6 +19,8 @@ Public Class Add_Section_Beam_Steel
         ListaCB.SelectedIndex = Index
     End Sub
     Private Sub Aplicar_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Aplicar.Click
+        ' "-" separates entries and names must be unique, so such a name is not stored.
+        If InStr(Nombre_5.Text, "-") > 0 Or (Nombre_5.Text <> ListaCB.Text And ListaCB.Items.Contains(Nombre_5.Text)) Then MsgBox("Nombre no permitido", MsgBoxStyle.Exclamation) : Exit Sub
         Dim valores() As String = Split(SeccionesBeamEstructura(5), "-")
         For i = 0 To UBound(valores)
             If ListaCB.Text = valores(i) Then
@@ -112,8 +114,13 @@ brinc:                  Next
         Else
             AlmaLB.Show()
             AlmaUD_3.Show()
-            AletaLB.Show()
-            AletaUD_4.Show()
+            If TipoCB_0.Text = "HSS" Or TipoCB_0.Text = "HCS" Then
+                AletaLB.Hide()
+                AletaUD_4.Hide()
+            Else
+                AletaLB.Show()
+                AletaUD_4.Show()
+            End If
 
         End If
 
