@@ -84,6 +84,7 @@ Public Class AdicionarEstribosVert
                 For I = 0 To DG.RowCount - 1
                     Dim Coord() As String
                     Coord = Split(DG.Rows(I).Cells(1).Value, ",")
+                    DG.Rows(I).Cells(0).Value = I + 1
                     Dim CoordString As String = Nothing
                     Dim J As Integer
 
