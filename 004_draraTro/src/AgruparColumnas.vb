@@ -128,18 +128,18 @@ Public Class AgruparColumnas
                                 DatosGeZB = Split(Av_Vertical(39, Elementos(A)), ",")
                                 'Contar datos dentro de la tolerancia
                                 For IB = 0 To UBound(DatosGep, 1)
-                                    If DatosGep(IB) / (DatosGepB(IB) + 0.01) > 1 - (ToleranciaTB.Text / 100) And DatosGep(IB) / (DatosGepB(IB) + 0.01) < 1 + (ToleranciaTB.Text / 100) Then
+                                    If (DatosGep(IB) + 0.01) / (DatosGepB(IB) + 0.01) >= 1 - (ToleranciaTB.Text / 100) And (DatosGep(IB) + 0.01) / (DatosGepB(IB) + 0.01) <= 1 + (ToleranciaTB.Text / 100) Then
                                         CuentaGepCA = CuentaGepCA + 1
                                     End If
-                                    If DatosGeE(IB) / (DatosGeEB(IB) + 0.01) > 1 - (ToleranciaTB.Text / 100) And DatosGeE(IB) / (DatosGeEB(IB) + 0.01) < 1 + (ToleranciaTB.Text / 100) Then
+                                    If (DatosGeE(IB) + 0.01) / (DatosGeEB(IB) + 0.01) >= 1 - (ToleranciaTB.Text / 100) And (DatosGeE(IB) + 0.01) / (DatosGeEB(IB) + 0.01) <= 1 + (ToleranciaTB.Text / 100) Then
                                         CuentaGepCA = CuentaGepCA + 1
                                     End If
                                 Next
                                 For IB = 0 To UBound(DatosGer, 1)
-                                    If DatosGer(IB) / (DatosGerB(IB) + 0.01) > 1 - (ToleranciaTB.Text / 100) And DatosGer(IB) / (DatosGerB(IB) + 0.01) < 1 + (ToleranciaTB.Text / 100) Then
+                                    If (DatosGer(IB) + 0.01) / (DatosGerB(IB) + 0.01) >= 1 - (ToleranciaTB.Text / 100) And (DatosGer(IB) + 0.01) / (DatosGerB(IB) + 0.01) <= 1 + (ToleranciaTB.Text / 100) Then
                                         CuentaGeEB = CuentaGeEB + 1
                                     End If
-                                    If DatosGeZ(IB) / (DatosGeZB(IB) + 0.01) > 1 - (ToleranciaTB.Text / 100) And DatosGeZ(IB) / (DatosGeZB(IB) + 0.01) < 1 + (ToleranciaTB.Text / 100) Then
+                                    If (DatosGeZ(IB) + 0.01) / (DatosGeZB(IB) + 0.01) >= 1 - (ToleranciaTB.Text / 100) And (DatosGeZ(IB) + 0.01) / (DatosGeZB(IB) + 0.01) <= 1 + (ToleranciaTB.Text / 100) Then
                                         CuentaGeEB = CuentaGeEB + 1
                                     End If
                                 Next
@@ -152,7 +152,7 @@ Public Class AgruparColumnas
                                 ' transverse reinforcement is compared.
                                 If rTRANS.Checked Then
                                     'Agrupar
-                                    If CuentaGepCA / TotalDatosCA * 100 > DatosTB.Text And CuentaGeEB / TotalDatosB * 100 > DatosTB.Text Then
+                                    If CuentaGepCA / TotalDatosCA * 100 >= DatosTB.Text And CuentaGeEB / TotalDatosB * 100 >= DatosTB.Text Then
                                         GrupoSel = GrupoSel & Av_Vertical(3, Elementos(A)) & ","
                                         GrupoSelConJumpCA = GrupoSelConJumpCA & Elementos(A) & ","
                                         Elementos(A) = 9999
@@ -175,7 +175,7 @@ Public Class AgruparColumnas
                                     End If
                                 Else
                                     'Agrupar
-                                    If CuentaGepCA / TotalDatosCA * 100 > DatosTB.Text Then
+                                    If CuentaGepCA / TotalDatosCA * 100 >= DatosTB.Text Then
                                         GrupoSel = GrupoSel & Av_Vertical(3, Elementos(A)) & ","
                                         GrupoSelConJumpCA = GrupoSelConJumpCA & Elementos(A) & ","
                                         Elementos(A) = 9999
