@@ -136,10 +136,9 @@ Public Class AsgnarCim
                 End If
             End If
             Punt = Nothing
-            ' Only fields 0 to 20 are joined back, so a record always ends up with exactly 21
-            ' fields.
+            ' Every field is joined back, so a record keeps its trailing fields.
             If UBound(DATA) >= 20 Then
-                For hj = 0 To 20
+                For hj = 0 To UBound(DATA)
                     Punt = Punt & CStr(DATA(hj)) & "_"
                 Next
                 Punt = Punt.Remove(Punt.Length - 1)
