@@ -33,12 +33,16 @@ Public Class BeamAnalisys
             ' Centre-to-centre span length is the clear span plus half of each adjacent support
             ' width. Example: widths 0.3 and 0.4 around a clear span of 5 give 5 + 0.15 + 0.2 =
             ' 5.35, which is then divided by IDUnitsConv(0).
-            DG1.Rows(ct).Cells(3).Value = (FormularioPpal.BeamGeomDG.Rows(0).Cells(col).Value + FormularioPpal.BeamGeomDG.Rows(0).Cells(col - 1).Value / 2 + FormularioPpal.BeamGeomDG.Rows(0).Cells(col + 1).Value / 2) / IDUnitsConv(0)
-            DG1.Rows(ct).Cells(4).Value = FormularioPpal.BeamGeomDG.Rows(1).Cells(col).Value / IDUnitsConv(9)
-            DG1.Rows(ct).Cells(5).Value = FormularioPpal.BeamGeomDG.Rows(2).Cells(col).Value / IDUnitsConv(9)
-            ' Elastic modulus comes from the value in row 5 as C1 × f^C2 + C3, scaled by 10^6.
-            ' Example: C1 = 4700, C2 = 0.5, C3 = 0 and f = 25 give 23500 × 10^6.
-            DG1.Rows(ct).Cells(6).Value = (Settings.C1UD.Value * ((FormularioPpal.BeamGeomDG.Rows(5).Cells(col).Value / IDUnitsConv(5)) ^ Settings.C2UD.Value) + Settings.C3UD.Value) * 1000000
+            Try
+                DG1.Rows(ct).Cells(3).Value = (FormularioPpal.BeamGeomDG.Rows(0).Cells(col).Value + FormularioPpal.BeamGeomDG.Rows(0).Cells(col - 1).Value / 2 + FormularioPpal.BeamGeomDG.Rows(0).Cells(col + 1).Value / 2) / IDUnitsConv(0)
+                DG1.Rows(ct).Cells(4).Value = FormularioPpal.BeamGeomDG.Rows(1).Cells(col).Value / IDUnitsConv(9)
+                DG1.Rows(ct).Cells(5).Value = FormularioPpal.BeamGeomDG.Rows(2).Cells(col).Value / IDUnitsConv(9)
+                ' Elastic modulus comes from the value in row 5 as C1 × f^C2 + C3, scaled by 10^6.
+                ' Example: C1 = 4700, C2 = 0.5, C3 = 0 and f = 25 give 23500 × 10^6.
+                DG1.Rows(ct).Cells(6).Value = (Settings.C1UD.Value * ((FormularioPpal.BeamGeomDG.Rows(5).Cells(col).Value / IDUnitsConv(5)) ^ Settings.C2UD.Value) + Settings.C3UD.Value) * 1000000
+            Catch ex As InvalidCastException
+                ' Cells left empty here are reported by the checks below.
+            End Try
             ' Length, B, H and E must be numeric and above zero. A bad E reports materials, any
             ' other column reports geometry, and in both cases the form closes.
             For col2 As Integer = 3 To 6
@@ -70,7 +74,7 @@ Public Class BeamAnalisys
             For col2 As Integer = 1 To 3
                 DG2.Rows(ct).Cells(col2).Value = 0
             Next
-            If ct = 10 + (celg - 1) * 10 Then
+            If ct = 9 + (celg - 1) * 10 Then
                 celg += 1
             End If
         Next
@@ -177,7 +181,7 @@ Public Class BeamAnalisys
                         DrawSupport(fm.Vertices(i - 1).X, fm.Vertices(i - 1).Y + (yy * 2), fm.Vertices(i - 1).X + (yy / 2), fm.Vertices(i - 1).Y + (yy * 2))
                         DrawSupport(fm.Vertices(i - 1).X, fm.Vertices(i - 1).Y - yy, fm.Vertices(i - 1).X + (yy / 2), fm.Vertices(i - 1).Y - yy)
                         DrawSupport(fm.Vertices(i - 1).X, fm.Vertices(i - 1).Y + yy, fm.Vertices(i - 1).X + (yy / 2), fm.Vertices(i - 1).Y + yy)
-                        DrawSupport(fm.Vertices(i - 1).X, 0, fm.Vertices(i - 1).X - (yy / 2), 0)
+                        DrawSupport(fm.Vertices(i - 1).X, 0, fm.Vertices(i - 1).X + (yy / 2), 0)
                     Else
                         DirectCast(fm.Vertices(i - 1), Node).SetRestraint(True, True, True, 0, 0, 0)
                         DrawSupport(fm.Vertices(i - 1).X - (yy / 2), fm.Vertices(i - 1).Y - (yy * 1.5), fm.Vertices(i - 1).X + yy / 2, fm.Vertices(i - 1).Y - (yy * 1.5))
@@ -300,6 +304,10 @@ Public Class BeamAnalisys
         ' Displays average values from adjacent elements at each node.
         fem.NodalAverages = True
 
+        ' The deformed shape starts at a quarter of the optimal amplification once a run has
+        ' filled the plot list.
+        If plotTypeComboBox.Items.Count > 1 Then fem.AmplificationFactor = fem.OptimalAmplificationFactor * 0.25
+
         ' Computes the plot first so that the legend updates correctly
         fem.ComputePlot(Simulation1, Simulation1.Legends(0))
 
@@ -341,7 +349,7 @@ Public Class BeamAnalisys
                 If Not IsNumeric(DG2.Rows(ct).Cells(ct2).Value) Then
                     DG2.Rows(ct).Cells(ct2).Value = 0
                 Else
-                    If DG2.Rows(ct).Cells(3).Value < 0 Then
+                    If ct2 = 3 AndAlso DG2.Rows(ct).Cells(3).Value < 0 Then
                         DG2.Rows(ct).Cells(3).Value = 0
                     End If
                 End If
@@ -358,8 +366,6 @@ Public Class BeamAnalisys
         fm.SymbolSize = 0.25
         Simulation1.SetView(viewType.Top, True, Simulation1.AnimateCamera)
 
-        ' The deformed shape starts at a quarter of the optimal amplification.
-        fm.AmplificationFactor = fm.OptimalAmplificationFactor * 0.25
         Simulation1.Invalidate()
 
         ' The SelectedIndex tests in plotTypeComboBox_SelectedIndexChanged and
@@ -619,7 +625,9 @@ Public Class BeamAnalisys
             ' Setting the index raises CombosCB_SelectedIndexChanged, which rebuilds and solves
             ' the mesh for combination nc before its elements are read.
             CombosCB.SelectedIndex = nc
-            Application.DoEvents()
+            Do
+                Application.DoEvents()
+            Loop While Simulation1.IsBusy
             Dim cont2 As Integer = 0
             Dim cont As Integer = 1
             Dim BM As Double

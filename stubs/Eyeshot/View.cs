@@ -87,9 +87,13 @@ namespace devDept.Eyeshot
             try { work.DoWork(); }
             catch (Exception ex) { MessageBox.Show(ex.Message, "Eyeshot", MessageBoxButtons.OK, MessageBoxIcon.Warning); return; }
             var args = new WorkCompletedEventArgs(work);
-            if (IsHandleCreated) BeginInvoke((Action)(() => WorkCompleted?.Invoke(this, args)));
+            IsBusy = IsHandleCreated;
+            if (IsHandleCreated) BeginInvoke((Action)(() => { IsBusy = false; WorkCompleted?.Invoke(this, args); }));
             else WorkCompleted?.Invoke(this, args);
         }
+
+        /// <summary>True from StartWork until its WorkCompleted is raised.</summary>
+        public bool IsBusy { get; private set; }
     }
 
     public class Simulation : Model
