@@ -1149,11 +1149,11 @@ Partial Module BeamDrawing
             Dim SectEscale(7), ScrBoxDim(11) As Double
 
             ' Scale used for every part of this cross-section. When the scaled height passes the
-            ' box height it becomes box × 0.8 / (height × scale). Box 3, scale 10, height 0.5 give
-            ' 0.48 and a drawn height of 0.24.
+            ' box height it becomes box × 0.8 / height. Box 3, scale 10, height 0.5 give
+            ' 4.8 and a drawn height of 2.4.
             If ReferenceToSectionRebar * draraTro.Settings.EscalaSeccionesVigaUD.Value > draraTro.Settings.AlturaCajaViga.Value Then
 
-                SBoxtextheight = draraTro.Settings.AlturaCajaViga.Value * 0.8 / (ReferenceToSectionRebar * draraTro.Settings.EscalaSeccionesVigaUD.Value)
+                SBoxtextheight = draraTro.Settings.AlturaCajaViga.Value * 0.8 / ReferenceToSectionRebar
 
             Else
 
@@ -1237,7 +1237,7 @@ Partial Module BeamDrawing
 
             DXFid = DXFid + 1
 
-            DxfBlocks.AppendText(DXF.DimensionBlock(DXFid, DXFBlockId, LugF_i, LugL_i, LugL_ii, False, CoordToSectionRebar, Maintextheight, False))
+            DxfBlocks.AppendText(DXF.DimensionBlock(DXFid, DXFBlockId, LugF_i, LugL_i, LugL_ii, False, ReferenceToSectionRebar, Maintextheight, False))
 
             DXFid = DXFid + 14
 
