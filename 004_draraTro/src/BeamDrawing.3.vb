@@ -261,6 +261,8 @@ Partial Module BeamDrawing
                 If IsTop = True Then
                     leftrec *= -1
                 End If
+            ElseIf FormularioPpal.RefuerzoColocadoDG.Rows(n).Cells(5).Value = "Cabeza" Then
+                ReDim Preserve b(UBound(b) + 4)
             End If
 
             ' Straight length: the total bar length (Cells(2), scaled by IDUnitsConv(8) rather
@@ -422,7 +424,7 @@ Partial Module BeamDrawing
                             ' Pointb is the initial zero entry.
                             If Settings.CotaRefVigasCB.Checked = False Then
                                 ReDim Preserve Pointb(1, UBound(Pointb, 2) + 1)
-                                Pointb(0, UBound(Pointb, 2)) = Pointb0(0)
+                                Pointb(0, UBound(Pointb, 2)) = FormularioPpal.RefuerzoColocadoDG.Rows(traslp).Cells(3).Value / IDUnitsConv(0) + Sx + CDbl(Settings.Dist1Vigas.Value)
                                 Pointb(1, UBound(Pointb, 2)) = Pointb0(1)
                             End If
                         End If
@@ -612,7 +614,7 @@ Partial Module BeamDrawing
                 If ctBeamNumber = 1 Then
                     ' The first group also takes any bar starting before twice
                     ' Recubrimiento2VigasTB.
-                    If FormularioPpal.RefuerzoColocadoDG.Rows(n).Cells(3).Value < RowsXE(ctBeamNumber) Or FormularioPpal.RefuerzoColocadoDG.Rows(n).Cells(3).Value / IDUnitsConv(0) < Settings.Recubrimiento2VigasTB.Value * 2 Then
+                    If FormularioPpal.RefuerzoColocadoDG.Rows(n).Cells(3).Value / IDUnitsConv(0) < RowsXE(ctBeamNumber) Or FormularioPpal.RefuerzoColocadoDG.Rows(n).Cells(3).Value / IDUnitsConv(0) < Settings.Recubrimiento2VigasTB.Value * 2 Then
                         If FormularioPpal.RefuerzoColocadoDG.Rows(n).Cells(6).Value = "Inferior" Then
 
                             CoordsTI.Add(n)
@@ -769,7 +771,7 @@ Partial Module BeamDrawing
                                     DXFid += 1
                                 End If
                                 If tmpdist >= GeomArray(u, 0) And tmpdist <= GeomArray(u, 0) + GeomArray(u, 1) Then
-                                    DxfEntities.AppendText(DXF.Text(DXFid, Sdrytextlayer, tmpdist + Sx + CDbl(Settings.Dist1Vigas.Value) + 0.04, Pointb0(1) - ScdryTextHeight - 0.02, ScdryTextHeight, Double.Parse(Round((tmpdist - GeomArray(u, 0)) * IDUnitsConv(0), 2)).ToString(Settings.RedondeoTB.Text), 0, TextStyle))
+                                    DxfEntities.AppendText(DXF.Text(DXFid, Sdrytextlayer, tmpdist + Sx + CDbl(Settings.Dist1Vigas.Value) + 0.04, Pointb0(1) - ScdryTextHeight - 0.02, ScdryTextHeight, Double.Parse(Round((tmpdist - GeomArray(u, 0)) * IDUnitsConv(0), 3)).ToString(Settings.RedondeoTB.Text), 0, TextStyle))
                                     DXFid += 1
                                     arrowlength(0) = tmpdist + Sx + CDbl(Settings.Dist1Vigas.Value) - 0.03
                                     arrowlength(1) = Pointb0(1) - 0.1
