@@ -37,8 +37,8 @@ Partial Module BeamDrawing
                     ' The key joins section, cell 3, cell 1 and cell 4, so stirrups differing in
                     ' any of these count as distinct types.
                     Listb = FormularioPpal.BeamGeomDG.Rows(1).Cells(j).Value & "," & FormularioPpal.BeamGeomDG.Rows(2).Cells(j).Value & "," & FormularioPpal.EstribosVigasDG.Rows(i).Cells(3).Value & "," & FormularioPpal.EstribosVigasDG.Rows(i).Cells(1).Value & "," & FormularioPpal.EstribosVigasDG.Rows(i).Cells(4).Value
-                    ' Rows whose start matches no span add nothing here, so entries in this list
-                    ' line up with grid rows only while every row matches.
+                    ' Rows whose start matches no span get an empty entry after the loop, so
+                    ' entries in this list line up with grid rows.
                     SxBeamList.Add(Listb)
                     If StirrupBeamList.Contains(Listb) = False Then
                         StirrupBeamList.Add(Listb)
@@ -49,6 +49,7 @@ Partial Module BeamDrawing
                     SBx1 = SBx2 + FormularioPpal.BeamGeomDG.Rows(0).Cells(j + 1).Value / IDUnitsConv(0)
                 End If
             Next j
+            If SxBeamList.Count < i + 1 Then SxBeamList.Add(Nothing)
         Next i
         StirrupOffsetX = Settings.Dist1Vigas.Value + Sx
         Dim Beam_Height As Double = Settings.AlturaCajaViga.Value
@@ -69,9 +70,9 @@ Partial Module BeamDrawing
             If StirrupBeamList.Count > 1 Then
                 Dim suffixC As Integer = 1 : StirrupsText_AddText = ""
                 For Each subcadena In StirrupBeamList
-                    ' Reached when this row has no entry in SxBeamList at its own index; the loop
+                    ' Reached when this row has no key in SxBeamList at its own index; the loop
                     ' stops and the row keeps an empty suffix.
-                    If i + 1 > SxBeamList.Count Then
+                    If i + 1 > SxBeamList.Count OrElse SxBeamList(i) Is Nothing Then
                         FormularioPpal.Consola.AppendText("Error en los estribos! revise si algún estribo se ecuentra dentro de un apoyo o por fuera de la viga. Viga " & FormularioPpal.RibbonVigaActual.TextBoxText & vbNewLine)
                         ConsolaForm.Show()
                         Exit For
