@@ -63,7 +63,7 @@ Partial Module BeamsModule
             If VsComputePleaseMan(1) <= 0 Then VsComputePleaseMan(1) = 99999
             AsvMPHI = Math.Round(VsComputePleaseMan(0) / VsComputePleaseMan(1), 2)
             Dim ShearPhiBeams00(1) As Double
-            ShearPhiBeams00 = ShearPhiBeams(CInt(itemCount2), My.Forms.FormularioPpal.BeamGeomDG.Rows(0).Cells(My.Forms.FormularioPpal.BeamGeomDG.CurrentCell.ColumnIndex).Value, b, h - (CDbl(My.Forms.Settings.RecubrimientoVigasTXT.Value) - 0.03) * 1000, fc, My.Forms.Settings.FyTB.Value)
+            ShearPhiBeams00 = ShearPhiBeams(CInt(itemCount2), My.Forms.FormularioPpal.BeamGeomDG.Rows(0).Cells(My.Forms.FormularioPpal.BeamGeomDG.CurrentCell.ColumnIndex).Value, b, h - (CDbl(My.Forms.Settings.RecubrimientoVigasTXT.Value) + 0.03) * 1000, fc, My.Forms.Settings.FyTB.Value)
             My.Forms.MPhiBeams.Phi.Text = ShearPhiBeams00(0)
             My.Forms.MPhiBeams.Vc.Text = Math.Round(BeamShearResistance(b, h - My.Forms.Settings.RecubrimientoVigasTXT.Value * 1000 - 30, My.Forms.Settings.FyTB.Value, fc, 0, 100, 0, ShearPhiBeams00(0), 1), 2)
             If ShearPhiBeams00(1) = 0.01 Then My.Forms.MPhiBeams.Vc.Text = "0.00"
@@ -117,7 +117,7 @@ Partial Module BeamsModule
 
             '' Zona not cracked
             k = ((n - 1) * AsT * (h - dc) + (n - 1) * AsB * (h - dt) + (b * h ^ 2 / 2)) / ((((n - 1) * AsT + (n - 1) * AsB + (b * h))))
-            Icr = b * h ^ 3 / 12 + b * h * (h / 2 - k) ^ 2 + (n - 1) * AsT * (k - dc) ^ 2 + (n - 1) * (h - dt - k) ^ 2
+            Icr = b * h ^ 3 / 12 + b * h * (h / 2 - k) ^ 2 + (n - 1) * AsT * (k - dc) ^ 2 + (n - 1) * AsB * (h - dt - k) ^ 2
             McrCrN = C123(4) * Ec * Icr / k
             McrCrP = C123(4) * Ec * Icr / (h - k)
             ' Since McrCrN = C123(4) * Ec * Icr / k, this reduces to C123(4) / k, and likewise
@@ -129,12 +129,12 @@ Partial Module BeamsModule
             CrackDepthP = (-((n - 1) * AsT + n * AsB) + ((((n - 1) * AsT + n * AsB) ^ 2 + (2 * b * (dc * (n - 1) * AsT + n * AsB * dt))) ^ 0.5)) / b
             CrackDepthN = (-((n - 1) * AsB + n * AsT) + ((((n - 1) * AsB + n * AsT) ^ 2 + (2 * b * ((h - dt) * (n - 1) * AsB + n * AsT * (h - dc)))) ^ 0.5)) / b
             Icrp = b * CrackDepthP ^ 3 / 12 + b * CrackDepthP * (CrackDepthP / 2) ^ 2 + n * AsB * (dt - CrackDepthP) ^ 2 + (n - 1) * AsT * (CrackDepthP - dc) ^ 2
-            Icrn = b * CrackDepthN ^ 3 / 12 + b * CrackDepthN * (CrackDepthN / 2) ^ 2 + n * AsT * (h - CrackDepthN - dc) ^ 2 + (n - 1) * AsT * (CrackDepthN - h + dt) ^ 2
+            Icrn = b * CrackDepthN ^ 3 / 12 + b * CrackDepthN * (CrackDepthN / 2) ^ 2 + n * AsT * (h - CrackDepthN - dc) ^ 2 + (n - 1) * AsB * (CrackDepthN - h + dt) ^ 2
             PhiCrN_System = McrCrN / (Ec * Icrp)
             PhiCrP_System = McrCrP / (Ec * Icrn)
             ''Cracking Shear Capacity
             VcpP = (0.5 * fc / 6) * CrackDepthP * (3 * dt - CrackDepthP) * b
-            VcpN = (0.5 * fc / 6) * CrackDepthN * (3 * (h - dc) - CrackDepthP) * b
+            VcpN = (0.5 * fc / 6) * CrackDepthN * (3 * (h - dc) - CrackDepthN) * b
             PhiVcpP = VcpP / (Ec * Icrp)
             PhiVcpN = VcpN / (Ec * Icrn)
 
@@ -343,6 +343,7 @@ Partial Module BeamsModule
 
         Catch err As Exception
             My.Forms.FormularioPpal.Consola.AppendText("Error al ejecutar la operación (23)" & err.Message & vbCr & vbLf)
+            Exit Sub
         End Try
         Dim save As New SaveFileDialog
         save.DefaultExt = "*.dxf"
@@ -365,5 +366,6 @@ Partial Module BeamsModule
         Catch ex2 As Exception
             MsgBox(ex2.Message, MsgBoxStyle.Critical, "Error")
         End Try
+        save.Dispose()
     End Sub
 End Module
