@@ -60,6 +60,7 @@ Partial Module BeamsModule
 
         Catch ex As Exception
             FormularioPpal.Consola.AppendText("Error al ejecutar la operación (24)" & ex.Message & vbNewLine)
+            Exit Sub
         End Try
 
         Dim svfd As SaveFileDialog = New SaveFileDialog
@@ -139,6 +140,7 @@ Partial Module BeamsModule
 
         Catch ex As Exception
             FormularioPpal.Consola.AppendText("Error al ejecutar la operación (25)" & ex.Message & vbNewLine)
+            Exit Sub
         End Try
 
         Dim svfd As SaveFileDialog = New SaveFileDialog
