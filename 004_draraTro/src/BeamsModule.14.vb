@@ -197,6 +197,7 @@ Partial Module BeamsModule
                 If (Mpl(1) + Mop(0)) / (CDbl(FormularioPpal.BeamGeomDG.Rows(0).Cells(ii).Value) / IDUnitsConv(0) + 0.01) > VO Then
                     VO = (Mpl(1) + Mop(0)) / (CDbl(FormularioPpal.BeamGeomDG.Rows(0).Cells(ii).Value) / IDUnitsConv(0) + 0.01)
                 End If
+                If minor Then VO = 0
 
                 For j = 0 To 10
 
