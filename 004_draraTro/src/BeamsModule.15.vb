@@ -131,7 +131,7 @@ Partial Module BeamsModule
                                 End If
                                 ' A circular section ignores rotation, so its diameter field
                                 ' replaces the projection.
-                                If Sec(Sec(DisCol(j, 3), 7), 2) = "Concrete Circle" Then
+                                If Sec(DisCol(j, 3), 2) = "Concrete Circle" Then
                                     DisBeams(4, i) = Sec(DisCol(j, 3), 3) / 200
                                 End If
                                 ' Row 7 is reduced in place, so every call shortens the beam
@@ -150,7 +150,7 @@ Partial Module BeamsModule
                 For j = 1 To UBound(DisCol, 1)
                     If (DisCol(j, 77) + 0.000001) / (DisBeams(23, i) + 0.000001) > 1 - Toler And (DisCol(j, 77) + 0.000001) / (DisBeams(23, i) + 0.000001) < 1 + Toler Then
                         If (DisCol(j, 78) + 0.000001) / (DisBeams(24, i) + 0.000001) > 1 - Toler And (DisCol(j, 78) + 0.000001) / (DisBeams(24, i) + 0.000001) < 1 + Toler Then
-                            If (DisCol(j, 79) + 0.000001) / (DisBeams(22, i) + 0.000001) > 1 - Toler And (DisCol(j, 79) + 0.000001) / (DisBeams(22, i) + 0.000001) < 1 + Toler Then
+                            If (DisCol(j, 79) + 0.000001) / (DisBeams(25, i) + 0.000001) > 1 - Toler And (DisCol(j, 79) + 0.000001) / (DisBeams(25, i) + 0.000001) < 1 + Toler Then
                                 Beta1 = Math.Atan((DisBeams(24, i) - DisBeams(21, i)) / (DisBeams(23, i) - DisBeams(20, i) + 0.00001)) * 180 / PI
                                 Beta2 = Math.Abs(DisCol(j, 74))
                                 If Beta1 < 0 Then
@@ -166,7 +166,7 @@ Partial Module BeamsModule
                                 Else
                                     DisBeams(8, i) = ((Sec(DisCol(j, 3), 4) * Math.Abs(Math.Cos(Beta3))) + (Sec(DisCol(j, 3), 3) * Math.Abs(Math.Sin(Beta3)))) / 200
                                 End If
-                                If Sec(Sec(DisCol(j, 3), 7), 2) = "Concrete Circle" Then
+                                If Sec(DisCol(j, 3), 2) = "Concrete Circle" Then
                                     DisBeams(8, i) = Sec(DisCol(j, 3), 3) / 200
                                 End If
                                 DisBeams(7, i) = DisBeams(7, i) - DisBeams(8, i)
