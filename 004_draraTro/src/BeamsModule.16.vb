@@ -45,7 +45,7 @@ Partial Module BeamsModule
                         ' Each slot keeps one entry of count, bar number and layer. A later row
                         ' for the same slot overwrites it when this test passes, so slots do not
                         ' accumulate.
-                        If FormularioPpal.RefuerzoColocadoDG.Rows(ReinfIdx).Cells(1).Value > NoBarrasMatrix(FormularioPpal.RefuerzoColocadoDG.Rows(ReinfIdx).Cells(7).Value, 0) Then
+                        If FormularioPpal.RefuerzoColocadoDG.Rows(ReinfIdx).Cells(1).Value > NoBarrasMatrix(FormularioPpal.RefuerzoColocadoDG.Rows(ReinfIdx).Cells(7).Value, 1) Then
                             NoBarrasMatrix(FormularioPpal.RefuerzoColocadoDG.Rows(ReinfIdx).Cells(7).Value, 0) = FormularioPpal.RefuerzoColocadoDG.Rows(ReinfIdx).Cells(0).Value
                             NoBarrasMatrix(FormularioPpal.RefuerzoColocadoDG.Rows(ReinfIdx).Cells(7).Value, 1) = FormularioPpal.RefuerzoColocadoDG.Rows(ReinfIdx).Cells(1).Value
                             NoBarrasMatrix(FormularioPpal.RefuerzoColocadoDG.Rows(ReinfIdx).Cells(7).Value, 2) = FormularioPpal.RefuerzoColocadoDG.Rows(ReinfIdx).Cells(8).Value
@@ -69,7 +69,7 @@ Partial Module BeamsModule
                     End If
                 ElseIf FormularioPpal.RefuerzoColocadoDG.Rows(ReinfIdx).Cells(6).Value = "Superior" And FormularioPpal.RefuerzoColocadoDG.Rows(ReinfIdx).Cells(9).Value <> 1 Then 'Bloque para medir refuerzo longitudinal superior
                     If X >= FormularioPpal.RefuerzoColocadoDG.Rows(ReinfIdx).Cells(3).Value / IDUnitsConv(0) And X <= FormularioPpal.RefuerzoColocadoDG.Rows(ReinfIdx).Cells(3).Value / IDUnitsConv(0) + FormularioPpal.RefuerzoColocadoDG.Rows(ReinfIdx).Cells(2).Value / IDUnitsConv(8) - Dist1Stl - Dist2Stl Then
-                        If FormularioPpal.RefuerzoColocadoDG.Rows(ReinfIdx).Cells(1).Value > NoBarrasMatrixInf(FormularioPpal.RefuerzoColocadoDG.Rows(ReinfIdx).Cells(7).Value, 0) Then
+                        If FormularioPpal.RefuerzoColocadoDG.Rows(ReinfIdx).Cells(1).Value > NoBarrasMatrixInf(FormularioPpal.RefuerzoColocadoDG.Rows(ReinfIdx).Cells(7).Value, 1) Then
                             NoBarrasMatrixInf(FormularioPpal.RefuerzoColocadoDG.Rows(ReinfIdx).Cells(7).Value, 0) = FormularioPpal.RefuerzoColocadoDG.Rows(ReinfIdx).Cells(0).Value
                             NoBarrasMatrixInf(FormularioPpal.RefuerzoColocadoDG.Rows(ReinfIdx).Cells(7).Value, 1) = FormularioPpal.RefuerzoColocadoDG.Rows(ReinfIdx).Cells(1).Value
                             NoBarrasMatrixInf(FormularioPpal.RefuerzoColocadoDG.Rows(ReinfIdx).Cells(7).Value, 2) = FormularioPpal.RefuerzoColocadoDG.Rows(ReinfIdx).Cells(8).Value
@@ -138,14 +138,14 @@ Partial Module BeamsModule
             If Beam_SteelInfo(2) < 0.1 Then
                 Beam_SteelInfo(2) = 0.2
             End If
-            Beam_SteelInfo(2) = Beam_SteelInfo(2) / Beam_SteelInfo(16) * 1000 'Ahora el Bar Spacing Top es la suma de toda la longitud de los estribos por metro lineal
+            If Beam_SteelInfo(16) > 0 Then Beam_SteelInfo(2) = Beam_SteelInfo(2) / Beam_SteelInfo(16) * 1000 'Ahora el Bar Spacing Top es la suma de toda la longitud de los estribos por metro lineal
             Beam_SteelInfo(1) = Beam_SteelInfo(1) * 100
-            Beam_SteelInfo(5) = Beam_SteelInfo(5) / Beam_SteelInfo(17) * 1000 'Ahora el Bar Spacing Bottom es la suma de toda la longitud de los estribos por metro lineal
+            If Beam_SteelInfo(17) > 0 Then Beam_SteelInfo(5) = Beam_SteelInfo(5) / Beam_SteelInfo(17) * 1000 'Ahora el Bar Spacing Bottom es la suma de toda la longitud de los estribos por metro lineal
             Beam_SteelInfo(4) = Beam_SteelInfo(4) * 100
             ' Bundle width is the sum of diameters plus 0.0254 between each pair of bars. For
             ' example, 3 bars of 0.0159 give 0.0477 + 2 * 0.0254 = 0.0985.
-            Beam_SteelInfo(0) = Beam_SteelInfo(0) + (LongSuperior - 1) * 0.0254 'Se calcula el ancho del haz de barras longitudinales superiores y se suma al área
-            Beam_SteelInfo(3) = Beam_SteelInfo(3) + (LongInferior - 1) * 0.0254 'Se calcula el ancho del haz de barras longitudinales inferiores y se suma al área
+            Beam_SteelInfo(0) = Beam_SteelInfo(0) + Math.Max(LongSuperior - 1, 0) * 0.0254 'Se calcula el ancho del haz de barras longitudinales superiores y se suma al área
+            Beam_SteelInfo(3) = Beam_SteelInfo(3) + Math.Max(LongInferior - 1, 0) * 0.0254 'Se calcula el ancho del haz de barras longitudinales inferiores y se suma al área
             If Beam_SteelInfo(6) = 999 Then
                 Beam_SteelInfo(6) = 2
             End If
