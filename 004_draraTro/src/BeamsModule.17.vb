@@ -15,7 +15,7 @@ Partial Module BeamsModule
     Public TextLocations As String(,)
     Public Sub joinBeams()
         Dim FilesArray(0), f1line, line_data_1(), current_beam() As String
-        Dim kj As Long, jt As Long, i_line As Integer = 1, IND As Integer = 2, isjoined As Boolean = False
+        Dim kj As Long, jt As Long, i_line As Integer = 1, IND As Integer = 2, isjoined As Boolean = False, resized As Boolean = False
         Dim tb_temp(,)
         Dim FileCulverts As String
         Dim DL_BT As New OpenFileDialog With {.DefaultExt = "*.EXC", .Filter = "EXC Files|*.EXC"}
@@ -56,7 +56,7 @@ Partial Module BeamsModule
                                         tb_temp(j, k) = current_beam(k)
                                     End If
                                 Else
-                                    FormularioPpal.Consola.AppendText("Error en el archivo! la viga " & tb_temp(1, k) & " Piso " & tb_temp(3, k) & " tiene inconsistencias" & vbNewLine)
+                                    FormularioPpal.Consola.AppendText("Error en el archivo! la viga " & k & " fila " & j & " tiene inconsistencias" & vbNewLine)
 
                                 End If
                             Next
@@ -74,15 +74,19 @@ Partial Module BeamsModule
             ' "40,4" give columns 0..14, and 10..14 are filled from the file.
             ReDim Preserve Av_Beams(UBound(Av_Beams, 1),
                                 UBound(Av_Beams, 2) + UBound(tb_temp, 2) + 1)
+            resized = True
             For i = kj + 1 To UBound(Av_Beams, 2)
                 For j2 = 0 To UBound(Av_Beams, 1)
                     ' This copies as many rows as Av_Beams has. If the file table has fewer rows,
-                    ' the index error reaches the Catch after the array has already been enlarged.
+                    ' the index error reaches the Catch, which removes the added columns again.
                     Av_Beams(j2, i) = tb_temp(j2, jt)
                 Next
                 jt += 1
             Next
         Catch ex As Exception
+            If resized Then
+                ReDim Preserve Av_Beams(UBound(Av_Beams, 1), kj)
+            End If
             MsgBox("Error al unir el archivo")
         End Try
     End Sub
@@ -217,30 +221,30 @@ ENDSS:
                 acu_dist_1 = Settings.DG.Rows(FormularioPpal.RefuerzoColocadoDG.Rows(i).Cells(1).Value).Cells(5).Value
 
             ElseIf FormularioPpal.RefuerzoColocadoDG.Rows(i).Cells(4).Value = "180" Then
-                acu_dist_1 = Settings.DG.Rows(FormularioPpal.RefuerzoColocadoDG.Rows(i).Cells(1).Value).Cells(5).Value
+                acu_dist_1 = Settings.DG.Rows(FormularioPpal.RefuerzoColocadoDG.Rows(i).Cells(1).Value).Cells(7).Value
             End If
 
             If FormularioPpal.RefuerzoColocadoDG.Rows(i).Cells(5).Value = "90" Then
                 acu_dist_1 += Settings.DG.Rows(FormularioPpal.RefuerzoColocadoDG.Rows(i).Cells(1).Value).Cells(5).Value
 
             ElseIf FormularioPpal.RefuerzoColocadoDG.Rows(i).Cells(5).Value = "180" Then
-                acu_dist_1 += Settings.DG.Rows(FormularioPpal.RefuerzoColocadoDG.Rows(i).Cells(1).Value).Cells(5).Value
+                acu_dist_1 += Settings.DG.Rows(FormularioPpal.RefuerzoColocadoDG.Rows(i).Cells(1).Value).Cells(7).Value
 
             End If
             For j = 0 To FormularioPpal.RefuerzoColocadoDG.RowCount - 1
                 acu_dist_2 = 0
-                ' Each end marked "90" or "180" adds column 5 of the Settings.DG row chosen by
-                ' cell 1.
+                ' Each end marked "90" or "180" adds the hook length of the Settings.DG row chosen
+                ' by cell 1 (column 5 for 90, column 7 for 180).
                 If FormularioPpal.RefuerzoColocadoDG.Rows(j).Cells(4).Value = "90" Then
                     acu_dist_2 = Settings.DG.Rows(FormularioPpal.RefuerzoColocadoDG.Rows(j).Cells(1).Value).Cells(5).Value
                 ElseIf FormularioPpal.RefuerzoColocadoDG.Rows(j).Cells(4).Value = "180" Then
-                    acu_dist_2 = Settings.DG.Rows(FormularioPpal.RefuerzoColocadoDG.Rows(j).Cells(1).Value).Cells(5).Value
+                    acu_dist_2 = Settings.DG.Rows(FormularioPpal.RefuerzoColocadoDG.Rows(j).Cells(1).Value).Cells(7).Value
                 End If
 
                 If FormularioPpal.RefuerzoColocadoDG.Rows(j).Cells(5).Value = "90" Then
                     acu_dist_2 += Settings.DG.Rows(FormularioPpal.RefuerzoColocadoDG.Rows(j).Cells(1).Value).Cells(5).Value
                 ElseIf FormularioPpal.RefuerzoColocadoDG.Rows(j).Cells(5).Value = "180" Then
-                    acu_dist_2 += Settings.DG.Rows(FormularioPpal.RefuerzoColocadoDG.Rows(j).Cells(1).Value).Cells(5).Value
+                    acu_dist_2 += Settings.DG.Rows(FormularioPpal.RefuerzoColocadoDG.Rows(j).Cells(1).Value).Cells(7).Value
                 End If
 
                 If j <> i Then
