@@ -141,6 +141,7 @@ Partial Module BeamsModule
                         Axis += 1
                     End If
                     j += deltaX
+                    If deltaX = 0 Then Exit Do
                 Loop
                 ' The next span begins at the end of this span plus the following gap column.
                 val10 = in1val + (FormularioPpal.BeamGeomDG.Rows(0).Cells([me] + 1).Value / Interaction_diagram_code.IDUnitsConv(0))
