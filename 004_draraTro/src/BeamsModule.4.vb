@@ -30,6 +30,7 @@ Partial Module BeamsModule
             archivo = File1.FileName
             FormularioPpal.Consola.AppendText(archivo & vbCrLf)
             Dim data As New System.IO.StreamReader(archivo)
+            data.Close()
 
             Dim i As Long = 1
             Dim k As Integer = 1
@@ -270,7 +271,7 @@ siguiente3:
                     Dim m1 As Integer = 0
                     FormularioPpal.ColumnStatusLabel.Text = "Determinando nodos..."
                     ' The blank lines after the header are skipped. The resulting Ln_Nodo is
-                    ' reused by the fill pass and by the grid count.
+                    ' reused by the fill pass.
                     Do
                         fec_o_mat = Split(FileData(i + Ln_Nodo), " ")
                         items = ArrangeIT(fec_o_mat)
@@ -354,7 +355,7 @@ Terminada:
                     Dim m1 As Integer = 0
                     FormularioPpal.ColumnStatusLabel.Text = "Determinando nodos..."
                     Do
-                        fec_o_mat = Split(FileData(i + Ln_Nodo + m1), " ")
+                        fec_o_mat = Split(FileData(i + 7 + m1), " ")
                         items = ArrangeIT(fec_o_mat)
                         ' Grid rows are counted up to the "* Coordinates" line.
                         If items(0) = "*" Then
@@ -373,8 +374,7 @@ Terminada:
                     Dim m1 As Integer = 0
 
                     Do
-                        ' The fill pass starts at a fixed offset of 7, while the count above
-                        ' started at Ln_Nodo.
+                        ' The fill pass starts at a fixed offset of 7, as does the count above.
                         fec_o_mat = Split(FileData(i + 7 + m1), " ")
                         items = ArrangeIT(fec_o_mat)
                         If items(0) = "*" Then
@@ -522,7 +522,7 @@ Terminada:
                                     items = ArrangeIT(fec_o_mat)
                                     For l = 2 To UBound(items, 1)
                                         ' Any non-numeric field triggers a repair and a reparse of
-                                        ' the line, which repeats until every field is numeric.
+                                        ' the line, until every field is numeric or cannot be split.
                                         If IsNumeric(items(l)) = False Then
                                             If l = 2 Then
                                                 Dim B_Name As String = items(l)
@@ -535,6 +535,7 @@ Terminada:
                                                     B_Name = B_Name.Insert(2, " ")
 
                                                 End If
+                                                If Trim(B_Name) = items(l) Then Exit Do
                                                 ' Replace changes every occurrence of the text in
                                                 ' the line, not only this field.
                                                 FileData(i + 9 + m + (n - 1)) = FileData(i + 9 + m + (n - 1)).Replace(items(l), B_Name)
@@ -543,10 +544,12 @@ Terminada:
                                                 ' decimal point. Example: "12.3-4.5" becomes "12.3
                                                 ' -4.5".
                                                 Dim ln_pos As Integer = items(l).ToString.IndexOf(".") + 2
+                                                If ln_pos < 2 Or ln_pos >= items(l).ToString.Length Then Exit Do
                                                 Dim subs_b As String
 
                                                 subs_b = Left(items(l), ln_pos)
-                                                FileData(i + 9 + m + (n - 1)) = FileData(i + 9 + m + (n - 1)).Replace(subs_b, subs_b & " ")
+                                                items(l) = subs_b & " " & items(l).ToString.Substring(ln_pos)
+                                                FileData(i + 9 + m + (n - 1)) = Join(items, " ")
 
                                             End If
 
@@ -592,12 +595,15 @@ Rep2:
                                                     B_Name = B_Name.Insert(2, " ")
 
                                                 End If
+                                                If Trim(B_Name) = items(l) Then Exit Do
                                                 FileData(i + 9 + m + (n - 1)) = FileData(i + 9 + m + (n - 1)).Replace(items(l), B_Name)
                                             Else
                                                 Dim ln_pos As Integer = items(l).ToString.IndexOf(".") + 2
+                                                If ln_pos < 2 Or ln_pos >= items(l).ToString.Length Then Exit Do
                                                 Dim subs_b As String
                                                 subs_b = Left(items(l), ln_pos)
-                                                FileData(i + 9 + m + (n - 1)) = FileData(i + 9 + m + (n - 1)).Replace(subs_b, subs_b & " ")
+                                                items(l) = subs_b & " " & items(l).ToString.Substring(ln_pos)
+                                                FileData(i + 9 + m + (n - 1)) = Join(items, " ")
 
                                             End If
                                             FormularioPpal.Consola.AppendText("Reparando solicitaciones de viga " & Beam_EoN_Temp(j1, 1) & vbCrLf)
@@ -673,6 +679,7 @@ Rep2:
                 ' B, and then looks for "V1(B-". It stops when the end axis equals C.
                 Do
                     If Beamdata(m, 0) = Nothing Then GoTo Siguiente2
+                    Temp_beamID = Nothing
                     For n = 0 To UBound(Beamdata, 1)
                         If InStr(Beamdata(n, 0), TempV) > 0 And DesignRes_Temp(k, 2) = Beamdata(n, 1) Then
                             Temp_beamID = Beamdata(n, 0)
@@ -889,7 +896,7 @@ Siguiente2:
                         Dim foo11() As String = Split(cum_seg00(sols), ",")
                         For n = 1 To 9
                             If n = MaxM_Loc0 Then
-                            ElseIf foo11(n) = MaxM Then
+                            ElseIf foo11(n) = Math.Round(MaxM, 1) Then
                                 foo11(n) = (foo11(n - 1) * 1.0 + foo11(n + 1) * 1.0) / 2.0
                             End If
                         Next
