@@ -54,6 +54,7 @@ Partial Module BeamsModule
             ' Resets the status so it does not stay on the progress message after a failure.
             FormularioPpal.ColumnStatusLabel.Text = "Listo"
             FormularioPpal.Consola.AppendText("Error al leer el archivo " & err.Message & vbCrLf)
+            Exit Sub
         End Try
         'se define un matriz para hallar rapidamente las unidades
         Unidades(1) = 1
@@ -118,6 +119,7 @@ Partial Module BeamsModule
         Catch err As Exception
             FormularioPpal.ColumnStatusLabel.Text = "Listo"
             FormularioPpal.Consola.AppendText("Error al leer el archivo " & err.Message & vbCrLf)
+            Exit Sub
         End Try
 
         'se define un matriz para hallar rapidamente las unidades
@@ -174,6 +176,7 @@ Partial Module BeamsModule
         Catch err As Exception
             FormularioPpal.ColumnStatusLabel.Text = "Listo"
             FormularioPpal.Consola.AppendText("Error al leer el archivo " & err.Message & vbCrLf)
+            Exit Sub
         End Try
 
         'se define un matriz para hallar rapidamente las unidades
