@@ -29,8 +29,8 @@ Module BeamsModule
             Next
 
             System.IO.File.WriteAllText(FileName, builtText.ToString())
-        Catch
-
+        Catch ex As Exception
+            FormularioPpal.Consola.AppendText("Error al ejecutar la operación: corregir archivo de hojas " & FileName & " " & ex.Message & vbCrLf)
         End Try
 
 
@@ -39,9 +39,9 @@ Module BeamsModule
 
     Sub SetBeams()
         Try
-            ' An upper bound of 0 means a single beam column, and then nothing below runs, not
+            ' A single unnamed column means no beams, and then nothing below runs, not
             ' even the dimension check or the supported flags.
-            If UBound(DisBeams, 2) = 0 Then Exit Sub
+            If UBound(DisBeams, 2) = 0 And DisBeams(1, 0) = Nothing Then Exit Sub
 
             'Fix coordenadas de vigas apoyadas (con propósito de unir los elementos en la geometría para cálculo
             XBeam(1) = 9999
@@ -114,7 +114,7 @@ Module BeamsModule
                 End If
             Next
 
-            If UBound(DisBeams, 2) > 0 Then
+            If UBound(DisBeams, 2) >= 0 Then
 
                 For i As Integer = 0 To UBound(DisBeams, 2)
                     'Apoyos a vigas
