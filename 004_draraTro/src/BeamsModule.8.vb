@@ -93,7 +93,13 @@ Recomienzo:
                         ' The row count, 17 plus two rows per load case, has to be set here
                         ' without Preserve. ReDim Preserve at 114 can only resize the last
                         ' dimension.
-                        ReDim Av_Beams(17 + Num_Combos(2) * 2, UBound(Av_Beams, 2) + 1)
+                        Dim OldBeams As Array = Av_Beams
+                        ReDim Av_Beams(17 + Num_Combos(2) * 2, UBound(OldBeams, 2))
+                        For r = 0 To Math.Min(UBound(OldBeams, 1), UBound(Av_Beams, 1))
+                            For c = 0 To UBound(OldBeams, 2)
+                                Av_Beams(r, c) = OldBeams.GetValue(r, c)
+                            Next
+                        Next
                     End If
 
                     Dim StrengthBeam As String = Nothing
