@@ -129,7 +129,6 @@ Partial Module BeamsModule
             Next
 
             For CasosCont = 2 To CrearViga_Data(2)
-                Av_Beams(2, UBound(Av_Beams, 2)) = Av_Beams(2, UBound(Av_Beams, 2)) & "CUSTOM,"
                 Av_Beams(6, UBound(Av_Beams, 2)) = Av_Beams(6, UBound(Av_Beams, 2)) & "5,0.4,"
                 Av_Beams(7, UBound(Av_Beams, 2)) = Av_Beams(7, UBound(Av_Beams, 2)) & "," & CrearViga_Data(4) & ","
                 Av_Beams(8, UBound(Av_Beams, 2)) = Av_Beams(8, UBound(Av_Beams, 2)) & "," & CrearViga_Data(5) & ","
@@ -142,7 +141,6 @@ Partial Module BeamsModule
                     Av_Beams(17 + i, UBound(Av_Beams, 2)) = Av_Beams(17 + i, UBound(Av_Beams, 2)) & "1,1,1,1,1,1,1,1,1,1,1,"
                 Next
             Next
-            Av_Beams(2, UBound(Av_Beams, 2)) = Av_Beams(2, UBound(Av_Beams, 2)).Remove(Av_Beams(2, UBound(Av_Beams, 2)).Length - 1)
             Av_Beams(6, UBound(Av_Beams, 2)) = Av_Beams(6, UBound(Av_Beams, 2)).Remove(Av_Beams(6, UBound(Av_Beams, 2)).Length - 1)
             Av_Beams(14, UBound(Av_Beams, 2)) = Av_Beams(14, UBound(Av_Beams, 2)).Remove(Av_Beams(14, UBound(Av_Beams, 2)).Length - 1)
             Av_Beams(15, UBound(Av_Beams, 2)) = Av_Beams(15, UBound(Av_Beams, 2)).Remove(Av_Beams(15, UBound(Av_Beams, 2)).Length - 1)
@@ -178,7 +176,8 @@ Partial Module BeamsModule
 
             DrawDeflection = False
 
-        Catch
+        Catch ex As Exception
+            FormularioPpal.Consola.AppendText("Error al ejecutar la operación: crear viga" & ex.Message & vbCrLf)
         End Try
     End Sub
     Public Sub FillPisosVigaCB()
