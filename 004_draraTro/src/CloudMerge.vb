@@ -26,6 +26,7 @@ Public Class CloudMerge
     Public CheckBoxes4(0) As CheckBox
     Public Av_Temp_Beam(,) As Object
     Public Av_Temp_Vertical(,) As Object
+    Private OrigenDiferente As Boolean
     ''' <summary>
     ''' Removing the created boxes and resetting the arrays to one slot lets the next load start
     ''' from an empty dialog.
@@ -75,6 +76,7 @@ Public Class CloudMerge
             If email = "" Then
                 MsgBox("Correo electrónico incorrecto", MsgBoxStyle.Critical)
                 Close()
+                Exit Sub
             End If
             If JoinProject.ParametrosProyectoActual(0) = "Comentar" Then
                 Dim RespuestaGuardar = MsgBox("Se procederá a sincronizar los comentarios editados/creados ¿continuar?", MsgBoxStyle.YesNo)
@@ -167,6 +169,7 @@ Public Class CloudMerge
             File.Copy(directoryInfoExa(0).FullName, Application.StartupPath & "\CloudFile1.EXC", True)
 
             ReadCloudFile(Application.StartupPath & "\CloudFile1.EXC")
+            If OrigenDiferente Then Exit Sub
 
             CopiarHorizontalesCB.Checked = False
             CopiarVerticalesCB.Checked = False
@@ -298,13 +301,15 @@ Public Class CloudMerge
                 Aceptar_Click(Nothing, System.EventArgs.Empty)
             End If
         Catch ex As Exception
-
+            MsgBox("Error al cargar el archivo de Alvenex Cloud: " & ex.Message, MsgBoxStyle.Critical)
+            Close()
         End Try
     End Sub
     Private Sub ReadCloudFile(ByVal archivo As String)
         Dim i2 As Integer
         Dim n_colum As Integer
         Dim m_col As Integer
+        OrigenDiferente = False
         Try
 
 
@@ -333,6 +338,7 @@ Public Class CloudMerge
                     If LocalFileID <> datos(i + 1) And LocalFileID <> "" Then
 
                         MsgBox("El archivo de Alvenex Cloud es diferente y no se puede sincronizar, esto ocurre porque algún usuario subió un archivo de origen diferente al creado inicialmente", MsgBoxStyle.Critical)
+                        OrigenDiferente = True
                         Close()
                         Exit Sub
 
@@ -388,7 +394,7 @@ Public Class CloudMerge
             Next
 
         Catch ex As Exception
-
+            Throw
         End Try
 
     End Sub
@@ -412,8 +418,8 @@ Public Class CloudMerge
 
     Private Sub CopiarHorizontalesCB_CheckedChanged(sender As Object, e As EventArgs) Handles CopiarHorizontalesCB.CheckedChanged
         If CopiarHorizontalesCB.Checked = True Then
-            If UBound(CheckBoxes) = 0 Then
-                If CheckBoxes3(0) Is Nothing Then
+            If UBound(CheckBoxes4) = 0 Then
+                If CheckBoxes4(0) Is Nothing Then
                     CopiarHorizontalesCB.Checked = False
                     MsgBox("Sin elementos", MsgBoxStyle.Critical)
                 End If
@@ -471,7 +477,7 @@ Public Class CloudMerge
 
                 For n = 0 To UBound(CheckBoxes2)
 
-                    If CheckBoxes2(n).Checked = True Then
+                    If CheckBoxes2(n) IsNot Nothing AndAlso CheckBoxes2(n).Checked = True Then
                         isok4 = True
                         If Not ElementosCancelados.Contains(CheckBoxes2(n).Text) Then
                             ElementosCancelados.Add(CheckBoxes2(n).Text)
@@ -564,7 +570,7 @@ ElementosVerticalesOmitir:
                     ElementosCreados.Clear()
                     isOK3 = False
                     isok4 = False
-                    Dim Temp_Array(UBound(Av_Temp_Beam, 1), 0)
+                    Dim Temp_Array(UBound(Av_Beams, 1), 0)
                     Dim i As Integer
                     For n = 0 To UBound(CheckBoxes4)
                         If CheckBoxes4(n) Is Nothing = False Then
@@ -716,6 +722,8 @@ ElementosVerticalesOmitir:
                 IsOK5 = Accesovb.UploadFileAlvenex(Application.StartupPath & "\TEMPEXA\" & UserFields, UserName & UserFields, "Mod: " & email & " " & Now, UserName)
                 If IsOK5 = True Then
                 MsgBox("Archivo sincronizado", MsgBoxStyle.Information)
+                Else
+                    MsgBox("Error al subir el archivo a Alvenex Cloud, el archivo no se ha sincronizado", MsgBoxStyle.Critical)
 
             End If
 
@@ -725,7 +733,7 @@ ElementosVerticalesOmitir:
             End If
 
         Catch ex As Exception
-
+            MsgBox("Error al sincronizar el archivo: " & ex.Message, MsgBoxStyle.Critical)
         End Try
         ' Cleanup and close always run, even after an error in the merge.
         Volver_Click(Nothing, EventArgs.Empty)
