@@ -261,11 +261,11 @@ Partial Module ColumnsModule
                                 matriz(q, 1) = ii
                                 matriz(q, 2) = CoorY
                                 Rinfo(i + c - 1, 6) = Rinfo(i + c - 1, 6) & matriz(q, 1) & "," & matriz(q, 2) & "," & ContCicle & ","
-                            End If
-                            If ContCicle = 1 Then
-                                ContCicle = 2
-                            Else
-                                ContCicle = 1
+                                If ContCicle = 1 Then
+                                    ContCicle = 2
+                                Else
+                                    ContCicle = 1
+                                End If
                             End If
                         Next
 
@@ -291,11 +291,11 @@ Partial Module ColumnsModule
                                 matriz(q, 1) = ii
                                 matriz(q, 2) = CoorY
                                 Rinfo(i + c - 1, 6) = Rinfo(i + c - 1, 6) & matriz(q, 1) & "," & matriz(q, 2) & "," & ContCicle & ","
-                            End If
-                            If ContCicle = 1 Then
-                                ContCicle = 2
-                            Else
-                                ContCicle = 1
+                                If ContCicle = 1 Then
+                                    ContCicle = 2
+                                Else
+                                    ContCicle = 1
+                                End If
                             End If
                         Next
 
@@ -312,7 +312,7 @@ Partial Module ColumnsModule
                             ' This finds the bar nearest in x to Mcval and another bar whose x
                             ' differs from it. The pair forms a tie across the circle at about
                             ' that x, stored in column 8 like the rectangular vertical ties.
-                            For k As Integer = 1 To UBound(matriz, 1)
+                            For k As Integer = 0 To UBound(matriz, 1) - 1
                                 If (Math.Abs(matriz(k, 1) - Mcval)) < PMenX Then
                                     CosVeces(1, 1) = matriz(k, 1)
                                     CosVeces(1, 2) = matriz(k, 2)
@@ -330,7 +330,7 @@ Partial Module ColumnsModule
                             PMenY = 9999
                             ' This runs the same search by y and writes to column 7, the
                             ' horizontal ties.
-                            For k As Integer = 1 To UBound(matriz, 1)
+                            For k As Integer = 0 To UBound(matriz, 1) - 1
                                 If (Math.Abs(matriz(k, 2) - Mcval)) < PMenX Then
                                     CosVeces(1, 1) = matriz(k, 1)
                                     CosVeces(1, 2) = matriz(k, 2)
