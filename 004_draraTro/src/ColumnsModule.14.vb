@@ -795,6 +795,7 @@ jump4:
                         Dim LBTemp() As String = Split(MLPS(r), ",")
                         Dim UBTemp() As String = Split(ULPS(r), ",")
                         If Nivel <> "" Then 'Si definimos que el análisis se hace en toda la columna, ignoramos que hay más de un tramo
+                            Pisos = Split(Av_Vertical(4, k), ",") 'Niveles de la columna k
                             For hh = 0 To UBound(Pisos)
                                 If Pisos(hh) = Nivel Then
                                     r = hh
