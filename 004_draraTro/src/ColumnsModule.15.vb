@@ -117,7 +117,8 @@ Partial Module ColumnsModule
                     End If
 
                     ' Only the first Rinfo row matching this element (row 3) and section is used.
-                    ' Rows 15 to 18 get an entry only when such a row exists.
+                    ' Without such a row, rows 15 to 18 get an empty entry.
+                    Dim RinfoFound As Boolean = False
                     For t = 0 To UBound(Rinfo)
                         If Rinfo(t, 1) = Av_Vertical(3, i) And Rinfo(t, 2) = Obj Then 'en caso de encontrar la sección
                             If Sec(CInt(Obj), 2) = "Personalizada" Then
@@ -145,9 +146,15 @@ Partial Module ColumnsModule
                             Else
                                 Av_Vertical(18, i) = Av_Vertical(18, i) & "-" 'diámetro de las barras presentes en el elemento 
                             End If
+                            RinfoFound = True
                             Exit For
                         End If
                     Next
+                    If Not RinfoFound Then
+                        For t = 15 To 18
+                            Av_Vertical(t, i) = Av_Vertical(t, i) & "-"
+                        Next
+                    End If
 
                     Av_Vertical(19, i) = Av_Vertical(19, i) & "-" 'array de vertices del poligono 
                     Av_Vertical(20, i) = Av_Vertical(20, i) & "-"
@@ -237,7 +244,7 @@ Partial Module ColumnsModule
             ' Position 0 holds no snapshot, so reaching it restores nothing.
             If CurrentUndo_Col > 0 Then
                 ReDim Av_Vertical(0, 0)
-                Av_Vertical = UndoCol(CurrentUndo_Col)
+                Av_Vertical = UndoCol(CurrentUndo_Col).Clone()
                 Call FillColumnas()
                 Call SelectColumn(False)
                 DisableUndoCol = False
@@ -255,7 +262,7 @@ Partial Module ColumnsModule
                 Exit Sub
             End If
             CurrentUndo_Col += 1
-            Av_Vertical = UndoCol(CurrentUndo_Col)
+            Av_Vertical = UndoCol(CurrentUndo_Col).Clone()
             ' Marks the last step as a redo so the next undo does not snapshot again.
             RedoCol = True
             DisableUndoCol = True
