@@ -170,16 +170,15 @@ lbl:
                 End If
             End If
 
-            ' This never returns zero: an empty result gives 0.1. After an exception, the partial
-            ' sum so far is returned, with the same 0.1 floor.
+            ' This never returns zero: an empty result gives 0.1. An exception is passed on to
+            ' the caller.
             If TotalSteel = 0 Then TotalSteel = 0.1
 
             GetColSteel = TotalSteel
 
         Catch ex As Exception
 
-            If TotalSteel = 0 Then TotalSteel = 0.1
-            GetColSteel = TotalSteel
+            Throw
 
         End Try
 
@@ -328,8 +327,8 @@ lbl:
 
         Catch ex As Exception
 
-            ' Ast is set only just before a normal return, so a failure returns 0.
-            GetWallEndSteel = Ast
+            ' A failure is passed on to the caller.
+            Throw
 
         End Try
 
