@@ -78,6 +78,9 @@ Partial Module ColumnsModule
             Return retableft
         Catch ex As Exception
             FormularioPpal.Consola.AppendText("No fue posible obtener el acero de confinamiento" + vbNewLine)
+            If retableft(1) <= 0 Then
+                retableft(1) = 9999.0#
+            End If
             Return retableft
         End Try
     End Function
@@ -319,6 +322,9 @@ Partial Module ColumnsModule
             Return retableft
         Catch ex As Exception
             FormularioPpal.Consola.AppendText("No fue posible obtener el acero tranversal" + vbNewLine)
+            If retableft(1) <= 0 Then
+                retableft(1) = 9999.0#
+            End If
             Return retableft
         End Try
     End Function
