@@ -10,6 +10,7 @@ Partial Module ColumnsModule
 
 
     Public Sub CrearCol()
+        Dim Av_Previo As Object = Nothing
         Try
             If Num_Combos(0) < 4 Then
                 Dim NumCombos_Text As String = InputBox("No existen suficientes combinaciones de carga." & vbCrLf &
@@ -59,6 +60,7 @@ Partial Module ColumnsModule
                 ' rows and one column. Otherwise Cambios_Col runs before the resize, and ReDim
                 ' Preserve adds one column, since Preserve can only grow the last dimension. The
                 ' new column is always the last index.
+                Av_Previo = Av_Vertical
                 If UBound(Av_Vertical) = 0 Then
                     ReDim Av_Vertical(AvLimit, 0)
                 Else
@@ -92,8 +94,8 @@ Partial Module ColumnsModule
                 End If
                 ' Each field collects one comma-separated value per level, from 1 to
                 ' CrearCol_Data(5). The trailing commas are stripped after the loop. With zero
-                ' levels the strings stay Nothing, Remove throws, and the Catch ends the method
-                ' with the new column already allocated.
+                ' levels the strings stay Nothing, Remove throws, and the Catch puts back the
+                ' array as it was before the new column was allocated.
                 For d = 1 To CrearCol_Data(5)
                     Av_Vertical(4, UBound(Av_Vertical, 2)) = Av_Vertical(4, UBound(Av_Vertical, 2)) & d & ","
                     Av_Vertical(6, UBound(Av_Vertical, 2)) = Av_Vertical(6, UBound(Av_Vertical, 2)) & "2.5,0.5,"
@@ -173,6 +175,8 @@ Partial Module ColumnsModule
                 FormularioPpal.RibbonColActual.SelectedItem = FormularioPpal.RibbonColActual.DropDownItems(FormularioPpal.RibbonColActual.DropDownItems.Count - 1)
             End If
         Catch ex As Exception
+            If Av_Previo IsNot Nothing Then Av_Vertical = Av_Previo
+            MsgBox(ex.Message, vbCritical)
         End Try
     End Sub
 End Module
