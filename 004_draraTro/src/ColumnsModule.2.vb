@@ -81,6 +81,7 @@ Partial Module ColumnsModule
             archivo = File1.FileName
             FormularioPpal.Consola.AppendText(archivo + vbCrLf)
             Dim sr1 As StreamReader = New StreamReader(archivo)
+            sr1.Close()
 
             lineNumber = 1
             row1 = 1
@@ -170,6 +171,14 @@ Partial Module ColumnsModule
                         varr = ArrangeIT(words)
                         If Not IsNumeric(varr(0)) Then Exit While
 
+                        ' SysVar(7) is doubled, e.g. 50 to 100, so a later load has room. This
+                        ' load stops, and the user must reload.
+                        If row2 > SysVar(7) Then
+                            MsgBox("Demasiados materiales! En el archivo exiten más de " & SysVar(7) & " materiales. El vector de materiales se ha establecido en " & SysVar(7) * 2 & " materiales. Vuelva a cargar el archivo.", MsgBoxStyle.Critical)
+                            SysVar(7) = SysVar(7) * 2
+                            Exit Sub
+                        End If
+
                         For k = 0 To 3
                             Mat(row2, k) = varr(k)
                         Next
@@ -184,13 +193,6 @@ Partial Module ColumnsModule
                         End If
 
                         row2 = row2 + 1
-                        ' SysVar(7) is doubled, e.g. 50 to 100, so a later load has room. This
-                        ' load stops, and the user must reload.
-                        If row2 > SysVar(7) Then
-                            MsgBox("Demasiados materiales! En el archivo exiten más de " & SysVar(7) & " materiales. El vector de materiales se ha establecido en " & SysVar(7) * 2 & " materiales. Vuelva a cargar el archivo.", MsgBoxStyle.Critical)
-                            SysVar(7) = SysVar(7) * 2
-                            Exit Sub
-                        End If
                         FK = FK + 1
                     End While
                 End If
@@ -201,6 +203,12 @@ Partial Module ColumnsModule
                         words = Split(lines(lineNumber + 8 + FK), Chr(32))
                         varr = ArrangeIT(words)
                         If Not IsNumeric(varr(0)) Then Exit While
+
+                        If row > SysVar(7) Then
+                            MsgBox("Demasiadas secciones! En el archivo exiten más de " & SysVar(7) & " secciones. El vector de secciones se ha establecido en " & SysVar(7) * 2 & " secciones. Vuelva a cargar el archivo.", MsgBoxStyle.Critical)
+                            SysVar(7) = SysVar(7) * 2
+                            Exit Sub
+                        End If
 
                         For k = 0 To 4
 
@@ -235,11 +243,6 @@ Partial Module ColumnsModule
 
                         row = row + 1
                         FK = FK + 1
-                        If row > SysVar(7) Then
-                            MsgBox("Demasiadas secciones! En el archivo exiten más de " & SysVar(7) & " secciones. El vector de secciones se ha establecido en " & SysVar(7) * 2 & " secciones. Vuelva a cargar el archivo.", MsgBoxStyle.Critical)
-                            SysVar(7) = SysVar(7) * 2
-                            Exit Sub
-                        End If
                     End While
                 End If
 
@@ -694,8 +697,8 @@ Partial Module ColumnsModule
                             For m = 0 To indice
                                 If m + Section1 = 22 Then Exit For
                                 ColumnSteel(row1, m + Section1) = varr(m)
-                                If ColumnSteel(row1, m) = "--" Then
-                                    ColumnSteel(row1, m) = "0"
+                                If varr(m) = "--" Then
+                                    ColumnSteel(row1, m + Section1) = "0"
                                     Section1 = 1
                                     ColumnSteel(row1, m + Section1) = "0"
                                 End If
@@ -759,6 +762,7 @@ Partial Module ColumnsModule
                         ' Insufficient or unreadable shear uses fixed defaults: bar #3, spacing
                         ' 10, 3 + 3 legs.
                         If DisCol(cont3, 4) = "Insuff" Or Not IsNumeric(DisCol(cont3, 4)) Then
+                            FormularioPpal.Consola.AppendText("Columna " & DisCol(cont3, 1) & " en nivel " & DisCol(cont3, 16) & " insuficiente por cortante" & vbCrLf)
                             DisCol(cont3, 4) = 10
                             DisCol(cont3, 5) = 3
                             DisCol(cont3, 6) = 10
@@ -778,8 +782,7 @@ Partial Module ColumnsModule
                             Rebar = (PI / 4) * ((DisCol(cont3, 5) / 8 * 2.54) ^ 2) * (DisCol(cont3, 10) + 2) / DisCol(cont3, 6) 'Separaciones máximas del refuerzo longitudinal relacionadas con el número de ramas
                             Reactivity = (PI / 4) * ((DisCol(cont3, 5) / 8 * 2.54) ^ 2) * (DisCol(cont3, 11) + 2) / DisCol(cont3, 6)
                         Else
-                            ' "---" in the second row's field 1 marks the rectangular layout. The
-                            ' circular layout divides by DisCol 9 instead of 6.
+                            ' "---" in the second row's field 1 marks the rectangular layout.
                             If ColumnSteel(Column + 1, 1) = "---" Then
                                 If Not IsNumeric(ColumnSteel(Column + 1, 10)) Then ColumnSteel(Column + 1, 10) = Pn * 0.04
                                 If Not IsNumeric(ColumnSteel(Column, 19)) Then ColumnSteel(Column, 19) = Pn * 0.04
@@ -806,8 +809,8 @@ Partial Module ColumnsModule
                                 If DisCol(cont3, 11) = "" Then DisCol(cont3, 11) = 0
                                 DisCol(cont3, 12) = ColumnSteel(Column, 20)
                                 DisCol(cont3, 13) = ColumnSteel(Column + 1, 15)
-                                Rebar = (PI / 4) * ((DisCol(cont3, 5) / 8 * 2.54) ^ 2) * (DisCol(cont3, 10) + 2) / DisCol(cont3, 9) 'Separaciones máximas del refuerzo longitudinal relacionadas con el número de ramas
-                                Reactivity = (PI / 4) * ((DisCol(cont3, 5) / 8 * 2.54) ^ 2) * (DisCol(cont3, 11) + 2) / DisCol(cont3, 9)
+                                Rebar = (PI / 4) * ((DisCol(cont3, 5) / 8 * 2.54) ^ 2) * (DisCol(cont3, 10) + 2) / DisCol(cont3, 6) 'Separaciones máximas del refuerzo longitudinal relacionadas con el número de ramas
+                                Reactivity = (PI / 4) * ((DisCol(cont3, 5) / 8 * 2.54) ^ 2) * (DisCol(cont3, 11) + 2) / DisCol(cont3, 6)
                             End If
                         End If
                         DisCol(cont3, 8) = Math.Round(Rebar * 100, 1) & " / " & Math.Round(Reactivity * 100, 1)
@@ -817,7 +820,6 @@ Partial Module ColumnsModule
                         If Not IsNumeric(DisCol(cont3, 13)) Then DisCol(cont3, 13) = Sec(DisCol(cont3, 3), 6) * 0.041 '4.1% el refuerzo mínimo exigido es de 1%
 
 
-                        If IsNumeric(DisCol(cont3, 4)) = False Then FormularioPpal.Consola.AppendText("Columna " & DisCol(cont3, 1) & " en nivel " & DisCol(cont3, 16) & " insuficiente por cortante" & vbCrLf)
                         DisCol(cont3, 84) = DisCol(cont3, 8)
                         DisCol(cont3, 85) = DisCol(cont3, 12)
                         DisCol(cont3, 86) = DisCol(cont3, 13)
@@ -865,7 +867,7 @@ Partial Module ColumnsModule
                             Exit For
                         End If
                     Next
-                    ' The warning below depends only on the ReactivityTension match.
+                    If wall_check = False And Not DisCol(Column, 16) = Nothing Then UnDefined = True
                     wall_check = False
                     For combos = 0 To UBound(ReactivityTension, 2)
                         Dim story_array() As String
