@@ -199,7 +199,9 @@ Partial Module ColumnsModule
                         If RebarY(j) = "" Then
                             RebarY(j) = 0
                         End If
-                        RebarY(j) += CDbl(AX(j))
+                        If Not AX(j) = "" Then
+                            RebarY(j) += CDbl(AX(j))
+                        End If
                     Next
                     ' AlpaPoints receives this element's own values, not the running sum.
                     For j = 0 To UBound(AX, 1)
@@ -218,7 +220,7 @@ Partial Module ColumnsModule
                         If Rebar1(j) = "" Then
                             Rebar1(j) = 0
                         End If
-                        Rebar1(j) += CDbl(AX(j))
+                        If Not AX(j) = "" Then Rebar1(j) += CDbl(AX(j))
 
                     Next
                     SfibrasX = Split(Av_Vertical(45 + (7 * Location), Elem), "_")
@@ -228,7 +230,7 @@ Partial Module ColumnsModule
                         If Rebar2(j) = "" Then
                             Rebar2(j) = 0
                         End If
-                        Rebar2(j) += CDbl(AX(j))
+                        If Not AX(j) = "" Then Rebar2(j) += CDbl(AX(j))
 
                     Next
 
@@ -238,7 +240,7 @@ Partial Module ColumnsModule
                         If Sfibras1(j) = "" Then
                             Sfibras1(j) = 0
                         End If
-                        Sfibras1(j) += CDbl(AX(j))
+                        If Not AX(j) = "" Then Sfibras1(j) += CDbl(AX(j))
 
                     Next
                     SfibrasX = Split(Av_Vertical(42 + (7 * Location), Elem), "_")
@@ -247,7 +249,7 @@ Partial Module ColumnsModule
                         If FX(j) = "" Then
                             FX(j) = 0
                         End If
-                        FX(j) += CDbl(AX(j))
+                        If Not AX(j) = "" Then FX(j) += CDbl(AX(j))
 
                     Next
                     SfibrasX = Split(Av_Vertical(43 + (7 * Location), Elem), "_")
@@ -256,7 +258,7 @@ Partial Module ColumnsModule
                         If FY(j) = "" Then
                             FY(j) = 0
                         End If
-                        FY(j) += CDbl(AX(j))
+                        If Not AX(j) = "" Then FY(j) += CDbl(AX(j))
                     Next
 
                 End If
@@ -529,16 +531,16 @@ Partial Module ColumnsModule
                 For ii = 0 To UBound(FibrasT, 1) Step 3
                     ' A typology with no active bar at this cut leaves its grid row blank, but t
                     ' still advances so later rows stay aligned.
+                    If FibrasT(ii + 2) > UBound(AfbArray, 1) Then
+                        MsgBox("El alzado no es consistente con la sección. La tipología " & FibrasT(ii + 2) & " no existe en la sección", MsgBoxStyle.Critical)
+                        Exit Sub
+                    End If
                     If AfbArray(FibrasT(ii + 2)) = 99 Then
                         t += 1
                         Continue For
                     End If
                     I_DIAG.RDataGrid.Rows(t).Cells(0).Value = FibrasT(ii)
                     I_DIAG.RDataGrid.Rows(t).Cells(1).Value = FibrasT(ii + 1)
-                    If FibrasT(ii + 2) > UBound(AfbArray, 1) Then
-                        MsgBox("El alzado no es consistente con la sección. La tipología " & FibrasT(ii + 2) & " no existe en la sección", MsgBoxStyle.Critical)
-                        Exit Sub
-                    End If
                     I_DIAG.RDataGrid.Rows(t).Cells(2).Value = Settings.DG.Rows(AfbArray(FibrasT(ii + 2))).Cells(2).Value
                     t += 1
                 Next
@@ -723,9 +725,11 @@ Partial Module ColumnsModule
             If Not RebarY(0) = Nothing Then
                 PuntosDiagrama.Points3DDG.RowCount = UBound(RebarY, 1) + 1
                 For jj = 0 To UBound(RebarY, 1)
+                    c3 = 0
+                    c4 = 0
                     For j = 0 To UBound(ElementCentroids, 1)
-                        c3 = AlpaPoints(j, jj) * (Ycentroid - ElementCentroids(j, 1))
-                        c4 = AlpaPoints(j, jj) * (Xcentroid - ElementCentroids(j, 0))
+                        c3 += AlpaPoints(j, jj) * (Ycentroid - ElementCentroids(j, 1))
+                        c4 += AlpaPoints(j, jj) * (Xcentroid - ElementCentroids(j, 0))
                     Next
 
                     PuntosDiagrama.Points3DDG.Rows(jj).Cells(0).Value = (CDbl(Rebar1(jj)) + c3) * IDUnitsConv(4)
