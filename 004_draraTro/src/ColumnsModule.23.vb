@@ -238,7 +238,7 @@ Partial Module ColumnsModule
                     Index += 1
                     If Index > Levels_Qty Then
                         Index1 += 1
-                        Index = 0
+                        Index = 1
                     End If
 
                     ' With SeismicSpecial_Col(3) = 2, Levels_Qty = 6 and Index1 = 1, Ax is 8.
@@ -410,7 +410,6 @@ Partial Module ColumnsModule
                             pruebavac1 = DisenoCortante(DI_InX1 * 10000, CorteXY(I_863, 6) * 10000, Settings.FyTB.Value, (B - Settings.RecubrimientoTXT.Value - 0.02) * 1000, Settings.phi2TB.Value, E1)
                             Av1 = DisenoCortante(CorteXY(I_863, 9) * 10000, CorteXY(I_863, 6) * 10000, Settings.FyTB.Value, (B - Settings.RecubrimientoTXT.Value - 0.02) * 1000, Settings.phi1TB.Value, E1)
                             If pruebavac1 < Av1 Then
-                                DI_OutY1 = pruebavac1
                                 Av1 = pruebavac1
                                 ShearData.ResultsDGTop.Rows(N_Row).Cells(7).Value = Settings.phi2TB.Value
                                 If Av1 > DI_OutY1 Then
@@ -420,7 +419,6 @@ Partial Module ColumnsModule
                                     Vmax1 = DI_InX1
                                 End If
                             Else
-                                DI_OutY1 = Av1
                                 ShearData.ResultsDGTop.Rows(N_Row).Cells(7).Value = Settings.phi1TB.Value
                                 If Av1 > DI_OutY1 Then
                                     DI_OutY1 = Av1
@@ -439,7 +437,6 @@ Partial Module ColumnsModule
                             Av2 = DisenoCortante(CorteXY(I_863, 10) * 10000, CorteXY(I_863, 6) * 10000, Settings.FyTB.Value, (H - Settings.RecubrimientoTXT.Value - 0.02) * 1000, Settings.phi1TB.Value, E2)
 
                             If pruebavac2 < Av2 Then
-                                DI_OutY2 = pruebavac2
                                 Av2 = pruebavac2
                                 ShearData.ResultsDGTop.Rows(N_Row).Cells(8).Value = Settings.phi2TB.Value
                                 If Av2 > DI_OutY2 Then
@@ -449,7 +446,6 @@ Partial Module ColumnsModule
                                     Vmax2 = DI_InX2
                                 End If
                             Else
-                                DI_OutY2 = Av2
                                 ShearData.ResultsDGTop.Rows(N_Row).Cells(8).Value = Settings.phi1TB.Value
                                 If Av2 > DI_OutY2 Then
                                     DI_OutY2 = Av2
@@ -506,8 +502,8 @@ Partial Module ColumnsModule
                         ShearData.ResultsDGTop.Rows(N_Row).Cells(4).Value = R2 * IDUnitsConv(3)
                         ShearData.ResultsDGTop.Rows(N_Row).Cells(7).Value = Settings.phi1TB.Value
                         ShearData.ResultsDGTop.Rows(N_Row).Cells(8).Value = Settings.phi1TB.Value
-                        ShearData.ResultsDGTop.Rows(N_Row).Cells(13).Value = Av1 * 10
-                        ShearData.ResultsDGTop.Rows(N_Row).Cells(14).Value = Av2 * 10
+                        ShearData.ResultsDGTop.Rows(N_Row).Cells(13).Value = Av1 * 10 * IDUnitsConv(1) / IDUnitsConv(0)
+                        ShearData.ResultsDGTop.Rows(N_Row).Cells(14).Value = Av2 * 10 * IDUnitsConv(1) / IDUnitsConv(0)
                     End If
                     ' Cell 7 holds φ at this point. The added 0.1 keeps the ratio finite when R1
                     ' is zero: V = 80, φ = 0.75 and R1 = 120 give 0.9.
@@ -527,9 +523,9 @@ Partial Module ColumnsModule
                    IsNumeric(ShearData.ResultsDGTop.Rows(N_Row).Cells(15).Value) = True And
                    IsNumeric(ShearData.ResultsDGTop.Rows(N_Row).Cells(16).Value) = True Then
 
-                        ' The flag is raised only when the sum exceeds 1.6 and each direction
+                        ' The flag is raised only when the sum exceeds 1.5 and each direction
                         ' exceeds 0.5.
-                        If ShearData.ResultsDGTop.Rows(N_Row).Cells(17).Value > 1.6 And ShearData.ResultsDGTop.Rows(N_Row).Cells(15).Value > 0.5 And ShearData.ResultsDGTop.Rows(N_Row).Cells(16).Value > 0.5 Then
+                        If ShearData.ResultsDGTop.Rows(N_Row).Cells(17).Value > 1.5 And ShearData.ResultsDGTop.Rows(N_Row).Cells(15).Value > 0.5 And ShearData.ResultsDGTop.Rows(N_Row).Cells(16).Value > 0.5 Then
                             DI_Code = "Interacción de corte > 1.5! (ACI 318-19 22.5.1.10)"
                         End If
                     End If
