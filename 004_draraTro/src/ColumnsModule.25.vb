@@ -14,6 +14,7 @@ Partial Module ColumnsModule
         If FormularioPpal.RibbonColActual.TextBoxText = "" Then
             MsgBox("Nada para imprimir", MsgBoxStyle.Exclamation, "Sin datos")
         Else
+            GroupDraw = Nothing
             If FormularioPpal.RibbonGrupoColActual.DropDownItems.Count > 0 Then
                 GroupDraw = MsgBox("¿Desea dibujar el grupo de columnas?", MsgBoxStyle.YesNoCancel, "Tipo de dibujo")
                 If GroupDraw = MsgBoxResult.Cancel Then Exit Sub
