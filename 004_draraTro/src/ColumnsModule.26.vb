@@ -50,6 +50,7 @@ Partial Module ColumnsModule
         Dim Cont1 As Integer = 0
         Dim Cont2 As Integer
         Dim Aux_Section(0) As Double
+        If Walls.Count = 0 Then Return Aux_Section
         Dim Aux1(0, 0) As Double
         ReDim Aux1(3, Walls.Count - 1)
 
@@ -68,6 +69,7 @@ Partial Module ColumnsModule
 
             'Obetener espesor del muro
 
+            Dim z As Integer
             For z = 0 To UBound(DimY)
 
                 ' The section name for this level selects the matching entry from row 14. That
@@ -80,6 +82,7 @@ Partial Module ColumnsModule
                 End If
 
             Next
+            If z > UBound(DimY) Then ReDim DimX1(0)
 
             If UBound(DimX1) <> 1 Then
 
@@ -592,7 +595,7 @@ Salir:
             FormularioPpal.RibbonColActual.SelectedIndex = x
 
             ' Only odd rows are read, and Cells(1) there is compared with the height entered.
-            For i As Integer = 1 To FormularioPpal.ColGeomDG.RowCount - 1 Step 2
+            For i As Integer = FormularioPpal.ColGeomDG.RowCount - 1 - (FormularioPpal.ColGeomDG.RowCount Mod 2) To 1 Step -2
                 If FormularioPpal.ColGeomDG.Rows(i).Cells(1).Value <= borraInicial Then
                     ' With three rows or fewer, the row is kept and its height is set to 1 instead
                     ' of being removed.
