@@ -207,7 +207,7 @@ Partial Module ColumnsModule
                                 xMin = 999 : xMax = -999
                                 For i = 3 To 6
 
-                                    For j = 1 To UBound(UCS, 2)
+                                    For j = 0 To UBound(UCS, 2)
 
                                         If W_joints(i, UBound(W_joints, 2)) = UCS(0, j) Then
                                             If UCS(1, j) < ZMin Then ZMin = Round(CDbl(UCS(1, j)), 3)
@@ -270,6 +270,14 @@ Partial Module ColumnsModule
                             trozos = Split(Datos(contdatos + j_joint + Cuenta_encabezado), ",")
                             If trozos(0) = "" Then Exit For
                             If InStr(trozos(1), "CONC") > 0 Then
+                                ' Mat and Sec are sized from SysVar(7) at the start. When a
+                                ' concrete row finds the table full, the value is doubled and the
+                                ' user must reload; the larger size takes effect on the next run.
+                                If fila > SysVar(7) Then
+                                    MsgBox("Demasiados materiales! En el archivo exiten más de " & SysVar(7) & " materiales. El vector de materiales se ha establecido en " & SysVar(7) * 2 & " materiales. Vuelva a cargar el archivo.", MsgBoxStyle.Critical)
+                                    SysVar(7) = SysVar(7) * 2
+                                    Exit Sub
+                                End If
                                 Mat(fila, 0) = CInt(trozos(0))
                                 Mat(fila, 1) = trozos(2)
                                 ' A grade with exactly one "C" gives two parts. The number after
@@ -300,16 +308,6 @@ Partial Module ColumnsModule
                                 fila += 1
 
                             End If
-
-
-                            ' Mat and Sec are sized from SysVar(7) at the start. When the limit is
-                            ' reached, the value is doubled and the user must reload; the larger
-                            ' size takes effect on the next run.
-                            If fila > SysVar(7) Then
-                                MsgBox("Demasiados materiales! En el archivo exiten más de " & SysVar(7) & " materiales. El vector de materiales se ha establecido en " & SysVar(7) * 2 & " materiales. Vuelva a cargar el archivo.", MsgBoxStyle.Critical)
-                                SysVar(7) = SysVar(7) * 2
-                                Exit Sub
-                            End If
                         Next
                     End If
                     If InStr(Datos(contdatos), "*SECTION ") > 0 Then
@@ -338,6 +336,11 @@ Partial Module ColumnsModule
                             ' The row number is the default id. A numeric name with spaces removed
                             ' replaces it; other names are listed for the warning shown after the
                             ' block.
+                            If fila > SysVar(7) Then
+                                MsgBox("Demasiadas secciones! En el archivo exiten más de " & SysVar(7) & " secciones. El vector de secciones se ha establecido en " & SysVar(7) * 2 & " secciones. Vuelva a cargar el archivo.", MsgBoxStyle.Critical)
+                                SysVar(7) = SysVar(7) * 2
+                                Exit Sub
+                            End If
                             Sec(fila, 0) = fila
 
                             Dim trozos_aux_sec_name As Object = Replace(trozos(0), " ", "")
@@ -378,11 +381,6 @@ Partial Module ColumnsModule
                                 Sec(fila, 7) = 1
                             End If
                             fila += 1
-                            If fila > SysVar(7) Then
-                                MsgBox("Demasiadas secciones! En el archivo exiten más de " & SysVar(7) & " secciones. El vector de secciones se ha establecido en " & SysVar(7) * 2 & " secciones. Vuelva a cargar el archivo.", MsgBoxStyle.Critical)
-                                SysVar(7) = SysVar(7) * 2
-                                Exit Sub
-                            End If
                         Next
                         If aux2 <> Nothing Then
                             MsgBox("Las siguientes secciones no tienen ID identificable, por favor cambie el ID a números enteros consecutivos " & vbNewLine & aux2, MsgBoxStyle.Critical)
@@ -640,7 +638,7 @@ Partial Module ColumnsModule
                     If InStr(DatosFuerzas(contdatos), "BEAM ELEMENT FORCES & MOMENTS DEFAULT PRINTOUT") > 0 Then
                         trozos = Split(DatosFuerzas(contdatos), " ")
                         trozos2 = ArrangeIT(trozos)
-                        If trozos2(10) <> "kN" And trozos2(12) <> "m" Then
+                        If trozos2(10) <> "kN" Or trozos2(12) <> "m" Then
                             MsgBox("Error en las unidades. Debe seleccionar kN y m", MsgBoxStyle.Critical)
                             Exit Sub
                         End If
@@ -740,7 +738,7 @@ Partial Module ColumnsModule
 
                         trozos = Split(DatosFuerzas(contdatos), " ")
                         trozos2 = ArrangeIT(trozos)
-                        If trozos2(8) <> "kN" And trozos2(10) <> "m" Then
+                        If trozos2(8) <> "kN" Or trozos2(10) <> "m" Then
                             MsgBox("Error en las unidades. Debe seleccionar kN y m", MsgBoxStyle.Critical)
                             Exit Sub
                         End If
@@ -770,15 +768,20 @@ Partial Module ColumnsModule
                             End If
 
                             ' An eleven-token line starts a new wall and storey. idw points to the
-                            ' WallMain column whose storey and "W_" name match; without a match it
-                            ' keeps the previous wall's index.
+                            ' WallMain column whose storey and "W_" name match; without a match the
+                            ' import stops.
                             If UBound(jj) = 10 Then
+                                idw = 0
                                 For i = 1 To UBound(WallMain, 2)
                                     If jj(1) = WallMain(1, i) And "W_" & jj(0) = WallMain(0, i) Then
                                         idw = i
                                         Exit For
                                     End If
                                 Next
+                                If idw = 0 Then
+                                    MsgBox("Error al obtener las fuerzas de diseño de 'Wall ID' W_" & jj(0) & " " & jj(1), MsgBoxStyle.Critical)
+                                    Exit Sub
+                                End If
 
                                 WallMain(5, idw) &= jj(5) / -10 & ","                      ' P
                                 WallMain(6, idw) &= jj(7) / 10 & ","                      'V2
@@ -1258,7 +1261,7 @@ Retry_buscar_mas_anteriores:
                                 Exit For
                             End If
                         Next
-                        DisCol(fila, 16) = "N " & ShearVector(6, n)
+                        DisCol(fila, 16) = "N " & ShearVector(1, n)
                         For j = 1 To UBound(UCS2, 2)
                             If UCS2(1, j) = Math.Round(ShearVector(1, n), 3) Then 'nombre get
                                 DisCol(fila, 16) = UCS2(0, j) 'nombre piso
