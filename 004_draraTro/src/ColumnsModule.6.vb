@@ -46,12 +46,12 @@ Partial Module ColumnsModule
 
                     Mensaje4 = Nothing
                     Mensaje4 = DibujoRefuerzo.AlertaConfinamientoRec(CStr(H) & "x" & CStr(Bw), DisCol(j, 6), DisCol(j, 2), DisCol(j, 11), DisCol(j, 10), DisCol(j, 5))
-                    ' While the alert returns "*", the spacing drops by 1 down to 7.5. A spacing
-                    ' of exactly 3 moves to bar row 4 and restarts at 15. Any other result,
-                    ' including "*" at another spacing of 7.5 or less, ends the loop.
+                    ' While the alert returns "*", the spacing drops by 1 down to 7.5. Bar row 3
+                    ' then moves to bar row 4 and restarts at 15. Any other result,
+                    ' including "*" with another bar row at 7.5 or less, ends the loop.
                     If Mensaje4 = "*" And DisCol(j, 6) > 7.5 Then
                         DisCol(j, 6) -= 1
-                    ElseIf Mensaje4 = "*" And DisCol(j, 6) <= 7.5 And DisCol(j, 6) = 3 Then
+                    ElseIf Mensaje4 = "*" And DisCol(j, 6) <= 7.5 And DisCol(j, 5) = 3 Then
                         DisCol(j, 5) = 4
                         DisCol(j, 6) = 15
                     Else
@@ -61,6 +61,10 @@ Partial Module ColumnsModule
 
             ElseIf Sec(DisCol(j, 3), 2) = "Concrete Circle" Then
 
+                If DisCol(j, 2) > 35 Then
+                    DisCol(j, 10) += 1
+                    DisCol(j, 11) += 1
+                End If
                 Do While True
                     Bw = Sec(DisCol(j, 3), 3)
 
@@ -71,10 +75,6 @@ Partial Module ColumnsModule
                     End If
                     ' The diameter checks run in ascending order, so the last threshold met wins
                     ' and overrides the strength increment.
-                    If DisCol(j, 2) > 35 Then
-                        DisCol(j, 10) += 1
-                        DisCol(j, 11) += 1
-                    End If
                     If Bw >= 60 Then
                         DisCol(j, 10) = 1
                         DisCol(j, 11) = 1
@@ -102,7 +102,7 @@ Partial Module ColumnsModule
                     Mensaje4 = DibujoRefuerzo.AlertaConfinamientoCirc(CDbl(Sec(DisCol(j, 3), 3)), DisCol(j, 2), DisCol(j, 11) + DisCol(j, 10), DisCol(j, 6), DisCol(j, 5))
                     If Mensaje4 = "*" And DisCol(j, 6) > 7.5 Then
                         DisCol(j, 6) -= 1
-                    ElseIf Mensaje4 = "*" And DisCol(j, 6) <= 7.5 And DisCol(j, 6) = 3 Then
+                    ElseIf Mensaje4 = "*" And DisCol(j, 6) <= 7.5 And DisCol(j, 5) = 3 Then
                         DisCol(j, 5) = 4
                         DisCol(j, 6) = 15
                     Else
@@ -162,7 +162,7 @@ Partial Module ColumnsModule
                 End If
             End If
             ' This uses a strict < where the major check uses <=.
-            If ((DisCol(j, 11) + 2) * Settings.DG.Rows(DisCol(j, 5)).Cells(2).Value / DisCol(j, 9)) < AsMinor Then
+            If ((DisCol(j, 11) + 2) * Settings.DG.Rows(DisCol(j, 5)).Cells(2).Value / If(DisCol(j, 9) = Nothing, DisCol(j, 6), DisCol(j, 9))) < AsMinor Then
                 DisCol(j, 9) = Math.Round((((DisCol(j, 11) + 2) * Settings.DG.Rows(DisCol(j, 5)).Cells(2).Value / AsMinor) + 0.2), 0)
                 If DisCol(j, 9) < DisCol(j, 6) Then
                     DisCol(j, 7) = Nothing
@@ -187,7 +187,7 @@ Partial Module ColumnsModule
             If DisCol(j, 9) <> Nothing Then
                 ' The length minus both end zones, each (n - 1) * s + 5, gives the tie count for
                 ' the middle zone. DisCol(j, 9) then becomes that zone's spacing.
-                DisCol(j, 7) = Math.Round(((DisCol(j, 15) * Unidades(5)) - ((((DisCol(j, 4) - 1) * DisCol(j, 6)) + 5) * 2) - DisCol(j, 9)) / 1, 0)
+                DisCol(j, 7) = Math.Round(((DisCol(j, 15) * Unidades(5)) - ((((DisCol(j, 4) - 1) * DisCol(j, 6)) + 5) * 2) - DisCol(j, 9)) / DisCol(j, 9), 0)
                 If DisCol(j, 7) = 0 Then DisCol(j, 7) = 1
                 DisCol(j, 9) = Math.Round(((DisCol(j, 15) * Unidades(5)) - ((((DisCol(j, 4) - 1) * DisCol(j, 6)) + 5) * 2)) / (DisCol(j, 7) + 1), 2)
             Else
