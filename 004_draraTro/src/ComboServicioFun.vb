@@ -9,9 +9,9 @@ Public Class ComboServicioFun
 
         For r As Integer = 0 To DG.RowCount - 1
             For c As Integer = 0 To DG.ColumnCount - 1
-                ' Every cell of every row must be numeric, so a row added with Añadir blocks
+                ' Every editable cell of every row must be numeric, so a row added with Añadir blocks
                 ' acceptance until it is filled.
-                If Not IsNumeric(DG.Rows(r).Cells(c).Value) Then
+                If Not DG.Rows(r).Cells(c).ReadOnly AndAlso Not IsNumeric(DG.Rows(r).Cells(c).Value) Then
                     MsgBox("Error en los datos! Revise datos no numéricos", MsgBoxStyle.Critical)
                     Exit Sub
                 End If
@@ -27,13 +27,13 @@ Public Class ComboServicioFun
     End Sub
 
     ''' <summary>
-    ''' Runs on every close, including Aceptar and Cerrar. Any non-numeric cell reverts the whole
+    ''' Runs on every close, including Aceptar and Cerrar. Any non-numeric editable cell reverts the whole
     ''' table to defaults.
     ''' </summary>
     Private Sub ComboServicioFun_Closing(sender As Object, e As CancelEventArgs) Handles Me.Closing
         For r As Integer = 0 To DG.RowCount - 1
             For c As Integer = 0 To DG.ColumnCount - 1
-                If Not IsNumeric(DG.Rows(r).Cells(c).Value) Then
+                If Not DG.Rows(r).Cells(c).ReadOnly AndAlso Not IsNumeric(DG.Rows(r).Cells(c).Value) Then
                     LoadServiceFactors_Fun()
                     Exit For
                 End If
