@@ -67,14 +67,6 @@ Public Class ConsolaForm
                             sender.AppendText("Valor: " & SysVar(i) & vbNewLine)
                             sender.AppendText("Digite nuevo valor (digite cnl para cancelar)" + vbNewLine)
                             lastline2 = "setvalue" & ";" & i
-                            If Not System.IO.Directory.Exists(SysVar(10)) Then
-                                System.IO.Directory.CreateDirectory(SysVar(10))
-                            End If
-                            Dim files() As String = System.IO.Directory.GetFiles(SysVar(10), "*.*", System.IO.SearchOption.TopDirectoryOnly)
-                            For Each filepath As String In files
-                                System.IO.File.Delete(filepath)
-                            Next
-                            SysVar(10) = SysVar(10) & "\"
 
                             Exit Sub
                         End If
@@ -161,11 +153,11 @@ Public Class ConsolaForm
                 End Try
             ElseIf lastline = "zap" Then
                 Try
-                    Dim Lx As String = InputBox(Prompt:="Lx", Title:=2)
-                    Dim Ly As String = InputBox(Prompt:="Ly", Title:=2)
-                    Dim ex As String = InputBox(Prompt:="ex", Title:=0.2)
-                    Dim ey As String = InputBox(Prompt:="ey", Title:=0.3)
-                    Dim Pr As String = InputBox(Prompt:="P", Title:=10)
+                    Dim Lx As String = InputBox(Prompt:="Lx", DefaultResponse:=2)
+                    Dim Ly As String = InputBox(Prompt:="Ly", DefaultResponse:=2)
+                    Dim ex As String = InputBox(Prompt:="ex", DefaultResponse:=0.2)
+                    Dim ey As String = InputBox(Prompt:="ey", DefaultResponse:=0.3)
+                    Dim Pr As String = InputBox(Prompt:="P", DefaultResponse:=10)
                     Dim Dummy = CimModule.FootingPressure(Lx, Ly, ex, ey, Pr, 0)
                     Beep()
                 Catch ex As Exception
@@ -174,7 +166,7 @@ Public Class ConsolaForm
             ElseIf InStr(lastline, "tab_") > 0 Then
                 Dim str1 = Split(lastline, "_")
                 ' For "tab_3", str1(1) is "3" and tab 3 is selected. Indices above 5 are ignored.
-                If str1(1) <= 5 Then FormularioPpal.MainTab.SelectedIndex = str1(1)
+                If IsNumeric(str1(1)) AndAlso str1(1) <= 5 Then FormularioPpal.MainTab.SelectedIndex = str1(1)
             ElseIf lastline = "d-all" Then
                 Dim reply As MsgBoxResult = MsgBox("Diseñar todas las columnas a flexo-compresión?", MsgBoxStyle.YesNo)
                 If reply = vbYes Then
