@@ -59,7 +59,7 @@ Public Class CoordenadasDI
                 SeccionElementoVertical.S12(SeccionElementoVertical.SeccionesCB2.SelectedIndex) = Nothing
                 For i = 0 To CoordenadasDG.RowCount - 1
                     ' Builds "x1,y1,x2,y2,..." with each value divided by IDUnitsConv(9).
-                    SeccionElementoVertical.S12(SeccionElementoVertical.SeccionesCB2.SelectedIndex) = SeccionElementoVertical.S12(SeccionElementoVertical.SeccionesCB2.SelectedIndex) & (CoordenadasDG.Rows(i).Cells(1).Value / IDUnitsConv(9)) & "," & (CoordenadasDG.Rows(i).Cells(2).Value / IDUnitsConv(9)) & ","
+                    SeccionElementoVertical.S12(SeccionElementoVertical.SeccionesCB2.SelectedIndex) = SeccionElementoVertical.S12(SeccionElementoVertical.SeccionesCB2.SelectedIndex) & CDbl(CoordenadasDG.Rows(i).Cells(1).Value / IDUnitsConv(9)).ToString(Globalization.CultureInfo.InvariantCulture) & "," & CDbl(CoordenadasDG.Rows(i).Cells(2).Value / IDUnitsConv(9)).ToString(Globalization.CultureInfo.InvariantCulture) & ","
                 Next
                 ' Drops the trailing comma, e.g. "0,0,0.3,0," becomes "0,0,0.3,0".
                 SeccionElementoVertical.S12(SeccionElementoVertical.SeccionesCB2.SelectedIndex) = SeccionElementoVertical.S12(SeccionElementoVertical.SeccionesCB2.SelectedIndex).Remove(SeccionElementoVertical.S12(SeccionElementoVertical.SeccionesCB2.SelectedIndex).Length - 1)
@@ -72,8 +72,8 @@ Public Class CoordenadasDI
                 ' Base and Altura become the largest X and largest Y, never below 0 since both
                 ' start at 0.
                 For i = 0 To UBound(P) Step 2
-                    If P(i) > SeccionElementoVertical.Base Then SeccionElementoVertical.Base = P(i)
-                    If P(i + 1) > SeccionElementoVertical.Altura Then SeccionElementoVertical.Altura = P(i + 1)
+                    If Double.Parse(P(i), Globalization.CultureInfo.InvariantCulture) > SeccionElementoVertical.Base Then SeccionElementoVertical.Base = Double.Parse(P(i), Globalization.CultureInfo.InvariantCulture)
+                    If Double.Parse(P(i + 1), Globalization.CultureInfo.InvariantCulture) > SeccionElementoVertical.Altura Then SeccionElementoVertical.Altura = Double.Parse(P(i + 1), Globalization.CultureInfo.InvariantCulture)
                 Next
                 SeccionElementoVertical.Section_Scale = 100
                 SeccionElementoVertical.Cpanel.Refresh()
@@ -96,7 +96,8 @@ Public Class CoordenadasDI
             Rbar = New Object(0) {}
             Me.Close()
             SeccionesPredeterminadas.Close()
-        Catch
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, LANG_M(226, 4))
         End Try
     End Sub
     Private Sub CoordenadasDG_KeyDown(sender As Object, e As KeyEventArgs) Handles CoordenadasDG.KeyDown
