@@ -40,7 +40,7 @@ Public Class CoordenadasPisos
         For i = 0 To Me.DG.RowCount - 1
             ' Only columns 1 to 3 are checked and saved; the piso column is never written back.
             For j = 1 To 3
-                If Me.DG.Rows(i).Cells(j).Value = Nothing Then
+                If Me.DG.Rows(i).Cells(j).Value Is Nothing OrElse Me.DG.Rows(i).Cells(j).Value.ToString() = "" Then
                     MsgBox("Existen celdas vacías", MsgBoxStyle.Critical)
                     Exit Sub
                 End If
