@@ -97,7 +97,8 @@ Public Class CopyMoveMirror
 
             Me.Close()
 
-        Catch
+        Catch ex As Exception
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 
