@@ -46,7 +46,7 @@ Public Class CrearCimentacion
             enc = InputBox("Ingrese nombre del encepado", "Crear encepado", "D" & CStr(ComboEncepados.Items.Count + 1))
             If enc = "" Then
                 Exit Sub
-            ElseIf InStr(enc, "Zapata") > 0 Or InStr(enc, "zapata") > 0 Or InStr(enc, "pila") > 0 Or InStr(enc, "Pila") > 0 Or InStr(enc, "Caisson") > 0 Or InStr(enc, "caisson") > 0 Then
+            ElseIf InStr(enc, "Zapata") > 0 Or InStr(enc, "zapata") > 0 Or InStr(enc, "pila") > 0 Or InStr(enc, "Pila") > 0 Or InStr(enc, "Caisson") > 0 Or InStr(enc, "caisson") > 0 Or InStr(enc, "_") > 0 Then
                 MsgBox("Nombre no permitido", MsgBoxStyle.Exclamation)
             Else
                 Exit Do
@@ -140,8 +140,8 @@ Public Class CrearCimentacion
 
                 'Se recorren los vértices del encepado y se almacenan en dos colecciones
                 For R = 0 To CoordLAdos.RowCount - 1
-                    SerieXEnc.Add(CoordLAdos.Rows(R).Cells(0).Value)
-                    SerieYEnc.Add(CoordLAdos.Rows(R).Cells(1).Value)
+                    SerieXEnc.Add(CDbl(CoordLAdos.Rows(R).Cells(0).Value))
+                    SerieYEnc.Add(CDbl(CoordLAdos.Rows(R).Cells(1).Value))
                 Next
 
                 ' Sorting is only used to put the minimum and maximum at the ends. The polygon
@@ -245,6 +245,9 @@ Public Class CrearCimentacion
                     Exit Sub
                 End If
 
+            Else
+                MsgBox("Error en los datos Fila " & CStr(R), MsgBoxStyle.Exclamation)
+                Exit Sub
             End If
         Next
         Caisson = GCai
@@ -344,8 +347,6 @@ Public Class CrearCimentacion
         CoordLAdos.Rows.Clear()
         CoordPilotes.Rows.Clear()
         ComboEncepados.Items.Clear()
-        DGZ.Rows.Clear()
-        DGC.Rows.Clear()
         ComboEncepados.Text = ""
         If Pilotes.Count > 0 Then
             For Each element In Pilotes
