@@ -1,5 +1,6 @@
 Public Class CrearSeccion
     Private Sub Crear_Click(sender As Object, e As EventArgs) Handles Crear.Click
+        Dim index As Integer = -1
         Try
             If CB1.Text = "" Then MsgBox("Indique geometría", 48) : Exit Sub
             If SeccionElementoVertical.ParentForm = "Estructura" Then
@@ -10,14 +11,20 @@ Public Class CrearSeccion
                     MsgBox("Prefijo no válido. No use espacios en blanco, comas o guiones", 48)
                     Exit Sub
                 End If
-                If SeccionElementoVertical.SeccionesCB2.Items.Contains(Nombre.Text & " " & SeccionElementoVertical.S14(SeccionElementoVertical.SeccionesCB2.SelectedIndex)) Then
-                    MsgBox("Ya existe la sección " & Nombre.Text & " " & SeccionElementoVertical.S14(SeccionElementoVertical.SeccionesCB2.SelectedIndex), 48)
+                Dim Etiqueta As String = "Personalizada"
+                If CB1.Text = "Rectangular" Then
+                    Etiqueta = (CDec(BaseUD.Value / IDUnitsConv(9)) * 100) & "x" & (CDec(AlturaUD.Value / IDUnitsConv(9)) * 100)
+                ElseIf CB1.Text = "Circular" Then
+                    Etiqueta = "ɸ" & CDec(BaseUD.Value / IDUnitsConv(9)) * 100
+                End If
+                If SeccionElementoVertical.S_Name IsNot Nothing AndAlso Array.IndexOf(SeccionElementoVertical.S_Name, Nombre.Text & " " & Etiqueta) >= 0 Then
+                    MsgBox("Ya existe la sección " & Nombre.Text & " " & Etiqueta, 48)
                     Exit Sub
                 End If
             End If
             ' Every section array grows together, so one index refers to the same section in all
             ' of them; the length of S9 sets the new index.
-            Dim index As Integer = UBound(SeccionElementoVertical.S9) + 1
+            index = UBound(SeccionElementoVertical.S9) + 1
             ReDim Preserve SeccionElementoVertical.S9(index), SeccionElementoVertical.S10(index), SeccionElementoVertical.S11(index), SeccionElementoVertical.S12(index), SeccionElementoVertical.S13(index), SeccionElementoVertical.S14(index), SeccionElementoVertical.S15(index), SeccionElementoVertical.S16(index), SeccionElementoVertical.S17(index), SeccionElementoVertical.S18(index), SeccionElementoVertical.S46(index), SeccionElementoVertical.S_Name(index) 'Nuevo Back 26/12/2021
             ' Static keeps a single Random across clicks on this form instead of making a new one
             ' on each click.
@@ -62,7 +69,10 @@ Public Class CrearSeccion
             End If
             Close()
         Catch ex As Exception
-
+            If index >= 0 AndAlso UBound(SeccionElementoVertical.S9) = index AndAlso SeccionElementoVertical.SeccionesCB2.Items.Count <= index Then
+                ReDim Preserve SeccionElementoVertical.S9(index - 1), SeccionElementoVertical.S10(index - 1), SeccionElementoVertical.S11(index - 1), SeccionElementoVertical.S12(index - 1), SeccionElementoVertical.S13(index - 1), SeccionElementoVertical.S14(index - 1), SeccionElementoVertical.S15(index - 1), SeccionElementoVertical.S16(index - 1), SeccionElementoVertical.S17(index - 1), SeccionElementoVertical.S18(index - 1), SeccionElementoVertical.S46(index - 1), SeccionElementoVertical.S_Name(index - 1)
+            End If
+            MsgBox(ex.Message, 16)
         End Try
     End Sub
 
