@@ -111,9 +111,9 @@ Public Class DIMateriales
         Try
             SteelStrainChart.ChartAreas("ChartArea1").AxisY.Minimum = 0
             SteelStrainChart.ChartAreas("ChartArea1").AxisX.Minimum = 0
-            ' Axis limits come from fu of bars ≤ #2 and εsr of bars > #2. The Y interval below
-            ' uses fu of bars > #2.
-            SteelStrainChart.ChartAreas("ChartArea1").AxisY.Maximum = Convert.ToDouble(T5A_2.Value) * 1.1
+            ' Axis limits come from the larger fu of both bar groups and εsr of bars > #2. The Y
+            ' interval below uses fu of bars > #2.
+            SteelStrainChart.ChartAreas("ChartArea1").AxisY.Maximum = Convert.ToDouble(Math.Max(T5A.Value, T5A_2.Value)) * 1.1
             SteelStrainChart.ChartAreas("ChartArea1").AxisX.Maximum = Convert.ToDouble(T9.Value) + 0.001
             SteelStrainChart.Series("Elastic").Points.Clear()
             SteelStrainChart.Series("Plastic").Points.Clear()
@@ -398,20 +398,22 @@ Public Class DIMateriales
     End Sub
 
     Private Sub AñadirZC_Click(sender As Object, e As EventArgs) Handles AñadirZC.Click
+        Dim NuevaZona As Object = Nothing
         ZonasConfinadasCB.Items.Clear()
         For u = 0 To UBound(ZonasConfinadas, 1)
             ' Fills the first unnamed row. If all rows are named, nothing is added and the list is
             ' rebuilt unchanged. Column 9 stays unset until BuildMander runs.
             If ZonasConfinadas(u, 0) = Nothing Then
                 ZonasConfinadas(u, 0) = LANG_M(292, 4) & ZonaActual
+                NuevaZona = ZonasConfinadas(u, 0)
                 ZonasConfinadas(u, 1) = True
-                ZonasConfinadas(u, 2) = 0.3 * IDUnitsConv(9) 'BaseE
-                ZonasConfinadas(u, 3) = 0.5 * IDUnitsConv(9) 'AlturaE
-                ZonasConfinadas(u, 4) = 0.15 * IDUnitsConv(9) 'Sv
+                ZonasConfinadas(u, 2) = 0.3 'BaseE
+                ZonasConfinadas(u, 3) = 0.5 'AlturaE
+                ZonasConfinadas(u, 4) = 0.15 'Sv
                 ZonasConfinadas(u, 5) = 3 'Gx
                 ZonasConfinadas(u, 6) = 1 'Gy
-                ZonasConfinadas(u, 7) = 0.71 * IDUnitsConv(1) 'AreaE
-                ZonasConfinadas(u, 8) = 0.71 * IDUnitsConv(1) 'AreaG
+                ZonasConfinadas(u, 7) = 0.71 'AreaE
+                ZonasConfinadas(u, 8) = 0.71 'AreaG
                 ZonasConfinadas(u, 10) = 0.015 'Cuantia
                 ZonasConfinadas(u, 11) = False 'Espirales
                 ' This method only increments the counter, so it does not reissue names of deleted
@@ -423,7 +425,11 @@ Public Class DIMateriales
         For u = 0 To UBound(ZonasConfinadas, 1)
             If ZonasConfinadas(u, 0) <> Nothing Then ZonasConfinadasCB.Items.Add(ZonasConfinadas(u, 0))
         Next
-        ZonasConfinadasCB.SelectedIndex = ZonasConfinadasCB.Items.Count - 1
+        If NuevaZona IsNot Nothing Then
+            ZonasConfinadasCB.SelectedIndex = ZonasConfinadasCB.Items.IndexOf(NuevaZona)
+        Else
+            ZonasConfinadasCB.SelectedIndex = ZonasConfinadasCB.Items.Count - 1
+        End If
     End Sub
 
     Private Sub EliminarZC_Click(sender As Object, e As EventArgs) Handles EliminarZC.Click
