@@ -18,6 +18,7 @@ Partial Module DataRCB
             'salir si no hay texto en ribbon columna actual
             If FormularioPpal.RibbonColActual.TextBoxText = "" Then
 
+                DisableUndoCol = False
                 Exit Sub
 
             End If
@@ -229,7 +230,7 @@ Partial Module DataRCB
 
             ' Row 0 counts every available bar per storey. Row k counts bars of type k, so type
             ' numbers must not exceed MaxNumTipCol.
-            ReDim RefuerzoVertDisponible(MaxNumTipCol, UBound(Vector7))
+            ReDim RefuerzoVertDisponible(If(TipologiasMuro.Count > 0, Math.Max(MaxNumTipCol, CInt(TipologiasMuro(TipologiasMuro.Count - 1))), MaxNumTipCol), UBound(Vector7))
 
             Dim TipNiveles() As String = Split(Av_Vertical(8, ColumnIndex), ",")
             Vector10 = Split(Av_Vertical(16, ColumnIndex), "-")
@@ -433,6 +434,7 @@ Partial Module DataRCB
             FormularioPpal.ColumnStatusLabel.Text = "Listo"
             FormularioPpal.Cursor = Cursors.Arrow
 
+            FillingColData = False
             DisableUndoCol = False
 
         End Try
