@@ -73,6 +73,7 @@ Partial Module DataRCB
                             Av_Vertical(8 + 6, i) = Av_Vertical(8 + 6, i) & "Personalizada" & "-"
                         End If
 
+                        Dim RinfoFound As Boolean = False
                         For m As Integer = 0 To UBound(Rinfo)
                             ' Matches on the element's row-3 identifier and the section; only the
                             ' first matching row is used.
@@ -104,9 +105,15 @@ Partial Module DataRCB
                                     Av_Vertical(8 + 10, i) = Av_Vertical(8 + 10, i) & "-"
                                 End If
 
+                                RinfoFound = True
                                 Exit For
                             End If
                         Next
+                        If Not RinfoFound Then
+                            For r As Integer = 8 + 7 To 8 + 10
+                                Av_Vertical(r, i) = Av_Vertical(r, i) & "-"
+                            Next
+                        End If
                         Av_Vertical(8 + 11, i) = Av_Vertical(8 + 11, i) & "-"
                         Av_Vertical(8 + 12, i) = Av_Vertical(8 + 12, i) & "-"
                         Av_Vertical(8 + 13, i) = Av_Vertical(8 + 13, i) & "-"
@@ -229,7 +236,7 @@ Partial Module DataRCB
 
                 ReDim Av_Vertical(0, 0)
 
-                Av_Vertical = UndoCol(CurrentUndo_Col)
+                Av_Vertical = DirectCast(UndoCol(CurrentUndo_Col), Array).Clone()
 
                 FillColumnas()
                 SelectColumn(False)
@@ -254,7 +261,7 @@ Partial Module DataRCB
 
                 CurrentUndo_Col = CurrentUndo_Col + 1
 
-                Av_Vertical = UndoCol(CurrentUndo_Col)
+                Av_Vertical = DirectCast(UndoCol(CurrentUndo_Col), Array).Clone()
 
                 ' Stops the next undo from taking another snapshot, which would trim the entries
                 ' above this position.
