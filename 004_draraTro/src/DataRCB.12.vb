@@ -308,6 +308,7 @@ EndLoop:
             End If
             GetColSteel = Area
         Catch ex As Exception
+            FormularioPpal.Consola.AppendText("Error al calcular el acero de la columna " & ex.Message & vbCrLf)
             'cuando el refuerzo buscado no se ha dispuesto en la geometría se asigna el valor 0.1
             If Area = 0 Then
                 ' After an exception the partial sum is returned, or 0.1 if it is still zero.
@@ -408,6 +409,7 @@ EndLoop:
             GetWallEndSteel = Area
         Catch ex As Exception
             ' Area is set only after both loops, so any exception returns 0, with no 0.1 floor.
+            FormularioPpal.Consola.AppendText("Error al calcular el acero de extremo del muro " & ex.Message & vbCrLf)
             GetWallEndSteel = Area
         End Try
     End Function
