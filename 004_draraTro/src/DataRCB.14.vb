@@ -404,9 +404,9 @@ Partial Module DataRCB
                     reinparray(3) = nd(0) / 200
                     reinparray(4) = nd(1) / 200
                     ' Bar counts along each side are one per 22 cm of the section dimension, with
-                    ' a minimum of 2. They are not rounded here.
-                    reinparray(5) = nd(1) / 22
-                    reinparray(6) = nd(0) / 22
+                    ' a minimum of 2. They are rounded to whole bars here.
+                    reinparray(5) = Math.Round(nd(1) / 22)
+                    reinparray(6) = Math.Round(nd(0) / 22)
 
                     If reinparray(5) < 2 Then reinparray(5) = 2
                     If reinparray(6) < 2 Then reinparray(6) = 2
@@ -456,7 +456,7 @@ Partial Module DataRCB
             Z = 0
             ' Z advances once per triplet even when a type is skipped, so a skipped bar leaves an
             ' empty row.
-            If UBound(bmcolk1) > 0 Then I_DIAG.RDataGrid.RowCount = UBound(bmcolk1) + 1
+            If UBound(bmcolk1) > 0 Then I_DIAG.RDataGrid.RowCount = (UBound(bmcolk1) + 1) \ 3
 
             ' bmcolk1 holds triplets of x, y and bar type.
             For i = 0 To UBound(bmcolk1) Step 3
@@ -464,6 +464,11 @@ Partial Module DataRCB
                     Exit For
                 End If
 
+                ' A type beyond the section's type count aborts with a message.
+                If bmcolk1(i + 2) > UBound(lbardistance) Then
+                    MsgBox("El alzado no es consistente con la sección. La tipología " & bmcolk1(i + 2) & " no existe en la sección", MsgBoxStyle.Critical)
+                    Exit Sub
+                End If
                 If lbardistance(bmcolk1(i + 2)) <> 99 Then
                     If Av_Vertical(1, ColumnIndex) <> "" Then
                         ' Wall bar coordinates are moved by the storey offsets and by half the
@@ -475,11 +480,6 @@ Partial Module DataRCB
                         I_DIAG.RDataGrid.Rows(Z).Cells(1).Value = bmcolk1(i + 1)
                     End If
 
-                    ' A type beyond the section's type count aborts with a message.
-                    If bmcolk1(i + 2) > UBound(lbardistance) Then
-                        MsgBox("El alzado no es consistente con la sección. La tipología " & bmcolk1(i + 2) & " no existe en la sección", MsgBoxStyle.Critical)
-                        Exit Sub
-                    End If
                     I_DIAG.RDataGrid.Rows(Z).Cells(2).Value = Settings.DG.Rows(lbardistance(bmcolk1(i + 2))).Cells(2).Value
                 End If
                 Z = Z + 1
