@@ -578,11 +578,13 @@ Partial Module DataRCB
                 PuntosDiagrama.Points3DDG.RowCount = UBound(CoordY) + 1
 
                 For p = 0 To UBound(CoordY)
+                    Sec1 = 0
+                    Sec2 = 0
                     For k = 0 To UBound(wirecoordinate)
                         ' The segment's COORD value is multiplied by the distance from the
                         ' combined centroid to that segment's offset.
-                        Sec1 = COORD(k, p) * (Interaction_diagram_code.Ycentroid - wirecoordinate(k, 1))
-                        Sec2 = COORD(k, p) * (Interaction_diagram_code.Xcentroid - wirecoordinate(k, 0))
+                        Sec1 += COORD(k, p) * (Interaction_diagram_code.Ycentroid - wirecoordinate(k, 1))
+                        Sec2 += COORD(k, p) * (Interaction_diagram_code.Xcentroid - wirecoordinate(k, 0))
                     Next
                     PuntosDiagrama.Points3DDG.Rows(p).Cells(0).Value = CDbl(CoordZ(p)) + Sec1
                     PuntosDiagrama.Points3DDG.Rows(p).Cells(1).Value = CDbl(CoordXs(p)) + Sec2
