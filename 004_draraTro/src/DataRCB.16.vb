@@ -148,7 +148,7 @@ Partial Module DataRCB
                 Dim pos_nV2 As Double
                 ' -99 marks that no placed bar covers either elevation; it then passes the <= 1.59
                 ' test below.
-                Dim bar_diameter_top_nStart As Integer = -99
+                Dim bar_diameter_top_nStart As Double = -99
 
 
 
@@ -186,7 +186,7 @@ Partial Module DataRCB
                 'nxx: Cuantía minima horizontal y vertical (n: in plane ó out plane, xx: wh (cuantía minima horizontal) ó wv (cuantía minima vertical))____________________ 
                 Dim rho_w1 As Double
 
-                Dim rho_w1_c As Double  'rho_w1 calculada
+                Dim rho_w1_c As Double = 0  'rho_w1 calculada
                 ' The face with the larger force is taken as in-plane and the other as
                 ' out-of-plane; In_P and Out_P are swapped to match.
                 If Top_FirstFace(Rows) > Top_SecondFace(Rows) Then
