@@ -11,6 +11,7 @@ Partial Module DataRCB
             MsgBox("Nada para imprimir", vbExclamation, "Sin datos")
             Exit Sub
         End If
+        GroupDraw = Nothing
         If FormularioPpal.RibbonGrupoColActual.DropDownItems.Count > 0 Then
             GroupDraw = MsgBox("¿Desea dibujar el grupo de columnas?",
                         vbYesNoCancel,
