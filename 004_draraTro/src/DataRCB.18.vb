@@ -34,6 +34,9 @@ Partial Module DataRCB
                 End If
             End If
         Next
+        If MurosComprobados.Count = 0 Then
+            Return ArrayRetornoError
+        End If
         'Generación de arreglos con la información del  vector requerida para generar el poligono de la sección
         ReDim UMAP(3, MurosComprobados.Count - 1)
         ' Each wall takes four corners and four edges, plus two entries in each edge list and one
@@ -59,6 +62,9 @@ Partial Module DataRCB
                     Exit For
                 End If
             Next
+            If Cnt > UBound(Aux, 1) Then
+                ReDim CoordenadaEvaluada(0)
+            End If
             'Validación de coordenadas para generar el polígono
             If UBound(CoordenadaEvaluada, 1) <> 1 Then
                 ' The dimensions must split on "x" into exactly two parts, as in "30x120".
