@@ -41,6 +41,7 @@ Partial Module DataRCB
             FormularioPpal.Consola.AppendText(archivo & vbCrLf)
 
             Dim objReader As New System.IO.StreamReader(archivo)
+            objReader.Close()
             Dim B As Long = 1
             Dim I As Integer = 1
             Dim J As Integer = 1
@@ -162,6 +163,13 @@ Partial Module DataRCB
                         If Not IsNumeric(ArrBuffer(0)) Then
                             Exit While
                         Else
+                            ' Mat was sized from SysVar(7) before reading, so the doubled size
+                            ' only applies to the next load; for example, 50 becomes 100.
+                            If I > SysVar(7) Then
+                                MsgBox("Demasiados materiales! En el archivo exiten más de " & SysVar(7) & " materiales. El vector de materiales se ha establecido en " & SysVar(7) * 2 & " materiales. Vuelva a cargar el archivo.", vbCritical)
+                                SysVar(7) = SysVar(7) * 2
+                                Exit Sub
+                            End If
                             For D = 0 To 3
                                 Mat(I, D) = ArrBuffer(D)
                             Next
@@ -176,14 +184,6 @@ Partial Module DataRCB
                             End If
 
                             I += 1
-
-                            ' Mat was sized from SysVar(7) before reading, so the doubled size
-                            ' only applies to the next load; for example, 50 becomes 100.
-                            If I > SysVar(7) Then
-                                MsgBox("Demasiados materiales! En el archivo exiten más de " & SysVar(7) & " materiales. El vector de materiales se ha establecido en " & SysVar(7) * 2 & " materiales. Vuelva a cargar el archivo.", vbCritical)
-                                SysVar(7) = SysVar(7) * 2
-                                Exit Sub
-                            End If
                         End If
                         K += 1
                     End While
@@ -202,6 +202,11 @@ Partial Module DataRCB
                         If Not IsNumeric(ArrBuffer(0)) Then
                             Exit While
                         Else
+                            If J > SysVar(7) Then
+                                MsgBox("Demasiadas secciones! En el archivo exiten más de " & SysVar(7) & " secciones. El vector de secciones se ha establecido en " & SysVar(7) * 2 & " secciones. Vuelva a cargar el archivo.", vbCritical)
+                                SysVar(7) = SysVar(7) * 2
+                                Exit Sub
+                            End If
                             For D = 0 To 4
                                 ' Short type names are expanded to the exact strings the area
                                 ' calculation compares against.
@@ -223,12 +228,6 @@ Partial Module DataRCB
 
                             J += 1
                             K += 1
-
-                            If J > SysVar(7) Then
-                                MsgBox("Demasiadas secciones! En el archivo exiten más de " & SysVar(7) & " secciones. El vector de secciones se ha establecido en " & SysVar(7) * 2 & " secciones. Vuelva a cargar el archivo.", vbCritical)
-                                SysVar(7) = SysVar(7) * 2
-                                Exit Sub
-                            End If
                         End If
 
                     End While
@@ -683,8 +682,8 @@ Partial Module DataRCB
                                 For D = 0 To ColMaxDim
                                     If D + ColNsCount = 22 Then Exit For
                                     ColResults(cont, D + ColNsCount) = ArrBuffer(D)
-                                    If ColResults(cont, D) = "--" Then
-                                        ColResults(cont, D) = "0"
+                                    If ColResults(cont, D + ColNsCount) = "--" Then
+                                        ColResults(cont, D + ColNsCount) = "0"
                                         ColNsCount = 1
                                         ColResults(cont, D + ColNsCount) = "0"
                                     End If
@@ -824,8 +823,8 @@ Partial Module DataRCB
                                 DisCol(I, 12) = ColResults(B, 20)
                                 DisCol(I, 13) = ColResults(B + 1, 15)
 
-                                PmMoment = (((PI / 4) * (((DisCol(I, 5) / 8) * 2.54) ^ 2)) * (DisCol(I, 10) + 2)) / DisCol(I, 9)
-                                MrmMoment = (((PI / 4) * (((DisCol(I, 5) / 8) * 2.54) ^ 2)) * (DisCol(I, 11) + 2)) / DisCol(I, 9)
+                                PmMoment = (((PI / 4) * (((DisCol(I, 5) / 8) * 2.54) ^ 2)) * (DisCol(I, 10) + 2)) / DisCol(I, 6)
+                                MrmMoment = (((PI / 4) * (((DisCol(I, 5) / 8) * 2.54) ^ 2)) * (DisCol(I, 11) + 2)) / DisCol(I, 6)
                             End If
                         End If
 
@@ -903,6 +902,7 @@ Partial Module DataRCB
                             Exit For
                         End If
                     Next
+                    If ColFoundState = False And DisCol(B, 16) <> vbNullString Then MissingColumns = True
                     ColFoundState = False
                     For J = 0 To UBound(dimwallevar, 2)
                         Dim NewSect As Boolean = False
@@ -928,8 +928,8 @@ Partial Module DataRCB
                             Exit For
                         End If
                     Next
-                    ' ColFoundState is reset before the dimwallevar search, so only that search
-                    ' decides MissingColumns.
+                    ' ColFoundState is reset before the dimwallevar search, so each search can
+                    ' set MissingColumns.
                     If ColFoundState = False And DisCol(B, 16) <> vbNullString Then MissingColumns = True
                 Next
 
