@@ -154,9 +154,10 @@ Partial Module DataRCB
             'exportar secciones
             XMLReaderAuto("CSheet5.1.txt", "Frame_x0020_Section_x0020_Property_x0020_Definitions_x0020_-_x0020_Concrete_x0020_Circle", IO.Path.GetFullPath(File1.FileName), tablas)
             SX1 = IO.File.ReadAllLines(SysVar(10) & "CSheet5.1.txt")
-            ' Section data comes from three tables here, and CSheetRange(5) adds up their
-            ' last-line indexes onto the value it already holds. Files of 4, 6 and 1 lines add 3 +
+            ' Section data comes from three tables here, and CSheetRange(5) is cleared and then
+            ' adds up their last-line indexes. Files of 4, 6 and 1 lines add 3 +
             ' 5 + 0 = 8. A one-line or empty file adds nothing.
+            CSheetRange(5) = 0
             If UBound(SX1) > 0 Then CSheetRange(5) = CSheetRange(5) + UBound(SX1)
             XMLReaderAuto("CSheet5.2.txt", "Frame_x0020_Section_x0020_Property_x0020_Definitions_x0020_-_x0020_Concrete_x0020_Rectangular", IO.Path.GetFullPath(File1.FileName), tablas)
             SX1 = IO.File.ReadAllLines(SysVar(10) & "CSheet5.2.txt")
