@@ -41,6 +41,7 @@ Partial Module DataRCB
         ' For SAP22 the distinct element names in the design sheet decide which connectivity rows
         ' are kept. Their count also sizes the connectivity arrays.
         If SAP22 Then
+            Reporte.Dispose()
             Reporte = New StreamReader(SysVar(10) & "CSheet7.txt")
             Do While Reporte.Peek <> -1
                 rein = Reporte.ReadLine()
@@ -53,6 +54,7 @@ Partial Module DataRCB
             Loop
         End If
 
+        Reporte.Dispose()
         Reporte = New StreamReader(SysVar(10) & "CSheet4.txt")
 
         Do While Reporte.Peek <> -1
@@ -74,6 +76,7 @@ Partial Module DataRCB
             size = size + 1
         Loop
 
+        Reporte.Dispose()
         Reporte = New StreamReader(SysVar(10) & "CSheet2.txt")
         Do While Reporte.Peek <> -1
             rein = Reporte.ReadLine()
@@ -110,6 +113,7 @@ Partial Module DataRCB
                 ' custom shapes. size keeps counting across them, so every section gets its own
                 ' row.
                 If My.Computer.FileSystem.FileExists(SysVar(10) & "CSheet5.1.txt") Then
+                    Reporte.Dispose()
                     Reporte = New StreamReader(SysVar(10) & "CSheet5.1.txt")
 
                     Do While Reporte.Peek <> -1
@@ -155,6 +159,7 @@ Partial Module DataRCB
                 End If
 
                 If My.Computer.FileSystem.FileExists(SysVar(10) & "CSheet5.2.txt") Then
+                    Reporte.Dispose()
                     Reporte = New StreamReader(SysVar(10) & "CSheet5.2.txt")
 
                     Do While Reporte.Peek <> -1
@@ -192,6 +197,7 @@ Partial Module DataRCB
                 End If
 
                 If My.Computer.FileSystem.FileExists(SysVar(10) & "CSheet5.3.txt") Then
+                    Reporte.Dispose()
                     Reporte = New StreamReader(SysVar(10) & "CSheet5.3.txt")
 
                     Do While Reporte.Peek <> -1
@@ -216,6 +222,7 @@ Partial Module DataRCB
                     Loop
                 End If
             ElseIf SAP22 Then
+                Reporte.Dispose()
                 Reporte = New StreamReader(SysVar(10) & "CSheet5.txt")
                 Do While Reporte.Peek <> -1
                     rein = Reporte.ReadLine()
@@ -249,6 +256,7 @@ Partial Module DataRCB
                 Loop
             Else
 
+                Reporte.Dispose()
                 Reporte = New StreamReader(SysVar(10) & "CSheet5.txt")
 
                 Do While Reporte.Peek <> -1
@@ -303,6 +311,7 @@ Partial Module DataRCB
                 ReDim DesignForcesNames(columneselea.Count + 1, 3)
             End If
 
+            Reporte.Dispose()
             Reporte = New StreamReader(SysVar(10) & "CSheet3.txt")
 
             Do While Reporte.Peek <> -1
@@ -340,6 +349,7 @@ Partial Module DataRCB
                     If InStr(wordswall(3), "; ") = 0 Then
                         If InStr(wordswall(3), ";") = 0 Then
                             MsgBox("El reporte debe tener los nodos de las columnas separados por '; '. Revise el reporte", vbExclamation)
+                            Reporte.Dispose()
                             Exit Sub
                         Else
                             Dim valcables() As String = Split(wordswall(3), ";")
@@ -347,6 +357,7 @@ Partial Module DataRCB
                                 wordswall(3) = valcables(0) & "; " & valcables(1)
                             Else
                                 MsgBox("El reporte debe tener los nodos de las columnas separados por '; '. Revise el reporte", vbExclamation)
+                                Reporte.Dispose()
                                 Exit Sub
                             End If
                         End If
@@ -383,6 +394,7 @@ Partial Module DataRCB
 
             If CSheetRange(1) > 0 Then
 
+                Reporte.Dispose()
                 Reporte = New StreamReader(SysVar(10) & "CSheet1.txt")
 
                 Do While Reporte.Peek <> -1
@@ -417,18 +429,19 @@ Partial Module DataRCB
 
             size = 1
 
+            Reporte.Dispose()
             Reporte = New StreamReader(SysVar(10) & "CSheet7.txt")
 
             ' DiseñoEtabs fields are: 1 label, 2 story, 3 moment, 4 section name, 5 area, 6 rho, 7
             ' max rho, 8 unique name. Rows past the last data line stay empty.
             ReDim DiseñoEtabs(CSheetRange(7) + 2, 8)
+            ' The flag is declared before the loop, so the message appears only once, even when
+            ' several lines contain "Check".
+            Dim polin_check As Boolean = False
 
             Do While Reporte.Peek <> -1
                 rein = Reporte.ReadLine()
                 wordswall = Split(rein, vbTab)
-                ' The flag is declared inside the loop, so it is False on every line, and the
-                ' message appears once for each line that contains "Check".
-                Dim polin_check As Boolean = False
 
                 'Verificación de que el elemento está en reinforcement to be design
                 If InStr(rein, "Check") > 0 And polin_check = False Then
@@ -438,8 +451,10 @@ Partial Module DataRCB
 
                 If Etabs18 Then
 
-                    If Not IsNumeric(wordswall(9) / Unidades(2)) Then
+                    If Not IsNumeric(wordswall(9)) Then
                         MsgBox("Error al leer las columnas, verifique columna " & wordswall(1) & " piso " & wordswall(0))
+                        Reporte.Dispose()
+                        Exit Sub
                     End If
 
                     DiseñoEtabs(size, 1) = wordswall(1)
@@ -766,6 +781,7 @@ Partial Module DataRCB
                 size_A = 0
 
                 ' Lines are stored from index 1, and index 0 stays empty.
+                Reporte.Dispose()
                 Reporte = New StreamReader(SysVar(10) & "CSheet6.txt")
                 Do While Reporte.Peek <> -1
                     rein = Reporte.ReadLine()
@@ -924,6 +940,7 @@ Partial Module DataRCB
                 ' UBound is 0 with one name or with none, and both cases stop the import here.
                 If UBound(EtabsComboNames, 1) = 0 Then
                     MsgBox("No se encontraron combinaciones de carga para los elementos verticales!", MsgBoxStyle.Critical)
+                    Reporte.Dispose()
                     Exit Sub
                 Else
                     BeamsModule.BeamCombos = UBound(EtabsComboNames, 1) + 1
@@ -1199,6 +1216,7 @@ Partial Module DataRCB
                 ' A pier without bottom values stops the import.
                 If WallMain(2, i) = Nothing Then
                     MsgBox("Error al obtener las fuerzas de diseño de 'Piers'", MsgBoxStyle.Critical)
+                    Reporte.Dispose()
                     Exit Sub
                 End If
 
@@ -1210,14 +1228,14 @@ Partial Module DataRCB
             'Lectura del codigo
             rein_x = System.IO.File.ReadAllLines(SysVar(10) & "WSheet6.txt")
             ' This only warns.
-            If UBound(rein_x, 1) = 0 Then
+            If UBound(rein_x, 1) < 1 Then
                 MsgBox("Sin diseños de muro")
             End If
             Dim wall_polycheck As Boolean = False
             Dim wall_polycheck2 As Boolean = True
             Dim wall_polystring As String = Nothing
             ' Design rows come in pairs: a line and the one after it belong to the same pier.
-            For i = 0 To UBound(rein_x, 1) Step 2
+            For i = 0 To UBound(rein_x, 1) - 1 Step 2
                 Dim wordswall_12() As String = Split(rein_x(i), vbTab)
                 Dim wordswall_13() As String = Split(rein_x(i + 1), vbTab)
 
