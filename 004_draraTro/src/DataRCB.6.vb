@@ -236,6 +236,7 @@ Partial Module DataRCB
                         Else
                             Dim Res As MsgBoxResult = MsgBox("La columna " + CStr(links(0, Contador)) + " se encuentra repetida! Esto puede generar problemas en la información. ¿Desea continuar?", vbYesNo)
                             If Res = vbNo Then Exit Sub
+                            Continue For
                         End If
                         Contador = Contador + 1
                     Next
@@ -372,7 +373,7 @@ Partial Module DataRCB
                     Temp = Split(Hoja6(Linea), Chr(9))
                     Data = ArrangeIT(Temp)
                     Linea = Linea + 1
-                Loop Until State <> Data(2)
+                Loop Until Linea > UBound(Hoja6) OrElse UBound(Data) < 2 OrElse State <> Data(2)
                 'Obtener la primera columna
                 Linea = Linea - 2
                 Temp = Split(Hoja6(Linea), Chr(9))
@@ -494,9 +495,12 @@ Partial Module DataRCB
                         End If
                     Next
                     If Not isthere Then
-                        Diferencia = Diferencia + "Columna " & Data(1) & " Piso" & Data(0) & vbCrLf
+                        Diferencia = Diferencia + "Columna " & Temp(1) & " Piso" & Temp(0) & vbCrLf
                     End If
                 Loop While Linea < UBound(Hoja5)
+                If Not String.IsNullOrEmpty(Diferencia) Then
+                    MsgBox("Las siguientes columnas del archivo de diseño no se encontraron:" & vbCrLf & Diferencia, vbExclamation)
+                End If
 
             End If
             BuildSections()
