@@ -237,6 +237,14 @@ Partial Module DataRCB
                             Split1 = Split(contents(Temp1 + Temp2 + counterx), ",")
                             If Split1(0) = "" Then Exit For
                             If InStr(Split1(1), "CONC") > 0 Then
+                                ' When a concrete row finds the table full, SysVar(7) is doubled
+                                ' and the import stops; reloading sizes Mat and Sec with the new
+                                ' value.
+                                If indxs > SysVar(7) Then
+                                    MsgBox("Demasiados materiales! En el archivo exiten más de " & SysVar(7) & " materiales. El vector de materiales se ha establecido en " & SysVar(7) * 2 & " materiales. Vuelva a cargar el archivo.", vbCritical)
+                                    SysVar(7) = SysVar(7) * 2
+                                    Exit Sub
+                                End If
                                 Mat(indxs, 0) = CInt(Split1(0))
                                 Mat(indxs, 1) = Split1(2)
                                 ' f'c is read only when field 12 contains exactly one "C".
@@ -265,14 +273,6 @@ Partial Module DataRCB
                                 End If
                                 indxs += 1
                             End If
-                            ' The check runs for every row, not only concrete. When the count
-                            ' passes SysVar(7), SysVar(7) is doubled and the import stops;
-                            ' reloading sizes Mat and Sec with the new value.
-                            If indxs > SysVar(7) Then
-                                MsgBox("Demasiados materiales! En el archivo exiten más de " & SysVar(7) & " materiales. El vector de materiales se ha establecido en " & SysVar(7) * 2 & " materiales. Vuelva a cargar el archivo.", vbCritical)
-                                SysVar(7) = SysVar(7) * 2
-                                Exit Sub
-                            End If
                         Next
                     End If
 
@@ -295,6 +295,11 @@ Partial Module DataRCB
                             ' sections with a first dimension are kept. Rows are numbered from 1.
                             If Not IsNumeric(Split1(14)) Then GoTo nextstep
                             If Split1(14) = 0 Then GoTo nextstep
+                            If indxs > SysVar(7) Then
+                                MsgBox("Demasiadas secciones! En el archivo exiten más de " & SysVar(7) & " secciones. El vector de secciones se ha establecido en " & SysVar(7) * 2 & " secciones. Vuelva a cargar el archivo.", vbCritical)
+                                SysVar(7) = SysVar(7) * 2
+                                Exit Sub
+                            End If
                             Sec(indxs, 0) = indxs 'ID de la seccion
                             Dim obj As Object = Replace(Split1(0), " ", "")
                             ' A name that is a number, once spaces are removed, becomes the
@@ -335,11 +340,6 @@ Partial Module DataRCB
                                 Sec(indxs, 7) = 1
                             End If
                             indxs = indxs + 1
-                            If indxs > SysVar(7) Then
-                                MsgBox("Demasiadas secciones! En el archivo exiten más de " & SysVar(7) & " secciones. El vector de secciones se ha establecido en " & SysVar(7) * 2 & " secciones. Vuelva a cargar el archivo.", vbCritical)
-                                SysVar(7) = SysVar(7) * 2
-                                Exit Sub
-                            End If
 nextstep:
                         Next
                         If SecID <> Nothing Then MsgBox("Las siguientes secciones no tienen ID identificable, por favor cambie el ID a números enteros consecutivos " & vbCrLf & SecID, vbCritical)
@@ -563,7 +563,7 @@ nextstep:
                         Split1 = Split(contents(Temp1), " ")
                         Split2 = ArrangeIT(Split1)
                         ' Token 10 and token 12 of the header carry the force and length units.
-                        If Split2(10) <> "kN" And Split2(12) <> "m" Then
+                        If Split2(10) <> "kN" Or Split2(12) <> "m" Then
                             MsgBox("Error en las unidades. Debe seleccionar kN y m", MsgBoxStyle.Critical)
                             Exit Sub
                         End If
@@ -658,7 +658,7 @@ nextstep:
                     If InStr(contents(Temp1), "WALL ELEMENT FORCES") > 0 Then
                         Split1 = Split(contents(Temp1), " ")
                         Split2 = ArrangeIT(Split1)
-                        If Split2(8) <> "kN" And Split2(10) <> "m" Then
+                        If Split2(8) <> "kN" Or Split2(10) <> "m" Then
                             MsgBox("Error en las unidades. Debe seleccionar kN y m", MsgBoxStyle.Critical)
                             Exit Sub
                         End If
@@ -690,12 +690,17 @@ nextstep:
                                 ' An 11-token line starts a new wall and is matched by storey
                                 ' label and "W_" plus ID. An 8-token line continues the wall found
                                 ' last.
+                                Walls_Fuerzas_Index = 0
                                 For Temp21 = 1 To UBound(WallMain, 2)
                                     If Root(1) = WallMain(1, Temp21) And "W_" & Root(0) = WallMain(0, Temp21) Then
                                         Walls_Fuerzas_Index = Temp21
                                         Exit For
                                     End If
                                 Next
+                                If Walls_Fuerzas_Index = 0 Then
+                                    MsgBox("Error al obtener las fuerzas de diseño de 'Wall ID' W_" & Root(0) & " " & Root(1), MsgBoxStyle.Critical)
+                                    Exit Sub
+                                End If
                                 ' Forces are divided by 10 without rounding, and the axial term
                                 ' changes sign, as for beams.
                                 WallMain(5, Walls_Fuerzas_Index) = WallMain(5, Walls_Fuerzas_Index) & Root(5) / -10 & ","
