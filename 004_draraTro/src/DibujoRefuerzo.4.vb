@@ -10,6 +10,7 @@ Partial Module DibujoRefuerzo
         ' Register must come before the first AutoCAD call and Revoke after the last, so keep them
         ' paired.
         OleMessageFilter.Register()
+        Try
 
         Dim tx As AcadMText
 
@@ -85,6 +86,9 @@ Partial Module DibujoRefuerzo
         End If
 
         not0 = Settings.NotacionDeEstriboTB.Text & Settings.NotacionDiamTB.Text & NotacionRefuerzo(FormularioPpal.TRANSDATAGRID.Rows(FormularioPpal.TRANSDATAGRID.RowCount - 1).Cells(7).Value)
+        If Settings.DiametroEstriboCB.Checked = False Then
+            not0 = ""
+        End If
 
         'dibuja el primer texto de estribos
         tx = Acadapp.ActiveDocument.ModelSpace.AddMText(ins, h, cantidad & not0 & n & separacion1 & numero)
@@ -215,7 +219,9 @@ Partial Module DibujoRefuerzo
             j = j + 1
         Next
 
+        Finally
         OleMessageFilter.Revoke()
+        End Try
     End Sub
 
     'dibuaj las convenciones de refuerzo
