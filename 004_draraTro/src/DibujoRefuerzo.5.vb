@@ -6,8 +6,9 @@ Partial Module DibujoRefuerzo
 
     ''''''''''''Ajustes
     Public Sub Ajustes(Mode As String, celda As Integer, convencion As String, ubicacion As Integer, DataGridSender As Object, GeomGridSender As Object)
-        ' This is paired with Revoke at the end of the procedure.
+        ' This is paired with Revoke at the end of the procedure, or in fallo on a run-time error.
         OleMessageFilter.Register()
+        On Error GoTo fallo
         Dim A, i, j, k, h, l, ll As Integer
         ' Column 1 holds the run's first row, 2 its last row, 3 and 4 the Cells(1) labels of those
         ' rows, and 5 and 6 their floor numbers. Index 0 of both dimensions is unused, so more
@@ -100,6 +101,7 @@ IniciaRecorrido:
             ReDim Tausar(0)
             ReDim barras(0)
             ReDim Cantidad(0)
+            LongitudDiferencia = 0
             If Mode = "impar" Then
                 If Contador(i, 5) Mod 2 = 0 Then
                     If Contador(i, 3) = "Inferior" Then
@@ -233,6 +235,7 @@ IniciaRecorrido:
             PuntoDimetiqini(0) = RebarStartPoint(0) + 0.25
 
             e = Contador(i, 5)
+            PisoFinal2 = Contador(i, 6)
             ' h indexes the bar being drawn. It is 0 for a single-entry run, so the end step then
             ' uses barras(0).
             h = 1
@@ -241,14 +244,14 @@ IniciaRecorrido:
             End If
             For A = 1 To UBound(barras)
                 LongitudDiferencia = 0
-                ' PisoFinal2 still holds the last floor of the previous run here.
+                IteraDif = 0
+                ' PisoFinal2 holds the last floor of this run, set above.
                 If e <> PisoFinal2 And Cantidad(A) - Cantidad(A + 1) > 0 Then
                     ' This scans four rows around floor e, each against the row above. With 10
                     ' rows and e = 2, it checks rows 6 down to 3.
                     For l = -2 * e + DataGridSender.RowCount To -2 * e + DataGridSender.RowCount - 3 Step -1
-                        ' Once set, this handler covers the rest of the procedure. Any later
-                        ' run-time error also jumps to L1 and skips the rest of that lap's hook
-                        ' work.
+                        ' While this scan runs, a run-time error jumps to L1 and skips the rest
+                        ' of that lap's hook work.
                         On Error GoTo L1
                         If DataGridSender.Rows(l).Cells(celda).Value <> DataGridSender.Rows(l - 1).Cells(celda).Value Then
                             LongitudDiferencia = DataGridSender.Rows(l).Cells(celda).Value - DataGridSender.Rows(l - 1).Cells(celda).Value
@@ -258,6 +261,7 @@ IniciaRecorrido:
                                 LongitudDiferencia = 0
                                 GoTo L1
                             ElseIf LongitudDiferencia < 0 Then
+                                LongitudDiferencia = 0
                                 GoTo L1
                             Else
                                 Exit For
@@ -265,6 +269,7 @@ IniciaRecorrido:
                         End If
                         IteraDif += +1
                     Next
+                    On Error GoTo fallo
                     ' Terminated bars alternate between 0.1 and 0.2 left of the main bar.
                     If A <> 1 And A Mod 2 = 0 Then
                         NuevoGancho(0) = LPNuevoGancho(0) - 0.2
@@ -290,8 +295,7 @@ IniciaRecorrido:
                     ' 0.30 gives 2.07, which rounds to 2.1, so the start moves down 0.03.
                     NuevoGancho(1) += (NuevoGancho(3) - NuevoGancho(1) + NuevoGancho(4) - NuevoGancho(2) - Math.Round(NuevoGancho(3) - NuevoGancho(1) + NuevoGancho(4) - NuevoGancho(2), 1))
                     ' If rounding pushed the start above the hook top, the bar restarts from the
-                    ' first bar's start, 0.1 further left. AjusteContinuo is never cleared
-                    ' afterwards.
+                    ' first bar's start, 0.1 further left. AjusteContinuo is cleared at L1.
                     If NuevoGancho(1) > NuevoGancho(3) Then
                         FormularioPpal.Consola.AppendText("No fue posible rematar correctamente el ajuste en la columna " & FormularioPpal.ColumnsCB.Text & vbNewLine)
                         If Contador(i, 3) = "Inferior" Then
@@ -328,9 +332,11 @@ IniciaRecorrido:
                     PuntoDimetiqini(0) = RebarStartPoint(0) + 0.3
                 End If
 L1:
-                ' After that fallback, every later lap drops the bar reduction and starts one lap
-                ' below the current end.
-                If AjusteContinuo = True Then LongitudDiferencia = 0 : LPNuevoGancho(1) = PuntoDimfin(1) - Tausar(1)
+                On Error GoTo -1
+                On Error GoTo fallo
+                ' After that fallback, this lap drops the bar reduction and starts one lap below
+                ' the current end.
+                If AjusteContinuo = True Then LongitudDiferencia = 0 : LPNuevoGancho(1) = PuntoDimfin(1) - Tausar(1) : AjusteContinuo = False
                 DimAcotaTraslape = Acadapp.ActiveDocument.ModelSpace.AddDimAligned(LPNuevoGancho, PuntoDimfin, OffsetCoordenadas)
                 DimAcotaTraslape.StyleName = InternalDimstyle
                 DimAcotaTraslape.ScaleFactor = EscalaGeneral
@@ -374,7 +380,7 @@ L1:
                 h += 1
                 If Mode = "todos" Then e += 1 Else e += 2
             Next
-            ' These are read by the next run's hook check and by the end step below.
+            ' The end step below reads these.
             PisoFinal2 = Contador(i, 6)
             AlturaFinal = alturaAcumulada(PisoFinal2)
             If Contador(i, 4) = "Superior" Then
@@ -461,6 +467,12 @@ L1:
             End If
         Next
         OleMessageFilter.Revoke()
+        Exit Sub
+
+fallo:
+        Dim errorDibujo As Exception = Err.GetException()
+        OleMessageFilter.Revoke()
+        Throw errorDibujo
     End Sub
 
 End Module
