@@ -16,8 +16,9 @@ Partial Module DibujoRefuerzo
     ''' <param name="celda">Columna de datagrid a trabajar</param>
     Public Sub AlzadoRefuerzo(ByVal Mode As String, ByVal celda As Integer, ByVal convencion As String, ByVal ubicacion As Integer, DataGridSender As Object, GeomGridSender As Object)
         Dim indiceBarra As Integer
-        ' Every exit path jumps to salir, so Register is always paired with Revoke.
+        ' Every exit path jumps to salir, or to fallo on a run-time error, so Register is always paired with Revoke.
         OleMessageFilter.Register()
+        On Error GoTo fallo
 
         Dim LinePoints(5) As Double
         Dim maxpiso, demasiadarriba As Integer
@@ -118,7 +119,7 @@ otros:
         End If
 
         If ubicacion = 1 And Mode = "par" Then
-            LinePoints(5) = LinePoints(5) - alturas(2) / 2 + alturasV(1)
+            LinePoints(5) = LinePoints(5) - alturas(2) / 2 + Tausar(1) / 2
         End If
         If ubicacion = 1 And Mode <> "par" Then
             LinePoints(5) = RebarStartPoint(1) + Settings.EntreS.Text + Settings.AnclajeF.Text + Tausar(1)
@@ -196,6 +197,7 @@ otros:
         indiceBarra = 1
         For i = 1 To UBound(barras)
             AlturaRow = 0
+            demasiadarriba = 0
             ' Cantidad(i + 1) is read even for the last bar, so Cantidad needs an index one past
             ' UBound(barras). The block runs only when fewer bars continue to the next level.
             If maxpiso <> PisoFinal2 And Cantidad(i) - Cantidad(i + 1) > 0 Then
@@ -205,8 +207,8 @@ otros:
                 Dim g As Integer
                 'Detecta en cuál renglón esta el último fierro
                 For g = (-2 * maxpiso + DataGridSender.RowCount) To (-2 * maxpiso + DataGridSender.RowCount) - 3 Step -1
-                    ' Once set, a run-time error anywhere later in the procedure resumes at no:,
-                    ' including an out-of-range row index in this scan.
+                    ' While this scan runs, a run-time error resumes at no:, including an
+                    ' out-of-range row index.
                     On Error GoTo no
                     If DataGridSender.Rows(g).Cells(celda).Value <> DataGridSender.Rows(g - 1).Cells(celda).Value Then
                         AlturaRow = DataGridSender.Rows(g).Cells(celda).Value - DataGridSender.Rows(g - 1).Cells(celda).Value
@@ -217,8 +219,9 @@ otros:
                             GoTo no
                         End If
                         ' A negative difference means bars are added rather than dropped, so no
-                        ' hooked bar is drawn.
+                        ' hooked bar is drawn and none are taken from the lap bar.
                         If AlturaRow < 0 Then
+                            AlturaRow = 0
                             GoTo no
                         End If
                         Exit For
@@ -226,6 +229,7 @@ otros:
 
                     demasiadarriba = demasiadarriba + 1
                 Next
+                On Error GoTo fallo
 
                 ' Even and odd cut-off bars sit at different offsets so neighbouring labels do not
                 ' overlap.
@@ -297,6 +301,8 @@ otros:
             End If
 
 no:
+            On Error GoTo -1
+            On Error GoTo fallo
             Acota = ACADAPP.ActiveDocument.ModelSpace.AddDimAligned(OriginDimPoint, targetdimpoint, DimTextPoint)
             Acota.StyleName = InternalDimstyle
             Acota.ScaleFactor = EscalaGeneral
@@ -465,6 +471,12 @@ no:
 
 salir:
         OleMessageFilter.Revoke()
+        Exit Sub
+
+fallo:
+        Dim errorDibujo As Exception = Err.GetException()
+        OleMessageFilter.Revoke()
+        Throw errorDibujo
 
     End Sub
 
