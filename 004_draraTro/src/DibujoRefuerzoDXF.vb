@@ -131,8 +131,8 @@ Module DibujoRefuerzoDXF
 
 
         If ubicacion = 1 And Mode = "par" Then
-            ' Gives EntreS + AnclajeF + alturas(1) + 2*alturasV(1) + Tausar(1)/2 above the start.
-            pos(5) = pos(5) - alturas(2) / 2 + alturasV(1)
+            ' Gives EntreS + AnclajeF + alturas(1) + alturasV(1) + Tausar(1) above the start.
+            pos(5) = pos(5) - alturas(2) / 2 + Tausar(1) / 2
         End If
 
         If ubicacion = 1 And Mode <> "par" Then
@@ -229,14 +229,13 @@ Module DibujoRefuerzoDXF
             ' Extra bars are looked for only below the final level and only where the count drops
             ' to the next bar. Cantidad must hold an entry at x+1.
             If d <> PisoFinal2 And Cantidad(x) - Cantidad(x + 1) > 0 Then
-                ' countermpty has no initializer, so VB keeps its value from earlier passes of the
-                ' For x loop rather than restarting at 0.
-                Dim countermpty As Integer
+                ' countermpty restarts at 0 on each pass of the For x loop.
+                Dim countermpty As Integer = 0
                 ' Scans four rows upward from row RowCount-2d, comparing each with the row above.
                 ' For example, RowCount 12 and d 2 scan rows 8, 7, 6 and 5.
                 For y = -2 * d + DataGridSender.RowCount To -2 * d + DataGridSender.RowCount - 3 Step -1
-                    ' Once set, this handler stays active for the rest of the procedure. Any later
-                    ' run-time error, such as row y-1 being -1, resumes at fin.
+                    ' This handler stays active until fin. A run-time error in the scan, such as
+                    ' row y-1 being -1, resumes at fin.
                     On Error GoTo fin
                     'If columna con valor diferente a cero
                     If DataGridSender.Rows(y).Cells(celda).Value <> DataGridSender.Rows(y - 1).Cells(celda).Value Then
@@ -245,9 +244,8 @@ Module DibujoRefuerzoDXF
 
                         If DataGridSender.Rows(y - 1).Cells(celda).Value = 0 Then sobran = 0 : GoTo fin
                         ' A rise in count skips the extra-bar drawing and reaches fin with sobran
-                        ' still negative. The lap label and weight below then subtract that
-                        ' negative value.
-                        If sobran < 0 Then GoTo fin
+                        ' reset to 0.
+                        If sobran < 0 Then sobran = 0 : GoTo fin
 
                         'SE ASUMIRA QUE SI ES COLUMNA CON VALOR CERO ES UN REMATE DE COLUMNA
                         Exit For
@@ -333,6 +331,8 @@ Module DibujoRefuerzoDXF
 
             End If
 fin:        'FIN OF FOR X **************************************************************************
+            On Error GoTo -1
+            On Error GoTo 0
 
             ' The last bar has no lap above it. It is drawn by the top-piece code after the loop.
             If x = UBound(barras) Then Exit For
@@ -1006,7 +1006,7 @@ fin:        'FIN OF FOR X ******************************************************
                 PesoRef(B(1) - A(1), barras(0), Cantidad(0), False, False)
 
                 G(1) = A(1) + (B(1) - A(1)) / 2 - 0.4
-                DxfEntities.AppendText(DXF.MtextROT(DXFid, textlayer, G(0) - Maintextheight, G(1), Maintextheight, MtextWidth, Cantidad(0) - sobran & NotaciondeDiam & NotacionRefuerzo(barras(0)) & Settings.NotacionLongitudTB.Text & Double.Parse(Math.Round(B(1) - A(1), 1)).ToString(Redondeo), TextStyle, 90))
+                DxfEntities.AppendText(DXF.MtextROT(DXFid, textlayer, G(0) - Maintextheight, G(1), Maintextheight, MtextWidth, Cantidad(0) & NotaciondeDiam & NotacionRefuerzo(barras(0)) & Settings.NotacionLongitudTB.Text & Double.Parse(Math.Round(B(1) - A(1), 1)).ToString(Redondeo), TextStyle, 90))
                 DXFid = DXFid + 1
                 DibujoConvencionDXF(G(0) - Maintextheight / 2, G(1) - Maintextheight, convencion)
 
@@ -1037,6 +1037,7 @@ fin:        'FIN OF FOR X ******************************************************
             G(0) = RebarStartPoint(0) + 0.25
 
             extremofinal = NumerosSobrantes(times, 5)
+            PisoFinal2 = NumerosSobrantes(times, 6)
 
 
             k = 1
@@ -1052,14 +1053,13 @@ fin:        'FIN OF FOR X ******************************************************
                     'SI NO ES PISO FINAL DEL GRID***********************************************************************************************
                     If extremofinal <> PisoFinal2 And Cantidad(i) - Cantidad(i + 1) > 0 Then
 
-                        ' Same as above: countermpty has no initializer, so it keeps counting
-                        ' across passes of both the For i and the For times loops.
-                        Dim countermpty As Integer
+                        ' Same as above: countermpty restarts at 0 on each pass of the For i loop.
+                        Dim countermpty As Integer = 0
                         'For sobrantes in different levels
                         For j = -2 * extremofinal + DataGridSender.RowCount To -2 * extremofinal + DataGridSender.RowCount - 3 Step -1
 
-                            ' This handler stays active for the rest of AjustesDXF. Any later
-                            ' run-time error jumps to fin inside the For i loop.
+                            ' This handler stays active until fin. A run-time error in the scan
+                            ' jumps to fin inside the For i loop.
                             On Error GoTo fin
                             'If columna con valor diferente a cero
                             If DataGridSender.Rows(j).Cells(celda).Value <> DataGridSender.Rows(j - 1).Cells(celda).Value Then
@@ -1067,7 +1067,7 @@ fin:        'FIN OF FOR X ******************************************************
                                 sobran = DataGridSender.Rows(j).Cells(celda).Value - DataGridSender.Rows(j - 1).Cells(celda).Value
 
                                 If DataGridSender.Rows(j - 1).Cells(celda).Value = 0 Then sobran = 0 : GoTo fin
-                                If sobran < 0 Then GoTo fin
+                                If sobran < 0 Then sobran = 0 : GoTo fin
 
                                 'SE ASUMIRÁ QUE SI ES COLUMNA CON VALOR CERO ES UN REMATE DE COLUMNA
                                 Exit For
@@ -1119,9 +1119,8 @@ fin:        'FIN OF FOR X ******************************************************
                             E(4) = E(4) - 0.1
                             G(1) = E(1)
                             A(1) = E(1)
-                            ' Bandera is never cleared inside this routine. Once set, every later
-                            ' pass through fin, in this and later runs, zeroes sobran and resets
-                            ' A(1).
+                            ' Bandera makes the next pass through fin zero sobran and reset A(1),
+                            ' and is cleared there.
                             Bandera = True
 
                         End If
@@ -1142,7 +1141,7 @@ fin:        'FIN OF FOR X ******************************************************
 
                         '* DXF para el texto del área peso
                         LongitudRef = E(3) - E(1) + E(4) - E(2)
-                        PesoRef(LongitudRef, barras(0), Cantidad(0), False, False)
+                        PesoRef(LongitudRef, barras(i), sobran, False, False)
 
                         If countermpty = 0 Then
                             G(1) = A(1) + 0.2
@@ -1167,10 +1166,13 @@ fin:        'FIN OF FOR X ******************************************************
 
                     End If
 fin:
+                    On Error GoTo -1
+                    On Error GoTo 0
 
                     If Bandera Then
                         sobran = 0
                         A(1) = B(1) - Tausar(1)
+                        Bandera = False
                     End If
 
                     If Settings.AcotarTraslaposCB.Checked = True Then
@@ -1210,7 +1212,7 @@ fin:
                     DxfEntities.AppendText(DXF.Line(DXFid, Reinforcementlayer, A(0), A(1), B(0), B(1)))
                     DXFid = DXFid + 1
 
-                    PesoRef(B(1) - A(1), barras(0), Cantidad(0), False, False)
+                    PesoRef(B(1) - A(1), barras(k), Cantidad(k) - sobran, False, False)
 
                     ' DXF para el mtextROT
                     G(1) = A(1) + (B(1) - A(1)) / 2 - 0.4
@@ -1242,9 +1244,8 @@ fin:
 
             'EXTREMOFINAL DE TRASLAPOS ANTERIOR
             PisoFinal2 = NumerosSobrantes(times, 6)
-            ' PisoFinal2 is assigned only here, after the For i loop above has already compared
-            ' extremofinal against it. That loop therefore sees the value from the previous run,
-            ' or from before this call.
+            ' PisoFinal2 is also set before the For i loop above, so that loop compares
+            ' extremofinal against this run's end level.
             AlturaFinal = alturaAcumulada(PisoFinal2)
 
             hatch = False
@@ -1524,7 +1525,7 @@ fin:
                 DxfEntities.AppendText(DXF.Text(DXFid, ScdryTextHeight, pos(0), pos(1), ScdryTextHeight, TextHeight & " E", 90, TextStyle))
                 DXFid = DXFid + 1
                 'draw a line for the DXF Custom column
-                DxfEntities.AppendText(DXF.Line(DXFid, ExternalDimStyle, puntoinicial(0) - Settings.EspacioCajasTB.Text * 2 / 5 - 0.06, 0.4 + Settings.AnclajeF.Text, puntoinicial(0) - Settings.EspacioCajasTB.Text * 2 / 5 + 0.06, 0.4 + Settings.AnclajeF.Text))
+                DxfEntities.AppendText(DXF.Line(DXFid, ExternalDimStyle, puntoinicial(0) - Settings.EspacioCajasTB.Text * 2 / 5 - 0.06, puntoinicial(1) + 0.4 + Settings.AnclajeF.Text, puntoinicial(0) - Settings.EspacioCajasTB.Text * 2 / 5 + 0.06, puntoinicial(1) + 0.4 + Settings.AnclajeF.Text))
                 DXFid = DXFid + 1
 
             ElseIf Settings.TextoEstribos90Cl.Checked = True Then
@@ -1774,7 +1775,7 @@ fin:
                 DxfBlocks.AppendText(DXF.DimensionBlock(DXFid, DXFBlockId, ALC, ALC1, ALC2, False, TextHeight & notacion & TextoNudo, ScdryTextHeight, True))
                 DXFid = DXFid + 14
 
-                DxfEntities.AppendText(DXF.DimensionV(DXFid, ReinfDimlayer, DXFBlockId, StirrupDimStyle, ALC, ALC1, ALC2, TextHeight & notacion & TextoSeparetionEstribo & IndicativoSeparacion & SeparacionEstribos, EscalaGeneral))
+                DxfEntities.AppendText(DXF.DimensionV(DXFid, ReinfDimlayer, DXFBlockId, StirrupDimStyle, ALC, ALC1, ALC2, TextHeight & notacion & TextoNudo, EscalaGeneral))
                 DXFid = DXFid + 1
                 DXFBlockId = DXFBlockId + 1
             Else
