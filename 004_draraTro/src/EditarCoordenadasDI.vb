@@ -59,6 +59,13 @@ Public Class EditarCoordenadasDI
 
     Public Sub Aceptar_Click(sender As Object, e As EventArgs) Handles Aceptar.Click
 
+        Dim oldSides = Column_Sides
+        Dim oldInfo = SidesInfo
+        Dim oldXLeftDown = XLeftDown
+        Dim oldYLeftDown = YLeftDown
+        Dim oldXUpRight = XUpRight
+        Dim oldYUpRight = YUpRight
+
         Try
 
             Dim xx1 As Double
@@ -134,6 +141,12 @@ Public Class EditarCoordenadasDI
             I_DIAG.Cpanel.Refresh()
 
         Catch ex As Exception
+            Column_Sides = oldSides
+            SidesInfo = oldInfo
+            XLeftDown = oldXLeftDown
+            YLeftDown = oldYLeftDown
+            XUpRight = oldXUpRight
+            YUpRight = oldYUpRight
             MsgBox(LANG_M(210, 4), MsgBoxStyle.Critical, LANG_M(211, 4))
             Exit Sub
         End Try
