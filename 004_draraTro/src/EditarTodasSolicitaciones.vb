@@ -55,7 +55,8 @@ siguiente: j = j + 1
                 End If
             Loop
 
-        Catch
+        Catch ex As Exception
+            Call MsgBox(ex.Message, vbExclamation)
         End Try
 
     End Sub
@@ -141,7 +142,8 @@ siguiente: j = j + 1
             SolicitacionesVertical.ComboCB_SelectedIndexChanged(Nothing, EventArgs.Empty)
             Me.Close()
 
-        Catch
+        Catch ex As Exception
+            Call MsgBox(ex.Message, vbExclamation)
         End Try
     End Sub
 
