@@ -34,10 +34,10 @@ Partial Public Class FormularioPpal
         Dim PenReforzado2Caras As New Pen(Color.Green, 2)
         Dim PenReforzado As New Pen(Color.Red, 2)
         ColumnLength = ColLenght()
-        If SettingStirrup Then Exit Sub
         Dim SeccionUnitaria() As Double
 
         Try
+            If SettingStirrup Then Exit Sub
             ' Vertical scale in pixels per length unit, leaving two 15 px margins at top and
             ' bottom. For example, a 660 px panel and a column length of 3 give (660 - 60) / 3 =
             ' 200 px per unit. Every y below adds the 30 px top offset.
@@ -168,8 +168,8 @@ Partial Public Class FormularioPpal
             PointsG(ii + 1) = New Point(AnchoGrafico, PointsG(0).Y)
 
             If My.Forms.Settings.FillDiagrams.Checked = True Then
-                e.Graphics.DrawPolygon(Pens.Black, PointsG)
                 e.Graphics.FillPolygon(BrochasReforzadas, PointsG)
+                e.Graphics.DrawPolygon(Pens.Black, PointsG)
             Else
                 e.Graphics.DrawPolygon(PenReforzado2Caras, PointsG)
             End If
@@ -190,6 +190,8 @@ Partial Public Class FormularioPpal
                 End Using
 
                 e.Graphics.FillRegion(Brushes.Red, newRegion)
+                newRegion.Dispose()
+                gp.Dispose()
             End If
 
             '___ Gráfico "Borde Superior"
@@ -242,13 +244,19 @@ Partial Public Class FormularioPpal
                 ' matches this panel.
                 If Av_Vertical(1, ColumnIndex) <> "" And PosVanosReforzados = Wall_T(ii, 1) Then
                     e.Graphics.DrawString(Math.Round(RefuerzoGrafico(1, i + 1) / Wall_T(ii, 0), 2) & "%", Font1, Brushes.Navy, AnchoGrafico - 2 - text1Len.Width, (VanosEsquemaColGP(ii).PathPoints(0).Y + VanosEsquemaColGP(ii).PathPoints(2).Y) / 2 + 7 + 1)
-                    e.Graphics.DrawString(Math.Round(RefuerzoGrafico(2, i + 2) / Wall_T(ii, 0), 2) & "%", Font1, Brushes.Navy, AnchoGrafico + LongitudMaximaReforzada * ReforzadoLen + 2, (VanosEsquemaColGP(ii).PathPoints(0).Y + VanosEsquemaColGP(ii).PathPoints(2).Y) / 2 + 7 + 1)
+                    e.Graphics.DrawString(Math.Round(RefuerzoGrafico(2, i + 1) / Wall_T(ii, 0), 2) & "%", Font1, Brushes.Navy, AnchoGrafico + LongitudMaximaReforzada * ReforzadoLen + 2, (VanosEsquemaColGP(ii).PathPoints(0).Y + VanosEsquemaColGP(ii).PathPoints(2).Y) / 2 + 7 + 1)
                 End If
                 ii += 1
             Next
 
         Catch ex As Exception
 
+        Finally
+            Linea.Dispose()
+            BrochasReforzadas.Dispose()
+            FuenteTexto.Dispose()
+            PenReforzado2Caras.Dispose()
+            PenReforzado.Dispose()
         End Try
 
     End Sub
