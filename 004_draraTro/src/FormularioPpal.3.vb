@@ -400,8 +400,8 @@ Partial Public Class FormularioPpal
 
 
             ' Later code reads CurrentCell.RowIndex. The first row is selected when no row is
-            ' current and there is more than one row.
-            If ColRefuerzoColocadoDG.CurrentRow Is Nothing And ColRefuerzoColocadoDG.RowCount > 1 Then
+            ' current and there is at least one row.
+            If ColRefuerzoColocadoDG.CurrentRow Is Nothing And ColRefuerzoColocadoDG.RowCount > 0 Then
                 ColRefuerzoColocadoDG.CurrentCell = ColRefuerzoColocadoDG.Rows(0).Cells(0)
             End If
             If EstribosColumnasDG.CurrentRow Is Nothing And EstribosColumnasDG.RowCount > 1 Then
@@ -520,7 +520,7 @@ Partial Public Class FormularioPpal
 
                                 End If
 
-                            ElseIf ColRefuerzoColocadoDG.Rows(j).Cells(3).Value >= ColRefuerzoColocadoDG.Rows(i).Cells(3).Value And ColRefuerzoColocadoDG.Rows(j).Cells(3).Value <= CDbl(ColRefuerzoColocadoDG.Rows(i).Cells(3).Value / IDUnitsConv(0)) + CDbl(ColRefuerzoColocadoDG.Rows(i).Cells(2).Value / IDUnitsConv(8)) - SiguienteXmonta And i = ColRefuerzoColocadoDG.CurrentCell.RowIndex Then
+                            ElseIf ColRefuerzoColocadoDG.Rows(j).Cells(3).Value >= ColRefuerzoColocadoDG.Rows(i).Cells(3).Value And CDbl(ColRefuerzoColocadoDG.Rows(j).Cells(3).Value / IDUnitsConv(0)) <= CDbl(ColRefuerzoColocadoDG.Rows(i).Cells(3).Value / IDUnitsConv(0)) + CDbl(ColRefuerzoColocadoDG.Rows(i).Cells(2).Value / IDUnitsConv(8)) - SiguienteXmonta And i = ColRefuerzoColocadoDG.CurrentCell.RowIndex Then
 
                                 'PREGUNTAR SI LAS OTRAS BARRAS SE TRASLAPAN CON LA BARRA ACTUAL
                                 RightSplice = Math.Round(CDbl(ColRefuerzoColocadoDG.Rows(i).Cells(3).Value / IDUnitsConv(0)) + CDbl(ColRefuerzoColocadoDG.Rows(i).Cells(2).Value / IDUnitsConv(8)) - CDbl(ColRefuerzoColocadoDG.Rows(j).Cells(3).Value / IDUnitsConv(0)), 2) - SiguienteXmonta
@@ -680,8 +680,11 @@ Partial Public Class FormularioPpal
                     End If
                 Else
                     Dim ColorBarra As New SolidBrush(Settings.BarColors(ColRefuerzoColocadoDG.Rows(i).Cells(1).Value))
+                    Lapiz_Vigas.Dispose()
                     Lapiz_Vigas = New Pen(ColorBarra, 2)
                     e.Graphics.DrawPath(Lapiz_Vigas, BarrasColumnas(UBound(BarrasColumnas)))
+                    Lapiz_Vigas.Dispose()
+                    ColorBarra.Dispose()
                 End If
                 'CONTROL DE LA POSICÓN DEL TEXTO(VERTICAL O VOLTEADO)
                 Dim TxtPos As Single = 15
@@ -753,7 +756,7 @@ Partial Public Class FormularioPpal
                         For e_min As Integer = 1 To EstribosColumnasDG.Rows(i).Cells(0).Value
                             ' Stirrup 1 is drawn at the bottom of the block and the rest evenly
                             ' upward.
-                            posRect = CSng(TamRect.Y - ((e_min - 1) * TamRect.Height) / (EstribosColumnasDG.Rows(i).Cells(0).Value - 1)) + TamRect.Height
+                            posRect = CSng(TamRect.Y - ((e_min - 1) * TamRect.Height) / Math.Max(CDbl(EstribosColumnasDG.Rows(i).Cells(0).Value) - 1, 1)) + TamRect.Height
                             e.Graphics.DrawLine(Lapiz_EstriboSel, TamRect.X, posRect, TamRect.X + TamRect.Width, posRect)
                             ' Cells(5) receives the end elevation: start + (count − 1) × spacing.
                             ' Example: 0.05 + 9 × 0.15 = 1.40.
@@ -801,7 +804,7 @@ Partial Public Class FormularioPpal
                         Ordenada_EstribosColUD.Value = CDbl(EstribosColumnasDG.Rows(EstribosColumnasDG.CurrentCell.RowIndex).Cells(4).Value)
                     Else
                         For e_min As Integer = 1 To EstribosColumnasDG.Rows(i).Cells(0).Value
-                            posRect = CSng(TamRect.Y - ((e_min - 1) * TamRect.Height) / (EstribosColumnasDG.Rows(i).Cells(0).Value - 1)) + TamRect.Height
+                            posRect = CSng(TamRect.Y - ((e_min - 1) * TamRect.Height) / Math.Max(CDbl(EstribosColumnasDG.Rows(i).Cells(0).Value) - 1, 1)) + TamRect.Height
                             e.Graphics.DrawLine(Pens.SeaGreen, TamRect.X, posRect, TamRect.X + TamRect.Width, posRect)
                             EstribosColumnasDG.Rows(i).Cells(5).Value = ((EstribosColumnasDG.Rows(i).Cells(4).Value / IDUnitsConv(0)) + ((EstribosColumnasDG.Rows(i).Cells(0).Value - 1) * EstribosColumnasDG.Rows(i).Cells(2).Value / IDUnitsConv(7))) * IDUnitsConv(0)
 
@@ -815,7 +818,7 @@ Partial Public Class FormularioPpal
                 ' With a format containing "000", one trailing zero is dropped: "0.150" becomes
                 ' "0.15".
                 If InStr(StrRounded, ".") > 0 And StrRounded.Last = "0" And InStr(Settings.Redondeo_EstriboTB.Text, "000") > 0 Then StrRounded = StrRounded.Remove(StrRounded.Length - 1)
-                Dim SizeC As SizeF = e.Graphics.MeasureString(EstribosColumnasDG.Rows(i).Cells(0).Value & Settings.DG.Rows(EstribosColumnasDG.Rows(i).Cells(1).Value).Cells(1).Value & "/" & StrRounded & NotacionUS_Draw, Font1)
+                Dim SizeC As SizeF = e.Graphics.MeasureString(EstribosColumnasDG.Rows(i).Cells(0).Value & Settings.NotacionDiamTB.Text & Settings.DG.Rows(EstribosColumnasDG.Rows(i).Cells(1).Value).Cells(1).Value & "/" & StrRounded & NotacionUS_Draw, Font1)
                 ' A white box behind the label keeps the stirrup lines from running through the
                 ' text.
                 e.Graphics.FillRectangle(Brushes.White, TamRect.X + (TamRect.Width - SizeC.Width) / 2, CSng(TamRect.Y + ((TamRect.Height - 20) / 2) + 10), SizeC.Width, 10)
