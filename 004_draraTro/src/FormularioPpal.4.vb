@@ -144,6 +144,7 @@ Partial Public Class FormularioPpal
                     Dim Rect As New Rectangle
                     Dim TextCoordinateX As Single
                     Dim TextCoordinateY As Single
+                    If Shape(k) IsNot Nothing Then Shape(k).Dispose()
                     Shape(k) = New GraphicsPath
                     PlantaTradicionalDatos(1) = Av_Vertical(31, k) : PlantaTradicionalDatos(2) = Av_Vertical(32, k)
                     ' Row k fields used: 11 shape type, 12 polygon coordinates, 14 section size,
@@ -186,6 +187,7 @@ Partial Public Class FormularioPpal
                         Loop While x <= 3
                         Shape(k).AddLines(ArrPointF)
                         Shape(k).AddLine(ArrPointF(3), ArrPointF(0))
+                        MatrizRotacion.Dispose()
                         TextCoordinateX = Rect.X + Rect.Width / 2
                         TextCoordinateY = Rect.Y + Rect.Height / 2
 
@@ -195,7 +197,7 @@ Partial Public Class FormularioPpal
                             TextCoordinateX = Rect.X - (flotante.Width + 2)
                         End If
                         If TextCoordinateY + flotante.Height > ColumnPlan.Height Then
-                            TextCoordinateY = Rect.Y - flotante.Width
+                            TextCoordinateY = Rect.Y - flotante.Height
                         End If
 
                     ElseIf Select1(0) = "Concrete Circle" Then               'Planta Circular
@@ -249,7 +251,7 @@ Partial Public Class FormularioPpal
                         ' One slot per pair plus a closing slot. For 8 values, CInt(4.5) rounds to
                         ' 4, giving slots 0 to 4: four vertices and the closing copy.
                         Dim puntos(CInt((UBound(Select2) - 1) / 2 + 1)) As Point
-                        For j = 1 To UBound(Select2) - 1 Step 2
+                        For j = 1 To UBound(Select2) Step 2
                             If CDbl(Select2(j)) < Xmin Then Xmin = CDbl(Select2(j))
                             If CDbl(Select2(j)) > Xmax Then Xmax = CDbl(Select2(j))
                             If CDbl(Select2(j - 1)) < Ymin Then Ymin = CDbl(Select2(j - 1))
@@ -297,7 +299,8 @@ Partial Public Class FormularioPpal
                     End If
 
                 Next
-                e.Dispose()
+                F.Dispose()
+                AxisPen.Dispose()
             End If
         Catch ex As Exception
         End Try
