@@ -127,6 +127,11 @@ Partial Public Class FormularioPpal
                         Exit For
                     End If
                 Next
+                ' A midpoint above the total height centres the group in the top row.
+                If i < 0 Then
+                    i = 0
+                    momento -= ColGeomDG.Rows(0).Cells(1).Value / IDUnitsConv(0)
+                End If
 
                 ' New bottom = row bottom + half the row height - half the group length. Example:
                 ' a row from 3.0 to 6.0 and 11 stirrups at 0.10 give a length of 1.0 and a bottom
@@ -146,6 +151,7 @@ Partial Public Class FormularioPpal
         End Try
     End Sub
     Public Sub Add_Floor_Click(sender As Object, e As EventArgs) Handles ToolStripAnadirPisoArriba.Click
+        Dim respaldo As Object() = Nothing
         Try
             Dim contador0 As Integer = ColGeomDG.CurrentCell.RowIndex
 
@@ -175,7 +181,7 @@ Partial Public Class FormularioPpal
             If NPisos = "0" Then Exit Sub
             ' NPisos stays a String and is converted to a number wherever it is used in
             ' arithmetic.
-            If Not IsNumeric(NPisos) Then Exit Sub
+            If Not IsNumeric(NPisos) OrElse CDbl(NPisos) < 1 OrElse CDbl(NPisos) <> Int(CDbl(NPisos)) Then Exit Sub
 
             Dim Av(13) As Integer
             Dim Av_ As String()
@@ -205,6 +211,10 @@ Partial Public Class FormularioPpal
             Dim NPisos_val As Integer = nnn
 
             Cambios_Col()
+            respaldo = New Object(53) {}
+            For p As Integer = 4 To 53
+                respaldo(p) = Av_Vertical(p, ColumnIndex)
+            Next
             ' From i = 9 onward NPisos_val stays at qqq, so properties 6 and 36 to 39 all use the
             ' row-level index, but only i = 9 inserts two entries per storey.
             For i = 0 To 13
@@ -214,7 +224,7 @@ Partial Public Class FormularioPpal
                 End If
                 ' Each property is written back as soon as it is rebuilt, so an exception later in
                 ' the loop leaves earlier properties extended and later ones not. The Catch
-                ' reports nothing.
+                ' puts the saved values back and reports the error.
                 Av_ = Split(Av_Vertical(Av(i), ColumnIndex), ",")
                 If NPisos_val < UBound(Av_) Then
                     ReDim Aux_arr((UBound(Av_) - NPisos_val) - 1)
@@ -335,9 +345,16 @@ Partial Public Class FormularioPpal
 
                 Av_Vertical(h, ColumnIndex) = dato
             Next
+            respaldo = Nothing
 
             SelectColumn(False)
         Catch ex As Exception
+            If respaldo IsNot Nothing Then
+                For p As Integer = 4 To 53
+                    Av_Vertical(p, ColumnIndex) = respaldo(p)
+                Next
+            End If
+            Consola.AppendText(ex.Message & vbNewLine)
         End Try
     End Sub
 
