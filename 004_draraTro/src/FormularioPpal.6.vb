@@ -34,21 +34,21 @@ Partial Public Class FormularioPpal
             Exit Sub
         End If
 
+        Dim temp1 As New Pen(Brushes.Black, 2)
+        Dim HatchBrush As New SolidBrush(Color.FromArgb(128, 0, 170, 20))
+        Dim Font As New Font("Microsoft Sans Serif", 7)
+        Dim penGreen As New Pen(Color.Green, 2)
+        Dim PenRed As New Pen(Color.Red, 2)
         Try
-            Dim temp1 As New Pen(Brushes.Black, 2)
             Dim BeamWidth As Double
             Dim BeamCountR As Integer = 0
             Dim MMTop() As Point
             Dim MMBot() As Point
             Dim Count As Integer = 1
-            Dim HatchBrush As New SolidBrush(Color.FromArgb(128, 0, 170, 20))
             Dim MaxRedMoment As Double
             Dim MaxGreenMoment As Double
             Dim MaxBottomMoment As Double
-            Dim Font As New Font("Microsoft Sans Serif", 7)
             Dim Mu_EN_Zoom As Double
-            Dim penGreen As New Pen(Color.Green, 2)
-            Dim PenRed As New Pen(Color.Red, 2)
 
             If RibbonVigaActual.TextBoxText = "" Then
                 Exit Sub
@@ -234,6 +234,8 @@ Partial Public Class FormularioPpal
                         myRegionTop.Exclude(newPathTop)
                     End Using
                     e.Graphics.FillRegion(Brushes.Red, myRegionTop)
+                    myRegionTop.Dispose()
+                    grTop.Dispose()
 
                     'region bot
                     Dim grBot As New System.Drawing.Drawing2D.GraphicsPath
@@ -246,6 +248,8 @@ Partial Public Class FormularioPpal
                         myRegionBot.Exclude(newPathBot)
                     End Using
                     e.Graphics.FillRegion(Brushes.Red, myRegionBot)
+                    myRegionBot.Dispose()
+                    grBot.Dispose()
 
                 End If
 
@@ -320,6 +324,12 @@ NoTouchyPlease:
 
         Catch ex As Exception
 
+        Finally
+            temp1.Dispose()
+            HatchBrush.Dispose()
+            Font.Dispose()
+            penGreen.Dispose()
+            PenRed.Dispose()
         End Try
 
     End Sub
