@@ -148,7 +148,17 @@ Partial Public Class FormularioPpal
             Next
 
             'Omitir el dibujo si no hay barras ni estribos predefinidos.
-            If RefuerzoColocadoDG.RowCount = 0 And EstribosVigasDG.RowCount = 0 Then Exit Try
+            If RefuerzoColocadoDG.RowCount = 0 And EstribosVigasDG.RowCount = 0 Then
+                DrawingRebar = False
+                myPen6.Dispose()
+                myPen.Dispose()
+                myPen2.Dispose()
+                myPen3.Dispose()
+                MyPen4.Dispose()
+                MyPen5.Dispose()
+                f.Dispose()
+                Exit Try
+            End If
 
             'Dibujar la antropometría de barras de la viga
             For i As Integer = 0 To RefuerzoColocadoDG.RowCount - 1
@@ -159,13 +169,13 @@ Partial Public Class FormularioPpal
                 If RefuerzoColocadoDG.Rows(i).Cells(4).Value = "90" Then
                     Yoff_j = My.Forms.Settings.DG.Rows(RefuerzoColocadoDG.Rows(i).Cells(1).Value).Cells(5).Value
                 ElseIf RefuerzoColocadoDG.Rows(i).Cells(4).Value = "180" Then
-                    Yoff_j = My.Forms.Settings.DG.Rows(RefuerzoColocadoDG.Rows(i).Cells(1).Value).Cells(5).Value
+                    Yoff_j = My.Forms.Settings.DG.Rows(RefuerzoColocadoDG.Rows(i).Cells(1).Value).Cells(7).Value
                 End If
 
                 If RefuerzoColocadoDG.Rows(i).Cells(5).Value = "90" Then
                     Yoff_j = Yoff_j + My.Forms.Settings.DG.Rows(RefuerzoColocadoDG.Rows(i).Cells(1).Value).Cells(5).Value
                 ElseIf RefuerzoColocadoDG.Rows(i).Cells(5).Value = "180" Then
-                    Yoff_j = Yoff_j + My.Forms.Settings.DG.Rows(RefuerzoColocadoDG.Rows(i).Cells(1).Value).Cells(5).Value
+                    Yoff_j = Yoff_j + My.Forms.Settings.DG.Rows(RefuerzoColocadoDG.Rows(i).Cells(1).Value).Cells(7).Value
                 End If
 
                 For j = 0 To RefuerzoColocadoDG.RowCount - 1
@@ -176,13 +186,13 @@ Partial Public Class FormularioPpal
                     If RefuerzoColocadoDG.Rows(j).Cells(4).Value = "90" Then
                         Xoff_i = My.Forms.Settings.DG.Rows(RefuerzoColocadoDG.Rows(j).Cells(1).Value).Cells(5).Value
                     ElseIf RefuerzoColocadoDG.Rows(j).Cells(4).Value = "180" Then
-                        Xoff_i = My.Forms.Settings.DG.Rows(RefuerzoColocadoDG.Rows(j).Cells(1).Value).Cells(5).Value
+                        Xoff_i = My.Forms.Settings.DG.Rows(RefuerzoColocadoDG.Rows(j).Cells(1).Value).Cells(7).Value
                     End If
 
                     If RefuerzoColocadoDG.Rows(j).Cells(5).Value = "90" Then
                         Xoff_i = Xoff_i + My.Forms.Settings.DG.Rows(RefuerzoColocadoDG.Rows(j).Cells(1).Value).Cells(5).Value
                     ElseIf RefuerzoColocadoDG.Rows(j).Cells(5).Value = "180" Then
-                        Xoff_i = Xoff_i + My.Forms.Settings.DG.Rows(RefuerzoColocadoDG.Rows(j).Cells(1).Value).Cells(5).Value
+                        Xoff_i = Xoff_i + My.Forms.Settings.DG.Rows(RefuerzoColocadoDG.Rows(j).Cells(1).Value).Cells(7).Value
                     End If
 
                     If j = i Then Continue For 'Saltarse la iteracion que sería la misma barra seleccionada.
@@ -499,7 +509,9 @@ Partial Public Class FormularioPpal
                     ' The colour comes from BarColors by bar index, so each bar size keeps its own
                     ' colour.
                     Dim PenColor As New SolidBrush(My.Forms.Settings.BarColors(RefuerzoColocadoDG.Rows(i).Cells(1).Value))
+                    myPen2.Dispose()
                     myPen2 = New Pen(PenColor, 2)
+                    PenColor.Dispose()
                     'Pintar la barra
                     'Si la barra es de refuerzo, pintar el path de refuerzo
                     If RefuerzoColocadoDG.Rows(i).Cells(9).Value = 0 Then
@@ -599,7 +611,7 @@ Partial Public Class FormularioPpal
                     'Dibujar las líneas de anchura de los estribos
                     Dim RamasDisplay As Pen
                     RamasDisplay = New Pen(Brushes.Firebrick, 2)
-                    ' For the selected zone, only the Borde branch draws legs and writes cell 7.
+                    ' For the selected zone, both branches draw legs, write cell 7 and set the menu checks.
                     For j As Integer = 1 To EstribosVigasDG.Rows(i).Cells(0).Value
                         If EstribosVigasDG.Rows(i).Cells(6).Value = "Borde" Then
                             e.Graphics.DrawLine(RamasDisplay, CSng(AreaEstribos.X + (((j - 1) * AreaEstribos.Width) / (EstribosVigasDG.Rows(i).Cells(0).Value - 1))), AreaEstribos.Y + 2, CSng(AreaEstribos.X + (((j - 1) * AreaEstribos.Width) / (EstribosVigasDG.Rows(i).Cells(0).Value - 1))), AreaEstribos.Y + AreaEstribos.Height - 1)
@@ -607,8 +619,15 @@ Partial Public Class FormularioPpal
                             EstribosVigasDG.Rows(i).Cells(7).Value = EstribosVigasDG.Rows(i).Cells(5).Value + (((EstribosVigasDG.Rows(i).Cells(0).Value - 1) * EstribosVigasDG.Rows(i).Cells(2).Value) / (IDUnitsConv(7)) * IDUnitsConv(0))
                             Me.EstribosDeBordeToolStripMenuItem.Checked = True
                             Me.EstribosDeCentroToolStripMenuItem.Checked = False
+                        Else
+                            e.Graphics.DrawLine(RamasDisplay, AreaEstribos.X + (((j) * AreaEstribos.Width) / (EstribosVigasDG.Rows(i).Cells(0).Value + 1)), AreaEstribos.Y + 2, AreaEstribos.X + (((j) * AreaEstribos.Width) / (EstribosVigasDG.Rows(i).Cells(0).Value + 1)), AreaEstribos.Y + AreaEstribos.Height - 1)
+                            'actualizar el valor de longitud desarrollada
+                            EstribosVigasDG.Rows(i).Cells(7).Value = EstribosVigasDG.Rows(i).Cells(5).Value + (((EstribosVigasDG.Rows(i).Cells(0).Value + 1) * EstribosVigasDG.Rows(i).Cells(2).Value) / (IDUnitsConv(7)) * IDUnitsConv(0))
+                            Me.EstribosDeBordeToolStripMenuItem.Checked = False
+                            Me.EstribosDeCentroToolStripMenuItem.Checked = True
                         End If
                     Next
+                    RamasDisplay.Dispose()
 
                     'Dibujar los controles del estribo
                     Dim DimCircleControl As Single = 8
@@ -699,6 +718,14 @@ Partial Public Class FormularioPpal
 
             Next
 
+            myPen6.Dispose()
+            myPen.Dispose()
+            myPen2.Dispose()
+            myPen3.Dispose()
+            MyPen4.Dispose()
+            MyPen5.Dispose()
+            f.Dispose()
+            myPenStirrups.Dispose()
             DrawingRebar = False
 
         Catch ex As Exception
