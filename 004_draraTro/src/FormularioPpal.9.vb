@@ -34,7 +34,7 @@ Partial Public Class FormularioPpal
                 ' This handler runs before CloudFiles is scanned below.
                 RibbonProyectosCB_TextBoxTextChanged(Nothing, EventArgs.Empty)
                 Dim txt As String() = Split(RibbonProyectosCB.TextBoxText, " (")
-                If RibbonProyectosCB.TextBoxText <> "" Then
+                If RibbonProyectosCB.TextBoxText <> "" AndAlso UBound(txt) = 1 Then
                     ' The combo text has the form "Name (id)". Splitting on " (" and dropping the
                     ' last character leaves the id, e.g. "Planta (P12)" gives "P12".
                     txt(1) = txt(1).Remove(txt(1).Length - 1)
@@ -44,10 +44,6 @@ Partial Public Class FormularioPpal
                         ' Matching is by substring of the last saved file name within the cloud
                         ' path, and the first matching row wins.
                         If InStr(Accesovb.CloudFiles(3, k), IO.Path.GetFileName(LastSave(1))) > 0 Then
-                            ' With a project the link has four fields (id;path;combo text;column
-                            ' 0). The "Mis archivos" link at the second assignment below has only
-                            ' two (path;column 0).
-                            Accesovb.CloudFile = txt(1) & ";" & Accesovb.CloudFiles(3, k) & ";" & RibbonProyectosCB.TextBoxText & ";" & Accesovb.CloudFiles(0, k)
                             Dim p As MsgBoxResult = MsgBox("Se encontró un archivo disponible para sincronizar en el proyecto actual. Haga clic en 'Si' para continuar 'No' para buscar archivos disponibles para sincronización en 'Mis archivos' o 'Cancelar' para abortar el proceso", MsgBoxStyle.YesNoCancel)
 
                             If p = MsgBoxResult.No Then
@@ -57,6 +53,10 @@ Partial Public Class FormularioPpal
                             ElseIf p = MsgBoxResult.Cancel Then
                                 Exit Sub
                             End If
+                            ' With a project the link has four fields (id;path;combo text;column
+                            ' 0). The "Mis archivos" link at the second assignment below has only
+                            ' two (path;column 0).
+                            Accesovb.CloudFile = txt(1) & ";" & Accesovb.CloudFiles(3, k) & ";" & RibbonProyectosCB.TextBoxText & ";" & Accesovb.CloudFiles(0, k)
                             CloudMerge.ShowDialog()
 
 
@@ -78,7 +78,7 @@ FindFiles:
             upb = UBound(Accesovb.CloudFiles, 2)
             For k = 0 To upb
                 Dim file As String = Accesovb.CloudFiles(3, k)
-                If InStr(file, IO.Path.GetFileName(LastSave(1))) > 0 Then
+                If LastSave(1) <> "" AndAlso file = email & IO.Path.GetFileName(LastSave(1)) Then
                     Accesovb.CloudFile = Accesovb.CloudFiles(3, k) & ";" & Accesovb.CloudFiles(0, k)
                     CloudMerge.ShowDialog()
                     Exit Sub
