@@ -404,7 +404,11 @@ Partial Module Interaction_diagram_code
                             Exit While
                         End If
 
-                        d1 = d1 + Math.Abs(h / TanAlpha + b) / d1_limit2
+                        If Stop1 Then
+                            i_alpha = d1 + Math.Abs(h / TanAlpha + b) / d1_limit2
+                        Else
+                            i_alpha = d1
+                        End If
 
                         Stop1 = True
 
@@ -453,17 +457,17 @@ Partial Module Interaction_diagram_code
                             ' all four moments.
                             If Cuadrants = 2 Then
 
-                                Str_Areglos(2) = 180 + θα(Anguls)
+                                Str_Areglos(2) = 180 + θα(Anguls + 1)
                                 Design(UBound(Design)) = Str_Areglos(0) & " " & Str_Areglos(1) & " " & Str_Areglos(2) & " " & Str_Areglos(3) & " " & Str_Areglos(4) & " " & Str_Areglos(5) * -1 & " " & Str_Areglos(6) & " " & Str_Areglos(7) * -1 & " " & Str_Areglos(8) & " " & Str_Areglos(9)
 
                             ElseIf Cuadrants = 3 Then
 
-                                Str_Areglos(2) = θα(Anguls)
+                                Str_Areglos(2) = θα(Anguls + 1)
                                 Design(UBound(Design)) = Str_Areglos(0) & " " & Str_Areglos(1) & " " & Str_Areglos(2) & " " & Str_Areglos(3) & " " & Str_Areglos(4) & " " & Str_Areglos(5) & " " & Str_Areglos(6) * -1 & " " & Str_Areglos(7) & " " & Str_Areglos(8) * -1 & " " & Str_Areglos(9)
 
                             Else
 
-                                Str_Areglos(2) = 180 - θα(Anguls)
+                                Str_Areglos(2) = 180 - θα(Anguls + 1)
                                 Design(UBound(Design)) = Str_Areglos(0) & " " & Str_Areglos(1) & " " & Str_Areglos(2) & " " & Str_Areglos(3) & " " & Str_Areglos(4) & " " & Str_Areglos(5) * -1 & " " & Str_Areglos(6) * -1 & " " & Str_Areglos(7) * -1 & " " & Str_Areglos(8) * -1 & " " & Str_Areglos(9)
 
                             End If
