@@ -89,9 +89,9 @@ Partial Module Interaction_diagram_code
         'Define the number of layers in one angle       
 
         Dim NumberLayers As Integer
-        ' Assigning to Integer rounds the quotient. Example: an upper bound of 100 gives 4.17,
-        ' stored as 4.
-        NumberLayers = UBound(DMatrix) / 24
+        ' Integer division by the layer size truncates the quotient, so only layers whose rows
+        ' all exist in DMatrix are counted.
+        NumberLayers = UBound(DMatrix) \ (d1_limit1 * d1_limit2)
 
         'Verify if the vector indexes in CurvasAnguloAjust exist
 
