@@ -9,8 +9,8 @@ Partial Module Interaction_diagram_code
 
     ''' <summary>
     ''' Rebuilds the chart from DMatrix and Punto3D, then sets D_C, DCglobal, limitepunto and
-    ''' As_Requerido_Axial. The empty Catch means any error leaves the chart partly drawn with no
-    ''' message.
+    ''' As_Requerido_Axial. Any error leaves the chart partly drawn and its message is shown in
+    ''' FailLB.
     ''' </summary>
     Sub Diagrama3D()
 ' GoTo Start1 comes back here after limites3D(2) and limites3D(4) are widened, so everything is
@@ -177,13 +177,13 @@ Start1:
                 Else
                     Angle_cut_puntos = Atan(Ypunto_abs / Xpunto_abs) * 180 / PI
 
-                    If CDbl(Puntos_original(0)) < 0 And CDbl(Puntos_original(1)) > 0 Then
+                    If CDbl(Puntos_original(0)) < 0 And CDbl(Puntos_original(1)) >= 0 Then
                         'ZONA 2
                         Angle_cut_puntos = 180 - Angle_cut_puntos
                     ElseIf CDbl(Puntos_original(0)) < 0 And CDbl(Puntos_original(1)) < 0 Then
                         'ZONA 3
                         Angle_cut_puntos = 180 + Angle_cut_puntos
-                    ElseIf CDbl(Puntos_original(0)) > 0 And CDbl(Puntos_original(1)) < 0 Then
+                    ElseIf CDbl(Puntos_original(0)) >= 0 And CDbl(Puntos_original(1)) < 0 Then
                         'ZONA 4
                         Angle_cut_puntos = 360 - Angle_cut_puntos
                     End If
@@ -296,13 +296,13 @@ Start1:
                         Else
                             Angle_cut_puntos2 = Atan(Ypunto_abs2 / Xpunto_abs2) * 180 / PI
 
-                            If CDbl(Yestereo5(0)) < 0 And CDbl(Yestereo5(1)) > 0 Then
+                            If CDbl(Yestereo5(0)) < 0 And CDbl(Yestereo5(1)) >= 0 Then
                                 'ZONA 2
                                 Angle_cut_puntos2 = 180 - Angle_cut_puntos2
                             ElseIf CDbl(Yestereo5(0)) < 0 And CDbl(Yestereo5(1)) < 0 Then
                                 'ZONA 3
                                 Angle_cut_puntos2 = 180 + Angle_cut_puntos2
-                            ElseIf CDbl(Yestereo5(0)) > 0 And CDbl(Yestereo5(1)) < 0 Then
+                            ElseIf CDbl(Yestereo5(0)) >= 0 And CDbl(Yestereo5(1)) < 0 Then
                                 'ZONA 4
                                 Angle_cut_puntos2 = 360 - Angle_cut_puntos2
                             End If
@@ -398,7 +398,7 @@ Start1:
             I_DIAG.D3D.Update()
 
         Catch ex As Exception
-
+            I_DIAG.FailLB.Text = ex.Message
         End Try
     End Sub
 
