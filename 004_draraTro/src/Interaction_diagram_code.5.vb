@@ -254,7 +254,7 @@ EncontroES:
                             ' nothing and the analysis stops.
                             If UBound(arreglo2) < 3 Then
                                 MsgBox("Check confined zones!", MsgBoxStyle.Critical)
-                                Exit Sub
+                                GoTo FinMPHI
                             End If
                             Rs = arreglo2(3)
                             argument = Abs(EC) / arreglo2(2)
@@ -577,7 +577,7 @@ EncontroES:
                         Dim ARRREGLO() As String = Split(PuntosMPHI(UBound(PuntosMPHI) - 1), ",")
                         M_PHI.MU.Text = ARRREGLO(1) * IDUnitsConv(4)
                         M_PHI.PHIU.Text = ARRREGLO(0) / IDUnitsConv(9)
-                        If M_PHI.PHIYN.Text <> "" Then M_PHI.DUCTILIDAD.Text = SumP / M_PHI.PHIYN.Text
+                        If M_PHI.PHIYN.Text <> "" Then M_PHI.DUCTILIDAD.Text = SumP / IDUnitsConv(9) / M_PHI.PHIYN.Text
                     End If
                     Exit Do 'Salir de la iteracion de la profundidad del eje netro
                 End If
