@@ -20,10 +20,10 @@ Public Class JoinProject
 
                 For b As Integer = 0 To ubA
                     If InStr(archivos(4, b), email) > 0 And CStr(archivos(3, b)).Last() = "P" Then
-                        Dim nuevo As String = archivos(1, b) & " (" & TextBox1.Text & ")"
+                        Dim p() As String = Split(archivos(3, b), TextBox1.Text)
+                        Dim nuevo As String = p(1) & " (" & TextBox1.Text & ")"
                         If Not proyectos.Contains(nuevo) Then
-                            Dim p() As String = Split(archivos(3, b), TextBox1.Text)
-                            proyectos.Add(p(1) & " (" & TextBox1.Text & ")")
+                            proyectos.Add(nuevo)
                         End If
                     End If
                 Next
@@ -97,9 +97,9 @@ Public Class JoinProject
             If Accesovb.CloudFiles(3, idx) = Accesovb.CloudFile Then
                 Using wc As New WebClient()
                     wc.Proxy = Nothing
-                    wc.DownloadFile(Accesovb.CloudFiles(1, idx), "CloudFileTemp.EXC")
+                    wc.DownloadFile(Accesovb.CloudFiles(1, idx), Application.StartupPath & "\CloudFileTemp.EXC")
                 End Using
-                Dim ARCHIVO() As String = File.ReadAllLines(Application.StartupPath & "\CloudFile1.EXC")
+                Dim ARCHIVO() As String = File.ReadAllLines(Application.StartupPath & "\CloudFileTemp.EXC")
                 For i As Integer = 1 To UBound(ARCHIVO, 1)
                     If ARCHIVO(i) = "CURRENT_BEAMS" Then
                         Dim VectorBeams() As String = Split(ARCHIVO(i + 1), ",")
