@@ -96,7 +96,7 @@ Public Class NewCustomBeam
             Me.Close()
 
         Catch ex As Exception
-
+            MsgBox(ex.Message, vbCritical, "Error")
         End Try
     End Sub
 
