@@ -42,7 +42,6 @@ Public Class PlantaVigas
                 ' 50 px per unit.
                 If BeamScale(1) = 0 Or Double.IsInfinity(BeamScale(1)) Then
                     BeamScale(1) = 50
-                    BeamScale(2) = 50
                     PlanYGridLabelX = 1
                 End If
                 If BeamScale(2) = 0 Or Double.IsInfinity(BeamScale(2)) Then
@@ -76,6 +75,8 @@ Public Class PlantaVigas
 
                 For i = 0 To UBound(DisBeams, 2)
                     If DisBeams(2, i) = FormularioPpal.RibbonPisoViga.TextBoxText Then
+                        Dim OldSegmentPath As GraphicsPath = TryCast(DisBeams(26, i), GraphicsPath)
+                        If OldSegmentPath IsNot Nothing Then OldSegmentPath.Dispose()
                         DisBeams(26, i) = New GraphicsPath
                         ' Screen Y grows downward, so plan Y is subtracted from the panel height
                         ' to put the origin at the bottom left.
@@ -162,6 +163,7 @@ Public Class PlantaVigas
                 End If
 
                 For i = 1 To UBound(Av_Beams, 2) Step 1
+                    If BeamGraphicPath(i) IsNot Nothing Then BeamGraphicPath(i).Dispose()
                     BeamGraphicPath(i) = Nothing
                     BeamGraphicPath(i) = New GraphicsPath
                     If Av_Beams(3, i) = FormularioPpal.RibbonPisoViga.TextBoxText Then
@@ -212,6 +214,14 @@ Public Class PlantaVigas
                     I_DIAG.Selection.AddRectangle(SelectionBox)
                     e.Graphics.DrawPath(Pens.Black, I_DIAG.Selection)
                 End If
+                BeamPen.Dispose()
+                BeamPen2.Dispose()
+                ForceBeamPen.Dispose()
+                ForceBeamPenSet.Dispose()
+                BeamPenShadow.Dispose()
+                ArrowCap.Dispose()
+                myFont.Dispose()
+                pencil.Dispose()
                 e.Dispose()
             End If
         Catch ex As Exception
@@ -267,6 +277,11 @@ Public Class PlantaVigas
                             ' A click toggles the segment. Picking stores the next order number
                             ' from 1 upward, and unpicking clears it and lowers the counter.
                             If DisBeams(32, i) > 0 Then
+                                For k = 0 To UBound(DisBeams, 2)
+                                    If DisBeams(2, k) = DisBeams(2, i) And DisBeams(32, k) > DisBeams(32, i) Then
+                                        DisBeams(32, k) -= 1
+                                    End If
+                                Next
                                 DisBeams(32, i) = 0
                                 BeamSelectionOrder -= 1
                             Else
