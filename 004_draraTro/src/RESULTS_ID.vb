@@ -61,7 +61,7 @@ Public Class RESULTS_ID
 
 
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "Error")
         End Try
 
 
