@@ -78,7 +78,7 @@ Public Class RegistroUsuario
             If Status.Equals("True") Then
                 Me.Cursor = Cursors.Arrow
                 txtrespuesta.BackColor = Color.Azure
-                MessageBox.Show("Usuario creado correctamente.", "Bienvenido " + Me.Name, MessageBoxButtons.OK, MessageBoxIcon.Asterisk)
+                MessageBox.Show("Usuario creado correctamente.", "Bienvenido " + Me.txtname.Text.Trim, MessageBoxButtons.OK, MessageBoxIcon.Asterisk)
                 ' Hidden rather than closed, so the form instance survives.
                 Me.Hide()
                 Exit Sub
