@@ -15,7 +15,9 @@ Partial Public Class SeccionElementoVertical
                 Section_Scale *= 1.1111111111111112
                 ' The dimension font is scaled by the same factor so labels keep their size
                 ' relative to the drawing; a 9 pt font becomes 10 pt.
+                Dim oldFont As Font = Dfont
                 Dfont = New Font("Microsoft Sans Serif", CType(Dfont.Size * 1.1111111111111112, Single))
+                oldFont.Dispose()
                 ' PanelMax(0) is the free space on each side of the section when it is centered
                 ' horizontally; PanelMax(1) is half the panel height plus half the scaled section
                 ' height.
@@ -59,7 +61,9 @@ Partial Public Class SeccionElementoVertical
             If Sectiondraw Then
                 SectionZoom = True
                 Section_Scale *= 0.9
+                Dim oldFont As Font = Dfont
                 Dfont = New Font("Microsoft Sans Serif", CType(Dfont.Size * 0.9, Single))
+                oldFont.Dispose()
                 ' The panel shrinks with the drawing but never below the container size minus 6,
                 ' so it always fills the visible area; width follows the same rule.
                 If (CType(Cpanel.Height, Double) * 0.9) < SectionContainer.Height - 6 Then
