@@ -157,10 +157,19 @@ Partial Public Class SeccionElementoVertical
             EliminarBarra.Enabled = False
             FastAddHook.Enabled = False
             EliminarGancho.Enabled = False
+        Else
+            ToolStrip.Enabled = True
+            ClickDerechoSeccion.Enabled = True
+            RDataGrid.Enabled = True
+            HDataGrid.Enabled = True
+            FastAdd.Enabled = True
+            EliminarBarra.Enabled = True
+            FastAddHook.Enabled = True
+            EliminarGancho.Enabled = True
         End If
 
         ' The ribbon tab is set in both branches, so leaving review mode re-enables it; the
-        ' controls above are only ever disabled here.
+        ' controls above are likewise re-enabled outside review mode.
         If Accesovb.ReviewMode = True Then RibbonTab1.Enabled = False Else RibbonTab1.Enabled = True ' Ribbon tab
 
         RDataGrid.Columns(0).HeaderText = "X (" & IDUnits(9) & ")"
