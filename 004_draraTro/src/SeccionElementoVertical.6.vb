@@ -58,7 +58,10 @@ Partial Public Class SeccionElementoVertical
                         Dim SeccionesColumnas() As String = Split(Av_Vertical(22, i), ",")
                         Dim Separacion_Nombre() As String = Split(Av_Vertical(46, i), "-")
 
-                        If UBound(Separacion_Nombre) <> UBound(Acero_Total) Then FixSectionInfo()
+                        If UBound(Separacion_Nombre) <> UBound(Acero_Total) Then
+                            FixSectionInfo()
+                            Separacion_Nombre = Split(Av_Vertical(46, i), "-")
+                        End If
 
                         Dim Y() As String = Split(Av_Vertical(4, i), ",")
 
@@ -90,6 +93,7 @@ Partial Public Class SeccionElementoVertical
                                 ' Piso = -1 means no floor is chosen. For a wall the parameter
                                 ' itself becomes 0, so every later section k in this call is read
                                 ' at floor 0.
+                                If Piso = -1 And Me.iSWall <> "" Then Piso = 0
                                 If Piso = -1 Then
                                     If Me.iSWall <> "" Then
                                         Piso = 0
@@ -98,6 +102,7 @@ Partial Public Class SeccionElementoVertical
                                     End If
                                 Else
                                     If S_Name(s) <> Restricciones(Piso) Then
+                                        If Me.iSWall = "" Then Exit For
                                         Continue For
                                     Else
                                         Bound = -1
