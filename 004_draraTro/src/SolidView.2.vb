@@ -81,6 +81,11 @@ Partial Public Class SolidView
                 ' The list is split on "," without trimming, so "V1,V2" matches but " V2" after a
                 ' space does not.
                 Dim VigasSeleccionadas2() As String = Split(FormularioPpal.RibbonGrupoColActual.TextBoxText, ",", -1)
+
+                ' Rejoins an element name that itself holds an underscore, e.g. "a_b_V1_A_c" gives
+                ' "V1_A". With exactly four parts the name stays part 2 only.
+                If UBound(vVal) > 3 Then vVal(2) = vVal(2) + "_" + vVal(3)
+
                 Dim j2 As Integer
                 For j2 = 0 To UBound(VigasSeleccionadas2)
                     If VigasSeleccionadas2(j2) = vVal(2) Then
@@ -90,10 +95,6 @@ Partial Public Class SolidView
                         GoTo SiguienteBloque
                     End If
                 Next j2
-
-                ' Rejoins an element name that itself holds an underscore, e.g. "a_b_V1_A_c" gives
-                ' "V1_A". With exactly four parts the name stays part 2 only.
-                If UBound(vVal) > 3 Then vVal(2) = vVal(2) + "_" + vVal(3)
 
                 ' Row 3 of Av_Vertical holds the element name and a non-empty row 1 marks an
                 ' existing wall. Blocks matching no row keep their previous material.
@@ -178,7 +179,9 @@ SiguienteBloque:
             ModelObject.Entities.Regen()
             ModelObject.Invalidate()
         Catch ex As Exception
-
+            MsgBox(ex.Message)
+            ModelObject.Entities.Regen()
+            ModelObject.Invalidate()
         End Try
 
     End Sub
