@@ -111,9 +111,9 @@ siguiente:
             ' An empty level name ends the list.
             If NivelSt(0) = "" Then Exit For
             If I = 0 Then NivelInf = NivelSt(1)
-            ' NivelSup is set only when the last slot is reached. Otherwise it stays 0 when passed
-            ' to DibujoEjes.
-            If I = UBound(NivelesEstructurales) Then NivelSup = NivelSt(1)
+            ' NivelSup keeps the elevation of the last named level, which is passed to
+            ' DibujoEjes.
+            NivelSup = NivelSt(1)
 
             Dim Xh1 As New devDept.Eyeshot.Entities.Line(EjeModInf(0), EjeModSup(1), NivelSt(1), EjeModInf(1), EjeModSup(1), NivelSt(1)) 'Eje X
             Xh1.LayerName = "LEVELS"
