@@ -64,12 +64,13 @@ Partial Public Class SolidView
             Y2Max = 10
         End If
 
-        ' Axis coordinates can only raise the maxima, so lines past the drawing stay inside the
-        ' grid.
+        ' Axis coordinates can widen the extents on either side, so lines past the drawing stay
+        ' inside the grid.
         If ColumnsModule.AxisX.Count > 0 Then
             For x = 0 To ColumnsModule.AxisX.Count - 1
                 data = Split(ColumnsModule.AxisX.Item(x), ",")
                 If data(1) > Y2Max Then Y2Max = data(1)
+                If data(1) < Y2Min Then Y2Min = data(1)
             Next
         End If
 
@@ -77,6 +78,7 @@ Partial Public Class SolidView
             For y1 = 0 To ColumnsModule.AxisY.Count - 1
                 data = Split(ColumnsModule.AxisY.Item(y1), ",")
                 If data(1) > X2Max Then X2Max = data(1)
+                If data(1) < X2Min Then X2Min = data(1)
             Next
         End If
 
