@@ -17,7 +17,7 @@ Partial Public Class SolidView
     Public Sub DibujoEjesVerticales(ModelObject As Object, Sentido As String, Coord As Double)
         Dim Inicio, Final As Double
         ' Each entry holds a level value after the first comma. Inicio comes from the first entry.
-        ' Final is set only if the loop reaches the last index. An entry with an empty first field
+        ' Final takes the level of the last entry read. An entry with an empty first field
         ' ends the loop.
         For i = 0 To UBound(ZZZ_Otros_parametros.NivelesEstructurales)
             Dim Partido() As String
@@ -26,7 +26,7 @@ Partial Public Class SolidView
                 Exit For
             End If
             If i = 0 Then Inicio = Partido(1)
-            If i = UBound(ZZZ_Otros_parametros.NivelesEstructurales) Then Final = Partido(1)
+            Final = Partido(1)
         Next
         Dim Ejes As New ArrayList
 
