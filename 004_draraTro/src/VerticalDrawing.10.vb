@@ -92,7 +92,7 @@ Partial Module VerticalDrawing
             L_Refuerzo_Long = Settings.NotacionDeGanchoTB.Text & NotacionLineasRef & Settings.DG.Rows(Diam).Cells(1).Value & "\P" & Settings.NotacionLongitudTB.Text & (Longitud * IDUnitsConv(8)) + (2 * ((By_str * IDUnitsConv(8)))) & "/" & (By_str * IDUnitsConv(8)) & NotacionUS_Draw
             ' Only non-numeric TXTG can reach this check, because numeric values were already
             ' reformatted above.
-            If TXTG = "VARIA" Then L_Refuerzo_Long = Settings.NotacionDeEstriboTB.Text & NotacionLineasRef & "VARIA" & Settings.NotacionLongitudTB.Text & TXTG
+            If TXTG = "VARIA" Then L_Refuerzo_Long = Settings.NotacionDeGanchoTB.Text & NotacionLineasRef & Settings.DG.Rows(Diam).Cells(1).Value & "\P" & Settings.NotacionLongitudTB.Text & TXTG
             L_Refuerzo_Long = Cantidad_De_Varilla & L_Refuerzo_Long
 
             ' txt shares its elements with the caller's array, so the caller sees these
@@ -100,7 +100,7 @@ Partial Module VerticalDrawing
             txt(0) = splitDatosMuro(4)
             txt(1) = splitDatosMuro(5)
             txt(2) = splitDatosMuro(4)
-            txt(3) = (splitDatosMuro(5) * 1) + (splitDatosMuro(8) * Escala)
+            txt(3) = (splitDatosMuro(5) * 1) + (splitDatosMuro(8) * 1)
             ptsS_Hook(0) = (txt(0) * Escala) + (xo)
             ptsS_Hook(1) = (txt(1) * Escala) + (S_Sec)
             ptsS_Hook(2) = (txt(2) * Escala) + (xo)
