@@ -230,14 +230,14 @@ Partial Module VerticalDrawing
                     End If
                 End If
 
-                ' These locals have no initializer, so VB keeps their value from the previous
-                ' wall whenever they are not assigned again. This happens to idx when no level
-                ' matches PierArray(k), and to MeshCount when ClearWidth stays below 0.35.
+                ' Apart from MeshCount, these locals have no initializer, so VB keeps their
+                ' value from the previous wall whenever they are not assigned again. This
+                ' happens to idx when no level matches PierArray(k).
                 Dim idx As Integer
                 Dim ClearWidth As Double
                 Dim SectionInfo() As String
                 Dim GanchoHook As Double
-                Dim MeshCount As Integer
+                Dim MeshCount As Integer = 0
                 Dim SuplBars(,) As Object
 
                 ' When k is past the end of PierArray nothing of this wall is drawn, but its
@@ -318,8 +318,7 @@ Partial Module VerticalDrawing
                         End If
                         ' Stirrups are separated by "_" and each has eight values: four
                         ' corners. Each corner is pushed outward by RecubrimientoMurosTXT +
-                        ' EstriboABarraUD, in the sign order (-,-), (+,-), (+,+), (-,+). The
-                        ' last y uses 0.02 in place of EstriboABarraUD.
+                        ' EstriboABarraUD, in the sign order (-,-), (+,-), (+,+), (-,+).
                         If StirrupCoords(idx) <> "" Then
                             Dim StirrupList() As String = Split(StirrupCoords(idx), "_")
                             Dim StirrupInfo() As String = Split(SectionInfo(2), ":")
@@ -344,7 +343,7 @@ Partial Module VerticalDrawing
                                 MergedSectionColumnVertex(4) = Math.Round((CDbl(ValuesArray(4)) + (Settings.RecubrimientoMurosTXT.Value + Settings.EstriboABarraUD.Value)) * Settings.FactorEscalaSeccionCOLUD.Value + TotalSectionsLengthv2, 3)
                                 MergedSectionColumnVertex(5) = Math.Round((CDbl(ValuesArray(5)) + (Settings.RecubrimientoMurosTXT.Value + Settings.EstriboABarraUD.Value)) * Settings.FactorEscalaSeccionCOLUD.Value + ycol, 3)
                                 MergedSectionColumnVertex(6) = Math.Round((CDbl(ValuesArray(6)) - (Settings.RecubrimientoMurosTXT.Value + Settings.EstriboABarraUD.Value)) * Settings.FactorEscalaSeccionCOLUD.Value + TotalSectionsLengthv2, 3)
-                                MergedSectionColumnVertex(7) = Math.Round((CDbl(ValuesArray(7)) + (Settings.RecubrimientoMurosTXT.Value + 0.02)) * Settings.FactorEscalaSeccionCOLUD.Value + ycol, 3)
+                                MergedSectionColumnVertex(7) = Math.Round((CDbl(ValuesArray(7)) + (Settings.RecubrimientoMurosTXT.Value + Settings.EstriboABarraUD.Value)) * Settings.FactorEscalaSeccionCOLUD.Value + ycol, 3)
                                 Try
                                     EstriboSeccion(MergedSectionColumnVertex, Settings.FactorEscalaSeccionCOLUD.Value, 0, levelName, confinamientostorey, True, ycol, cantestribossecc, StirrupLabels(q), TotalSectionsLengthv2, ycol, ValuesArray)
                                 Catch ex As Exception
@@ -477,10 +476,11 @@ Partial Module VerticalDrawing
                             Next
                             If UBound(SuplData) <> 0 Then
                                 Try
-                                    ' A failure here only prints the console message; drawing
-                                    ' goes on with SuplBars as it stands.
+                                    ' A failure here prints the console message and leaves
+                                    ' SuplBars with no bar columns to draw.
                                     SuplBars = CantidadElementos.ObtenerSuplementario(SuplArray, SuplData(6), CDbl(SuplData(7)), 0)
                                 Catch ex As Exception
+                                    ReDim SuplBars(7, 0)
                                     FormularioPpal.Consola.AppendText("Revise los refuerzos transversales (mallas y suplementario) ingrese a refuerzo suplementario y de clic en aceptar. También puede intentar restaurar la información transversal de la sección desde el editor de secciones Elemento " & Av_Vertical(3, WallIndex) & vbCrLf)
                                 End Try
                                 ' SuplData fields used below: 1 to 4 are the leader start and
@@ -604,7 +604,7 @@ Partial Module VerticalDrawing
                                                     HookPoly(1) = LineY
                                                     HookPoly(2) = BarX + BarLength / CDbl(SuplData(12)) * Settings.FactorEscalaSeccionCOLUD.Value
                                                     HookPoly(3) = LineY + 0.18 * Settings.FactorEscalaSeccionCOLUD.Value / CDbl(SuplData(12))
-                                                    HookPoly(4) = BarX + BarLength / CDbl(SuplData(12)) * Settings.FactorEscalaSeccionCOLUD.Value - CDbl(SuplArray(5)) * Settings.FactorEscalaSeccionCOLUD.Value / CDbl(SuplData(12))
+                                                    HookPoly(4) = BarX + BarLength / CDbl(SuplData(12)) * Settings.FactorEscalaSeccionCOLUD.Value - CDbl(SuplArray(6)) * Settings.FactorEscalaSeccionCOLUD.Value / CDbl(SuplData(12))
                                                     HookPoly(5) = LineY + 0.18 * Settings.FactorEscalaSeccionCOLUD.Value / CDbl(SuplData(12))
                                                     DxfEntities.AppendText(CStr(DXF.LWpolylineB(DXFid, StirrupLayer, HookPoly, False, Bulges, 0)))
                                                     DXFid += 1
@@ -618,11 +618,11 @@ Partial Module VerticalDrawing
                                             ' X.
                                             If sb > 1 Then
                                                 If sb = 2 Then
-                                                    BarY = BarY + (SuplBars(2, sb) - SuplBars(7, sb) - SuplArray(5)) / SuplData(12)
+                                                    BarY = BarY + (BarLength - SuplBars(7, sb) - SuplArray(5)) / SuplData(12) * Settings.FactorEscalaSeccionCOLUD.Value
                                                 ElseIf sb = UBound(SuplBars, 2) Then
-                                                    BarY = BarY + (SuplBars(2, sb) - SuplBars(7, sb) + SuplArray(6)) / SuplData(12)
+                                                    BarY = BarY + (BarLength - SuplBars(7, sb) + SuplArray(6)) / SuplData(12) * Settings.FactorEscalaSeccionCOLUD.Value
                                                 Else
-                                                    BarY = BarY + (SuplBars(2, sb) - SuplBars(7, sb)) / SuplData(12)
+                                                    BarY = BarY + (BarLength - SuplBars(7, sb)) / SuplData(12) * Settings.FactorEscalaSeccionCOLUD.Value
                                                 End If
                                             End If
                                             BarX = SuplX
@@ -767,7 +767,7 @@ Partial Module VerticalDrawing
                         End If
                     End If
 
-                    If MeshArray(0) <> "" Then
+                    If idx <= UBound(SuplInfoArray) AndAlso MeshArray(0) <> "" Then
                         ' The mesh entry is the first one containing "M?". Field 1 is the
                         ' label text and field 2 the number of faces. Fields 3 and 4 are the
                         ' leader start, and 5 and 6 the leader end and label point. Field 7 is
