@@ -128,15 +128,15 @@ Partial Module VerticalDrawing
             If TipoG2 = "90°" Then
                 If Posicion = 1 Then
                     If InStr(ParametrosGancho, "D_1_Abajo") > 0 Then
-                        PtsDxf(19) = PtsDxf(19) - LGancho1
+                        PtsDxf(19) = PtsDxf(19) - LGancho2
                     Else
-                        PtsDxf(19) = PtsDxf(19) + LGancho1
+                        PtsDxf(19) = PtsDxf(19) + LGancho2
                     End If
                 Else
                     If InStr(ParametrosGancho, "D_2_Arriba") > 0 Then
-                        PtsDxf(19) = PtsDxf(19) + LGancho1
+                        PtsDxf(19) = PtsDxf(19) + LGancho2
                     Else
-                        PtsDxf(19) = PtsDxf(19) - LGancho1
+                        PtsDxf(19) = PtsDxf(19) - LGancho2
                     End If
                 End If
             End If
@@ -147,7 +147,7 @@ Partial Module VerticalDrawing
                 If Posicion = 1 Then
                     PtsDxf(1) = PtsDxf(1) + radio * SGanchos
                     PtsDxf(3) = PtsDxf(3) + radio * SGanchos
-                    If L_Estribo > 0 Then bulge(3) = -0.9 Else bulge(3) = -0.9
+                    If L_Estribo > 0 Then bulge(3) = -0.9 Else bulge(3) = 0.9
                 Else
                     PtsDxf(1) = PtsDxf(1) - (radio * SGanchos)
                     PtsDxf(3) = PtsDxf(3) - (radio * SGanchos)
@@ -165,7 +165,7 @@ Partial Module VerticalDrawing
                     PtsDxf(17) = PtsDxf(17) - (radio * SGanchos)
                     If L_Estribo > 0 Then bulge(15) = -0.9 Else bulge(15) = 0.9
                 End If
-                PtsDxf(18) = PtsDxf(18) - LGancho1
+                PtsDxf(18) = PtsDxf(18) - LGancho2
             End If
 
             If L_Estribo > 0 And Capas = 2 Then
@@ -259,15 +259,15 @@ Partial Module VerticalDrawing
             If TipoG2 = "90°" Then
                 If Posicion = 1 Then
                     If InStr(ParametrosGancho, "Su_1_Izquierda") > 0 Then
-                        PtsDxf(18) = PtsDxf(18) - LGancho1
+                        PtsDxf(18) = PtsDxf(18) - LGancho2
                     Else
-                        PtsDxf(18) = PtsDxf(18) + LGancho1
+                        PtsDxf(18) = PtsDxf(18) + LGancho2
                     End If
                 Else
                     If InStr(ParametrosGancho, "Su_2_Derecha") > 0 Then
-                        PtsDxf(18) = PtsDxf(18) + LGancho1
+                        PtsDxf(18) = PtsDxf(18) + LGancho2
                     Else
-                        PtsDxf(18) = PtsDxf(18) - LGancho1
+                        PtsDxf(18) = PtsDxf(18) - LGancho2
                     End If
                 End If
             End If
@@ -294,7 +294,7 @@ Partial Module VerticalDrawing
                     PtsDxf(16) = PtsDxf(16) - (radio * SGanchos)
                     If L_Estribo > 0 Then bulge(15) = -0.9 Else bulge(15) = 0.9
                 End If
-                PtsDxf(19) = PtsDxf(19) - LGancho1
+                PtsDxf(19) = PtsDxf(19) - LGancho2
             End If
 
             If L_Estribo > 0 And Capas = 2 Then
@@ -426,8 +426,8 @@ Partial Module VerticalDrawing
             Barras(i + 1) = CDbl(Barras(i + 1)) * Escala
         Next
         For i As Integer = 0 To UBound(Barras) Step 3
-            If Captura.Contains(Barras(i)) = False Then
-                Captura.Add(Barras(i))
+            If Captura.Contains(CDbl(Barras(i))) = False Then
+                Captura.Add(CDbl(Barras(i)))
             End If
         Next
         iteracion1 = 0
