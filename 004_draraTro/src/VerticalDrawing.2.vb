@@ -75,7 +75,7 @@ Partial Module VerticalDrawing
                 AVSa = Split(Av_Vertical(7, N), ",")    'Spaliced Layers Location
                 AVgeoma = Split(Av_Vertical(6, N), ",")    'Location in x Layers
                 If UBound(AOUTm) = 0 Then
-                    ReDim AOUTm(UBound(AVSa)), AOUTs(UBound(AVSa))       'Ajuste dinámico de tamaño
+                    ReDim Preserve AOUTm(UBound(AVSa)), AOUTs(UBound(AVSa))       'Ajuste dinámico de tamaño
                 End If
                 If UBound(AVSa) > UBound(AOUTm) Then
                     ReDim Preserve AOUTm(UBound(AVSa)), AOUTs(UBound(AVSa))     'Ajuste dinámico de tamaño
@@ -518,7 +518,7 @@ Partial Module VerticalDrawing
         Else
             DimCoodsInf(0) = Sx
             Dim2CoodsInf(0) = Sx
-            Dim2Mtext(0) = Xf - Settings.DistanciaCotaMaterialUD.Value  'Cota mat
+            Dim2Mtext(0) = Sx - Settings.DistanciaCotaMaterialUD.Value  'Cota mat
         End If
 
         If Settings.SeccionDerRB.Checked = True Then
