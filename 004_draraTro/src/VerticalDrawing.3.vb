@@ -56,9 +56,9 @@ Partial Module VerticalDrawing
                 ' Each record has six fields: quantity, stirrup diameter row, spacing, hook
                 ' diameter row and the two elevations. More than five fields means at least one
                 ' full record.
-                If UBound(EstribosNudoABCD) > 4 Then
-                    Dim TamArray As Integer = UBound(EstribosNudoABCD)
-                    For aa As Integer = 0 To TamArray Step 6
+                Dim TamArray As Integer = UBound(EstribosNudoABCD)
+                For aa As Integer = 0 To If(TamArray > 4, TamArray, UBound(EstribosVerticalNudoArray)) Step 6
+                    If TamArray > 4 Then
                         Y1 = EstribosNudoABCD(aa + 4)
                         Y2 = EstribosNudoABCD(aa + 5)
 
@@ -88,6 +88,7 @@ Partial Module VerticalDrawing
                             TextVerti_PReinf(n, 1) = (Y1 + Y2) / 2 + CDbl(Settings.BordeinferiorAlRefuerzoUD.Value)
 
                         End If
+                    End If
 
                         If EstribosVerticalNudoSTR <> Nothing Then
                             Dim EstribosNudoArray_Length As Integer = UBound(EstribosVerticalNudoArray)
@@ -126,7 +127,6 @@ Partial Module VerticalDrawing
                         End If
 
                     Next aa
-                End If
 
             Next i
 
@@ -191,7 +191,7 @@ Partial Module VerticalDrawing
         Dim TextVerti As String
 
 
-        TextVerti = cantidad & StringDiam & ETipo & Separacion_String & S_Estribos & NotacionUS_Draw
+        TextVerti = cantidad & StringDiam & ETipo & Separacion_String & HTipo & NotacionUS_Draw
 
         ' The short joint form keeps only quantity and bar notation and drops spacing and units.
         If Nudo Then
