@@ -94,7 +94,7 @@ Partial Module VerticalDrawing
             Else
                 ' Types not in TipologiasMuro keep position 0, the leftmost slot. Listed types get
                 ' their 1-based order, and MXcolT becomes the number of listed types.
-                TipoColumnaProy = New Integer(MaxNumTipCol) {}
+                TipoColumnaProy = New Integer(Math.Max(MaxNumTipCol, TipologiasMuro.Cast(Of Integer).Max())) {}
                 For iT As Integer = 0 To TipologiasMuro.Count - 1
                     TipoColumnaProy(TipologiasMuro(iT)) = iT + 1 'esto es una anotacion en la fila superior de la tabla que indica el tipo
                 Next
@@ -113,7 +113,7 @@ Partial Module VerticalDrawing
             If TipologiasMuro.Count = 0 Then
                 Exit Sub
             Else
-                ReDim Nmatriz(TipologiasMuro.Count - 1)
+                ReDim Nmatriz(Math.Max(MaxNumTipCol, TipologiasMuro.Cast(Of Integer).Max()) - 1)
 
                 For Each i As Object In WallsToDraw
                     Dim TypMult() = Split(Av_Vertical(10, i), "-")
