@@ -384,7 +384,7 @@ Partial Module VerticalDrawing
 
                 ' "\P" is the DXF MTEXT paragraph break, so the inner diameter goes on a second
                 ' line.
-                seccioncirculsell_dimL = seccioncirculsell_dimL & "\P(ɸ" & Double.Parse(CStr(Math.Round((Estribosplot(1) / 100 - Decimal.Multiply(2, Settings.RecubrimientoTXT.Value)) * IDUnitsConv(8), 2))).ToString(Settings.Redondeo_RefTB.Text) & ")"
+                seccioncirculsell_dimL = seccioncirculsell_dimL & "\P(ɸ" & Double.Parse(CStr(Math.Round((Estribosplot(1) / Settings.FactorEscalaSeccionCOLUD.Value / 100 - Decimal.Multiply(2, Settings.RecubrimientoTXT.Value)) * IDUnitsConv(8), 2))).ToString(Settings.Redondeo_RefTB.Text) & ")"
                 ' The label starts with the section's total quantity from NumberKeysList.
                 seccioncirculsell_dimL = NumberKeysList(sectionindex) & seccioncirculsell_dimL
 
