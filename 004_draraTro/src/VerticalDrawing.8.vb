@@ -142,7 +142,7 @@ Partial Module VerticalDrawing
                                                         ScdryTextHeight * ColumnsModule.EscalaSeccion / EscalaGeneral * CDbl(Settings.FactorEscalaSeccionCOLUD.Value), 0, tosx & NotacionUS_Draw, TextStyle)) : DXFid += 1
             ' The total is built from the formatted width strings, so it carries their rounding
             ' and unit conversion.
-            Wmurot = CDbl(tosx) * 2 + Wmurot + Settings.DG.Rows(Diam).Cells(6).Value * 2
+            Wmurot = CDbl(tosx) * 2 + Wmurot + Settings.DG.Rows(Diam).Cells(6).Value * 2 * IDUnitsConv(8)
             DxfEntities.AppendText(DXF.Mtext_MidCenter(DXFid, Sdrytextlayer, b(4), b(5) - ScdryTextHeight * ColumnsModule.EscalaSeccion / EscalaGeneral * CDbl(Settings.FactorEscalaSeccionCOLUD.Value),
                                                         ScdryTextHeight * ColumnsModule.EscalaSeccion / EscalaGeneral * CDbl(Settings.FactorEscalaSeccionCOLUD.Value), 0, TXTG, TextStyle)) : DXFid += 1
             'Notacion de estribo a lo largo
@@ -153,7 +153,7 @@ Partial Module VerticalDrawing
             Dim Cantidadtext, DescripcionT As String
             If Cantidad > 0 Then sxg = Cantidad
 
-            DescripcionT = Settings.NotacionDeEstriboTB.Text & dsr & Settings.DG.Rows(Diam).Cells(1).Value & Settings.NotacionLongitudTB.Text & Double.Parse(Wmurot * IDUnitsConv(8)).ToString(Settings.Redondeo_RefTB.Text) & NotacionUS_Draw
+            DescripcionT = Settings.NotacionDeEstriboTB.Text & dsr & Settings.DG.Rows(Diam).Cells(1).Value & Settings.NotacionLongitudTB.Text & Wmurot.ToString(Settings.Redondeo_RefTB.Text) & NotacionUS_Draw
             If TXTG = "VARIA" Then
                 DescripcionT = Settings.NotacionDeEstriboTB.Text & dsr & Settings.DG.Rows(Diam).Cells(1).Value & Settings.NotacionLongitudTB.Text & TXTG
             End If
