@@ -111,7 +111,7 @@ Partial Module VerticalDrawing
             ' gives 1.30 before unit conversion. "\P" starts a new MText line.
             Adherencia = settings.NotacionDeGanchoTB.Text & StrAcot & settings.DG.Rows(Diam).Cells(1).Value & "\P" & settings.NotacionLongitudTB.Text & Double.Parse((Longitud + 2 * EstribRadio) * IDUnitsConv(8)).ToString(settings.Redondeo_RefTB.Text) & NotacionUS_Draw
             If TXTG = "VARIA" Then
-                Adherencia = settings.NotacionDeEstriboTB.Text & StrAcot & "VARIA" & settings.NotacionLongitudTB.Text & TXTG
+                Adherencia = settings.NotacionDeGanchoTB.Text & StrAcot & settings.DG.Rows(Diam).Cells(1).Value & "\P" & settings.NotacionLongitudTB.Text & TXTG
             End If
 
             Adherencia = TXTcant & Adherencia
@@ -120,7 +120,7 @@ Partial Module VerticalDrawing
             txt(0) = Datos(4)
             txt(1) = Datos(5)
             txt(2) = Datos(4)
-            txt(3) = Datos(5) * 1 + Datos(8) * Escala
+            txt(3) = Datos(5) * 1 + Datos(8)
             lwptxt(0) = txt(0) * Escala + xo
             lwptxt(1) = txt(1) * Escala + S_Sec
             lwptxt(2) = txt(2) * Escala + xo
