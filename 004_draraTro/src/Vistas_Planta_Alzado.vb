@@ -64,11 +64,9 @@ Public Class Vistas_Planta_Alzado
 
             Dim NoEntity As Long = 0
             For i = 0 To UBound(DisBeams, 2)
-                ' A beam belongs to the level only when both end heights are within 5% of the
-                ' coordinate. The test is relative, not absolute: at 3.000 a height of 3.100 gives
-                ' 3.100001/3.000001 - 1 ≈ 0.033 and matches. The 0.000001 keeps a coordinate of 0
-                ' from dividing by zero, but at 0 only heights within about ±0.00000005 match.
-                If Math.Abs((DisBeams(22, i) + 0.000001) / (Convert.ToDouble(Coordenada.Value) + 0.000001) - 1) < 0.05 And Math.Abs((DisBeams(25, i) + 0.000001) / (Convert.ToDouble(Coordenada.Value) + 0.000001) - 1) < 0.05 Then
+                ' A beam belongs to the level only when both end heights are within 0.05 of the
+                ' coordinate. The test is absolute, so it behaves the same at 0 and at any height.
+                If Math.Abs(CDbl(DisBeams(22, i)) - Convert.ToDouble(Coordenada.Value)) < 0.05 And Math.Abs(CDbl(DisBeams(25, i)) - Convert.ToDouble(Coordenada.Value)) < 0.05 Then
                     ' The 0.00012 added to the X run keeps beams parallel to Y from dividing by
                     ' zero. The quadrant tests below turn the 0–90° result into a 0–360° heading.
                     ' For example, run -1 and rise 1 give atan(1/-0.99988) ≈ -45°, abs 45, then
@@ -140,7 +138,7 @@ Public Class Vistas_Planta_Alzado
                 ' Clamps to the last column type when there are fewer types than storeys.
                 If selection > UBound(TipoColumna, 1) Then selection = UBound(TipoColumna, 1)
                 ' Stays 0 when no DescAxctr entry matches the column type.
-                Dim DescColm As Integer
+                Dim DescColm As Integer = 0
                 For j2 = 0 To UBound(DescAxctr, 1)
                     If TipoColumna(selection) = DescAxctr(j2) Then
                         DescColm = j2
@@ -189,8 +187,8 @@ Public Class Vistas_Planta_Alzado
 
             For i = 0 To UBound(DisBeams, 2)
                 ' The XZ view matches on beam Y values (fields 21 and 24), and the X view below
-                ' uses 20 and 23, both with the same 5% relative test.
-                If Math.Abs((DisBeams(21, i) + 0.000001) / (Convert.ToDouble(Coordenada.Value) + 0.000001) - 1) < 0.05 And Math.Abs((DisBeams(24, i) + 0.000001) / (Convert.ToDouble(Coordenada.Value) + 0.000001) - 1) < 0.05 Then
+                ' uses 20 and 23, both with the same absolute 0.05 test.
+                If Math.Abs(CDbl(DisBeams(21, i)) - Convert.ToDouble(Coordenada.Value)) < 0.05 And Math.Abs(CDbl(DisBeams(24, i)) - Convert.ToDouble(Coordenada.Value)) < 0.05 Then
                     SolidView.DibujoVigaMesh(FormularioPpal.MyModel1, "", i)
                     SolidView.DrawFrameElements(FormularioPpal.MyModel1, i, -2, "", "", -1)
                 End If
@@ -199,7 +197,7 @@ Public Class Vistas_Planta_Alzado
             For i = 0 To If(UBound(Av_Vertical) = 0, -1, UBound(Av_Vertical, 2))
                 Dim IMO As String() = Split(Av_Vertical(27, i), ",")
                 ' Only the first value of field 27 is compared.
-                If Math.Abs((IMO(0) + 0.000001) / (Convert.ToDouble(Coordenada.Value) + 0.000001) - 1) < 0.05 Then
+                If Math.Abs(CDbl(IMO(0)) - Convert.ToDouble(Coordenada.Value)) < 0.05 Then
                     SolidView.DibujoColumnaMesh(FormularioPpal.MyModel1, i)
                     SolidView.DrawFrameElements(FormularioPpal.MyModel1, -2, i, "", "", -1)
                 End If
@@ -221,14 +219,14 @@ Public Class Vistas_Planta_Alzado
             TipoVistaStruc = "X"
 
             For i = 0 To UBound(DisBeams, 2)
-                If Math.Abs((DisBeams(20, i) + 0.000001) / (Convert.ToDouble(Coordenada.Value) + 0.000001) - 1) < 0.05 And Math.Abs((DisBeams(23, i) + 0.000001) / (Convert.ToDouble(Coordenada.Value) + 0.000001) - 1) < 0.05 Then
+                If Math.Abs(CDbl(DisBeams(20, i)) - Convert.ToDouble(Coordenada.Value)) < 0.05 And Math.Abs(CDbl(DisBeams(23, i)) - Convert.ToDouble(Coordenada.Value)) < 0.05 Then
                     SolidView.DibujoVigaMesh(FormularioPpal.MyModel1, "", i)
                     SolidView.DrawFrameElements(FormularioPpal.MyModel1, i, -2, "", "", -1)
                 End If
             Next
             For i = 0 To If(UBound(Av_Vertical) = 0, -1, UBound(Av_Vertical, 2))
                 Dim IMO As String() = Split(Av_Vertical(26, i), ",")
-                If Math.Abs((IMO(0) + 0.000001) / (Convert.ToDouble(Coordenada.Value) + 0.000001) - 1) < 0.05 Then
+                If Math.Abs(CDbl(IMO(0)) - Convert.ToDouble(Coordenada.Value)) < 0.05 Then
                     SolidView.DibujoColumnaMesh(FormularioPpal.MyModel1, i)
                     SolidView.DrawFrameElements(FormularioPpal.MyModel1, -2, i, "", "", -1)
                 End If
