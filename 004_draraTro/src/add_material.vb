@@ -20,6 +20,14 @@ Public Class Add_material
     End Sub
 
     Private Sub Aplicar_Click(sender As Object, e As EventArgs) Handles Aplicar.Click
+        If InStr(Nombre_0.Text, "-") > 0 Then
+            MsgBox("Nombre no permitido", MsgBoxStyle.Exclamation)
+            Exit Sub
+        End If
+        If Nombre_0.Text <> ListaCB.Text And ListaCB.Items.Contains(Nombre_0.Text) Then
+            MsgBox("Nombre repetido", MsgBoxStyle.Exclamation)
+            Exit Sub
+        End If
         ' Position i in the name row is the material's column in every one of the eleven property
         ' rows.
         Dim Saux = Split(MaterialesEstructura(0), "-")
@@ -29,7 +37,7 @@ Public Class Add_material
                 For index = 0 To 10
                     Saux = Split(MaterialesEstructura(index), "-")
                     For Each c As Object In Me.Controls
-                        If InStr(c.name, "_" & index) > 0 Then Saux(i) = c.text
+                        If c.name.EndsWith("_" & index) Then Saux(i) = c.text
                     Next
                     MaterialesEstructura(index) = ""
                     For j As Integer = 0 To UBound(Saux)
@@ -151,7 +159,7 @@ Public Class Add_material
     Private Sub ListaCB_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ListaCB.SelectedIndexChanged
         Dim Saux = Split(MaterialesEstructura(0), "-")
         For i As Integer = 0 To UBound(Saux)
-            ' Names are unique because adding rejects repeats, so the first match is the only one.
+            ' Names are unique because adding and applying reject repeats, so the first match is the only one.
             If ListaCB.Text = Saux(i) Then
                 For index = 0 To 10
                     Saux = Split(MaterialesEstructura(index), "-")
