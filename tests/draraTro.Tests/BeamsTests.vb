@@ -898,6 +898,30 @@ Public Class BeamsTests
         End Try
     End Sub
 
+    ''' <summary>Una coordenada 0 que la tabla carga como número no es una celda vacía: la rotación se guarda.</summary>
+    <Fact>
+    Public Sub CoordenadasPisos_CoordenadaCeroSeGuarda()
+        Preparar()
+        Dim F = draraTro.My.MyProject.Forms.FormularioPpal
+        Dim C = draraTro.My.MyProject.Forms.CoordenadasPisos
+        ColumnsModule.Av_Vertical = New Object(72, 0) {}
+        ColumnsModule.Av_Vertical(3, 0) = "C1" : ColumnsModule.Av_Vertical(4, 0) = "1" : ColumnsModule.Av_Vertical(25, 0) = "0"
+        ColumnsModule.Av_Vertical(26, 0) = "0" : ColumnsModule.Av_Vertical(27, 0) = "2"
+        Try
+            F.RibbonColActual.TextBoxText = "C1"
+            ColumnsModule.ColumnIndex = 0
+            Dim Textos = ConMensajes(Sub() ConModal(C, Sub()
+                                                          C.DG.Rows(0).Cells(3).Value = 90
+                                                          C.Aceptar.PerformClick()
+                                                          If C.Visible Then C.Close()
+                                                      End Sub, Sub() F.EditarCoordenadasToolStripMenuItem.PerformClick()))
+            Assert.Empty(Textos)
+            Assert.Equal({"0", "2", "90"}, {ColumnsModule.Av_Vertical(26, 0), ColumnsModule.Av_Vertical(27, 0), ColumnsModule.Av_Vertical(25, 0)})
+        Finally
+            F.RibbonColActual.TextBoxText = ""
+        End Try
+    End Sub
+
     ''' <summary>
     ''' "Adicionar ejes centrados" nombra 1 y 2 los apoyos de V-1 con el eje en su centro: 0.2 y
     ''' 0.4 + 5 + 0.2; "Desplazar ejes" (MoveAxis) los mueve los 0.1 que se escriben.
