@@ -227,6 +227,29 @@ Public Class QuantitiesFoundationsTests
         Assert.Contains("Cancelado", Texto.Text)
         ColumnsModule.SysVar(3) = Antes
     End Sub
+
+    ''' <summary>
+    ''' Consola: elegir una variable con "sysvar" no borra la carpeta temporal (SysVar(10)) ni cambia
+    ''' su ruta; "tab_" sin número no se sale del manejador.
+    ''' </summary>
+    <Fact>
+    Public Sub Consola_SysvarConservaTemporalesYTabSinNumero()
+        Dim Ruta = ColumnsModule.SysVar(10), Carpeta = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N")) & IO.Path.DirectorySeparatorChar
+        IO.Directory.CreateDirectory(Carpeta)
+        IO.File.WriteAllText(Carpeta & "CSheet2.txt", "x")
+        ColumnsModule.SysVar(10) = Carpeta
+        Dim C As New ConsolaForm, Texto As New RichTextBox
+        Try
+            For Each Linea In {"sysvar", "3", "cnl", "tab_x"}
+                Texto.AppendText(vbLf & Linea)
+                C.RTB_KeyDown(Texto, New KeyEventArgs(Keys.Enter))
+            Next
+            Assert.True(IO.File.Exists(Carpeta & "CSheet2.txt"))
+            Assert.Equal(Carpeta, CStr(ColumnsModule.SysVar(10)))
+        Finally
+            ColumnsModule.SysVar(10) = Ruta
+        End Try
+    End Sub
     ''' <summary>Columna C1 en (2, 3), de z = 0 a 3, y tres vigas: B1 y B2 en el nivel P1 (z = 3), B3 en P2 (z = 6).</summary>
     Private Shared Sub CrearEstructura()
         Unidades()
