@@ -281,6 +281,23 @@ Public Class InteractionDiagramTests
             D.Close()
         End Try
     End Sub
+
+    ''' <summary>Zona agregada con las longitudes en cm (IDUnitsConv(9) = 100): muestra 30 x 50 cm, s = 15 cm.</summary>
+    <Fact>
+    Public Sub Materiales_ZonaAgregadaEnOtrasUnidades()
+        Dim D = Seccion(0.4, 0.4)
+        Dim M = draraTro.My.MyProject.Forms.DIMateriales
+        Try
+            Mostrar(M, Function() M.ZonasConfinadasCB.Items.Count > 0)
+            Interaction_diagram_code.IDUnitsConv(9) = 100
+            M.AñadirZC.PerformClick()
+            Assert.Equal({30D, 50D, 15D}, {M.BaseE.Value, M.AlturaE.Value, M.Sv.Value})
+        Finally
+            Interaction_diagram_code.IDUnitsConv(9) = 1
+            M.Close()
+            D.Close()
+        End Try
+    End Sub
     ''' <summary>
     ''' Zona confinada agregada (AgregarZC) y momento-curvatura (M_PHI) de 0.40 x 0.40 con P = 10 y
     ''' ángulo 0. El núcleo de 0.30 x 0.30 centrado (0.05 a 0.35) queda confinado y el borde no.
