@@ -57,8 +57,8 @@ Partial Public Class SeccionElementoVertical
                 Dim p() As String = Split(S12(idx), ",")
                 Base = 0 : Altura = 0
                 For i = 0 To UBound(p) - 1 Step 2
-                    Base = Math.Max(Base, CDbl(p(i)))
-                    Altura = Math.Max(Altura, CDbl(p(i + 1)))
+                    Base = Math.Max(Base, Val(p(i)))
+                    Altura = Math.Max(Altura, Val(p(i + 1)))
                 Next
             End If
             RDataGrid.Rows.Clear()
@@ -170,7 +170,7 @@ Partial Public Class SeccionElementoVertical
                 Dim p() As String = Split(S12(idx), ",")
                 Dim Pts((UBound(p) + 1) \ 2 - 1) As PointF
                 For i = 0 To UBound(Pts)
-                    Pts(i) = New PointF(PX(p(2 * i)), PY(p(2 * i + 1)))
+                    Pts(i) = New PointF(PX(Val(p(2 * i))), PY(Val(p(2 * i + 1))))
                 Next
                 If Pts.Length > 2 Then g.DrawPolygon(Contorno, Pts)
             Else
