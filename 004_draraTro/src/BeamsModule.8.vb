@@ -217,7 +217,7 @@ Recomienzo:
                                     End If
                                 End If
                                 ' Same search as for the start support, but matched against the
-                                ' span's end point (23,24) and applied only to the last span in
+                                ' span's end point (23,24,25) and applied only to the last span in
                                 ' selection order.
                                 If DisBeams(8, i) <> 0 And B = BeamSelectionOrder Then
                                     If UBound(Av_Vertical, 2) >= 1 Then
@@ -235,7 +235,7 @@ Recomienzo:
                                                 If (CDbl(AxisStartCoordinates(ix)) + 0.000001) / (DisBeams(23, i) + 0.000001) > (1.0 - Slop) And (CDbl(AxisStartCoordinates(ix)) + 0.000001) / (DisBeams(23, i) + 0.000001) < (1.0 + Slop) Then
                                                     If (CDbl(AxisEndCoordinates(ix)) + 0.000001) / (DisBeams(24, i) + 0.000001) > (1.0 - Slop) And (CDbl(AxisEndCoordinates(ix)) + 0.000001) / (DisBeams(24, i) + 0.000001) < (1.0 + Slop) Then
                                                         'Find out if the coordinates are inside the grid axis
-                                                        If (CDbl(CoordinateAxisX(ix)) + CDbl(AxisPoint(k)) + CDbl(AxisPoint(k + 1)) + 0.000001) / (DisBeams(22, i) + 0.000001) > (1.0 - Slop) And (CDbl(CoordinateAxisX(ix)) + CDbl(AxisPoint(k)) + CDbl(AxisPoint(k + 1)) + 0.000001) / (DisBeams(22, i) + 0.000001) < (1.0 + Slop) Then
+                                                        If (CDbl(CoordinateAxisX(ix)) + CDbl(AxisPoint(k)) + CDbl(AxisPoint(k + 1)) + 0.000001) / (DisBeams(25, i) + 0.000001) > (1.0 - Slop) And (CDbl(CoordinateAxisX(ix)) + CDbl(AxisPoint(k)) + CDbl(AxisPoint(k + 1)) + 0.000001) / (DisBeams(25, i) + 0.000001) < (1.0 + Slop) Then
                                                             BeamSlope = Math.Atan(((DisBeams(24, i) - DisBeams(21, i)) / (DisBeams(23, i) - DisBeams(20, i) + 0.00001))) * 180 / Math.PI
                                                             Section = Math.Abs(CDbl(AxisName(ix)))
                                                             If BeamSlope < 0 Then
