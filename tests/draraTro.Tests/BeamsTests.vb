@@ -106,6 +106,26 @@ Public Class BeamsTests
         Assert.Equal({1, 1}, {CInt(BeamsModule.DisBeams(33, 0)), CInt(BeamsModule.DisBeams(33, 1))})
     End Sub
 
+    ''' <summary>Modelo con un solo tramo: al unirlo en "V-2" el tramo queda con sus coordenadas en la planta (fin en x 5.4).</summary>
+    <Fact>
+    Public Sub CrearViga_ModeloDeUnSoloTramo()
+        Preparar()
+        CrearVigaDeUnVano()
+        ColumnsModule.Av_Vertical = New Object(0, 0) {}
+        BeamsModule.DisBeams = New Object(41, 1) {}
+        TramosDePiso(0, "P1")
+        ReDim Preserve BeamsModule.DisBeams(41, 0)
+        BeamsModule.BeamSelectionOrder = 1
+        draraTro.My.MyProject.Forms.MultiSelectionBeams.SeleccionPisoMultiple = False
+        Dim N = draraTro.My.MyProject.Forms.NombrarViga
+        ConModal(N, Sub()
+                        N.TextBox.Text = "V-2"
+                        N.Aceptar.PerformClick()
+                    End Sub, Sub() Clic("JoinBeams2_Click"))
+        Assert.Equal("T0", BeamsModule.Av_Beams(2, 2))
+        Assert.Equal(5.4, CDbl(BeamsModule.DisBeams(29, 0)))
+    End Sub
+
     ''' <summary>
     ''' b 300, d 450, f'c 21, fy 420, As 1520 mm²: a = 638 400/5355 = 119.2, c = 140.25, εt = 0.0066
     ''' → φ 0.90; Mn = 638 400·(450 − 59.6) = 249.2·10⁶ N·mm, φMn = 22.43 tf·m. As 4000 mm² no fluye:
