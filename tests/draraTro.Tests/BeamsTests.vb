@@ -466,6 +466,23 @@ Public Class BeamsTests
         End Try
     End Sub
 
+    ''' <summary>Posición de una carga puntual borrada (texto vacío): el análisis la toma como 0 y corre.</summary>
+    <Fact>
+    Public Sub Analisis_PosicionDeCargaBorrada()
+        Preparar()
+        CrearVigaDeUnVano()
+        Dim A = draraTro.My.MyProject.Forms.BeamAnalisys
+        A.Show()
+        System.Windows.Forms.Application.DoEvents()
+        Try
+            A.DG2.Rows(0).Cells(3).Value = ""
+            A.Run(1)
+            Assert.Equal(0, CDbl(A.DG2.Rows(0).Cells(3).Value))
+        Finally
+            A.Close()
+        End Try
+    End Sub
+
     ''' <summary>
     ''' Planta: dos tramos del piso P1, (0,0)-(5,0) y (5,0)-(10,0), en un panel de 1000 x 300 px
     ''' (escala 50 px/m, márgenes 3 m y 0.9 m). Un clic en (275, 255) marca el primer tramo, otro
