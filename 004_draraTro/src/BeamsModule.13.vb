@@ -86,6 +86,7 @@ Partial Module BeamsModule
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "Error")
         End Try
+        svfd.Dispose()
     End Sub
 
     Sub PrintDXFAllBeams()
@@ -164,6 +165,7 @@ Partial Module BeamsModule
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "Error")
         End Try
+        svfd.Dispose()
 
     End Sub
 
