@@ -100,6 +100,9 @@ Partial Module BeamsModule
         For i = 0 To UBound(DisBeams, 2)
             If CStr(DisBeams(2, i)) = Piso AndAlso TypeOf DisBeams(26, i) Is GraphicsPath AndAlso Val(DisBeams(33, i)) = 0 AndAlso DisBeams(26, i).IsVisible(Ubicacion) Then
                 If Val(DisBeams(32, i)) > 0 Then
+                    For k = 0 To UBound(DisBeams, 2)
+                        If CStr(DisBeams(2, k)) = Piso AndAlso Val(DisBeams(32, k)) > Val(DisBeams(32, i)) Then DisBeams(32, k) -= 1
+                    Next
                     DisBeams(32, i) = 0
                     BeamSelectionOrder -= 1
                 Else
