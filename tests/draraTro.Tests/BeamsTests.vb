@@ -517,6 +517,35 @@ Public Class BeamsTests
         Assert.Equal(2, BeamsModule.BeamSelectionOrder)
     End Sub
 
+    ''' <summary>Con Ctrl, desmarcar el primer tramo renumera el resto: volver a marcarlo lo pone detrás, sin repetir orden.</summary>
+    <Fact>
+    Public Sub Planta_DesmarcarConCtrlRenumera()
+        Preparar()
+        CrearVigaDeUnVano()
+        BeamsModule.DisBeams = New Object(33, 1) {}
+        For i = 0 To 1
+            BeamsModule.DisBeams(1, i) = "B" & i : BeamsModule.DisBeams(2, i) = "P1"
+            BeamsModule.DisBeams(20, i) = 5.0 * i : BeamsModule.DisBeams(21, i) = 0.0 : BeamsModule.DisBeams(22, i) = 0.0
+            BeamsModule.DisBeams(23, i) = 5.0 * (i + 1) : BeamsModule.DisBeams(24, i) = 0.0 : BeamsModule.DisBeams(25, i) = 0.0
+            BeamsModule.DisBeams(32, i) = 0 : BeamsModule.DisBeams(33, i) = 0
+        Next
+        Using Imagen As New System.Drawing.Bitmap(1000, 300), g = System.Drawing.Graphics.FromImage(Imagen)
+            BeamsModule.DibujarPlantaVigas(New System.Windows.Forms.Panel With {.Width = 1000, .Height = 300}, g)
+        End Using
+        draraTro.My.MyProject.Forms.FormularioPpal.ControlKeyPressed = False
+        BeamsModule.ClicPlantaVigas(New System.Drawing.Point(275, 255))
+        draraTro.My.MyProject.Forms.FormularioPpal.ControlKeyPressed = True
+        Try
+            For Each x In {525, 275, 275}
+                BeamsModule.ClicPlantaVigas(New System.Drawing.Point(x, 255))
+            Next
+        Finally
+            draraTro.My.MyProject.Forms.FormularioPpal.ControlKeyPressed = False
+        End Try
+        Assert.Equal(1, CInt(BeamsModule.DisBeams(32, 1)))
+        Assert.Equal(2, CInt(BeamsModule.DisBeams(32, 0)))
+    End Sub
+
     ''' <summary>Al cambiar de tamaño la pestaña de la planta (BeamContainer), la planta la ocupa como con "Extender".</summary>
     <Fact>
     Public Sub Planta_OcupaSuPestanaAlCambiarDeTamano()
