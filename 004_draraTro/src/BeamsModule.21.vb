@@ -45,11 +45,18 @@ Partial Module BeamsModule
             If CStr(DisBeams(2, i)) <> Piso Or Not IsNumeric(DisBeams(20, i)) Then Continue For
             Dim P1 As PointF = PuntoPlantaVigas(Panel, DisBeams(20, i), DisBeams(21, i))
             Dim P2 As PointF = PuntoPlantaVigas(Panel, DisBeams(23, i), DisBeams(24, i))
+            If TypeOf DisBeams(26, i) Is GraphicsPath Then DisBeams(26, i).Dispose()
             DisBeams(26, i) = FranjaPlantaVigas(P1, P2, 4)
             Dim Lapiz As Pen = If(Val(DisBeams(32, i)) > 0, New Pen(Color.DodgerBlue, 4), If(Val(DisBeams(33, i)) = 1, New Pen(Color.Black, 3), New Pen(Color.Gray, 2)))
             g.DrawLine(Lapiz, P1, P2)
+            Lapiz.Dispose()
             If MostrarNombresVigasSinCrear Then g.DrawString(CStr(DisBeams(1, i)), f, Brushes.Gray, (P1.X + P2.X) / 2, (P1.Y + P2.Y) / 2 + 4)
         Next
+        If BeamGraphicPath IsNot Nothing Then
+            For Each Trayectoria In BeamGraphicPath
+                If TypeOf Trayectoria Is GraphicsPath Then Trayectoria.Dispose()
+            Next
+        End If
         ReDim BeamGraphicPath(UBound(Av_Beams, 2))
         For n = 1 To UBound(Av_Beams, 2)
             BeamGraphicPath(n) = New GraphicsPath
@@ -75,6 +82,7 @@ Partial Module BeamsModule
             I_DIAG.Selection.AddRectangle(R)
             g.DrawPath(Pens.Black, I_DIAG.Selection)
         End If
+        f.Dispose()
     End Sub
 
     ''' <summary>
