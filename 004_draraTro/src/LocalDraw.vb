@@ -708,10 +708,10 @@ Module LocalDraw
             ArrY5Y1(5) = ColumnsModule.RebarStartPoint(1) + Settings.EntreS.Text + Settings.AnclajeF.Text + ColumnsModule.alturas(1) / 2 + ColumnsModule.Tausar(1) / 2
         End If
 
-        ' With laps at levels in "par" mode, this removes the half of storey 2 and adds
-        ' alturasV(1) once more.
+        ' With laps at levels in "par" mode, this removes the half of storey 2 and adds the
+        ' other half lap, so the bar ends one full lap above storey 1 and its beam.
         If (ubicacion = 1) And (Mode = "par") Then
-            ArrY5Y1(5) = ArrY5Y1(5) - ColumnsModule.alturas(2) / 2 + ColumnsModule.alturasV(1)
+            ArrY5Y1(5) = ArrY5Y1(5) - ColumnsModule.alturas(2) / 2 + ColumnsModule.Tausar(1) / 2
         End If
 
         If (ubicacion = 1) And (Mode <> "par") Then
@@ -793,6 +793,7 @@ Module LocalDraw
         ' Altura Total- Piso Final
         For cont As Integer = 1 To UBound(ColumnsModule.barras)
             CambioDB = 0
+            ntotales = 0
             '**************************************************************************************************************************************************
             'Resta para la cantidad de TR en caso de cambio de piso
             If Not (k2 = ColumnsModule.PisoFinal2) And (ColumnsModule.Cantidad(cont) - ColumnsModule.Cantidad(cont + 1)) > 0 Then
@@ -813,6 +814,7 @@ Module LocalDraw
                             GoTo L2
                         End If
                         If CambioDB < 0 Then
+                            CambioDB = 0
                             GoTo L2
                         Else
                             Exit For
@@ -885,6 +887,8 @@ Module LocalDraw
 
             End If
 L2:
+            On Error GoTo -1
+            On Error GoTo 0
             If (cont = UBound(ColumnsModule.barras)) Then
 
                 Exit For 'Esta condicion se hace para saber si es el primer punto puesto
@@ -1415,7 +1419,7 @@ L2:
                 'Insertando TAMBIEN las notas pertinentes
 
                 ArrYNivCant(1) = (ArrYNivTraslap(1) + (ArrYNivAjuste(1) - ArrYNivTraslap(1)) / 2) - 0.4
-                ColumnsModule.AlzadoLocal.Append("TXT90," & ArrYNivCant(0) & "," & ArrYNivCant(1) & "," & ColumnsModule.Cantidad(0) - CambioDB & Settings.NotacionDiamTB.Text & ColumnsModule.NotacionRefuerzo(ColumnsModule.barras(0)) & Settings.NotacionLongitudTB.Text & Math.Round(ArrYNivAjuste(1) - ArrYNivTraslap(1), 1).ToString("0.00") & vbNewLine)
+                ColumnsModule.AlzadoLocal.Append("TXT90," & ArrYNivCant(0) & "," & ArrYNivCant(1) & "," & ColumnsModule.Cantidad(0) & Settings.NotacionDiamTB.Text & ColumnsModule.NotacionRefuerzo(ColumnsModule.barras(0)) & Settings.NotacionLongitudTB.Text & Math.Round(ArrYNivAjuste(1) - ArrYNivTraslap(1), 1).ToString("0.00") & vbNewLine)
                 DibujoConvencionLocal(ArrYNivCant(0) - ColumnsModule.Maintextheight / 2, ArrYNivCant(1) - (ColumnsModule.Maintextheight), convencion)
 
                 ArrAA(0) = ArrYNivTraslap(0)
@@ -1440,6 +1444,7 @@ L2:
             ArrYNivCant(0) = ColumnsModule.RebarStartPoint(0) + (0.25)
 
             PisoActual = ArrAj(ArrElev, 5)
+            ColumnsModule.PisoFinal2 = ArrAj(ArrElev, 6)
             nruptura = 1
 
             ' A run with a single row draws no lapped bars and goes straight to its end bar.
@@ -1451,6 +1456,7 @@ L2:
             For cont As Integer = 1 To UBound(ColumnsModule.barras)
 
                 CambioDB = 0
+                FirstFree = 0
 
                 '**************************************************************************************************************************************************
                 'Resta para la cantidad de TR en caso de cambio de piso
@@ -1469,6 +1475,7 @@ L2:
                                 GoTo L1
                             End If
                             If CambioDB < 0 Then
+                                CambioDB = 0
                                 GoTo L1
                             Else
                                 Exit For
@@ -1559,10 +1566,13 @@ L2:
                 End If
 
 L1:
+                On Error GoTo -1
+                On Error GoTo 0
 
                 If FooB Then
                     CambioDB = 0
                     ArrYNivTraslap(1) = ArrYNivAjuste(1) - ColumnsModule.Tausar(1)
+                    FooB = False
                 End If
 
                 If (Settings.AcotarTraslaposCB.Checked) Then
