@@ -441,6 +441,43 @@ Public Class BeamsTests
         Assert.Contains("#3", Dxf)
     End Sub
 
+    ''' <summary>Una barra con cabeza en el extremo derecho se dibuja (el arreglo de puntos crece para la cabeza).</summary>
+    <Fact>
+    Public Sub DibujoDXF_BarraConCabezaAlFinal()
+        Preparar()
+        CrearVigaDeUnVano()
+        Dim F = draraTro.My.MyProject.Forms.FormularioPpal
+        F.RefuerzoColocadoDG.Rows.Clear()
+        F.RefuerzoColocadoDG.Rows.Add(3, 6, 5.0, 0.4, "0", "Cabeza", "Inferior", 1, 1, 0)
+        BeamsModule.WriteBeamGeom()
+        ColumnsModule.DxfEntities.Clear()
+        BeamDrawing.DrawBeamLongReinf(0, 0, False)
+        Assert.Contains("#6", ColumnsModule.DxfEntities.Text)
+    End Sub
+
+    ''' <summary>Con coma decimal en la configuración regional, las coordenadas del DXF de la viga se escriben con punto.</summary>
+    <Fact>
+    Public Sub DibujoDXF_CoordenadasConPuntoConComaRegional()
+        Dim Cultura = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("es-CO")
+        Try
+            Preparar()
+            CrearVigaDeUnVano()
+            Dim F = draraTro.My.MyProject.Forms.FormularioPpal
+            F.RefuerzoColocadoDG.Rows.Clear()
+            F.RefuerzoColocadoDG.Rows.Add(3, 6, 5.0, 0.4, "0", "0", "Inferior", 1, 1, 0)
+            BeamsModule.WriteBeamGeom()
+            ColumnsModule.DxfEntities.Clear()
+            BeamDrawing.DrawBeamLongReinf(0, 0, False)
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = Cultura
+        End Try
+        Dim Lineas = ColumnsModule.DxfEntities.Lines
+        Dim Coordenadas = Enumerable.Range(0, Lineas.Length - 1).Where(Function(i) {" 10", " 20", " 11", " 21", " 40"}.Contains(Lineas(i))).Select(Function(i) Lineas(i + 1)).ToList()
+        Assert.NotEmpty(Coordenadas)
+        Assert.All(Coordenadas, Sub(v) Assert.DoesNotContain(",", v))
+    End Sub
+
     ''' <summary>
     ''' Análisis de la viga de un vano (luz entre ejes 5.4 m, apoyos articulados) con D = 2 y L = 1
     ''' tf/m en la combinación 1.2D + 1.6L: w = 4 tf/m, M centro = 4·5.4²/8 = 14.58 tf·m,
