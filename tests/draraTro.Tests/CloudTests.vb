@@ -238,6 +238,29 @@ Public Class CloudTests
         F.Accesovb.RestaurarModoRevision()
     End Sub
 
+    ''' <summary>
+    ''' Sin archivo de la nube abierto, sincronizar busca en "Mis archivos" el de igual nombre que el
+    ''' guardado: con Obra.EXC guardado y MiObra.EXC y Obra.EXC en la nube se une con Obra.EXC.
+    ''' </summary>
+    <Fact>
+    Public Sub Sincronizar_SinEnlace_EligeElArchivoDeIgualNombre()
+        ColumnsModule.email = NuevoCorreo("sol")
+        F.FormularioPpal.Show()
+        F.FormularioPpal.RibbonProyectosCB.TextBoxText = ""
+        Columnas("C1")
+        SubirProyecto("MiObra.EXC", "")
+        SubirProyecto("Obra.EXC", "")
+        F.Accesovb.CloudFile = ""
+        F.FormularioPpal.LastSave(1) = Path.Combine(Path.GetTempPath(), "Obra.EXC")
+        ' La ventana de sincronización se cierra sin unir; basta ver qué archivo quedó enlazado.
+        Using t As New Timer With {.Interval = 100}
+            AddHandler t.Tick, Sub() If F.CloudMerge.Visible Then F.CloudMerge.Close()
+            t.Start()
+            Mensajes(Sub() Clic(F.FormularioPpal, "RibbonUploadProject1_Click"))
+        End Using
+        Assert.StartsWith(ColumnsModule.email & "Obra.EXC;", F.Accesovb.CloudFile)
+    End Sub
+
     <Fact>
     Public Sub Proyecto_DuenoEliminaUnArchivo_QuedanLosDemas()
         Dim dueno = NuevoCorreo("rosa"), carpeta = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N"))
