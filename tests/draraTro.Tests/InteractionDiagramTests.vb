@@ -198,6 +198,35 @@ Public Class InteractionDiagramTests
     End Sub
 
     ''' <summary>
+    ''' Un momento sobre un semieje negativo (la otra componente 0) se compara con el corte de su
+    ''' ángulo, 180° o 270°: sin optimizar secciones (diagrama de los cuatro cuadrantes) y con una
+    ''' quinta barra en la esquina (0.05, 0.05), su D/C es el de la carga casi igual que ya cae
+    ''' dentro del cuadrante.
+    ''' </summary>
+    <Fact>
+    Public Sub Solicitacion_EnSemiejeNegativo_UsaElCorteDeSuAngulo()
+        Dim D = Seccion(0.4, 0.4)
+        Dim F = draraTro.My.MyProject.Forms
+        F.Settings.OptimizarSecciones.Checked = False
+        Try
+            D.RDataGrid.Rows.Add(0.05, 0.05, 5.07)
+            D.FullDiagram_Click(Nothing, EventArgs.Empty)
+            F.PuntosDiagrama.Show()
+            For Each M In {({-20.0, 0.0}), ({-20.0, -0.01}), ({0.0, -20.0}), ({0.01, -20.0})}
+                F.PuntosDiagrama.Points3DDG.Rows.Add(M(0), M(1), 100, 0, 0)
+            Next
+            F.PuntosDiagrama.AplicarPtos3D.PerformClick()
+            Dim DC = Interaction_diagram_code.D_C
+            Assert.Equal(CDbl(DC(1)), CDbl(DC(0)), 2)
+            Assert.Equal(CDbl(DC(3)), CDbl(DC(2)), 2)
+        Finally
+            F.Settings.OptimizarSecciones.Checked = True
+            F.PuntosDiagrama.Points3DDG.Rows.Clear()
+            D.Close()
+        End Try
+    End Sub
+
+    ''' <summary>
     ''' Botón Diseñar con P = 245 sin momento en 0.40 x 0.40 y 4 barras: la cuantía mínima (1 %,
     ''' 16 cm²) descarta hasta la #7; con la #8 ɸPn,max = 0.52·461.15 = 239.8 (D/C 1.02) no
     ''' alcanza, con la #9 (6.41 cm²) 0.52·(2380·0.157436 + 42000·0.002564) = 250.8 → D/C 0.98.
