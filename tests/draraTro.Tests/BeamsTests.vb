@@ -323,6 +323,27 @@ Public Class BeamsTests
     End Sub
 
     ''' <summary>
+    ''' Empalme con una barra de gancho de 180°: la barra de 3 m desde 0.45 termina su tramo recto
+    ''' el gancho de 180° (columna 7 de la tabla de barras) antes de 3.45, y la que empieza en 2.95
+    ''' empalma hasta ahí.
+    ''' </summary>
+    <Fact>
+    Public Sub PanelDeDiseno_EmpalmeConGancho180()
+        Preparar()
+        CrearVigaDeUnVano()
+        Dim F = draraTro.My.MyProject.Forms.FormularioPpal
+        BeamsModule.Av_Beams(12, 1) = "2,4,3,0.45,0,180,Inferior,1,1,0,2,4,2,2.95,0,0,Inferior,1,1,0"
+        F.RibbonVigaActual.TextBoxText = ""
+        F.RibbonVigaActual.TextBoxText = "V-1"
+        F.Show()
+        F.MainTab.SelectedTab = F.VigasTab
+        F.RefuerzoColocadoDG.CurrentCell = F.RefuerzoColocadoDG.Rows(1).Cells(0)
+        F.DisenoVigaPanel.Refresh()
+        Dim Gancho180 As Double = draraTro.My.MyProject.Forms.Settings.DG.Rows(4).Cells(7).Value
+        Assert.Equal(0.45 + 3 - Gancho180 - 2.95, CDbl(F.LeftDataBeamTB.Text), 2)
+    End Sub
+
+    ''' <summary>
     ''' Estribos borde-centro-borde en el vano de 5 m (h 0.5, d 0.43) con la tabla de barras del
     ''' programa (fila 0 = #2): estribo #3 (fila 1); confinamiento el menor de d/4 = 0.107 y 8 db
     ''' (#4 sin barras, 0.102) en 2h = 1 m desde cada cara: 11 a 0.10; centro d/2: 0.21.
