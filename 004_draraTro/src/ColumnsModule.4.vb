@@ -38,6 +38,7 @@ Partial Module ColumnsModule
         ' For SAP22, the distinct first fields of the design sheet CSheet7 decide which frames of
         ' CSheet3 are read as columns.
         If SAP22 = True Then
+            fEtabs.Close()
             fEtabs = New StreamReader(CStr(SysVar(10)) & "CSheet7.txt")
             Do While fEtabs.Peek <> -1
                 linea = fEtabs.ReadLine
@@ -48,6 +49,7 @@ Partial Module ColumnsModule
             Loop
         End If
 
+        fEtabs.Close()
         fEtabs = New StreamReader(CStr(SysVar(10)) & "CSheet4.txt")
 
         Do While fEtabs.Peek <> -1
@@ -69,6 +71,7 @@ Partial Module ColumnsModule
             temporal = temporal + 1
         Loop
 
+        fEtabs.Close()
         fEtabs = New StreamReader(CStr(SysVar(10)) & "CSheet2.txt")
         ' MatEtabs holds nodes. Column 0 is left unfilled, then each line adds one column with the
         ' node name in row 0 and three numbers in rows 1 to 3. Dividing by 1 turns each field into
@@ -108,6 +111,7 @@ Partial Module ColumnsModule
                 ' Etabs18 sections come from up to three optional files: circles, rectangles and
                 ' other shapes. temporal runs across all three, so their rows follow on in Sec.
                 If My.Computer.FileSystem.FileExists(SysVar(10) & "CSheet5.1.txt") Then
+                    fEtabs.Close()
                     fEtabs = New StreamReader(CStr(SysVar(10)) & "CSheet5.1.txt")
                     Do While fEtabs.Peek <> -1
                         linea = fEtabs.ReadLine
@@ -150,6 +154,7 @@ Partial Module ColumnsModule
                 End If
 
                 If My.Computer.FileSystem.FileExists(SysVar(10) & "CSheet5.2.txt") Then
+                    fEtabs.Close()
                     fEtabs = New StreamReader(CStr(SysVar(10)) & "CSheet5.2.txt")
                     Do While fEtabs.Peek <> -1
                         linea = fEtabs.ReadLine
@@ -184,6 +189,7 @@ Partial Module ColumnsModule
                 End If
 
                 If My.Computer.FileSystem.FileExists(SysVar(10) & "CSheet5.3.txt") Then
+                    fEtabs.Close()
                     fEtabs = New StreamReader(CStr(SysVar(10)) & "CSheet5.3.txt")
                     Do While fEtabs.Peek <> -1
                         linea = fEtabs.ReadLine
@@ -209,6 +215,7 @@ Partial Module ColumnsModule
 
             ElseIf SAP22 Then
 
+                fEtabs.Close()
                 fEtabs = New StreamReader(CStr(SysVar(10)) & "CSheet5.txt")
 
                 Do While fEtabs.Peek <> -1
@@ -250,6 +257,7 @@ Partial Module ColumnsModule
 
             Else
                 'Not ETABS 18 or SAP 22
+                fEtabs.Close()
                 fEtabs = New StreamReader(CStr(SysVar(10)) & "CSheet5.txt")
 
                 Do While fEtabs.Peek <> -1
@@ -301,6 +309,7 @@ Partial Module ColumnsModule
                 ReDim DesignForcesNames(ColsInSap.Count + 1, 3)
             End If
 
+            fEtabs.Close()
             fEtabs = New StreamReader(CStr(SysVar(10)) & "CSheet3.txt")
 
             Do While fEtabs.Peek <> -1
@@ -333,6 +342,7 @@ Partial Module ColumnsModule
                     If InStr(separar(3), "; ") = 0 Then
                         If InStr(separar(3), ";") = 0 Then
                             MsgBox("El reporte debe tener los nodos de las columnas separados por '; '. Revise el reporte", MsgBoxStyle.Exclamation)
+                            fEtabs.Close()
                             Exit Sub
                         Else
                             Dim separar2() As String = Split(separar(3), ";")
@@ -340,6 +350,7 @@ Partial Module ColumnsModule
                                 separar(3) = separar2(0) + "; " + separar2(1)
                             Else
                                 MsgBox("El reporte debe tener los nodos de las columnas separados por '; '. Revise el reporte", MsgBoxStyle.Exclamation)
+                                fEtabs.Close()
                                 Exit Sub
                             End If
                         End If
@@ -378,6 +389,7 @@ Partial Module ColumnsModule
 
 
             If CSheetRange(1) > 0 Then
+                fEtabs.Close()
                 fEtabs = New StreamReader(CStr(SysVar(10)) & "CSheet1.txt")
                 Do While fEtabs.Peek <> -1
                     linea = fEtabs.ReadLine
@@ -409,14 +421,14 @@ Partial Module ColumnsModule
 
 
             temporal = 1
+            fEtabs.Close()
             fEtabs = New StreamReader(CStr(SysVar(10)) & "CSheet7.txt")
             ReDim DiseñoEtabs(CSheetRange(7) + 2, 8)
             Dim controlcheck As Boolean
             Do While fEtabs.Peek <> -1
                 linea = fEtabs.ReadLine
                 separar = Split(linea, vbTab)
-                controlcheck = False
-                ' Any line containing "Check" raises the message, and reading continues.
+                ' Any line containing "Check" raises the message once, and reading continues.
                 If InStr(linea, "Check") > 0 And controlcheck = False Then
                     controlcheck = True
                     MsgBox("Los elementos deben estar en 'Reinforcement to be Design'", MsgBoxStyle.Critical)
@@ -427,8 +439,10 @@ Partial Module ColumnsModule
                         FormularioPpal.Consola.AppendText("Se presentó un error en la lectura de la columna " + separar(1) + " revise si tiene alertas de diseño" + vbNewLine)
                     End If
 
-                    If Not IsNumeric(separar(9) / Unidades(2)) Then
+                    If Not IsNumeric(separar(9)) Then
                         MsgBox("Error al leer las columnas, verifique columna " + separar(1) + " piso " + separar(0))
+                        fEtabs.Close()
+                        Exit Sub
                     End If
                     DiseñoEtabs(temporal, 1) = separar(1) 'column story
                     DiseñoEtabs(temporal, 2) = separar(0) 'column level
@@ -761,6 +775,7 @@ LOOK:               For i2 As Integer = 1 To UBound(ColumnConection, 1)
                     GC.Collect()
                     GC.WaitForPendingFinalizers()
                 Catch ex As Exception
+                    fEtabs.Close()
                     fEtabs = New StreamReader(CStr(SysVar(10)) & "CSheet6.txt")
                     Do While fEtabs.Peek <> -1
                         linea = fEtabs.ReadLine
@@ -917,6 +932,7 @@ LOOK:               For i2 As Integer = 1 To UBound(ColumnConection, 1)
                 ' as none and ends the read.
                 If UBound(Col_ComboNames, 1) = 0 Then
                     MsgBox("No se encontraron combinaciones de carga para columnas!", MsgBoxStyle.Critical)
+                    fEtabs.Close()
                     Exit Sub
                 End If
 
@@ -1198,6 +1214,7 @@ Sal:
                 ' Every pier needs at least one non-Top force row, or the whole read stops here.
                 If WallMain(2, i) = Nothing Then
                     MsgBox("Error al obtener las fuerzas de diseño de 'Piers'", MsgBoxStyle.Critical)
+                    fEtabs.Close()
                     Exit Sub
                 End If
                 For i2 As Integer = 2 To 13
@@ -1210,8 +1227,8 @@ Sal:
             'Design
 
             Dim LinesWSheet6() As String = File.ReadAllLines(SysVar(10) & "WSheet6.txt")
-            ' A single line is only warned about; the read continues.
-            If UBound(LinesWSheet6, 1) = 0 Then
+            ' An empty or single-line sheet is only warned about; the read continues.
+            If UBound(LinesWSheet6, 1) < 1 Then
                 MsgBox("Sin diseños de muro")
             End If
 
@@ -1220,8 +1237,8 @@ Sal:
             Dim SaltoComas As String = Nothing
 
             ' WSheet6 lines come in pairs: line k holds the design values (vars) and line k + 1
-            ' the reinforcing layout (colbuild). The file must have an even line count.
-            For k = 0 To UBound(LinesWSheet6, 1) Step 2
+            ' the reinforcing layout (colbuild). An unpaired last line is skipped.
+            For k = 0 To UBound(LinesWSheet6, 1) - 1 Step 2
                 Dim vars() As String = Split(LinesWSheet6(k), vbTab)
                 Dim colbuild() As String = Split(LinesWSheet6(k + 1), vbTab)
 
