@@ -125,7 +125,7 @@ Partial Module ColumnsModule
                 ' This upper ratio limit is checked at 226. For example, f'c = 28, fy = 420 and a
                 ' coefficient of 0.25 give 0.41*5.29/420 = 0.0052.
                 cuantiaBase = (0.66 - ColumnaLigada) * (fprimaMuro(a)) ^ (0.5) / My.Forms.Settings.FyTB.Value
-                Dim ColRevisar As Integer
+                Dim ColRevisar As Double
                 ColRevisar = -99
                 Dim ChequeoAlturas As Double
                 Dim DGMuroLigadoQuery As Double
@@ -169,7 +169,7 @@ Partial Module ColumnsModule
                 Dim CoeficienteAciero2 As Double
                 Dim cuantia As Double
                 Dim cuantiaMinimaMuro As Double
-                Dim cuantiapendiente As Double
+                Dim cuantiapendiente As Double = 0
                 Dim CortantePMuro As Double
                 Dim CortantePMuroNeg As Double
                 Dim QueryCombosIn As Integer
