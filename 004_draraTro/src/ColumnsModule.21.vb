@@ -407,19 +407,19 @@ Partial Module ColumnsModule
                     ' sectray(1) and (2) are the distances between the outer bar lines in x and y:
                     ' the side/100 minus two covers minus two stirrup-to-bar distances. (3) and
                     ' (4) are half sides. (5) and (6) are the bar counts along y and x, one per 22
-                    ' of side and at least 2.
+                    ' of side rounded to whole bars, and at least 2.
                     sectray(1) = CDbl(cv(0)) / 100 - CDbl(Settings.RecubrimientoMurosTXT.Value * 2) - CDbl(Settings.EstriboABarraUD.Value * 2)
                     sectray(2) = CDbl(cv(1)) / 100 - CDbl(Settings.RecubrimientoMurosTXT.Value * 2) - CDbl(Settings.EstriboABarraUD.Value * 2)
                     sectray(3) = CDbl(cv(0)) / 200
                     sectray(4) = CDbl(cv(1)) / 200
-                    sectray(5) = CDbl(cv(1)) / 22
-                    sectray(6) = CDbl(cv(0)) / 22
+                    sectray(5) = Math.Round(CDbl(cv(1)) / 22)
+                    sectray(6) = Math.Round(CDbl(cv(0)) / 22)
                     If sectray(5) < 2 Then sectray(5) = 2
                     If sectray(6) < 2 Then sectray(6) = 2
                     ' Nrtsr counts the perimeter bars: two per bar row along y, plus two per
-                    ' interior position along x. For a 50x60 section, sectray(6) is 2.27 and
-                    ' sectray(5) is 2.73; CInt gives 2 and 3, so there are 6 bars. The loops below
-                    ' round their limits the same way, so they fill exactly Nrtsr*3 layout
+                    ' interior position along x. For a 50x60 section, 2.27 and 2.73 round to
+                    ' sectray(6) = 2 and sectray(5) = 3, so there are 6 bars, and the spacings
+                    ' below divide by the same whole counts. The loops fill exactly Nrtsr*3 layout
                     ' entries.
                     Nrtsr = CInt(sectray(5)) * 2
                     If sectray(6) > 2 Then Nrtsr = CInt(sectray(5)) * 2 + (CInt(sectray(6)) - 2) * 2
@@ -498,6 +498,10 @@ Partial Module ColumnsModule
                         Exit For
                         'No se cuenta refuerzo longitudinal
                     End If
+                    If CDbl(d1(i + 2)) > UBound(tips, 1) Then
+                        MsgBox("El alzado no es consistente con la sección. La tipología " & d1(i + 2) & " no existe en la sección", MsgBoxStyle.Critical)
+                        Exit Sub
+                    End If
                     ' Bars of a typology with no placed bar are skipped, but vv still advances, so
                     ' their row stays blank.
                     If tips(d1(i + 2)) = 99 Then
@@ -512,10 +516,6 @@ Partial Module ColumnsModule
                     Else
                         I_DIAG.RDataGrid.Rows(vv).Cells(0).Value = d1(i)
                         I_DIAG.RDataGrid.Rows(vv).Cells(1).Value = d1(i + 1)
-                    End If
-                    If CDbl(d1(i + 2)) > UBound(tips, 1) Then
-                        MsgBox("El alzado no es consistente con la sección. La tipología " & d1(i + 2) & " no existe en la sección", MsgBoxStyle.Critical)
-                        Exit Sub
                     End If
                     I_DIAG.RDataGrid.Rows(vv).Cells(2).Value = Settings.DG.Rows(tips(d1(i + 2))).Cells(2).Value
                     vv += 1
