@@ -107,11 +107,11 @@ Partial Module ColumnsModule
                     Next
                 Next
             Next
-            ' When such typologies exist, their distinct count replaces the bound taken from field
-            ' 10.
+            ' When such typologies exist, their distinct count, or their highest number when the
+            ' numbers skip one, replaces the bound taken from field 10.
             If TipologiasMuro.Count > 0 Then
-                MaxNumTipCol = TipologiasMuro.Count
                 TipologiasMuro.Sort()
+                MaxNumTipCol = Math.Max(TipologiasMuro.Count, CInt(TipologiasMuro(TipologiasMuro.Count - 1)))
             End If
 
             ReDim RefuerzoVertDisponible(MaxNumTipCol, UBound(hv))
