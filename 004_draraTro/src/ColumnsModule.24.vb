@@ -310,6 +310,7 @@ Partial Module ColumnsModule
 
         Dim namecol As String = My.Forms.FormularioPpal.RibbonColActual.TextBoxText
         namecol = "COLUMNA " & namecol & " (ES 1)"
+        GroupDraw = Nothing
         If My.Forms.FormularioPpal.RibbonGrupoColActual.TextBoxText <> "" Then
             ' Yes draws the group, No keeps the single-column title, and Cancel stops before
             ' anything is built.
