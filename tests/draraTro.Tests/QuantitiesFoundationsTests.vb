@@ -178,6 +178,26 @@ Public Class QuantitiesFoundationsTests
     End Sub
 
     ''' <summary>
+    ''' Combinaciones de servicio: una fila nueva (Añadir) con sus factores LL, DL y EQx escritos se
+    ''' acepta sin aviso aunque su EQy, columna de solo lectura, quede vacía.
+    ''' </summary>
+    <Fact>
+    Public Sub CombinacionesServicio_AceptaUnaFilaNueva()
+        CimModule.LoadServiceFactors_Fun()
+        Dim C = draraTro.My.MyProject.Forms.ComboServicioFun
+        Try
+            Clic(C, "Add1_Click")
+            Dim Fila = C.DG.Rows(C.DG.RowCount - 1)
+            For k = 0 To 3
+                Fila.Cells(k).Value = {"10", "1", "1", "0.5"}(k)
+            Next
+            Assert.Empty(Mensajes(Sub() Clic(C, "Aceptar_Click")))
+        Finally
+            CimModule.LoadServiceFactors_Fun()
+        End Try
+    End Sub
+
+    ''' <summary>
     ''' Modelador: "addbeam" con dos puntos escritos agrega la viga a DisBeams y su eje al modelo;
     ''' la vista 3D de la estructura tiene un sólido por viga y por tramo de columna.
     ''' </summary>
