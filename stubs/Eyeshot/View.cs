@@ -92,8 +92,10 @@ namespace devDept.Eyeshot
             else WorkCompleted?.Invoke(this, args);
         }
 
-        /// <summary>True from StartWork until its WorkCompleted is raised.</summary>
+        /// <summary>True from StartWork until its WorkCompleted is raised or the control is destroyed.</summary>
         public bool IsBusy { get; private set; }
+
+        protected override void OnHandleDestroyed(EventArgs e) { IsBusy = false; base.OnHandleDestroyed(e); }
     }
 
     public class Simulation : Model
