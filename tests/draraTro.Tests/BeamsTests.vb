@@ -548,19 +548,7 @@ Public Class BeamsTests
     ''' </summary>
     <Fact>
     Public Sub Planta_SeleccionPorClicYCaja()
-        Preparar()
-        CrearVigaDeUnVano()
-        BeamsModule.DisBeams = New Object(33, 1) {}
-        For i = 0 To 1
-            BeamsModule.DisBeams(1, i) = "B" & i : BeamsModule.DisBeams(2, i) = "P1"
-            BeamsModule.DisBeams(20, i) = 5.0 * i : BeamsModule.DisBeams(21, i) = 0.0 : BeamsModule.DisBeams(22, i) = 0.0
-            BeamsModule.DisBeams(23, i) = 5.0 * (i + 1) : BeamsModule.DisBeams(24, i) = 0.0 : BeamsModule.DisBeams(25, i) = 0.0
-            BeamsModule.DisBeams(32, i) = 0 : BeamsModule.DisBeams(33, i) = 0
-        Next
-        Dim Panel As New System.Windows.Forms.Panel With {.Width = 1000, .Height = 300}
-        Using Imagen As New System.Drawing.Bitmap(1000, 300), g = System.Drawing.Graphics.FromImage(Imagen)
-            BeamsModule.DibujarPlantaVigas(Panel, g)
-        End Using
+        PlantaDeDosTramos()
         Assert.Equal(50, BeamsModule.BeamScale(1))
         BeamsModule.ClicPlantaVigas(New System.Drawing.Point(275, 255))
         Assert.Equal(1, CInt(BeamsModule.DisBeams(32, 0)))
@@ -575,9 +563,8 @@ Public Class BeamsTests
         Assert.Equal(2, BeamsModule.BeamSelectionOrder)
     End Sub
 
-    ''' <summary>Con Ctrl, desmarcar el primer tramo renumera el resto: volver a marcarlo lo pone detrás, sin repetir orden.</summary>
-    <Fact>
-    Public Sub Planta_DesmarcarConCtrlRenumera()
+    ''' <summary>Dos tramos del piso P1, (0,0)-(5,0) y (5,0)-(10,0), dibujados en un panel de 1000 x 300 px.</summary>
+    Private Sub PlantaDeDosTramos()
         Preparar()
         CrearVigaDeUnVano()
         BeamsModule.DisBeams = New Object(33, 1) {}
@@ -590,6 +577,12 @@ Public Class BeamsTests
         Using Imagen As New System.Drawing.Bitmap(1000, 300), g = System.Drawing.Graphics.FromImage(Imagen)
             BeamsModule.DibujarPlantaVigas(New System.Windows.Forms.Panel With {.Width = 1000, .Height = 300}, g)
         End Using
+    End Sub
+
+    ''' <summary>Con Ctrl, desmarcar el primer tramo renumera el resto: volver a marcarlo lo pone detrás, sin repetir orden.</summary>
+    <Fact>
+    Public Sub Planta_DesmarcarConCtrlRenumera()
+        PlantaDeDosTramos()
         draraTro.My.MyProject.Forms.FormularioPpal.ControlKeyPressed = False
         BeamsModule.ClicPlantaVigas(New System.Drawing.Point(275, 255))
         draraTro.My.MyProject.Forms.FormularioPpal.ControlKeyPressed = True
