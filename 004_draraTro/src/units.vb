@@ -121,7 +121,7 @@ Public Class UNITS
                     ElseIf CMB.SelectedIndex = 3 Then
                         Interaction_diagram_code.IDUnitsConv(ARRID) = 0.154
                     ElseIf CMB.SelectedIndex = 4 Then
-                        Interaction_diagram_code.IDUnitsConv(ARRID) = 10
+                        Interaction_diagram_code.IDUnitsConv(ARRID) = 100
                     End If
                 ElseIf ARRID = 2 Then
                     If CMB.SelectedIndex = 0 Then
@@ -239,7 +239,7 @@ Public Class UNITS
         I_DIAG.SteelStress_label.Text = "Fy = " & Interaction_diagram_code.Fy * Interaction_diagram_code.IDUnitsConv(5) & " " & Interaction_diagram_code.IDUnits(5)
         ' B1 uses FC in MPa, the base unit, so it does not change with the shown stress unit.
         ' Example: FC = 28 gives 0.85, and FC = 35 gives 0.80.
-        Interaction_diagram_code.B1 = 0.85 - 0.05 * (Interaction_diagram_code.FC - 28) / 7
+        Interaction_diagram_code.B1 = Math.Min(0.85, Math.Max(0.65, 0.85 - 0.05 * (Interaction_diagram_code.FC - 28) / 7))
         I_DIAG.Beta1_label.Text = "β1 = " & Interaction_diagram_code.B1
         I_DIAG.E_label.Text = Interaction_diagram_code.LANG_M(409, 4) & Interaction_diagram_code.E * Interaction_diagram_code.IDUnitsConv(5) & " " & Interaction_diagram_code.IDUnits(5)
 
@@ -373,7 +373,7 @@ Public Class UNITS
 
         FormularioPpal.EstribosVigasDG.Columns(2).HeaderCell.Value = "Separación" & " (" & Interaction_diagram_code.IDUnits(7) & ")"
         FormularioPpal.EstribosVigasDG.Columns(5).HeaderCell.Value = "Xo" & " (" & Interaction_diagram_code.IDUnits(0) & ")"
-        FormularioPpal.EstribosVigasDG.Columns(6).HeaderCell.Value = "Xf" & " (" & Interaction_diagram_code.IDUnits(0) & ")"
+        FormularioPpal.EstribosVigasDG.Columns(7).HeaderCell.Value = "Xf" & " (" & Interaction_diagram_code.IDUnits(0) & ")"
         FormularioPpal.AreaAceroTorsionLb.Text = "Acero longitudinal " & vbNewLine & "adicional requerido" & " (" & Interaction_diagram_code.IDUnits(1) & ")"
     End Sub
 
