@@ -304,7 +304,7 @@ Public Class ScanPolygon
                 For Index2 = Index1 + 1 To UB
                     Line5 = Split(Line3(Index2), ",")
                     Line4 = Split(Line3(Index1), ",")
-                    If Line4(0) > Line5(0) Then
+                    If CDbl(Line4(0)) > CDbl(Line5(0)) Then
                         Temp(1) = Line5(0)
                         Temp(2) = Line5(1)
                         Temp(3) = Line5(2)
@@ -445,7 +445,7 @@ Public Class ScanPolygon
                     For Index2 = Index1 + 1 To UB
                         Line5 = Split(Line12(Index2), ",")
                         Line4 = Split(Line12(Index1), ",")
-                        If Line4(1) > Line5(1) Then
+                        If CDbl(Line4(1)) > CDbl(Line5(1)) Then
                             Temp(1) = Line12(Index2)
                             Line12(Index2) = Line12(Index1)
                             Line12(Index1) = Temp(1)
@@ -457,7 +457,7 @@ Public Class ScanPolygon
                     For Index2 = Index1 + 1 To UB
                         Line5 = Split(Line12(Index2), ",")
                         Line4 = Split(Line12(Index1), ",")
-                        If Line4(0) > Line5(0) Then
+                        If CDbl(Line4(0)) > CDbl(Line5(0)) Then
                             Temp(1) = Line12(Index2)
                             Line12(Index2) = Line12(Index1)
                             Line12(Index1) = Temp(1)
@@ -482,14 +482,14 @@ Public Class ScanPolygon
                 If Distance > Delta * Tolerance2 Then
                     Line11x = Line11x + 1
                     ReDim Preserve Line12b(Line11x)
-                    Line12b(Line11x) = Line9 & "," & Line12(Line11 - 1)
+                    Line12b(Line11x) = Line9 & "," & Line12(Line11)
                     Line9 = Line12(Line11 + 1)
                 End If
 
                 If Line11 = UBound(Line12) - 1 Then
                     Line11x = Line11x + 1
                     ReDim Preserve Line12b(Line11x)
-                    Line12b(Line11x) = Line9 & "," & Line12(Line11 - 1)
+                    Line12b(Line11x) = Line9 & "," & Line12(Line11 + 1)
                 End If
             Next
 
@@ -742,7 +742,7 @@ Public Class ScanPolygon
             x2 -= Cover
         Else
             Angulo = Math.Atan((y2 - y1) / (x2 - x1))
-            ' For a rising segment each end moves Cover along it. Example: Cover 5 at 45 degrees
+            ' For a sloped segment each end moves Cover along it. Example: Cover 5 at 45 degrees
             ' shifts each end by about 3.54 in x and in y.
             If Angulo > 0 Then
                 x1 += Math.Cos(Angulo) * Cover
@@ -751,9 +751,9 @@ Public Class ScanPolygon
                 y2 -= Math.Sin(Angulo) * Cover
             Else
                 x1 += Math.Cos(Angulo) * Cover
-                y1 -= Math.Sin(Angulo) * Cover
+                y1 += Math.Sin(Angulo) * Cover
                 x2 -= Math.Cos(Angulo) * Cover
-                y2 += Math.Sin(Angulo) * Cover
+                y2 -= Math.Sin(Angulo) * Cover
             End If
         End If
 
@@ -837,9 +837,9 @@ Public Class ScanPolygon
                 y2 -= Math.Sin(Angulo) * Cover
             Else
                 x1 += Math.Cos(Angulo) * Cover
-                y1 -= Math.Sin(Angulo) * Cover
+                y1 += Math.Sin(Angulo) * Cover
                 x2 -= Math.Cos(Angulo) * Cover
-                y2 += Math.Sin(Angulo) * Cover
+                y2 -= Math.Sin(Angulo) * Cover
             End If
         End If
 
