@@ -367,6 +367,27 @@ Public Class BeamsTests
         End Try
     End Sub
 
+    ''' <summary>Longitudes en pies (MKS y luego ft): la columna Xf (7) de los estribos muestra 4.25 m como 13.94 y su encabezado dice ft.</summary>
+    <Fact>
+    Public Sub Estribos_XfEnLaUnidadDeLongitudElegida()
+        Preparar()
+        CrearVigaDeUnVano()
+        Dim F = draraTro.My.MyProject.Forms.FormularioPpal
+        Dim U = draraTro.My.MyProject.Forms.UNITS
+        Try
+            F.EstribosVigasDG.Rows.Add(20, 3, 0.2, 2, 3, 0.45, "Borde", 4.25, 0)
+            BeamsModule.WriteBeamGeom()
+            U.MKS_Click(Nothing, EventArgs.Empty)
+            U.LongCB_0.SelectedIndex = 2
+            U.Aceptar_Click(Nothing, EventArgs.Empty)
+            F.RibbonVigaActual.TextBoxText = "V-1"
+            Assert.Equal(4.25 * 3.28, CDbl(F.EstribosVigasDG.Rows(0).Cells(7).Value), 3)
+            Assert.Equal("Xf (ft)", F.EstribosVigasDG.Columns(7).HeaderText)
+        Finally
+            Preparar()
+        End Try
+    End Sub
+
     ''' <summary>
     ''' Momento-curvatura a mitad del vano: límite de C.11.5.3.1, φ(Vc/(b·d) + 0.66·√f'c) con
     ''' Vc = 0.17·√21·300·430 = 100 500 N y d = 440 mm: 0.75·(0.761 + 3.025) = 2.84 MPa.
