@@ -327,6 +327,30 @@ Public Class InteractionDiagramTests
             D.Close()
         End Try
     End Sub
+
+    ''' <summary>Unidades de la ventana: áreas en mm² (quinta del cuadro); las barras de 5.07 cm² se muestran como 507.</summary>
+    <Fact>
+    Public Sub Unidades_AreasEnMilimetrosCuadrados()
+        Dim D = Seccion(0.4, 0.4)
+        Dim U = draraTro.My.MyProject.Forms.UNITS
+        Try
+            Using t As New Timer With {.Interval = 100}
+                AddHandler t.Tick, Sub()
+                                       If Not U.Visible Then Exit Sub
+                                       t.Stop()
+                                       U.AreaCB_1.SelectedIndex = 4
+                                       U.Aceptar.PerformClick()
+                                   End Sub
+                t.Start()
+                Clic(D, "UnitsLB_Click")
+            End Using
+            Assert.Equal(507.0, CDbl(D.RDataGrid.Rows(0).Cells(2).Value), 6)
+        Finally
+            Interaction_diagram_code.IDUnitsConv(1) = 1
+            D.Close()
+        End Try
+    End Sub
+
     ''' <summary>
     ''' Zona confinada agregada (AgregarZC) y momento-curvatura (M_PHI) de 0.40 x 0.40 con P = 10 y
     ''' ángulo 0. El núcleo de 0.30 x 0.30 centrado (0.05 a 0.35) queda confinado y el borde no.
