@@ -1,4 +1,4 @@
-// Stand-ins for the renderer's internal types that the Direct3D 11 records of 001_Internal name and
+// Stand-ins for the renderer's internal types that the Direct3D 11 records of src/Internal name and
 // that exist nowhere in the source (the records belong to the Eyeshot renderer, which is not rebuilt).
 // Plain declarations with only the members the records use, so that the part compiles; nothing runs them.
 using System;
