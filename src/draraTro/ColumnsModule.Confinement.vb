@@ -29,8 +29,8 @@ Partial Module ColumnsModule
             Dim FactorConfinamientoY As Double = 1
             Dim Rho As Double
             Dim smax As Double = 20
-            Dim Temximo1 As Double
-            Dim Temximo2 As Double
+            Dim Maximo1 As Double
+            Dim Maximo2 As Double
 
 
 
@@ -56,10 +56,10 @@ Partial Module ColumnsModule
 
                 ' This cap applies only with DMO, fc up to 35, S up to 10 and not a wall.
                 If Settings.CB_DMO.Checked And fc <= 35 And S <= 10 And Not IsWall Then
-                    Temximo1 = ((h - Settings.RecubrimientoTXT.Value * 200) / smax + 1) * Settings.DG.Rows(1).Cells(2).Value
-                    If Temximo1 < Aux1 Then Aux1 = Temximo1
-                    Temximo2 = ((b - Settings.RecubrimientoTXT.Value * 200) / smax + 1) * Settings.DG.Rows(1).Cells(2).Value
-                    If Temximo2 < Aux2 Then Aux2 = Temximo2
+                    Maximo1 = ((h - Settings.RecubrimientoTXT.Value * 200) / smax + 1) * Settings.DG.Rows(1).Cells(2).Value
+                    If Maximo1 < Aux1 Then Aux1 = Maximo1
+                    Maximo2 = ((b - Settings.RecubrimientoTXT.Value * 200) / smax + 1) * Settings.DG.Rows(1).Cells(2).Value
+                    If Maximo2 < Aux2 Then Aux2 = Maximo2
                 End If
 
                 ' The factor drops below 1 only when the demand exceeds what is provided, so it

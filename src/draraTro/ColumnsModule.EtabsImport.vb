@@ -942,8 +942,8 @@ LOOK:               For i2 As Integer = 1 To UBound(ColumnConection, 1)
 
                 Num_Combos(0) = UBound(Col_ComboNames, 1) + 1
 
-                Dim wtf As Boolean = False
-                Dim IFyou As String = Nothing
+                Dim HayRepetidas As Boolean = False
+                Dim ListaRepetidas As String = Nothing
                 ' Consecutive temppos rows with the same field 1 are joined into one value string.
                 ' Each row's name is mapped through DesignForcesNames to the head of its chain, so
                 ' all segments of a chain land on the head's DisCol rows.
@@ -979,8 +979,8 @@ Sal:
                             Exit For
                         ElseIf tempvar(1, 1) = DisCol(i, 1) And tempvar(1, 2) = DisCol(i, 16) And DisCol(i, 0) <> Nothing Then
                             FormularioPpal.Consola.AppendText("La columna " + temppos(k + j2, 1) + " del piso " & DisCol(i, 16) & " se encuentra repetida o con tramo doble." & vbNewLine)
-                            IFyou = IFyou + "Columna " & DisCol(i, 1) & " del piso " & DisCol(i, 16) & vbNewLine
-                            wtf = True
+                            ListaRepetidas = ListaRepetidas + "Columna " & DisCol(i, 1) & " del piso " & DisCol(i, 16) & vbNewLine
+                            HayRepetidas = True
                         End If
 
                     Next
@@ -990,11 +990,11 @@ Sal:
                     k = k + j2 + 1
                 End While
 
-                If wtf Then
+                If HayRepetidas Then
                     MsgBox("Algunas columnas tienen nombres y pisos repetidos. Esto puede ocurrir cuando varios niveles tienen el mismo nombre o cuando dos tramos de la misma columna quedan en un solo nivel. Compruebe que las solicitaciones corresponden antes de diseñar.")
                     ConsolaForm.Show()
                     ConsolaForm.WindowState = FormWindowState.Minimized
-                    ConsolaForm.Consola.AppendText(IFyou + vbNewLine)
+                    ConsolaForm.Consola.AppendText(ListaRepetidas + vbNewLine)
                 End If
 
             End If

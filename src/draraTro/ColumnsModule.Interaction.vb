@@ -402,7 +402,7 @@ Partial Module ColumnsModule
                     Dim sectray(6) As Double
                     Dim dx As Double
                     Dim dy As Double
-                    Dim Nrtsr As Integer
+                    Dim BarrasPerimetro As Integer
                     Dim LayoutIdx As Integer = 0
                     ' sectray(1) and (2) are the distances between the outer bar lines in x and y:
                     ' the side/100 minus two covers minus two stirrup-to-bar distances. (3) and
@@ -416,19 +416,19 @@ Partial Module ColumnsModule
                     sectray(6) = Math.Round(CDbl(cv(0)) / 22)
                     If sectray(5) < 2 Then sectray(5) = 2
                     If sectray(6) < 2 Then sectray(6) = 2
-                    ' Nrtsr counts the perimeter bars: two per bar row along y, plus two per
+                    ' BarrasPerimetro counts the perimeter bars: two per bar row along y, plus two per
                     ' interior position along x. For a 50x60 section, 2.27 and 2.73 round to
                     ' sectray(6) = 2 and sectray(5) = 3, so there are 6 bars, and the spacings
-                    ' below divide by the same whole counts. The loops fill exactly Nrtsr*3 layout
+                    ' below divide by the same whole counts. The loops fill exactly BarrasPerimetro*3 layout
                     ' entries.
-                    Nrtsr = CInt(sectray(5)) * 2
-                    If sectray(6) > 2 Then Nrtsr = CInt(sectray(5)) * 2 + (CInt(sectray(6)) - 2) * 2
+                    BarrasPerimetro = CInt(sectray(5)) * 2
+                    If sectray(6) > 2 Then BarrasPerimetro = CInt(sectray(5)) * 2 + (CInt(sectray(6)) - 2) * 2
                     Dim As_Av As Double
                     If SectionAs = 0 Then
                         As_Av = Settings.DG.Rows(2).Cells(2).Value
                     Else
                         ' For example, a SectionAs of 30 over 6 bars gives 5 for each bar.
-                        As_Av = Math.Round(SectionAs / Nrtsr, 2)
+                        As_Av = Math.Round(SectionAs / BarrasPerimetro, 2)
                     End If
 
                     dy = (sectray(2) / (sectray(5) - 1))
@@ -439,7 +439,7 @@ Partial Module ColumnsModule
                     Dim belowdist = sectray(4) - sectray(2) / 2
 
                     ' Three values are stored per bar: x, y and area.
-                    ReDim ConfinamientoDialog.AutoReBarLayout(Nrtsr * 3 - 1)
+                    ReDim ConfinamientoDialog.AutoReBarLayout(BarrasPerimetro * 3 - 1)
 
                     ' Bars on the two faces normal to x, one pair per row along y, corners
                     ' included.
@@ -589,7 +589,7 @@ Partial Module ColumnsModule
                 infodiagrama(9) = CDbl(q(0)) / 100
                 infodiagrama(10) = CDbl(q(1)) / 100
                 ' Gross area in the stored units, without the /100 used for infodiagrama.
-                Dim permltga = CDbl(q(0)) * CDbl(q(1))
+                Dim AreaBruta = CDbl(q(0)) * CDbl(q(1))
                 If Mo(0) <> "" Then
                     For nd As Integer = 0 To UBound(Mo, 1)
                         vc = Split(Mo(nd), ",")
@@ -646,7 +646,7 @@ Partial Module ColumnsModule
                             ZonasConfinadas(nd, 8) = Settings.DG.Rows(ms(3)).Cells(2).Value
                             ' Steel ratio, rounded to four decimals plus 0.0001 so it is never
                             ' zero. 30 over 50x60 = 3000 gives 0.0101.
-                            ZonasConfinadas(nd, 10) = Math.Round(Conf_Self_Length / permltga, 4) + 0.0001
+                            ZonasConfinadas(nd, 10) = Math.Round(Conf_Self_Length / AreaBruta, 4) + 0.0001
                             ZonasConfinadas(nd, 11) = False
                             ZC_Drawn(nd + 1, 0) = ZonasConfinadas(nd, 0)
                             ZC_Drawn(nd + 1, 1) = ZonasConfinadas(nd, 1)
@@ -669,7 +669,7 @@ Partial Module ColumnsModule
                         ZonasConfinadas(0, 6) = Cm(1)
                         ZonasConfinadas(0, 7) = Settings.DG.Rows(ms(2)).Cells(2).Value
                         ZonasConfinadas(0, 8) = Settings.DG.Rows(ms(3)).Cells(2).Value
-                        ZonasConfinadas(0, 10) = Math.Round(Conf_Self_Length / permltga, 4) + 0.0001
+                        ZonasConfinadas(0, 10) = Math.Round(Conf_Self_Length / AreaBruta, 4) + 0.0001
                         ZonasConfinadas(0, 11) = False
                         ZC_Drawn(1, 0) = ZonasConfinadas(0, 0)
                         ZC_Drawn(1, 1) = ZonasConfinadas(0, 1)
@@ -698,7 +698,7 @@ Partial Module ColumnsModule
                 ' diameter.
                 infodiagrama(9) = CDbl(d(1)) / 100
                 infodiagrama(10) = CDbl(d(1)) / 100
-                Dim permltga = Math.PI / 4 * (CDbl(d(1)) ^ 2)
+                Dim AreaBruta = Math.PI / 4 * (CDbl(d(1)) ^ 2)
                 If ms(1) < 10 Then 'Calculado
                     ZonasConfinadas(0, 0) = "Zona 1"
                     ZonasConfinadas(0, 1) = False
@@ -710,7 +710,7 @@ Partial Module ColumnsModule
                     ZonasConfinadas(0, 6) = 0
                     ZonasConfinadas(0, 7) = Settings.DG.Rows(ms(2)).Cells(2).Value
                     ZonasConfinadas(0, 8) = Settings.DG.Rows(ms(3)).Cells(2).Value
-                    ZonasConfinadas(0, 10) = Math.Round(Conf_Self_Length / permltga, 4) + 0.0001
+                    ZonasConfinadas(0, 10) = Math.Round(Conf_Self_Length / AreaBruta, 4) + 0.0001
                     ZonasConfinadas(0, 11) = False
                     ZC_Drawn(1, 0) = ZonasConfinadas(0, 0)
                     ZC_Drawn(1, 1) = ZonasConfinadas(0, 1)

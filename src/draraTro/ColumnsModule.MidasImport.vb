@@ -658,13 +658,13 @@ Partial Module ColumnsModule
                         ' later against Mat and Sec.
                         fila = -1
                         Dim Ksta = 1                                                                'Estación actual
-                        Dim uwajs As String = Nothing
-                        Dim uwajs2 As String = Nothing
+                        Dim FuerzasInicio As String = Nothing
+                        Dim FuerzasFin As String = Nothing
                         For j As Long = 8 To UBound(DatosFuerzas)
                             If DatosFuerzas(contdatos + j) = "" Then
                                 Ksta = 1
-                                uwajs = Nothing
-                                uwajs2 = Nothing
+                                FuerzasInicio = Nothing
+                                FuerzasFin = Nothing
                                 If DatosFuerzas(contdatos + j + 1) = "" Then Exit For
                             Else
                                 If InStr(DatosFuerzas(contdatos + j), "_____") > 0 Then Exit For
@@ -683,11 +683,11 @@ Partial Module ColumnsModule
                                     ' as 15.
                                     aux(3, fila) &= Math.Round(trozos2(5) / -10, 1) & ","
 
-                                    uwajs &= Math.Round(trozos2(5) / -10, 1) & ","
+                                    FuerzasInicio &= Math.Round(trozos2(5) / -10, 1) & ","
 
                                     For i = 6 To 10
                                         aux(i - 2, fila) &= Math.Round(trozos2(i) / 10, 1) & ","
-                                        uwajs &= Math.Round(trozos2(i) / 10, 1) & ","
+                                        FuerzasInicio &= Math.Round(trozos2(i) / 10, 1) & ","
                                     Next i
                                     ' Col_Joints(12, fila) is looked up by position, so the
                                     ' report's element blocks must list elements in the same order
@@ -705,19 +705,19 @@ Partial Module ColumnsModule
                                 ElseIf UBound(trozos2) = 7 Then
                                     aux(3, fila) = aux(3, fila) & Math.Round(trozos2(2) / -10, 1) & ","
 
-                                    If Ksta = 1 Then uwajs &= Math.Round(trozos2(2) / -10, 1) & ","
+                                    If Ksta = 1 Then FuerzasInicio &= Math.Round(trozos2(2) / -10, 1) & ","
 
                                     For i = 2 To 6
                                         aux(i + 2, fila) &= Math.Round(trozos2(i + 1) / 10, 1) & ","
-                                        If Ksta = 1 Then uwajs &= Math.Round(trozos2(i + 1) / 10, 1) & ","
+                                        If Ksta = 1 Then FuerzasInicio &= Math.Round(trozos2(i + 1) / 10, 1) & ","
                                     Next i
                                 ElseIf UBound(trozos2) = 6 Then
                                     aux(3, fila) = aux(3, fila) & Math.Round(trozos2(1) / -10, 1) & ","
-                                    If Ksta = 5 Then uwajs2 &= Math.Round(trozos2(1) / -10, 1) & ","
+                                    If Ksta = 5 Then FuerzasFin &= Math.Round(trozos2(1) / -10, 1) & ","
 
                                     For i = 2 To 6
                                         aux(i + 2, fila) &= Math.Round(trozos2(i) / 10, 1) & ","
-                                        If Ksta = 5 Then uwajs2 &= Math.Round(trozos2(i) / 10, 1) & ","
+                                        If Ksta = 5 Then FuerzasFin &= Math.Round(trozos2(i) / 10, 1) & ","
                                     Next
 
                                 End If
@@ -726,8 +726,8 @@ Partial Module ColumnsModule
                                 ' order. A blank line resets the station count and both buffers
                                 ' for the next element.
                                 If Ksta = 5 Then
-                                    aux(9, fila) &= uwajs & uwajs2
-                                    aux(10, fila) = aux(10, fila) & uwajs2 & uwajs
+                                    aux(9, fila) &= FuerzasInicio & FuerzasFin
+                                    aux(10, fila) = aux(10, fila) & FuerzasFin & FuerzasInicio
                                 End If
                                 Ksta += 1
                             End If

@@ -42,14 +42,14 @@ Partial Module ColumnsModule
             Dim RatioAceroLongitudinal As Double = 0.01
             Dim AceroLongString As String = Nothing
             Dim CargasAceroString As String = Nothing
-            Dim CambioTominals As Double
+            Dim CoefAceroMinimo As Double
             'Definición de la cuantía de diseño
             If CrearCol_Data(6) < 32 Then
-                CambioTominals = 0.35
+                CoefAceroMinimo = 0.35
             Else
                 ' At 32 this gives 0.062 * √32 ≈ 0.351, close to the 0.35 used below it. At 40 it
                 ' gives ≈ 0.392.
-                CambioTominals = 0.062 * CrearCol_Data(6) ^ (0.5)
+                CoefAceroMinimo = 0.062 * CrearCol_Data(6) ^ (0.5)
             End If
             ' Cancelling here returns before Av_Vertical is resized, so nothing is added.
             Dim Resultado As DialogResult = CrearColumnas.ShowDialog()
@@ -80,12 +80,12 @@ Partial Module ColumnsModule
                     ' The rectangular case uses dimension 9 here but dimension 8 for
                     ' AreaAceroFormato. For example, 0.35 * 50 / 420 * 100 = 4.2 when the
                     ' dimension is 0.5 and FyTB is 420.
-                    AreaEfectiva = Math.Round((CambioTominals * CrearCol_Data(9) * 100) / Settings.FyTB.Value * 100, 1)
-                    AreaAceroFormato = Math.Round((CambioTominals * CrearCol_Data(8) * 100) / Settings.FyTB.Value * 100, 1)
+                    AreaEfectiva = Math.Round((CoefAceroMinimo * CrearCol_Data(9) * 100) / Settings.FyTB.Value * 100, 1)
+                    AreaAceroFormato = Math.Round((CoefAceroMinimo * CrearCol_Data(8) * 100) / Settings.FyTB.Value * 100, 1)
                 ElseIf CrearCol_Data(7) = "Circular" Then
                     AreaFisica = Math.Round((Math.PI / 4) * (CrearCol_Data(8) * 100) ^ 2 * CrearCol_Data(10), 1)
-                    AreaEfectiva = Math.Round((CambioTominals * CrearCol_Data(8) * 100) / Settings.FyTB.Value * 100, 1)
-                    AreaAceroFormato = Math.Round((CambioTominals * CrearCol_Data(8) * 100) / Settings.FyTB.Value * 100, 1)
+                    AreaEfectiva = Math.Round((CoefAceroMinimo * CrearCol_Data(8) * 100) / Settings.FyTB.Value * 100, 1)
+                    AreaAceroFormato = Math.Round((CoefAceroMinimo * CrearCol_Data(8) * 100) / Settings.FyTB.Value * 100, 1)
                 Else
                     ' An unrecognised shape gets placeholder areas of 1.
                     AreaFisica = 1

@@ -54,31 +54,31 @@ Partial Module ColumnsModule
             Dim hv As String() = Split(Av_Vertical(7, ColumnIndex), ",")
             Dim SecV As String() = Split(Av_Vertical(8, ColumnIndex), ",")
             Dim TipV As String() = Split(Av_Vertical(9, ColumnIndex), "-")
-            Dim tiositv As String() = Split(Av_Vertical(14, ColumnIndex), "-")
+            Dim Partes As String() = Split(Av_Vertical(14, ColumnIndex), "-")
 
             Dim EntrepisoC As DataGridViewComboBoxColumn = FormularioPpal.ColGeomDG.Columns(3)
             EntrepisoC.Items.Clear()
-            For n = 0 To UBound(tiositv)
+            For n = 0 To UBound(Partes)
                 ' Sections are "AxB" (both sides converted and rounded to 5 decimals) or "ɸD"
                 ' (diameter converted). Other text is listed unchanged.
-                If InStr(tiositv(n), "x") > 0 Then
-                    Dim dims As String() = Split(tiositv(n), "x")
+                If InStr(Partes(n), "x") > 0 Then
+                    Dim dims As String() = Split(Partes(n), "x")
                     Dim value As Double = System.Math.Round(dims(0) * IDUnitsConv(6), 5)
                     Dim value2 As Double = System.Math.Round(dims(1) * IDUnitsConv(6), 5)
-                    tiositv(n) = value & "x" & value2
-                ElseIf InStr(tiositv(n), "ɸ") > 0 Then
-                    Dim dims As String() = Split(tiositv(n), "ɸ")
+                    Partes(n) = value & "x" & value2
+                ElseIf InStr(Partes(n), "ɸ") > 0 Then
+                    Dim dims As String() = Split(Partes(n), "ɸ")
                     Dim value As Double = dims(1) * IDUnitsConv(6)
-                    tiositv(n) = "ɸ" & value
+                    Partes(n) = "ɸ" & value
                 End If
-                EntrepisoC.Items.Add(n + 1 & " " & tiositv(n))
+                EntrepisoC.Items.Add(n + 1 & " " & Partes(n))
             Next
             For ks = 0 To UBound(SecV)
                 For s = 0 To UBound(TipV)
                     ' Stored section ids become the "n text" form used by the combo items so the
                     ' cell value can match one of them.
                     If SecV(ks) = TipV(s) Then
-                        SecV(ks) = s + 1 & " " & tiositv(s)
+                        SecV(ks) = s + 1 & " " & Partes(s)
                     End If
                 Next
             Next
@@ -86,8 +86,8 @@ Partial Module ColumnsModule
             MaxNumTipCol = 0
             TipV = Split(Av_Vertical(10, ColumnIndex), "-")
             For j3 As Integer = 0 To UBound(TipV)
-                tiositv = Split(TipV(j3), ",")
-                If UBound(tiositv) > MaxNumTipCol Then MaxNumTipCol = UBound(tiositv)
+                Partes = Split(TipV(j3), ",")
+                If UBound(Partes) > MaxNumTipCol Then MaxNumTipCol = UBound(Partes)
             Next
             ' UBound is zero-based: "a,b,c" gives 2, so one is added to get 3 typologies.
             MaxNumTipCol = MaxNumTipCol + 1
@@ -99,11 +99,11 @@ Partial Module ColumnsModule
                 End If
                 For j3 As Integer = 0 To UBound(TipV)
                     If TipV(j3) = "" Then Exit For
-                    tiositv = Split(TipV(j3), ",")
+                    Partes = Split(TipV(j3), ",")
                     ' Entries come in triples whose third field is the typology number. Distinct
                     ' numbers are gathered over every element in ActualWallIndexes.
-                    For jc As Integer = 0 To UBound(tiositv) Step 3
-                        If TipologiasMuro.Contains(CInt(tiositv(jc + 2))) = False Then TipologiasMuro.Add(CInt(tiositv(jc + 2)))
+                    For jc As Integer = 0 To UBound(Partes) Step 3
+                        If TipologiasMuro.Contains(CInt(Partes(jc + 2))) = False Then TipologiasMuro.Add(CInt(Partes(jc + 2)))
                     Next
                 Next
             Next
@@ -116,12 +116,12 @@ Partial Module ColumnsModule
 
             ReDim RefuerzoVertDisponible(MaxNumTipCol, UBound(hv))
             Dim TiposRefuerzoMuro As String() = Split(Av_Vertical(8, ColumnIndex), ",")
-            tiositv = Split(Av_Vertical(16, ColumnIndex), "-")
+            Partes = Split(Av_Vertical(16, ColumnIndex), "-")
             TipV = Split(Av_Vertical(9, ColumnIndex), "-")
             For tt As Integer = 0 To UBound(TiposRefuerzoMuro)
                 For tr As Integer = 0 To UBound(TipV)
                     If TiposRefuerzoMuro(tt) = TipV(tr) Then
-                        Dim kt As String() = Split(tiositv(tr), ",")
+                        Dim kt As String() = Split(Partes(tr), ",")
                         ' Fewer than three fields means no complete triple, so this section gets
                         ' no counts.
                         If UBound(kt) < 2 Then Exit For
@@ -209,12 +209,12 @@ Partial Module ColumnsModule
             'ENDESTRIBOSCOLUMNAS
             FormularioPpal.ColumnStatusLabel.Text = "Listo"
             FormularioPpal.Cursor = Cursors.Arrow
-            Dim talt As Double = ColLenght()
-            FormularioPpal.EsquemaColumnasPanel.Height = CInt(talt * 33.5)
-            FormularioPpal.AceroVColumnasPanel.Height = CInt(talt * 33.5)
-            FormularioPpal.DisenoColumnaPanel.Height = CInt(talt * 33.5)
-            FormularioPpal.AceroT1ColumnasPanel.Height = CInt(talt * 33.5)
-            FormularioPpal.AceroT2ColumnasPanel.Height = CInt(talt * 33.5)
+            Dim AlturaTotal As Double = ColLenght()
+            FormularioPpal.EsquemaColumnasPanel.Height = CInt(AlturaTotal * 33.5)
+            FormularioPpal.AceroVColumnasPanel.Height = CInt(AlturaTotal * 33.5)
+            FormularioPpal.DisenoColumnaPanel.Height = CInt(AlturaTotal * 33.5)
+            FormularioPpal.AceroT1ColumnasPanel.Height = CInt(AlturaTotal * 33.5)
+            FormularioPpal.AceroT2ColumnasPanel.Height = CInt(AlturaTotal * 33.5)
             FormularioPpal.TipologiaColUD.Maximum = MaxNumTipCol
 
             ' All five panels share one height, never less than CustomPanel3 minus 6.

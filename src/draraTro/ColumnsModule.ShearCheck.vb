@@ -219,7 +219,7 @@ Partial Module ColumnsModule
                 Dim SS1 As Integer = 0
                 Dim SScheck As String = ""
 
-                For I_863 = 0 To UBound(CorteX)
+                For IdxCombo = 0 To UBound(CorteX)
                     ' The UnusedCombo_Col flags repeat with their own length, independent of the
                     ' level blocks.
                     If SS1 > UBound(EQ_Select.UnusedCombo_Col) Then
@@ -245,47 +245,47 @@ Partial Module ColumnsModule
                     Dim Ax As Integer = EQ_Select.SeismicSpecial_Col(3) + Levels_Qty * Index1
                     Dim Ay As Integer = EQ_Select.SeismicSpecial_Col(4) + Levels_Qty * Index1
 
-                    CorteXY(I_863, 0) = CorteX(Ax) * 10
-                    CorteXY(I_863, 1) = CorteX(Ay) * 10
-                    CorteXY(I_863, 2) = CorteY(Ax) * 10
-                    CorteXY(I_863, 3) = CorteY(Ay) * 10
+                    CorteXY(IdxCombo, 0) = CorteX(Ax) * 10
+                    CorteXY(IdxCombo, 1) = CorteX(Ay) * 10
+                    CorteXY(IdxCombo, 2) = CorteY(Ax) * 10
+                    CorteXY(IdxCombo, 3) = CorteY(Ay) * 10
 
                     ' A value of 0 selects a weighted sum of magnitudes, and anything else the
                     ' square root of the sum of squares. Shears of 100 and 40 with weights 1 and
                     ' 0.3 give 112, while the root form gives 107.7.
                     If EQ_Select.BidireccionalEff = 0 Then
-                        CorteXY(I_863, 4) = (Math.Abs(CorteXY(I_863, 0)) * EQ_Select.BidireccionalEffValues(1) + Math.Abs(CorteXY(I_863, 1)) * EQ_Select.BidireccionalEffValues(2)) 'A CorteX
-                        CorteXY(I_863, 5) = (Math.Abs(CorteXY(I_863, 2)) * EQ_Select.BidireccionalEffValues(1) + Math.Abs(CorteXY(I_863, 3)) * EQ_Select.BidireccionalEffValues(2)) 'A CorteY
+                        CorteXY(IdxCombo, 4) = (Math.Abs(CorteXY(IdxCombo, 0)) * EQ_Select.BidireccionalEffValues(1) + Math.Abs(CorteXY(IdxCombo, 1)) * EQ_Select.BidireccionalEffValues(2)) 'A CorteX
+                        CorteXY(IdxCombo, 5) = (Math.Abs(CorteXY(IdxCombo, 2)) * EQ_Select.BidireccionalEffValues(1) + Math.Abs(CorteXY(IdxCombo, 3)) * EQ_Select.BidireccionalEffValues(2)) 'A CorteY
                     Else
-                        CorteXY(I_863, 4) = Math.Pow((Math.Pow(CorteXY(I_863, 0), 2) + Math.Pow(CorteXY(I_863, 1), 2)), 0.5) 'A CorteX
-                        CorteXY(I_863, 5) = Math.Pow((Math.Pow(CorteXY(I_863, 2), 2) + Math.Pow(CorteXY(I_863, 3), 2)), 0.5) 'A CorteY
+                        CorteXY(IdxCombo, 4) = Math.Pow((Math.Pow(CorteXY(IdxCombo, 0), 2) + Math.Pow(CorteXY(IdxCombo, 1), 2)), 0.5) 'A CorteX
+                        CorteXY(IdxCombo, 5) = Math.Pow((Math.Pow(CorteXY(IdxCombo, 2), 2) + Math.Pow(CorteXY(IdxCombo, 3), 2)), 0.5) 'A CorteY
                     End If
 
-                    CorteXY(I_863, 6) = DI_VC_S_Results(I_863 + 1, 2) / IDUnitsConv(3)
+                    CorteXY(IdxCombo, 6) = DI_VC_S_Results(IdxCombo + 1, 2) / IDUnitsConv(3)
 
-                    CorteXY(I_863, 7) = Math.Abs(CDbl(CorteX(I_863)))
-                    CorteXY(I_863, 8) = Math.Abs(CDbl(CorteY(I_863)))
+                    CorteXY(IdxCombo, 7) = Math.Abs(CDbl(CorteX(IdxCombo)))
+                    CorteXY(IdxCombo, 8) = Math.Abs(CDbl(CorteY(IdxCombo)))
 
                     ' This is the sum of the two moment capacities over the clear length: 300 +
                     ' 300 over Lu = 3 gives 200. Rows are read by combination, so CorteX may not
                     ' have more entries than cycles_qty + 1.
-                    CorteXY(I_863, 9) = Math.Round((Mux(I_863, Cyc) + Vuy(I_863, Cyc)) / Lu, 2)
-                    CorteXY(I_863, 10) = Math.Round((Muy(I_863, Cyc) + Vux(I_863, Cyc)) / Lu, 2)
+                    CorteXY(IdxCombo, 9) = Math.Round((Mux(IdxCombo, Cyc) + Vuy(IdxCombo, Cyc)) / Lu, 2)
+                    CorteXY(IdxCombo, 10) = Math.Round((Muy(IdxCombo, Cyc) + Vux(IdxCombo, Cyc)) / Lu, 2)
                     ' The seismic part is added again times (overstrength - 1): a shear of 50,
                     ' combined seismic shear of 40 and factor of 3 give 130.
-                    CorteXY(I_863, 11) = Math.Abs(CDbl(CorteX(I_863))) + Math.Abs(CorteXY(I_863, 4)) * (Settings.OverStrenghtUD.Value - 1)
-                    CorteXY(I_863, 12) = Math.Abs(CDbl(CorteY(I_863))) + Math.Abs(CorteXY(I_863, 5)) * (Settings.OverStrenghtUD.Value - 1)
+                    CorteXY(IdxCombo, 11) = Math.Abs(CDbl(CorteX(IdxCombo))) + Math.Abs(CorteXY(IdxCombo, 4)) * (Settings.OverStrenghtUD.Value - 1)
+                    CorteXY(IdxCombo, 12) = Math.Abs(CDbl(CorteY(IdxCombo))) + Math.Abs(CorteXY(IdxCombo, 5)) * (Settings.OverStrenghtUD.Value - 1)
 
 
                     ' Unused combinations contribute zero demand. Their grid cells are replaced by
                     ' N/A further down.
                     If EQ_Select.UnusedCombo_Col(SS1) = 1 Then
-                        CorteXY(I_863, 7) = 0
-                        CorteXY(I_863, 8) = 0
-                        CorteXY(I_863, 9) = 0
-                        CorteXY(I_863, 10) = 0
-                        CorteXY(I_863, 11) = 0
-                        CorteXY(I_863, 12) = 0
+                        CorteXY(IdxCombo, 7) = 0
+                        CorteXY(IdxCombo, 8) = 0
+                        CorteXY(IdxCombo, 9) = 0
+                        CorteXY(IdxCombo, 10) = 0
+                        CorteXY(IdxCombo, 11) = 0
+                        CorteXY(IdxCombo, 12) = 0
                     End If
 
 
@@ -295,62 +295,62 @@ Partial Module ColumnsModule
                     ' Lvl is not reset between levels, so the numbering continues from where the
                     ' previous level stopped.
                     If cyc_qty > 1 Then
-                        ShearData.ResultsDGTop.Rows(N_Row).Cells(1).Value = CStr(Lvl) & "(" & CStr(I_863 + 1) & ")"
+                        ShearData.ResultsDGTop.Rows(N_Row).Cells(1).Value = CStr(Lvl) & "(" & CStr(IdxCombo + 1) & ")"
                         Lvl += 1
                         If Lvl > Levels_Qty Then
                             Lvl = 1
                         End If
                     Else
-                        ShearData.ResultsDGTop.Rows(N_Row).Cells(1).Value = I_863 + 1
+                        ShearData.ResultsDGTop.Rows(N_Row).Cells(1).Value = IdxCombo + 1
                     End If
 
-                    ShearData.ResultsDGTop.Rows(N_Row).Cells(2).Value = CorteXY(I_863, 6) * IDUnitsConv(3)
+                    ShearData.ResultsDGTop.Rows(N_Row).Cells(2).Value = CorteXY(IdxCombo, 6) * IDUnitsConv(3)
 
-                    ShearData.ResultsDGTop.Rows(N_Row).Cells(5).Value = CorteXY(I_863, 9) * IDUnitsConv(3)
-                    ShearData.ResultsDGTop.Rows(N_Row).Cells(6).Value = CorteXY(I_863, 10) * IDUnitsConv(3)
+                    ShearData.ResultsDGTop.Rows(N_Row).Cells(5).Value = CorteXY(IdxCombo, 9) * IDUnitsConv(3)
+                    ShearData.ResultsDGTop.Rows(N_Row).Cells(6).Value = CorteXY(IdxCombo, 10) * IDUnitsConv(3)
 
                     ShearData.ResultsDGTop.Rows(N_Row).Cells(7).Value = Settings.phi1TB.Value
                     ShearData.ResultsDGTop.Rows(N_Row).Cells(8).Value = Settings.phi1TB.Value
 
-                    ShearData.ResultsDGTop.Rows(N_Row).Cells(9).Value = Math.Round(CorteXY(I_863, 11), 2) * IDUnitsConv(3)
-                    ShearData.ResultsDGTop.Rows(N_Row).Cells(10).Value = Math.Round(CorteXY(I_863, 12), 2) * IDUnitsConv(3)
-                    ShearData.ResultsDGTop.Rows(N_Row).Cells(11).Value = Math.Round(CorteXY(I_863, 7), 2) * IDUnitsConv(3)
-                    ShearData.ResultsDGTop.Rows(N_Row).Cells(12).Value = Math.Round(CorteXY(I_863, 8), 2) * IDUnitsConv(3)
+                    ShearData.ResultsDGTop.Rows(N_Row).Cells(9).Value = Math.Round(CorteXY(IdxCombo, 11), 2) * IDUnitsConv(3)
+                    ShearData.ResultsDGTop.Rows(N_Row).Cells(10).Value = Math.Round(CorteXY(IdxCombo, 12), 2) * IDUnitsConv(3)
+                    ShearData.ResultsDGTop.Rows(N_Row).Cells(11).Value = Math.Round(CorteXY(IdxCombo, 7), 2) * IDUnitsConv(3)
+                    ShearData.ResultsDGTop.Rows(N_Row).Cells(12).Value = Math.Round(CorteXY(IdxCombo, 8), 2) * IDUnitsConv(3)
 
                     '----Decision Capacities for seismic combinations----
 
 
-                    If Vux(I_863, 0) = 1 Or Settings.CB_DMI.Checked = True Then
-                        CorteXY(I_863, 9) = 0
-                        CorteXY(I_863, 10) = 0
-                        CorteXY(I_863, 11) = 0
-                        CorteXY(I_863, 12) = 0
+                    If Vux(IdxCombo, 0) = 1 Or Settings.CB_DMI.Checked = True Then
+                        CorteXY(IdxCombo, 9) = 0
+                        CorteXY(IdxCombo, 10) = 0
+                        CorteXY(IdxCombo, 11) = 0
+                        CorteXY(IdxCombo, 12) = 0
                         ShearData.ResultsDGTop.Rows(N_Row).Cells(5).Value = "N/A"
                         ShearData.ResultsDGTop.Rows(N_Row).Cells(6).Value = "N/A"
                         ShearData.ResultsDGTop.Rows(N_Row).Cells(9).Value = "N/A"
                         ShearData.ResultsDGTop.Rows(N_Row).Cells(10).Value = "N/A"
 
-                        DI_InX1 = CorteXY(I_863, 7)
-                        DI_InX2 = CorteXY(I_863, 8)
+                        DI_InX1 = CorteXY(IdxCombo, 7)
+                        DI_InX2 = CorteXY(IdxCombo, 8)
                         ' Depth is the section side less cover and 0.02, in mm: B = 0.5 and a
                         ' cover of 0.04 give 440.
-                        Av1 = DisenoCortante(DI_InX1 * 10000, CorteXY(I_863, 6) * 10000, Settings.FyTB.Value, (B - Settings.RecubrimientoTXT.Value - 0.02) * 1000, Settings.phi1TB.Value, E1)
-                        Av2 = DisenoCortante(DI_InX2 * 10000, CorteXY(I_863, 6) * 10000, Settings.FyTB.Value, (H - Settings.RecubrimientoTXT.Value - 0.02) * 1000, Settings.phi1TB.Value, E2)
-                        R1 = CorteXY(I_863, 6) + Av1 * Settings.FyTB.Value * (B - Settings.RecubrimientoTXT.Value - 0.02) / 10
-                        R2 = CorteXY(I_863, 6) + Av2 * Settings.FyTB.Value * (H - Settings.RecubrimientoTXT.Value - 0.02) / 10
+                        Av1 = DisenoCortante(DI_InX1 * 10000, CorteXY(IdxCombo, 6) * 10000, Settings.FyTB.Value, (B - Settings.RecubrimientoTXT.Value - 0.02) * 1000, Settings.phi1TB.Value, E1)
+                        Av2 = DisenoCortante(DI_InX2 * 10000, CorteXY(IdxCombo, 6) * 10000, Settings.FyTB.Value, (H - Settings.RecubrimientoTXT.Value - 0.02) * 1000, Settings.phi1TB.Value, E2)
+                        R1 = CorteXY(IdxCombo, 6) + Av1 * Settings.FyTB.Value * (B - Settings.RecubrimientoTXT.Value - 0.02) / 10
+                        R2 = CorteXY(IdxCombo, 6) + Av2 * Settings.FyTB.Value * (H - Settings.RecubrimientoTXT.Value - 0.02) / 10
 
                         ' This keeps the largest steel per direction over all combinations, with
                         ' the φ, combination number and shear that produced it, for the summary.
                         If Av1 > DI_OutY1 Then
                             DI_OutY1 = Av1
                             phi_c(0) = Settings.phi1TB.Value
-                            DI_Lvl_X = I_863 + 1
+                            DI_Lvl_X = IdxCombo + 1
                             Vmax1 = DI_InX1
                         End If
                         If Av2 > DI_OutY2 Then
                             DI_OutY2 = Av2
                             phi_c(1) = Settings.phi1TB.Value
-                            DI_Lvl_Y = I_863 + 1
+                            DI_Lvl_Y = IdxCombo + 1
                             Vmax2 = DI_InX2
                         End If
 
@@ -364,58 +364,58 @@ Partial Module ColumnsModule
                         ' DMO design shear is the smaller of the capacity shear and the amplified
                         ' shear, but not below the combination shear. Values of 200, 130 and 50
                         ' give 130.
-                        If CorteXY(I_863, 9) < CorteXY(I_863, 11) Then
-                            DI_InX1 = CorteXY(I_863, 9)
+                        If CorteXY(IdxCombo, 9) < CorteXY(IdxCombo, 11) Then
+                            DI_InX1 = CorteXY(IdxCombo, 9)
                         Else
-                            DI_InX1 = CorteXY(I_863, 11)
+                            DI_InX1 = CorteXY(IdxCombo, 11)
                         End If
 
-                        If CorteXY(I_863, 10) < CorteXY(I_863, 12) Then
-                            DI_InX2 = CorteXY(I_863, 10)
+                        If CorteXY(IdxCombo, 10) < CorteXY(IdxCombo, 12) Then
+                            DI_InX2 = CorteXY(IdxCombo, 10)
                         Else
-                            DI_InX2 = CorteXY(I_863, 12)
+                            DI_InX2 = CorteXY(IdxCombo, 12)
                         End If
 
-                        If DI_InX1 < CorteXY(I_863, 7) Then
-                            DI_InX1 = CorteXY(I_863, 7)
+                        If DI_InX1 < CorteXY(IdxCombo, 7) Then
+                            DI_InX1 = CorteXY(IdxCombo, 7)
                         End If
 
-                        If DI_InX2 < CorteXY(I_863, 8) Then
-                            DI_InX2 = CorteXY(I_863, 8)
+                        If DI_InX2 < CorteXY(IdxCombo, 8) Then
+                            DI_InX2 = CorteXY(IdxCombo, 8)
                         End If
 
-                        Av1 = DisenoCortante(DI_InX1 * 10000, CorteXY(I_863, 6) * 10000, Settings.FyTB.Value, (B - Settings.RecubrimientoTXT.Value - 0.02) * 1000, Settings.phi1TB.Value, E1)
-                        Av2 = DisenoCortante(DI_InX2 * 10000, CorteXY(I_863, 6) * 10000, Settings.FyTB.Value, (H - Settings.RecubrimientoTXT.Value - 0.02) * 1000, Settings.phi1TB.Value, E2)
-                        R1 = CorteXY(I_863, 6) + Av1 * Settings.FyTB.Value * (B - Settings.RecubrimientoTXT.Value - 0.02) / 10
-                        R2 = CorteXY(I_863, 6) + Av2 * Settings.FyTB.Value * (H - Settings.RecubrimientoTXT.Value - 0.02) / 10
+                        Av1 = DisenoCortante(DI_InX1 * 10000, CorteXY(IdxCombo, 6) * 10000, Settings.FyTB.Value, (B - Settings.RecubrimientoTXT.Value - 0.02) * 1000, Settings.phi1TB.Value, E1)
+                        Av2 = DisenoCortante(DI_InX2 * 10000, CorteXY(IdxCombo, 6) * 10000, Settings.FyTB.Value, (H - Settings.RecubrimientoTXT.Value - 0.02) * 1000, Settings.phi1TB.Value, E2)
+                        R1 = CorteXY(IdxCombo, 6) + Av1 * Settings.FyTB.Value * (B - Settings.RecubrimientoTXT.Value - 0.02) / 10
+                        R2 = CorteXY(IdxCombo, 6) + Av2 * Settings.FyTB.Value * (H - Settings.RecubrimientoTXT.Value - 0.02) / 10
 
                         If Av1 > DI_OutY1 Then
                             DI_OutY1 = Av1
                             phi_c(0) = Settings.phi1TB.Value
-                            DI_Lvl_X = I_863 + 1
+                            DI_Lvl_X = IdxCombo + 1
                             Vmax1 = DI_InX1
                         End If
 
                         If Av2 > DI_OutY2 Then
                             DI_OutY2 = Av2
                             phi_c(1) = Settings.phi1TB.Value
-                            DI_Lvl_Y = I_863 + 1
+                            DI_Lvl_Y = IdxCombo + 1
                             Vmax2 = DI_InX2
                         End If
 
 
                         ' Nueva rutina
-                        If R1 < CorteXY(I_863, 9) Then
+                        If R1 < CorteXY(IdxCombo, 9) Then
                             Dim pruebavac1 As Double
-                            pruebavac1 = DisenoCortante(DI_InX1 * 10000, CorteXY(I_863, 6) * 10000, Settings.FyTB.Value, (B - Settings.RecubrimientoTXT.Value - 0.02) * 1000, Settings.phi2TB.Value, E1)
-                            Av1 = DisenoCortante(CorteXY(I_863, 9) * 10000, CorteXY(I_863, 6) * 10000, Settings.FyTB.Value, (B - Settings.RecubrimientoTXT.Value - 0.02) * 1000, Settings.phi1TB.Value, E1)
+                            pruebavac1 = DisenoCortante(DI_InX1 * 10000, CorteXY(IdxCombo, 6) * 10000, Settings.FyTB.Value, (B - Settings.RecubrimientoTXT.Value - 0.02) * 1000, Settings.phi2TB.Value, E1)
+                            Av1 = DisenoCortante(CorteXY(IdxCombo, 9) * 10000, CorteXY(IdxCombo, 6) * 10000, Settings.FyTB.Value, (B - Settings.RecubrimientoTXT.Value - 0.02) * 1000, Settings.phi1TB.Value, E1)
                             If pruebavac1 < Av1 Then
                                 Av1 = pruebavac1
                                 ShearData.ResultsDGTop.Rows(N_Row).Cells(7).Value = Settings.phi2TB.Value
                                 If Av1 > DI_OutY1 Then
                                     DI_OutY1 = Av1
                                     phi_c(0) = Settings.phi2TB.Value
-                                    DI_Lvl_X = I_863 + 1
+                                    DI_Lvl_X = IdxCombo + 1
                                     Vmax1 = DI_InX1
                                 End If
                             Else
@@ -423,18 +423,18 @@ Partial Module ColumnsModule
                                 If Av1 > DI_OutY1 Then
                                     DI_OutY1 = Av1
                                     phi_c(0) = Settings.phi1TB.Value
-                                    DI_Lvl_X = I_863 + 1
-                                    Vmax1 = CorteXY(I_863, 9)
+                                    DI_Lvl_X = IdxCombo + 1
+                                    Vmax1 = CorteXY(IdxCombo, 9)
                                 End If
                             End If
                             ' R1 is recomputed so that cells 3 and 15 use the steel kept above.
-                            R1 = CorteXY(I_863, 6) + Av1 * Settings.FyTB.Value * (B - Settings.RecubrimientoTXT.Value - 0.02) / 10
+                            R1 = CorteXY(IdxCombo, 6) + Av1 * Settings.FyTB.Value * (B - Settings.RecubrimientoTXT.Value - 0.02) / 10
                         End If
 
-                        If R2 < CorteXY(I_863, 10) Then
+                        If R2 < CorteXY(IdxCombo, 10) Then
                             Dim pruebavac2 As Double
-                            pruebavac2 = DisenoCortante(DI_InX2 * 10000, CorteXY(I_863, 6) * 10000, Settings.FyTB.Value, (H - Settings.RecubrimientoTXT.Value - 0.02) * 1000, Settings.phi2TB.Value, E2)
-                            Av2 = DisenoCortante(CorteXY(I_863, 10) * 10000, CorteXY(I_863, 6) * 10000, Settings.FyTB.Value, (H - Settings.RecubrimientoTXT.Value - 0.02) * 1000, Settings.phi1TB.Value, E2)
+                            pruebavac2 = DisenoCortante(DI_InX2 * 10000, CorteXY(IdxCombo, 6) * 10000, Settings.FyTB.Value, (H - Settings.RecubrimientoTXT.Value - 0.02) * 1000, Settings.phi2TB.Value, E2)
+                            Av2 = DisenoCortante(CorteXY(IdxCombo, 10) * 10000, CorteXY(IdxCombo, 6) * 10000, Settings.FyTB.Value, (H - Settings.RecubrimientoTXT.Value - 0.02) * 1000, Settings.phi1TB.Value, E2)
 
                             If pruebavac2 < Av2 Then
                                 Av2 = pruebavac2
@@ -442,7 +442,7 @@ Partial Module ColumnsModule
                                 If Av2 > DI_OutY2 Then
                                     DI_OutY2 = Av2
                                     phi_c(1) = Settings.phi2TB.Value
-                                    DI_Lvl_Y = I_863 + 1
+                                    DI_Lvl_Y = IdxCombo + 1
                                     Vmax2 = DI_InX2
                                 End If
                             Else
@@ -450,11 +450,11 @@ Partial Module ColumnsModule
                                 If Av2 > DI_OutY2 Then
                                     DI_OutY2 = Av2
                                     phi_c(1) = Settings.phi1TB.Value
-                                    DI_Lvl_Y = I_863 + 1
-                                    Vmax2 = CorteXY(I_863, 10)
+                                    DI_Lvl_Y = IdxCombo + 1
+                                    Vmax2 = CorteXY(IdxCombo, 10)
                                 End If
                             End If
-                            R2 = CorteXY(I_863, 6) + Av2 * Settings.FyTB.Value * (H - Settings.RecubrimientoTXT.Value - 0.02) / 10
+                            R2 = CorteXY(IdxCombo, 6) + Av2 * Settings.FyTB.Value * (H - Settings.RecubrimientoTXT.Value - 0.02) / 10
                         End If
 
                         ShearData.ResultsDGTop.Rows(N_Row).Cells(3).Value = R1 * IDUnitsConv(3)
@@ -466,33 +466,33 @@ Partial Module ColumnsModule
 
                         ' DES design shear is the larger of the combination shear and the capacity
                         ' shear.
-                        If CorteXY(I_863, 7) > CorteXY(I_863, 9) Then
-                            DI_InX1 = CorteXY(I_863, 7)
+                        If CorteXY(IdxCombo, 7) > CorteXY(IdxCombo, 9) Then
+                            DI_InX1 = CorteXY(IdxCombo, 7)
                         Else
-                            DI_InX1 = CorteXY(I_863, 9)
+                            DI_InX1 = CorteXY(IdxCombo, 9)
                         End If
-                        If CorteXY(I_863, 8) > CorteXY(I_863, 10) Then
-                            DI_InX2 = CorteXY(I_863, 8)
+                        If CorteXY(IdxCombo, 8) > CorteXY(IdxCombo, 10) Then
+                            DI_InX2 = CorteXY(IdxCombo, 8)
                         Else
-                            DI_InX2 = CorteXY(I_863, 10)
+                            DI_InX2 = CorteXY(IdxCombo, 10)
                         End If
 
-                        Av1 = DisenoCortante(DI_InX1 * 10000, CorteXY(I_863, 6) * 10000, Settings.FyTB.Value, (B - Settings.RecubrimientoTXT.Value - 0.02) * 1000, Settings.phi1TB.Value, E1)
-                        Av2 = DisenoCortante(DI_InX2 * 10000, CorteXY(I_863, 6) * 10000, Settings.FyTB.Value, (H - Settings.RecubrimientoTXT.Value - 0.02) * 1000, Settings.phi1TB.Value, E2)
-                        R1 = CorteXY(I_863, 6) + Av1 * Settings.FyTB.Value * (B - Settings.RecubrimientoTXT.Value - 0.02) / 10
-                        R2 = CorteXY(I_863, 6) + Av2 * Settings.FyTB.Value * (H - Settings.RecubrimientoTXT.Value - 0.02) / 10
+                        Av1 = DisenoCortante(DI_InX1 * 10000, CorteXY(IdxCombo, 6) * 10000, Settings.FyTB.Value, (B - Settings.RecubrimientoTXT.Value - 0.02) * 1000, Settings.phi1TB.Value, E1)
+                        Av2 = DisenoCortante(DI_InX2 * 10000, CorteXY(IdxCombo, 6) * 10000, Settings.FyTB.Value, (H - Settings.RecubrimientoTXT.Value - 0.02) * 1000, Settings.phi1TB.Value, E2)
+                        R1 = CorteXY(IdxCombo, 6) + Av1 * Settings.FyTB.Value * (B - Settings.RecubrimientoTXT.Value - 0.02) / 10
+                        R2 = CorteXY(IdxCombo, 6) + Av2 * Settings.FyTB.Value * (H - Settings.RecubrimientoTXT.Value - 0.02) / 10
 
                         If Av1 > DI_OutY1 Then
                             DI_OutY1 = Av1
                             phi_c(0) = Settings.phi1TB.Value
-                            DI_Lvl_X = I_863 + 1
+                            DI_Lvl_X = IdxCombo + 1
                             Vmax1 = DI_InX1
                         End If
 
                         If Av2 > DI_OutY2 Then
                             DI_OutY2 = Av2
                             phi_c(1) = Settings.phi1TB.Value
-                            DI_Lvl_Y = I_863 + 1
+                            DI_Lvl_Y = IdxCombo + 1
                             Vmax2 = DI_InX2
                         End If
 
@@ -507,8 +507,8 @@ Partial Module ColumnsModule
                     End If
                     ' Cell 7 holds φ at this point. The added 0.1 keeps the ratio finite when R1
                     ' is zero: V = 80, φ = 0.75 and R1 = 120 give 0.9.
-                    ShearData.ResultsDGTop.Rows(N_Row).Cells(15).Value = Math.Round(CorteXY(I_863, 7) / (ShearData.ResultsDGTop.Rows(N_Row).Cells(7).Value * (R1) + 0.1), 1)
-                    ShearData.ResultsDGTop.Rows(N_Row).Cells(16).Value = Math.Round(CorteXY(I_863, 8) / (ShearData.ResultsDGTop.Rows(N_Row).Cells(8).Value * (R2) + 0.1), 1)
+                    ShearData.ResultsDGTop.Rows(N_Row).Cells(15).Value = Math.Round(CorteXY(IdxCombo, 7) / (ShearData.ResultsDGTop.Rows(N_Row).Cells(7).Value * (R1) + 0.1), 1)
+                    ShearData.ResultsDGTop.Rows(N_Row).Cells(16).Value = Math.Round(CorteXY(IdxCombo, 8) / (ShearData.ResultsDGTop.Rows(N_Row).Cells(8).Value * (R2) + 0.1), 1)
                     ShearData.ResultsDGTop.Rows(N_Row).Cells(17).Value = ShearData.ResultsDGTop.Rows(N_Row).Cells(16).Value + ShearData.ResultsDGTop.Rows(N_Row).Cells(15).Value
 
                     ' Writing N/A over cells 2-17 makes the numeric checks below skip this row.
@@ -547,13 +547,13 @@ Partial Module ColumnsModule
                     If IsNumeric(ShearData.ResultsDGTop.Rows(N_Row).Cells(7).Value) = True Then
                         ' The shear left for the steel is compared against 0.33·√f'c·b·d, with d =
                         ' 0.8H. A hit appends "*" to the steel cell, which then becomes text.
-                        If DI_InX1 - (CorteXY(I_863, 6) * (ShearData.ResultsDGTop.Rows(N_Row).Cells(7).Value)) > 0.33 * Math.Pow(Fc, 0.5) * (B * 1000) * (H * 1000) * 0.8 / 10000 Then
+                        If DI_InX1 - (CorteXY(IdxCombo, 6) * (ShearData.ResultsDGTop.Rows(N_Row).Cells(7).Value)) > 0.33 * Math.Pow(Fc, 0.5) * (B * 1000) * (H * 1000) * 0.8 / 10000 Then
                             ShearData.ResultsDGTop.Rows(N_Row).Cells(13).Value = ShearData.ResultsDGTop.Rows(N_Row).Cells(13).Value & "*"
                             SScheck = ". La separación del refuerzo no podrá ser mayor que d/4 o" & (0.3 * IDUnitsConv(7)) & IDUnits(7) & "! (NSR-10 C.11.4.5.3) (ACI 318-19 9.7.6.2.2)"
                         End If
                     End If
                     If IsNumeric(ShearData.ResultsDGTop.Rows(N_Row).Cells(8).Value) = True Then
-                        If DI_InX2 - (CorteXY(I_863, 6) * (ShearData.ResultsDGTop.Rows(N_Row).Cells(8).Value)) > 0.33 * Math.Pow(Fc, 0.5) * (B * 1000) * (H * 1000) * 0.8 / 10000 Then
+                        If DI_InX2 - (CorteXY(IdxCombo, 6) * (ShearData.ResultsDGTop.Rows(N_Row).Cells(8).Value)) > 0.33 * Math.Pow(Fc, 0.5) * (B * 1000) * (H * 1000) * 0.8 / 10000 Then
                             ShearData.ResultsDGTop.Rows(N_Row).Cells(14).Value = ShearData.ResultsDGTop.Rows(N_Row).Cells(14).Value & "*"
                             ' Only one spacing note is kept per level, even when both directions
                             ' trigger it.

@@ -52,7 +52,7 @@ Partial Module ColumnsModule
         Dim ListOfReinY As String()
         Dim ListOfReinA As String()
         Dim ListOfAcen As String()
-        Dim Cumpossta As String
+        Dim PosSeccion As String
         Dim RebarsD As String()
         Dim BarsList As String()
         Dim HoopsList As String()
@@ -269,32 +269,32 @@ Partial Module ColumnsModule
                 ' hoops and layers below. A name not found in the list cannot serve as an index
                 ' and ends in the Catch.
                 ListOfAcen = Split(Av_Vertical(8, Elem), ",")
-                Cumpossta = ListOfAcen(jstory)
+                PosSeccion = ListOfAcen(jstory)
 
                 ListOfAcen = Split(Av_Vertical(9, Elem), "-")
                 For j = 0 To UBound(ListOfAcen, 1)
-                    If Cumpossta = ListOfAcen(j) Then
-                        Cumpossta = j
+                    If PosSeccion = ListOfAcen(j) Then
+                        PosSeccion = j
                         Exit For
                     End If
                 Next
 
                 MeshIDs = Split(Av_Vertical(21, Elem), ",")
                 WallDims = Split(Av_Vertical(14, Elem), "-")
-                WallDims = Split(WallDims(Cumpossta), "x")
+                WallDims = Split(WallDims(PosSeccion), "x")
 
                 RebarsD = Split(Av_Vertical(33, Elem), ",")
                 BarsList = Split(Av_Vertical(16, Elem), "-")
-                BarsList = Split(BarsList(Cumpossta), ",")
+                BarsList = Split(BarsList(PosSeccion), ",")
 
                 HoopsList = Split(Av_Vertical(13, Elem), "-")
-                HoopsList = Split(HoopsList(Cumpossta), "_")
+                HoopsList = Split(HoopsList(PosSeccion), "_")
 
                 SbList = Split(Av_Vertical(17, Elem), "-")
-                SbList = Split(SbList(Cumpossta), ",")
+                SbList = Split(SbList(PosSeccion), ",")
 
                 HooksList = Split(Av_Vertical(18, Elem), "-")
-                HooksList = Split(HooksList(Cumpossta), ",")
+                HooksList = Split(HooksList(PosSeccion), ",")
 
 
                 ' The entries of all elements are gathered into single strings, each entry
@@ -359,7 +359,7 @@ Partial Module ColumnsModule
                         tfwall = WallDims(1) / 100
                         If Not MeshData(0) = "" And UBound(MeshData, 1) = 2 Then
                             HoopsData = Split(Av_Vertical(13, Elem), "-")
-                            HoopsData = Split(HoopsData(Cumpossta), "_")
+                            HoopsData = Split(HoopsData(PosSeccion), "_")
                             ' find length of wall without reinforcement
                             Lbase = 0
                             lp2 = 0
@@ -596,7 +596,7 @@ Partial Module ColumnsModule
 
             ' Reset confinement zones lists
             Dim ConfConcret(1) As Double
-            Dim currenz(1) As Double
+            Dim RangoY(1) As Double
 
             ' Reset number of confinement zones created
             t = 0
@@ -627,12 +627,12 @@ Partial Module ColumnsModule
 
                     ZoneCoords = Split(TotalFibers(cz), ",")
                     ' The 999/-999 sentinels limit zone coordinates to within ±999. ConfConcret is
-                    ' the zone's x range and currenz its y range.
-                    ReDim ConfConcret(1), currenz(1)
+                    ' the zone's x range and RangoY its y range.
+                    ReDim ConfConcret(1), RangoY(1)
                     ConfConcret(0) = 999
                     ConfConcret(1) = -999
-                    currenz(0) = 999
-                    currenz(1) = -999
+                    RangoY(0) = 999
+                    RangoY(1) = -999
                     ' Reset number of fibers in zones
                     Cumple = 0
                     cumple2 = 0
@@ -641,14 +641,14 @@ Partial Module ColumnsModule
                         If ZoneCoords(j) < ConfConcret(0) Then
                             ConfConcret(0) = (ZoneCoords(j))
                         End If
-                        If ZoneCoords(j + 1) < currenz(0) Then
-                            currenz(0) = (ZoneCoords(j + 1))
+                        If ZoneCoords(j + 1) < RangoY(0) Then
+                            RangoY(0) = (ZoneCoords(j + 1))
                         End If
                         If ZoneCoords(j) > ConfConcret(1) Then
                             ConfConcret(1) = (ZoneCoords(j))
                         End If
-                        If ZoneCoords(j + 1) > currenz(1) Then
-                            currenz(1) = (ZoneCoords(j + 1))
+                        If ZoneCoords(j + 1) > RangoY(1) Then
+                            RangoY(1) = (ZoneCoords(j + 1))
                         End If
                     Next
 
@@ -658,7 +658,7 @@ Partial Module ColumnsModule
                             ' strictly inside the zone's box. sbx segments go to Cumple and
                             ' LHooksX segments go to cumple2.
                             If ((CDbl(FiberareaT(j)) + CDbl(FiberareaT(j + 2))) / 2) > ConfConcret(0) And ((CDbl(FiberareaT(j)) + CDbl(FiberareaT(j + 2))) / 2) < ConfConcret(1) Then
-                                If ((CDbl(FiberareaT(j + 1)) + CDbl(FiberareaT(j + 3))) / 2) > currenz(0) And ((CDbl(FiberareaT(j + 1)) + CDbl(FiberareaT(j + 3))) / 2) < currenz(1) Then
+                                If ((CDbl(FiberareaT(j + 1)) + CDbl(FiberareaT(j + 3))) / 2) > RangoY(0) And ((CDbl(FiberareaT(j + 1)) + CDbl(FiberareaT(j + 3))) / 2) < RangoY(1) Then
                                     ' The longitudinal reinforcement bar (or fiber layer) is considered to be within the confinemente steel
                                     Cumple += 1
                                 End If
@@ -668,7 +668,7 @@ Partial Module ColumnsModule
                     If Not Fiberareay(0) = Nothing Then
                         For j = 0 To UBound(Fiberareay, 1) Step 4
                             If ((CDbl(Fiberareay(j)) + CDbl(Fiberareay(j + 2))) / 2) > ConfConcret(0) And ((CDbl(Fiberareay(j)) + CDbl(Fiberareay(j + 2))) / 2) < ConfConcret(1) Then
-                                If ((CDbl(Fiberareay(j + 1)) + CDbl(Fiberareay(j + 3))) / 2) > currenz(0) And ((CDbl(Fiberareay(j + 1)) + CDbl(Fiberareay(j + 3))) / 2) < currenz(1) Then
+                                If ((CDbl(Fiberareay(j + 1)) + CDbl(Fiberareay(j + 3))) / 2) > RangoY(0) And ((CDbl(Fiberareay(j + 1)) + CDbl(Fiberareay(j + 3))) / 2) < RangoY(1) Then
                                     ' The longitudinal reinforcement bar (or fiber layer) is considered to be within the confinemente steel
                                     cumple2 += 1
                                 End If
@@ -683,7 +683,7 @@ Partial Module ColumnsModule
                         ZonasConfinadas(cz, 0) = "Zona " & cz + 1
                         ZonasConfinadas(cz, 1) = True
                         ZonasConfinadas(cz, 2) = (ConfConcret(1) - ConfConcret(0) + 0.04)
-                        ZonasConfinadas(cz, 3) = (currenz(1) - currenz(0) + 0.04)
+                        ZonasConfinadas(cz, 3) = (RangoY(1) - RangoY(0) + 0.04)
                         ZonasConfinadas(cz, 4) = tipologys(1)
                         ZonasConfinadas(cz, 5) = Cumple
                         ZonasConfinadas(cz, 6) = cumple2
@@ -695,7 +695,7 @@ Partial Module ColumnsModule
                         ZC_Drawn(cz + 1, 0) = ZonasConfinadas(cz, 0)
                         ZC_Drawn(cz + 1, 1) = ZonasConfinadas(cz, 1)
                         ZC_Drawn(cz + 1, 2) = (ConfConcret(1) + ConfConcret(0)) / 2
-                        ZC_Drawn(cz + 1, 3) = (currenz(1) + currenz(0)) / 2
+                        ZC_Drawn(cz + 1, 3) = (RangoY(1) + RangoY(0)) / 2
                         ZC_Drawn(cz + 1, 4) = ZonasConfinadas(cz, 2)
                         ZC_Drawn(cz + 1, 5) = ZonasConfinadas(cz, 3)
                     End If
