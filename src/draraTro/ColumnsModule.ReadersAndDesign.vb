@@ -153,7 +153,7 @@ Inicio:
                 FormularioPpal.Refresh()
                 ' Selecting the item before the click makes each design run on column k.
                 FormularioPpal.RibbonColActual.SelectedItem = FormularioPpal.RibbonColActual.DropDownItems.Item(k)
-                FormularioPpal.Consola.AppendText("Columna " & DirectCast(FormularioPpal.RibbonColActual, RibbonTextBox).TextBoxText & vbCrLf)
+                FormularioPpal.Consola.AppendText("Columna " & FormularioPpal.RibbonColActual.TextBoxText & vbCrLf)
                 FormularioPpal.RibbonDisenoColumna_Click(FormularioPpal.RibbonDisenoColumna, EventArgs.Empty)
             Next
             FormularioPpal.ColumnStatusLabel.Text = "Listo"
