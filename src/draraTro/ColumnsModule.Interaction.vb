@@ -525,8 +525,7 @@ Partial Module ColumnsModule
                 ' Centres the bar run by splitting what is left after (NumBars-1) spacings between
                 ' both ends. A web of 2.0 with 10 bars at 0.2 leaves 0.1 at each end.
                 Dim centroid1 As Double = (location_z - (NumBars - 1) * BarSpacing) / 2
-                Dim RealRebar = NumBars
-                For key1 As Double = 1 To RealRebar
+                For key1 As Double = 1 To NumBars
                     I_DIAG.RDataGrid.Rows.Add()
                     ' With two layers the bars sit one cover plus half a bar from each face; with
                     ' one layer they lie on the centreline.

@@ -52,8 +52,7 @@ Partial Module ColumnsModule
                 CoefAceroMinimo = 0.062 * CrearCol_Data(6) ^ (0.5)
             End If
             ' Cancelling here returns before Av_Vertical is resized, so nothing is added.
-            Dim Resultado As DialogResult = CrearColumnas.ShowDialog()
-            If Resultado <> DialogResult.OK Then
+            If CrearColumnas.ShowDialog() <> DialogResult.OK Then
                 Exit Sub
             Else
                 ' An array whose upper bound is 0 is treated as empty, so it is sized to AvLimit

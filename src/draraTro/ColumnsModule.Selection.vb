@@ -17,8 +17,7 @@ Partial Module ColumnsModule
             If FormularioPpal.RibbonColActual.TextBoxText = "" Then Exit Sub
             FormularioPpal.Cursor = Cursors.WaitCursor
             FormularioPpal.ColumnStatusLabel.Text = "Trabajando..."
-            Dim len As Integer = UBound(Av_Vertical, 2)
-            For f = 0 To len Step 1
+            For f = 0 To UBound(Av_Vertical, 2) Step 1
                 ' Matches on field 3 or field 1. If nothing matches, ColumnIndex stays 0 and the
                 ' first element is loaded.
                 If Av_Vertical(3, f) = FormularioPpal.RibbonColActual.TextBoxText Or Av_Vertical(1, f) = FormularioPpal.RibbonColActual.TextBoxText Then
@@ -27,8 +26,7 @@ Partial Module ColumnsModule
                     ' one.
                     If Av_Vertical(1, f) <> "" Then
                         Dim tipidentical As String = Nothing
-                        Dim lencol As Integer = UBound(Av_Vertical, 2)
-                        For kc As Integer = 0 To lencol
+                        For kc As Integer = 0 To UBound(Av_Vertical, 2)
                             If Av_Vertical(1, kc) = Av_Vertical(1, ColumnIndex) Then
                                 tipidentical = tipidentical & Av_Vertical(3, kc) & ","
                                 ActualWallIndexes.Add(kc)

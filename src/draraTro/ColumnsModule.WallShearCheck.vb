@@ -361,8 +361,7 @@ Partial Module ColumnsModule
         saveFileDialog1.Filter = "dxf Files|*.dxf"
         Try
             If saveFileDialog1.ShowDialog = DialogResult.OK And saveFileDialog1.FileName.Length > 0 Then
-                Dim eachLine As String() = DXFfile.Lines
-                System.IO.File.WriteAllLines(saveFileDialog1.FileName, eachLine)
+                System.IO.File.WriteAllLines(saveFileDialog1.FileName, DXFfile.Lines)
                 ' When BarrasAColorCB is unchecked, the file opens in the built-in viewer form.
                 ' Otherwise it opens in the program registered for .dxf.
                 If My.Forms.Settings.BarrasAColorCB.Checked = False Then
