@@ -40,19 +40,19 @@ Public Class RegistroUsuario
         End If
 
         ' Compared before trimming and case-sensitively, while the values sent below are trimmed.
-        If Not String.Equals(txtpasswordconfirm.Text.ToString, txtpassword.Text.ToString) Then
+        If Not String.Equals(txtpasswordconfirm.Text, txtpassword.Text) Then
             MessageBox.Show("La contraseña y la contraseña de confirmación no son iguales", "Contraseñas con coinciden", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Exit Sub
         End If
 
         Dim precedent = New Dictionary(Of String, Object)
-        precedent.Add("UserName", Me.txtusername.Text.Trim.ToString)
-        precedent.Add("Email", Me.txtemail.Text.Trim.ToString)
-        precedent.Add("Name", Me.txtname.Text.Trim.ToString)
-        precedent.Add("Profile", Me.txtprofile.Text.Trim.ToString)
-        precedent.Add("Phone", Me.txtphone.Text.Trim.ToString)
-        precedent.Add("Password", Me.txtpassword.Text.Trim.ToString)
-        precedent.Add("ConfirmPassword", Me.txtpasswordconfirm.Text.Trim.ToString)
+        precedent.Add("UserName", Me.txtusername.Text.Trim)
+        precedent.Add("Email", Me.txtemail.Text.Trim)
+        precedent.Add("Name", Me.txtname.Text.Trim)
+        precedent.Add("Profile", Me.txtprofile.Text.Trim)
+        precedent.Add("Phone", Me.txtphone.Text.Trim)
+        precedent.Add("Password", Me.txtpassword.Text.Trim)
+        precedent.Add("ConfirmPassword", Me.txtpasswordconfirm.Text.Trim)
 
         Me.Cursor = Cursors.WaitCursor
         ToolStripStatusLabel1.Text = "Conectando con alvenex.co"
@@ -64,10 +64,10 @@ Public Class RegistroUsuario
         Dim result As String = servicerestapi.GetResponse(urlRequest)
 
         ' The raw reply is shown before parsing, so it stays visible when parsing fails.
-        txtrespuesta.Text = result.ToString()
+        txtrespuesta.Text = result
 
         Try
-            Dim responseFields = JsonConvert.DeserializeObject(Of Dictionary(Of String, Object))(result.ToString)
+            Dim responseFields = JsonConvert.DeserializeObject(Of Dictionary(Of String, Object))(result)
             ' A missing "Rol" or "Status" key, or a non-JSON reply, throws and lands in the Catch.
             ' Rol is stored before Status is checked, so it is set even on failure.
             ColumnsModule.rol = CStr(responseFields.Item("Rol"))
