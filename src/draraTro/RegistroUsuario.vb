@@ -45,18 +45,18 @@ Public Class RegistroUsuario
             Exit Sub
         End If
 
-        Dim precedent = New Dictionary(Of String, Object)
-        precedent.Add("UserName", Me.txtusername.Text.Trim)
-        precedent.Add("Email", Me.txtemail.Text.Trim)
-        precedent.Add("Name", Me.txtname.Text.Trim)
-        precedent.Add("Profile", Me.txtprofile.Text.Trim)
-        precedent.Add("Phone", Me.txtphone.Text.Trim)
-        precedent.Add("Password", Me.txtpassword.Text.Trim)
-        precedent.Add("ConfirmPassword", Me.txtpasswordconfirm.Text.Trim)
+        Dim datos = New Dictionary(Of String, Object)
+        datos.Add("UserName", Me.txtusername.Text.Trim)
+        datos.Add("Email", Me.txtemail.Text.Trim)
+        datos.Add("Name", Me.txtname.Text.Trim)
+        datos.Add("Profile", Me.txtprofile.Text.Trim)
+        datos.Add("Phone", Me.txtphone.Text.Trim)
+        datos.Add("Password", Me.txtpassword.Text.Trim)
+        datos.Add("ConfirmPassword", Me.txtpasswordconfirm.Text.Trim)
 
         Me.Cursor = Cursors.WaitCursor
         ToolStripStatusLabel1.Text = "Conectando con alvenex.co"
-        Dim JsonData As String = JsonConvert.SerializeObject(precedent, Formatting.Indented)
+        Dim JsonData As String = JsonConvert.SerializeObject(datos, Formatting.Indented)
         Dim urlRequest As HttpWebRequest = servicerestapi.RegisterUser(JsonData)
 
         ToolStripStatusLabel1.Text = "Obteniendo..."
