@@ -234,7 +234,7 @@ Public Class DIMateriales
                 End If
                 ' The constant is 4/π and Bc serves as the diameter. The hoop area is weighted by
                 ' π, the GX crossties are not.
-                KMander1 = 1.2732395447351628 * (Ents * 3.141592653589793 + Convert.ToDouble(GX.Value) * Aeh) / (Bc * Svc * 10000)
+                KMander1 = 1.2732395447351628 * (Ents * Math.PI + Convert.ToDouble(GX.Value) * Aeh) / (Bc * Svc * 10000)
                 KMander2 = 0
                 ' Lateral pressure ½·ke·ρs·fy. KMander2 is zero, so εcu uses ρs alone.
                 pcc = 0.5 * Cuan2 * KMander1 * Ept
