@@ -108,7 +108,7 @@ Public Class Add_material
                 Poisson_8.Value = 0.25
                 Alfa_9.Value = 0.00001
                 ' With all conversion factors at 1, this gives 2.4.
-                Densidad_10.Value = 2.4 * IDUnitsConv(3) / (IDUnitsConv(1) ^ 3)
+                Densidad_10.Value = PesoConcreto * IDUnitsConv(3) / (IDUnitsConv(1) ^ 3)
                 ' Appends the new material as the last column of each row, so its position equals
                 ' the new last list index.
                 For index As Integer = 0 To 10
