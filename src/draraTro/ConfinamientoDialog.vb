@@ -1,7 +1,7 @@
 ''' <summary>
 ''' Elementos de borde de muros. AutoReBarLayout guarda la distribución de barras propuesta (x, y,
 ''' área por barra) que GetWallEndSteel lee; con DesignBoundary la sección se diseña sin aplicar
-''' los puntos de carga al diagrama (ColumnsModule.21).
+''' los puntos de carga al diagrama (GetInteraction).
 ''' </summary>
 Public Class ConfinamientoDialog
 
