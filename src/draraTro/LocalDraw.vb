@@ -1741,10 +1741,10 @@ SkipTR:
     ''' </summary>
     Sub EstribosLocal()
         Dim CuantosEstribos As Integer = 1
-        Dim ConstNivY1StrypTeach As Double = DibujoRefuerzoDXF.puntoinicial(1) + 0.4 + Settings.AnclajeF.Text + Settings.EntreS.Text
+        Dim CotaNivel As Double = DibujoRefuerzoDXF.puntoinicial(1) + 0.4 + Settings.AnclajeF.Text + Settings.EntreS.Text
         Dim ArrEstribLocal(2) As Double
         Dim s1Tr, DiamEstr, Ells As Double
-        Dim PfZy As Double = FormularioPpal.TRANSDATAGRID.RowCount - 1
+        Dim UltimaFila As Double = FormularioPpal.TRANSDATAGRID.RowCount - 1
         Dim strSep As String
         Dim AddEntreEstCuantitativos As String = ""
         If (Settings.GanchosEnEstribosCB.Checked) Then AddEntreEstCuantitativos = "+" & Settings.NotacionDeGanchoTB.Text
@@ -1804,10 +1804,10 @@ SkipTR:
         ArrEstribLocal(1) = DibujoRefuerzoDXF.puntoinicial(1) + 0.4 + Settings.AnclajeF.Text / 2
 
         ' Picks cell 2 when it is nonzero and not larger than cell 4; otherwise cell 4.
-        If ((FormularioPpal.TRANSDATAGRID.Rows.Item(PfZy).Cells(2).Value > FormularioPpal.TRANSDATAGRID.Rows.Item(PfZy).Cells(4).Value) Or (FormularioPpal.TRANSDATAGRID.Rows.Item(PfZy).Cells(2).Value = 0)) Then
-            s1Tr = FormularioPpal.TRANSDATAGRID.Rows.Item(PfZy).Cells(4).Value
+        If ((FormularioPpal.TRANSDATAGRID.Rows.Item(UltimaFila).Cells(2).Value > FormularioPpal.TRANSDATAGRID.Rows.Item(UltimaFila).Cells(4).Value) Or (FormularioPpal.TRANSDATAGRID.Rows.Item(UltimaFila).Cells(2).Value = 0)) Then
+            s1Tr = FormularioPpal.TRANSDATAGRID.Rows.Item(UltimaFila).Cells(4).Value
         Else
-            s1Tr = FormularioPpal.TRANSDATAGRID.Rows.Item(PfZy).Cells(2).Value
+            s1Tr = FormularioPpal.TRANSDATAGRID.Rows.Item(UltimaFila).Cells(2).Value
         End If
 
         ' The count is rounded up once the fraction reaches 0.1. Example: anchorage 1.0 and
@@ -1860,7 +1860,7 @@ SkipTR:
             ' A row with no end-zone count gets one note at mid-storey: count from cell 3, spacing
             ' from cell 4.
             If ((FormularioPpal.TRANSDATAGRID.Rows.Item(yCount).Cells(1).Value = Nothing) Or (FormularioPpal.TRANSDATAGRID.Rows.Item(yCount).Cells(1).Value = 0)) Then
-                ArrEstribLocal(1) = ConstNivY1StrypTeach + (ColumnsModule.alturas(CuantosEstribos) / 2)
+                ArrEstribLocal(1) = CotaNivel + (ColumnsModule.alturas(CuantosEstribos) / 2)
 
                 If (Str(FormularioPpal.TRANSDATAGRID.Rows.Item(yCount).Cells(4).Value).Length = 3) Then
                     strSep = CDbl(FormularioPpal.TRANSDATAGRID.Rows.Item(yCount).Cells(4).Value * ConstGroupColumnMult).ToString(RedCol)
@@ -1869,8 +1869,8 @@ SkipTR:
                 End If
 
                 If (Settings.CotasEstribosColCB.Checked) Then
-                    ArrYNivCant(1) = ConstNivY1StrypTeach + 0.05
-                    ArrYNivAjuste(1) = ConstNivY1StrypTeach + ColumnsModule.alturas(CuantosEstribos) - (0.05)
+                    ArrYNivCant(1) = CotaNivel + 0.05
+                    ArrYNivAjuste(1) = CotaNivel + ColumnsModule.alturas(CuantosEstribos) - (0.05)
                     ColumnsModule.AlzadoLocal.Append("DIMTE," & ArrYNivCant(0) & "," & ArrYNivCant(1) & "," & ArrYNivAjuste(0) & "," & ArrYNivAjuste(1) & ",\A1;" & FormularioPpal.TRANSDATAGRID.Rows.Item(yCount).Cells(3).Value & AnotacionDiamEstr & AnotacionDiamEstrUnLN & SPEstribosTB1 & strSep & vbNewLine)
                 Else
 
@@ -1891,7 +1891,7 @@ SkipTR:
                 CantEstrTotal = FormularioPpal.TRANSDATAGRID.Rows.Item(yCount).Cells(1).Value * 2 + FormularioPpal.TRANSDATAGRID.Rows.Item(yCount).Cells(3).Value
                 ' The end-zone notes go at 1/6 and 5/6 of the storey; a 3.0 storey puts them 0.5
                 ' and 2.5 above the level.
-                ArrEstribLocal(1) = ConstNivY1StrypTeach + ColumnsModule.alturas(CuantosEstribos) / 3 - (ColumnsModule.alturas(CuantosEstribos) / 6)
+                ArrEstribLocal(1) = CotaNivel + ColumnsModule.alturas(CuantosEstribos) / 3 - (ColumnsModule.alturas(CuantosEstribos) / 6)
 
                 If (Str(FormularioPpal.TRANSDATAGRID.Rows.Item(yCount).Cells(2).Value).Length = 3) Then
                     strSep = CDbl(FormularioPpal.TRANSDATAGRID.Rows.Item(yCount).Cells(2).Value * ConstGroupColumnMult).ToString(RedCol)
@@ -1899,10 +1899,10 @@ SkipTR:
                     strSep = FormularioPpal.TRANSDATAGRID.Rows.Item(yCount).Cells(2).Value * ConstGroupColumnMult
                 End If
                 If (Settings.CotasEstribosColCB.Checked) Then
-                    ArrYNivCant(1) = ConstNivY1StrypTeach + 0.05
+                    ArrYNivCant(1) = CotaNivel + 0.05
                     ' The end zone spans (count - 1) × spacing, trimmed 0.05 at each end. Six
                     ' stirrups at 0.10 give 0.05 to 0.45.
-                    ArrYNivAjuste(1) = ConstNivY1StrypTeach + (FormularioPpal.TRANSDATAGRID.Rows.Item(yCount).Cells(1).Value - 1) * (FormularioPpal.TRANSDATAGRID.Rows.Item(yCount).Cells(2).Value) - (0.05)
+                    ArrYNivAjuste(1) = CotaNivel + (FormularioPpal.TRANSDATAGRID.Rows.Item(yCount).Cells(1).Value - 1) * (FormularioPpal.TRANSDATAGRID.Rows.Item(yCount).Cells(2).Value) - (0.05)
                     ColumnsModule.AlzadoLocal.Append("DIMTE," & ArrYNivCant(0) & "," & ArrYNivCant(1) & "," & ArrYNivAjuste(0) & "," & ArrYNivAjuste(1) & ",\A1;" & FormularioPpal.TRANSDATAGRID.Rows.Item(yCount).Cells(1).Value & AnotacionDiamEstr & AnotacionDiamEstrUnLN & SPEstribosTB1 & strSep & vbNewLine)
                 Else
                     If Settings.CustomCB1.Checked Then
@@ -1914,7 +1914,7 @@ SkipTR:
                     End If
                 End If
 
-                ArrEstribLocal(1) = ConstNivY1StrypTeach + ColumnsModule.alturas(CuantosEstribos) * 2 / 3 + (ColumnsModule.alturas(CuantosEstribos) / 6)
+                ArrEstribLocal(1) = CotaNivel + ColumnsModule.alturas(CuantosEstribos) * 2 / 3 + (ColumnsModule.alturas(CuantosEstribos) / 6)
 
                 If (Str(FormularioPpal.TRANSDATAGRID.Rows.Item(yCount).Cells(2).Value).Length = 3) Then
                     strSep = CDbl(FormularioPpal.TRANSDATAGRID.Rows.Item(yCount).Cells(2).Value * ConstGroupColumnMult).ToString(RedCol)
@@ -1923,8 +1923,8 @@ SkipTR:
                 End If
 
                 If (Settings.CotasEstribosColCB.Checked) Then
-                    ArrYNivCant(1) = ConstNivY1StrypTeach + ColumnsModule.alturas(CuantosEstribos) + 0.05 - ((FormularioPpal.TRANSDATAGRID.Rows.Item(yCount).Cells(1).Value - 1) * (FormularioPpal.TRANSDATAGRID.Rows.Item(yCount).Cells(2).Value))
-                    ArrYNivAjuste(1) = ConstNivY1StrypTeach + ColumnsModule.alturas(CuantosEstribos) - (0.05)
+                    ArrYNivCant(1) = CotaNivel + ColumnsModule.alturas(CuantosEstribos) + 0.05 - ((FormularioPpal.TRANSDATAGRID.Rows.Item(yCount).Cells(1).Value - 1) * (FormularioPpal.TRANSDATAGRID.Rows.Item(yCount).Cells(2).Value))
+                    ArrYNivAjuste(1) = CotaNivel + ColumnsModule.alturas(CuantosEstribos) - (0.05)
                     ColumnsModule.AlzadoLocal.Append("DIMTE," & ArrYNivCant(0) & "," & ArrYNivCant(1) & "," & ArrYNivAjuste(0) & "," & ArrYNivAjuste(1) & ",\A1;" & FormularioPpal.TRANSDATAGRID.Rows.Item(yCount).Cells(1).Value & AnotacionDiamEstr & AnotacionDiamEstrUnLN & SPEstribosTB1 & strSep & vbNewLine)
                 Else
                     If Settings.CustomCB1.Checked Then
@@ -1935,7 +1935,7 @@ SkipTR:
                         ColumnsModule.AlzadoLocal.Append("MTXT," & ArrEstribLocal(0) & "," & ArrEstribLocal(1) & "," & FormularioPpal.TRANSDATAGRID.Rows.Item(yCount).Cells(1).Value & AnotacionDiamEstr & AnotacionDiamEstrUnLN & SPEstribosTB1 & strSep & vbNewLine)
                     End If
                 End If
-                ArrEstribLocal(1) = ConstNivY1StrypTeach + ColumnsModule.alturas(CuantosEstribos) / 2
+                ArrEstribLocal(1) = CotaNivel + ColumnsModule.alturas(CuantosEstribos) / 2
                 If (Str(FormularioPpal.TRANSDATAGRID.Rows.Item(yCount).Cells(4).Value).Length = 3) Then
                     strSep = CDbl(FormularioPpal.TRANSDATAGRID.Rows.Item(yCount).Cells(4).Value * ConstGroupColumnMult).ToString(RedCol)
                 Else
@@ -1944,8 +1944,8 @@ SkipTR:
                 If (Settings.CotasEstribosColCB.Checked) Then
                     ' The middle zone runs from the top of the lower end zone to the bottom of the
                     ' upper one.
-                    ArrYNivCant(1) = ConstNivY1StrypTeach + ((FormularioPpal.TRANSDATAGRID.Rows.Item(yCount).Cells(1).Value - 1) * (FormularioPpal.TRANSDATAGRID.Rows.Item(yCount).Cells(2).Value))
-                    ArrYNivAjuste(1) = ConstNivY1StrypTeach + ColumnsModule.alturas(CuantosEstribos) - ((FormularioPpal.TRANSDATAGRID.Rows.Item(yCount).Cells(1).Value - 1) * (FormularioPpal.TRANSDATAGRID.Rows.Item(yCount).Cells(2).Value))
+                    ArrYNivCant(1) = CotaNivel + ((FormularioPpal.TRANSDATAGRID.Rows.Item(yCount).Cells(1).Value - 1) * (FormularioPpal.TRANSDATAGRID.Rows.Item(yCount).Cells(2).Value))
+                    ArrYNivAjuste(1) = CotaNivel + ColumnsModule.alturas(CuantosEstribos) - ((FormularioPpal.TRANSDATAGRID.Rows.Item(yCount).Cells(1).Value - 1) * (FormularioPpal.TRANSDATAGRID.Rows.Item(yCount).Cells(2).Value))
                     ColumnsModule.AlzadoLocal.Append("DIMTE," & ArrYNivCant(0) & "," & ArrYNivCant(1) & "," & ArrYNivAjuste(0) & "," & ArrYNivAjuste(1) & ",\A1;" & FormularioPpal.TRANSDATAGRID.Rows.Item(yCount).Cells(3).Value & AnotacionDiamEstr & AnotacionDiamEstrUnLN & SPEstribosTB1 & strSep & vbNewLine)
                 Else
                     If Settings.CustomCB1.Checked Then
@@ -1961,7 +1961,7 @@ SkipTR:
                 DiamEstr = FormularioPpal.TRANSDATAGRID.Rows.Item(yCount).Cells(7).Value
             End If
 
-            ArrEstribLocal(1) = ConstNivY1StrypTeach + ColumnsModule.alturas(CuantosEstribos) + ColumnsModule.alturasV(CuantosEstribos) / 2
+            ArrEstribLocal(1) = CotaNivel + ColumnsModule.alturas(CuantosEstribos) + ColumnsModule.alturasV(CuantosEstribos) / 2
             ' Same rounding as the anchorage zone, over the beam height. Example: beam 0.5 and
             ' spacing 0.10 give 0.4 / 0.1 + 1.4 = 5.4, so 5 stirrups; 0.4 / 4 keeps the spacing at
             ' 0.10.
@@ -1985,8 +1985,8 @@ SkipTR:
             If (Settings.EstribosNudosCortoCB.Checked) Then SacarTexto90 = AnotacionDiamEstrUnLN
 
             If (Settings.CotasEstribosColCB.Checked) Then
-                ArrYNivCant(1) = ConstNivY1StrypTeach + ColumnsModule.alturas(CuantosEstribos) + (0.03)
-                ArrYNivAjuste(1) = ConstNivY1StrypTeach + ColumnsModule.alturas(CuantosEstribos) + ColumnsModule.alturasV(CuantosEstribos) - (0.03)
+                ArrYNivCant(1) = CotaNivel + ColumnsModule.alturas(CuantosEstribos) + (0.03)
+                ArrYNivAjuste(1) = CotaNivel + ColumnsModule.alturas(CuantosEstribos) + ColumnsModule.alturasV(CuantosEstribos) - (0.03)
                 ColumnsModule.AlzadoLocal.Append("DIMTE," & ArrYNivCant(0) & "," & ArrYNivCant(1) & "," & ArrYNivAjuste(0) & "," & ArrYNivAjuste(1) & ",\A1;" & Ells & AnotacionDiamEstr & SacarTexto90 & vbNewLine)
             Else
 
@@ -2001,7 +2001,7 @@ SkipTR:
 
             ' The next storey starts above this storey and its beam; alturas is read from index 1
             ' in the same bottom-up order as the grid rows.
-            ConstNivY1StrypTeach = ConstNivY1StrypTeach + ColumnsModule.alturas(CuantosEstribos) + ColumnsModule.alturasV(CuantosEstribos)
+            CotaNivel = CotaNivel + ColumnsModule.alturas(CuantosEstribos) + ColumnsModule.alturasV(CuantosEstribos)
 
             CuantosEstribos = CuantosEstribos + 1
 
