@@ -770,7 +770,7 @@ fin:        'FIN OF FOR X ******************************************************
         Dim NumerosSobrantes(9, 6) As Object
         Dim NotaciondeDiam As String = Settings.NotacionDiamTB.Text
         Dim Redondeo As String = Settings.RedondeoTB.Text
-        Dim Bandera As Boolean = False
+        Dim AjusteContinuo As Boolean = False
         Dim hatch As Boolean
 
         If Settings.CustomCB1.Checked = True Then Redondeo = "00"
@@ -1119,9 +1119,9 @@ fin:        'FIN OF FOR X ******************************************************
                             E(4) = E(4) - 0.1
                             G(1) = E(1)
                             A(1) = E(1)
-                            ' Bandera makes the next pass through fin zero sobran and reset A(1),
+                            ' AjusteContinuo makes the next pass through fin zero sobran and reset A(1),
                             ' and is cleared there.
-                            Bandera = True
+                            AjusteContinuo = True
 
                         End If
                         ' *****************************se sobra el acero tanto de ganchos como silla****************************************
@@ -1169,10 +1169,10 @@ fin:
                     On Error GoTo -1
                     On Error GoTo 0
 
-                    If Bandera Then
+                    If AjusteContinuo Then
                         sobran = 0
                         A(1) = B(1) - Tausar(1)
-                        Bandera = False
+                        AjusteContinuo = False
                     End If
 
                     If Settings.AcotarTraslaposCB.Checked = True Then

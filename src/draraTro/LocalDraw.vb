@@ -1181,7 +1181,7 @@ L2:
         Dim ArrY5Y1(5) As Double
         Dim ArrYNivTraslap(2), ArrYNivAjuste(2), ArrAA(2), AjustesArrPlist(2), ArrY3Y1(2), ArrYNivCant(2) As Double
         Dim LimSup, LimInf As Double
-        Dim FooB As Boolean = False
+        Dim AjusteContinuo As Boolean = False
         Dim AjusteSuperior As Boolean
         Dim rblbl As Double
 
@@ -1516,7 +1516,7 @@ L2:
 
                     ' If the snapped start ends above the hook, a warning goes to the console. The
                     ' bar then falls back to the original start and moves 0.1 further left, and
-                    ' FooB makes the next dimension start one lap below the current top.
+                    ' AjusteContinuo makes the next dimension start one lap below the current top.
                     If ArrY5Y1(1) > ArrY5Y1(3) Then
                         FormularioPpal.Consola.AppendText("No fue posible rematar correctamente el ajuste en la columna " & FormularioPpal.ColumnsCB.Text & vbNewLine)
 
@@ -1531,7 +1531,7 @@ L2:
                         ArrY5Y1(4) = ArrY5Y1(4) - 0.1
                         ArrYNivCant(1) = ArrY5Y1(1)
                         ArrYNivTraslap(1) = ArrY5Y1(1)
-                        FooB = True
+                        AjusteContinuo = True
                     End If
 
                     If (AlturaTipSelecc > ArrY5Y1(1)) And (AlturaTipSelecc < ArrY5Y1(5)) And (PuntoRefX = TipologiaSeleccionada) Then
@@ -1569,10 +1569,10 @@ L1:
                 On Error GoTo -1
                 On Error GoTo 0
 
-                If FooB Then
+                If AjusteContinuo Then
                     CambioDB = 0
                     ArrYNivTraslap(1) = ArrYNivAjuste(1) - ColumnsModule.Tausar(1)
-                    FooB = False
+                    AjusteContinuo = False
                 End If
 
                 If (Settings.AcotarTraslaposCB.Checked) Then
