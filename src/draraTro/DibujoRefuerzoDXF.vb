@@ -1409,7 +1409,7 @@ fin:
         Dim j As Integer = 1
         Dim CotaNivel As Double = puntoinicial(1) + 0.4 + Settings.AnclajeF.Text + Settings.EntreS.Text
         Dim pos(2) As Double
-        Dim cantestribos, diametroestribo, TextHeight As Double
+        Dim separacion, diametroestribo, CantidadEstribos As Double
         Dim UltimaFila As Double = FormularioPpal.TRANSDATAGRID.RowCount - 1
         Dim SeparacionEstribos As String
         Dim notacionestrib As String = ""
@@ -1481,23 +1481,23 @@ fin:
         ' Uses the smaller of the two spacings, or Cells(4) when Cells(2) is 0. The value here is
         ' a spacing, used as a divisor.
         If FormularioPpal.TRANSDATAGRID.Rows(UltimaFila).Cells(2).Value > FormularioPpal.TRANSDATAGRID.Rows(UltimaFila).Cells(4).Value Or (FormularioPpal.TRANSDATAGRID.Rows(UltimaFila).Cells(2).Value = 0) Then
-            cantestribos = FormularioPpal.TRANSDATAGRID.Rows(UltimaFila).Cells(4).Value
+            separacion = FormularioPpal.TRANSDATAGRID.Rows(UltimaFila).Cells(4).Value
         Else
-            cantestribos = FormularioPpal.TRANSDATAGRID.Rows(UltimaFila).Cells(2).Value
+            separacion = FormularioPpal.TRANSDATAGRID.Rows(UltimaFila).Cells(2).Value
         End If
 
         'DIVIDIENDO EN CANTIDAD DE BARRAS ENTRE EL ANCHO DISPONIBLE
-        TextHeight = Math.Round((Settings.AnclajeF.Text - 0.1) / cantestribos + 1 + 0.4, 0)
+        CantidadEstribos = Math.Round((Settings.AnclajeF.Text - 0.1) / separacion + 1 + 0.4, 0)
 
         ' The spacing is respread over that count. For example, 0.6/6 gives 0.1.
-        cantestribos = Math.Round((Settings.AnclajeF.Text - 0.1) / (TextHeight - 1), 2) * Multiplicador
+        separacion = Math.Round((Settings.AnclajeF.Text - 0.1) / (CantidadEstribos - 1), 2) * Multiplicador
 
         ' Str pads positive numbers with a space, so length 3 catches two-character values such as
         ' 15 or .1. Only those go through Redondeo; .1 with "0.00" prints 0.10.
-        If Str(cantestribos).Length = 3 Then
-            SeparacionEstribos = Double.Parse(cantestribos).ToString(Redondeo)
+        If Str(separacion).Length = 3 Then
+            SeparacionEstribos = Double.Parse(separacion).ToString(Redondeo)
         Else
-            SeparacionEstribos = cantestribos
+            SeparacionEstribos = separacion
         End If
 
         notacion = Settings.NotacionDeEstriboTB.Text & notacionestrib & NotaciondeDiam & NotacionRefuerzo(FormularioPpal.TRANSDATAGRID.Rows(FormularioPpal.TRANSDATAGRID.RowCount - 1).Cells(7).Value)
@@ -1515,29 +1515,29 @@ fin:
             ALC2(1) = (ALC(1) + ALC1(1)) / 2
             DxfHT.AppendText(DXF.DimensionBlockRecord(DXFid, DXFBlockId))
             DXFid = DXFid + 1
-            DxfBlocks.AppendText(DXF.DimensionBlock(DXFid, DXFBlockId, ALC, ALC1, ALC2, False, TextHeight & notacion & TextoSeparetionEstribo & IndicativoSeparacion & SeparacionEstribos, ScdryTextHeight, True))
+            DxfBlocks.AppendText(DXF.DimensionBlock(DXFid, DXFBlockId, ALC, ALC1, ALC2, False, CantidadEstribos & notacion & TextoSeparetionEstribo & IndicativoSeparacion & SeparacionEstribos, ScdryTextHeight, True))
             DXFid = DXFid + 14
-            DxfEntities.AppendText(DXF.DimensionV(DXFid, ReinfDimlayer, DXFBlockId, StirrupDimStyle, ALC, ALC1, ALC2, TextHeight & notacion & TextoSeparetionEstribo & IndicativoSeparacion & SeparacionEstribos, EscalaGeneral))
+            DxfEntities.AppendText(DXF.DimensionV(DXFid, ReinfDimlayer, DXFBlockId, StirrupDimStyle, ALC, ALC1, ALC2, CantidadEstribos & notacion & TextoSeparetionEstribo & IndicativoSeparacion & SeparacionEstribos, EscalaGeneral))
             DXFid = DXFid + 1
             DXFBlockId = DXFBlockId + 1
         Else
             If Settings.CustomCB1.Checked = True Then
-                DxfEntities.AppendText(DXF.Text(DXFid, ScdryTextHeight, pos(0), pos(1), ScdryTextHeight, TextHeight & " E", 90, TextStyle))
+                DxfEntities.AppendText(DXF.Text(DXFid, ScdryTextHeight, pos(0), pos(1), ScdryTextHeight, CantidadEstribos & " E", 90, TextStyle))
                 DXFid = DXFid + 1
                 'draw a line for the DXF Custom column
                 DxfEntities.AppendText(DXF.Line(DXFid, ExternalDimStyle, puntoinicial(0) - Settings.EspacioCajasTB.Text * 2 / 5 - 0.06, puntoinicial(1) + 0.4 + Settings.AnclajeF.Text, puntoinicial(0) - Settings.EspacioCajasTB.Text * 2 / 5 + 0.06, puntoinicial(1) + 0.4 + Settings.AnclajeF.Text))
                 DXFid = DXFid + 1
 
             ElseIf Settings.TextoEstribos90Cl.Checked = True Then
-                DxfEntities.AppendText(DXF.MtextROT(DXFid, Sdrytextlayer, pos(0) + DivLetras, pos(1) - DivNumeros, ScdryTextHeight, MtextWidth, TextHeight & notacion & TextoSeparetionEstribo & IndicativoSeparacion & SeparacionEstribos, TextStyle, 90))
+                DxfEntities.AppendText(DXF.MtextROT(DXFid, Sdrytextlayer, pos(0) + DivLetras, pos(1) - DivNumeros, ScdryTextHeight, MtextWidth, CantidadEstribos & notacion & TextoSeparetionEstribo & IndicativoSeparacion & SeparacionEstribos, TextStyle, 90))
                 DXFid = DXFid + 1
             Else
-                DxfEntities.AppendText(DXF.Mtext(DXFid, Sdrytextlayer, pos(0), pos(1), ScdryTextHeight, MtextWidth, TextHeight & notacion & TextoSeparetionEstribo & IndicativoSeparacion & SeparacionEstribos, TextStyle))
+                DxfEntities.AppendText(DXF.Mtext(DXFid, Sdrytextlayer, pos(0), pos(1), ScdryTextHeight, MtextWidth, CantidadEstribos & notacion & TextoSeparetionEstribo & IndicativoSeparacion & SeparacionEstribos, TextStyle))
                 DXFid = DXFid + 1
             End If
         End If
 
-        PesoEstribos(FormularioPpal.GeomGrid.Rows(FormularioPpal.GeomGrid.RowCount - 1).Cells(4).Value, True, False, TextHeight, CInt(FormularioPpal.TRANSDATAGRID.Rows(FormularioPpal.TRANSDATAGRID.RowCount - 1).Cells(7).Value), DisCol(N_columna_reporte + FormularioPpal.TRANSDATAGRID.RowCount - 1, 11), DisCol(N_columna_reporte + FormularioPpal.TRANSDATAGRID.RowCount - 1, 10), "")
+        PesoEstribos(FormularioPpal.GeomGrid.Rows(FormularioPpal.GeomGrid.RowCount - 1).Cells(4).Value, True, False, CantidadEstribos, CInt(FormularioPpal.TRANSDATAGRID.Rows(FormularioPpal.TRANSDATAGRID.RowCount - 1).Cells(7).Value), DisCol(N_columna_reporte + FormularioPpal.TRANSDATAGRID.RowCount - 1, 11), DisCol(N_columna_reporte + FormularioPpal.TRANSDATAGRID.RowCount - 1, 10), "")
         'ESTRIBOS EN LOS NIVELES INTERMEDIOS*************************************************************************
         For i = FormularioPpal.TRANSDATAGRID.RowCount - 1 To 0 Step -1
             notacion = Settings.NotacionDeEstriboTB.Text & notacionestrib & NotaciondeDiam & NotacionRefuerzo(FormularioPpal.TRANSDATAGRID.Rows(i).Cells(7).Value)
@@ -1586,7 +1586,7 @@ fin:
                 End If
                 PesoEstribos(FormularioPpal.GeomGrid.Rows(i + 1).Cells(4).Value, False, False, FormularioPpal.TRANSDATAGRID.Rows(i).Cells(3).Value, CInt(FormularioPpal.TRANSDATAGRID.Rows(i).Cells(7).Value), DisCol(N_columna_reporte + i, 11), DisCol(N_columna_reporte + i, 10), FormularioPpal.GeomGrid.Rows(i + 1).Cells(0).Value)
 
-                cantestribos = FormularioPpal.TRANSDATAGRID.Rows(i).Cells(4).Value
+                separacion = FormularioPpal.TRANSDATAGRID.Rows(i).Cells(4).Value
                 diametroestribo = FormularioPpal.TRANSDATAGRID.Rows(i).Cells(7).Value
             Else
                 'ESTRIBOS CON SILLA***********************************************************************************************
@@ -1735,15 +1735,15 @@ fin:
                 ' uno counts both end zones plus the centre. For example, 5 + 5 + 8 = 18.
                 PesoEstribos(FormularioPpal.GeomGrid.Rows(i + 1).Cells(4).Value, False, False, uno, CInt(FormularioPpal.TRANSDATAGRID.Rows(i).Cells(7).Value), DisCol(N_columna_reporte + i, 11), DisCol(N_columna_reporte + i, 10), FormularioPpal.GeomGrid.Rows(i + 1).Cells(0).Value)
 
-                cantestribos = FormularioPpal.TRANSDATAGRID.Rows(i).Cells(2).Value
+                separacion = FormularioPpal.TRANSDATAGRID.Rows(i).Cells(2).Value
                 diametroestribo = FormularioPpal.TRANSDATAGRID.Rows(i).Cells(7).Value
             End If
 
             'ESTRIBOS EN EL NUDO
-            TextHeight = Math.Round((alturasV(j) - 0.1) / cantestribos + 1 + 0.4, 0)
+            CantidadEstribos = Math.Round((alturasV(j) - 0.1) / separacion + 1 + 0.4, 0)
 
             ' Unlike the anchorage, Multiplicador is applied when formatting below, not here.
-            cantestribos = Math.Round((alturasV(j) - 0.1) / (TextHeight - 1), 2)
+            separacion = Math.Round((alturasV(j) - 0.1) / (CantidadEstribos - 1), 2)
 
             notacion = Settings.NotacionDeEstriboTB.Text & notacionestrib & NotaciondeDiam & NotacionRefuerzo(diametroestribo)
             If Settings.DiametroEstriboCB.Checked = False Then
@@ -1752,10 +1752,10 @@ fin:
 
             '*********************************************
             'SEPARACION DE ESTRIBOS
-            If Str(cantestribos).Length = 3 Then
-                SeparacionEstribos = Double.Parse(cantestribos * Multiplicador).ToString(Redondeo)
+            If Str(separacion).Length = 3 Then
+                SeparacionEstribos = Double.Parse(separacion * Multiplicador).ToString(Redondeo)
             Else
-                SeparacionEstribos = cantestribos * Multiplicador
+                SeparacionEstribos = separacion * Multiplicador
             End If
 
             TextoNudo = TextoSeparetionEstribo & IndicativoSeparacion & SeparacionEstribos
@@ -1772,16 +1772,16 @@ fin:
 
                 DxfHT.AppendText(DXF.DimensionBlockRecord(DXFid, DXFBlockId))
                 DXFid = DXFid + 1
-                DxfBlocks.AppendText(DXF.DimensionBlock(DXFid, DXFBlockId, ALC, ALC1, ALC2, False, TextHeight & notacion & TextoNudo, ScdryTextHeight, True))
+                DxfBlocks.AppendText(DXF.DimensionBlock(DXFid, DXFBlockId, ALC, ALC1, ALC2, False, CantidadEstribos & notacion & TextoNudo, ScdryTextHeight, True))
                 DXFid = DXFid + 14
 
-                DxfEntities.AppendText(DXF.DimensionV(DXFid, ReinfDimlayer, DXFBlockId, StirrupDimStyle, ALC, ALC1, ALC2, TextHeight & notacion & TextoNudo, EscalaGeneral))
+                DxfEntities.AppendText(DXF.DimensionV(DXFid, ReinfDimlayer, DXFBlockId, StirrupDimStyle, ALC, ALC1, ALC2, CantidadEstribos & notacion & TextoNudo, EscalaGeneral))
                 DXFid = DXFid + 1
                 DXFBlockId = DXFBlockId + 1
             Else
                 If Settings.CustomCB1.Checked = True Then
                     pos(1) = CotaNivel + alturas(j) + 0.05
-                    DxfEntities.AppendText(DXF.Text(DXFid, ScdryTextHeight, pos(0), pos(1), ScdryTextHeight, TextHeight & " E", 90, TextStyle))
+                    DxfEntities.AppendText(DXF.Text(DXFid, ScdryTextHeight, pos(0), pos(1), ScdryTextHeight, CantidadEstribos & " E", 90, TextStyle))
                     DXFid = DXFid + 1
                     DxfEntities.AppendText(DXF.Line(DXFid, ExternalDimStyle, puntoinicial(0) - Settings.EspacioCajasTB.Text * 2 / 5 - 0.06, CotaNivel + alturas(j), puntoinicial(0) - Settings.EspacioCajasTB.Text * 2 / 5 + 0.06, CotaNivel + alturas(j)))
                     DXFid = DXFid + 1
@@ -1789,15 +1789,15 @@ fin:
                     DXFid = DXFid + 1
                 ElseIf Settings.TextoEstribos90Cl.Checked = True Then
                     pos(1) = CotaNivel + alturas(j) + 0.17665 + alturasV(j) / 2
-                    DxfEntities.AppendText(DXF.MtextROT(DXFid, Sdrytextlayer, pos(0) + DivLetras, pos(1) - DivNumeros, ScdryTextHeight, MtextWidth, TextHeight & notacion & TextoNudo, TextStyle, 90))
+                    DxfEntities.AppendText(DXF.MtextROT(DXFid, Sdrytextlayer, pos(0) + DivLetras, pos(1) - DivNumeros, ScdryTextHeight, MtextWidth, CantidadEstribos & notacion & TextoNudo, TextStyle, 90))
                     DXFid = DXFid + 1
                 Else
                     pos(1) = CotaNivel + alturas(j) + 0.17665 + alturasV(j) / 2
-                    DxfEntities.AppendText(DXF.Mtext(DXFid, Sdrytextlayer, pos(0), pos(1), ScdryTextHeight, MtextWidth, TextHeight & notacion & TextoNudo, TextStyle))
+                    DxfEntities.AppendText(DXF.Mtext(DXFid, Sdrytextlayer, pos(0), pos(1), ScdryTextHeight, MtextWidth, CantidadEstribos & notacion & TextoNudo, TextStyle))
                     DXFid = DXFid + 1
                 End If
             End If
-            PesoEstribos(FormularioPpal.GeomGrid.Rows(i + 1).Cells(4).Value, False, True, TextHeight, CInt(FormularioPpal.TRANSDATAGRID.Rows(i).Cells(7).Value), DisCol(N_columna_reporte + i, 11), DisCol(N_columna_reporte + i, 10), "")
+            PesoEstribos(FormularioPpal.GeomGrid.Rows(i + 1).Cells(4).Value, False, True, CantidadEstribos, CInt(FormularioPpal.TRANSDATAGRID.Rows(i).Cells(7).Value), DisCol(N_columna_reporte + i, 11), DisCol(N_columna_reporte + i, 10), "")
 
             ' The next level starts above this storey and its beam.
             CotaNivel = CotaNivel + alturas(j) + alturasV(j)

@@ -1743,7 +1743,7 @@ SkipTR:
         Dim CuantosEstribos As Integer = 1
         Dim CotaNivel As Double = DibujoRefuerzoDXF.puntoinicial(1) + 0.4 + Settings.AnclajeF.Text + Settings.EntreS.Text
         Dim ArrEstribLocal(2) As Double
-        Dim s1Tr, DiamEstr, Ells As Double
+        Dim separacion, DiamEstr, CantidadEstribos As Double
         Dim UltimaFila As Double = FormularioPpal.TRANSDATAGRID.RowCount - 1
         Dim strSep As String
         Dim AddEntreEstCuantitativos As String = ""
@@ -1805,22 +1805,22 @@ SkipTR:
 
         ' Picks cell 2 when it is nonzero and not larger than cell 4; otherwise cell 4.
         If ((FormularioPpal.TRANSDATAGRID.Rows.Item(UltimaFila).Cells(2).Value > FormularioPpal.TRANSDATAGRID.Rows.Item(UltimaFila).Cells(4).Value) Or (FormularioPpal.TRANSDATAGRID.Rows.Item(UltimaFila).Cells(2).Value = 0)) Then
-            s1Tr = FormularioPpal.TRANSDATAGRID.Rows.Item(UltimaFila).Cells(4).Value
+            separacion = FormularioPpal.TRANSDATAGRID.Rows.Item(UltimaFila).Cells(4).Value
         Else
-            s1Tr = FormularioPpal.TRANSDATAGRID.Rows.Item(UltimaFila).Cells(2).Value
+            separacion = FormularioPpal.TRANSDATAGRID.Rows.Item(UltimaFila).Cells(2).Value
         End If
 
         ' The count is rounded up once the fraction reaches 0.1. Example: anchorage 1.0 and
         ' spacing 0.20 give 0.9 / 0.2 + 1.4 = 5.9, which rounds to 6. Math.Round rounds .5 to
         ' even, so 10.5 gives 10.
-        Ells = Math.Round((Settings.AnclajeF.Text - 0.1) / s1Tr + 1 + 0.4, 0)
+        CantidadEstribos = Math.Round((Settings.AnclajeF.Text - 0.1) / separacion + 1 + 0.4, 0)
         ' The spacing is recomputed from the count: 0.9 / 5 = 0.18.
-        s1Tr = Math.Round((Settings.AnclajeF.Text - 0.1) / (Ells - 1), 2) * ConstGroupColumnMult
+        separacion = Math.Round((Settings.AnclajeF.Text - 0.1) / (CantidadEstribos - 1), 2) * ConstGroupColumnMult
         ' Str puts a leading space before a positive number, so the length test counts that space.
-        If Len(Str(s1Tr)) = 3 Then
-            strSep = CDbl(s1Tr).ToString(RedCol)
+        If Len(Str(separacion)) = 3 Then
+            strSep = CDbl(separacion).ToString(RedCol)
         Else
-            strSep = s1Tr
+            strSep = separacion
         End If
 
         AnotacionDiamEstr = Settings.NotacionDeEstriboTB.Text + AddEntreEstCuantitativos + TRTypeColumn + ColumnsModule.NotacionRefuerzo(FormularioPpal.TRANSDATAGRID.Rows.Item(FormularioPpal.TRANSDATAGRID.RowCount - 1).Cells(7).Value)
@@ -1837,15 +1837,15 @@ SkipTR:
             ArrYNivCant(1) = DibujoRefuerzoDXF.puntoinicial(1) + 0.4
             ArrYNivAjuste(1) = DibujoRefuerzoDXF.puntoinicial(1) + 0.4 + Settings.AnclajeF.Text - (0.05)
 
-            ColumnsModule.AlzadoLocal.Append("DIMTE," & ArrYNivCant(0) & "," & ArrYNivCant(1) & "," & ArrYNivAjuste(0) & "," & ArrYNivAjuste(1) & ",\A1;" & Ells & AnotacionDiamEstr & AnotacionDiamEstrUnLN & SPEstribosTB1 & strSep & vbNewLine)
+            ColumnsModule.AlzadoLocal.Append("DIMTE," & ArrYNivCant(0) & "," & ArrYNivCant(1) & "," & ArrYNivAjuste(0) & "," & ArrYNivAjuste(1) & ",\A1;" & CantidadEstribos & AnotacionDiamEstr & AnotacionDiamEstrUnLN & SPEstribosTB1 & strSep & vbNewLine)
         Else
 
             If (Settings.CustomCB1.Checked) Then
-                ColumnsModule.AlzadoLocal.Append("TXT90," & ArrEstribLocal(0) & "," & ArrEstribLocal(1) - 0.5 & "," & Ells & " E" & vbNewLine)
+                ColumnsModule.AlzadoLocal.Append("TXT90," & ArrEstribLocal(0) & "," & ArrEstribLocal(1) - 0.5 & "," & CantidadEstribos & " E" & vbNewLine)
             ElseIf (Settings.TextoEstribos90Cl.Checked) Then
-                ColumnsModule.AlzadoLocal.Append("TXT90," & ArrEstribLocal(0) + AnchoCajaEstribos & "," & ArrEstribLocal(1) - DisplazarTexto90 & "," & Ells & AnotacionDiamEstr & AnotacionDiamEstrUnLN & SPEstribosTB1 & strSep & vbNewLine)
+                ColumnsModule.AlzadoLocal.Append("TXT90," & ArrEstribLocal(0) + AnchoCajaEstribos & "," & ArrEstribLocal(1) - DisplazarTexto90 & "," & CantidadEstribos & AnotacionDiamEstr & AnotacionDiamEstrUnLN & SPEstribosTB1 & strSep & vbNewLine)
             Else
-                ColumnsModule.AlzadoLocal.Append("MTXT," & ArrEstribLocal(0) & "," & ArrEstribLocal(1) & "," & Ells & AnotacionDiamEstr & AnotacionDiamEstrUnLN & SPEstribosTB1 & strSep & vbNewLine)
+                ColumnsModule.AlzadoLocal.Append("MTXT," & ArrEstribLocal(0) & "," & ArrEstribLocal(1) & "," & CantidadEstribos & AnotacionDiamEstr & AnotacionDiamEstrUnLN & SPEstribosTB1 & strSep & vbNewLine)
             End If
         End If
 
@@ -1883,9 +1883,9 @@ SkipTR:
                     End If
                 End If
 
-                ' s1Tr carries the spacing into the joint count below: the middle spacing for
+                ' separacion carries the spacing into the joint count below: the middle spacing for
                 ' uniform rows.
-                s1Tr = FormularioPpal.TRANSDATAGRID.Rows.Item(yCount).Cells(4).Value
+                separacion = FormularioPpal.TRANSDATAGRID.Rows.Item(yCount).Cells(4).Value
                 DiamEstr = FormularioPpal.TRANSDATAGRID.Rows.Item(yCount).Cells(7).Value
             Else
                 CantEstrTotal = FormularioPpal.TRANSDATAGRID.Rows.Item(yCount).Cells(1).Value * 2 + FormularioPpal.TRANSDATAGRID.Rows.Item(yCount).Cells(3).Value
@@ -1956,8 +1956,8 @@ SkipTR:
                         ColumnsModule.AlzadoLocal.Append("MTXT," & ArrEstribLocal(0) & "," & ArrEstribLocal(1) & "," & FormularioPpal.TRANSDATAGRID.Rows.Item(yCount).Cells(3).Value & AnotacionDiamEstr & AnotacionDiamEstrUnLN & SPEstribosTB1 & strSep & vbNewLine)
                     End If
                 End If
-                ' For zoned rows, s1Tr carries the end-zone spacing into the joint count.
-                s1Tr = FormularioPpal.TRANSDATAGRID.Rows.Item(yCount).Cells(2).Value
+                ' For zoned rows, separacion carries the end-zone spacing into the joint count.
+                separacion = FormularioPpal.TRANSDATAGRID.Rows.Item(yCount).Cells(2).Value
                 DiamEstr = FormularioPpal.TRANSDATAGRID.Rows.Item(yCount).Cells(7).Value
             End If
 
@@ -1965,17 +1965,17 @@ SkipTR:
             ' Same rounding as the anchorage zone, over the beam height. Example: beam 0.5 and
             ' spacing 0.10 give 0.4 / 0.1 + 1.4 = 5.4, so 5 stirrups; 0.4 / 4 keeps the spacing at
             ' 0.10.
-            Ells = Math.Round((ColumnsModule.alturasV(CuantosEstribos) - 0.1) / s1Tr + 1 + 0.4, 0)
-            s1Tr = Math.Round((ColumnsModule.alturasV(CuantosEstribos) - 0.1) / (Ells - 1), 2)
+            CantidadEstribos = Math.Round((ColumnsModule.alturasV(CuantosEstribos) - 0.1) / separacion + 1 + 0.4, 0)
+            separacion = Math.Round((ColumnsModule.alturasV(CuantosEstribos) - 0.1) / (CantidadEstribos - 1), 2)
 
             AnotacionDiamEstr = Settings.NotacionDeEstriboTB.Text + AddEntreEstCuantitativos + TRTypeColumn + ColumnsModule.NotacionRefuerzo(DiamEstr)
 
             If Not Settings.DiametroEstriboCB.Checked Then AnotacionDiamEstr = Settings.NotacionDeEstriboTB.Text + AddEntreEstCuantitativos
 
-            If (Str(s1Tr).Length = 3) Then
-                strSep = CDbl(s1Tr * ConstGroupColumnMult).ToString(RedCol)
+            If (Str(separacion).Length = 3) Then
+                strSep = CDbl(separacion * ConstGroupColumnMult).ToString(RedCol)
             Else
-                strSep = s1Tr * ConstGroupColumnMult
+                strSep = separacion * ConstGroupColumnMult
             End If
 
             SacarTexto90 = AnotacionDiamEstrUnLN + SPEstribosTB1 + strSep
@@ -1987,15 +1987,15 @@ SkipTR:
             If (Settings.CotasEstribosColCB.Checked) Then
                 ArrYNivCant(1) = CotaNivel + ColumnsModule.alturas(CuantosEstribos) + (0.03)
                 ArrYNivAjuste(1) = CotaNivel + ColumnsModule.alturas(CuantosEstribos) + ColumnsModule.alturasV(CuantosEstribos) - (0.03)
-                ColumnsModule.AlzadoLocal.Append("DIMTE," & ArrYNivCant(0) & "," & ArrYNivCant(1) & "," & ArrYNivAjuste(0) & "," & ArrYNivAjuste(1) & ",\A1;" & Ells & AnotacionDiamEstr & SacarTexto90 & vbNewLine)
+                ColumnsModule.AlzadoLocal.Append("DIMTE," & ArrYNivCant(0) & "," & ArrYNivCant(1) & "," & ArrYNivAjuste(0) & "," & ArrYNivAjuste(1) & ",\A1;" & CantidadEstribos & AnotacionDiamEstr & SacarTexto90 & vbNewLine)
             Else
 
                 If (Settings.CustomCB1.Checked) Then
-                    ColumnsModule.AlzadoLocal.Append("TXT90," & ArrEstribLocal(0) & "," & ArrEstribLocal(1) - 0.25 & "," & Ells & " E" & vbNewLine)
+                    ColumnsModule.AlzadoLocal.Append("TXT90," & ArrEstribLocal(0) & "," & ArrEstribLocal(1) - 0.25 & "," & CantidadEstribos & " E" & vbNewLine)
                 ElseIf Settings.TextoEstribos90Cl.Checked Then
-                    ColumnsModule.AlzadoLocal.Append("TXT90," & ArrEstribLocal(0) + AnchoCajaEstribos & "," & ArrEstribLocal(1) - DisplazarTexto90 & "," & Ells & AnotacionDiamEstr & SacarTexto90 & vbNewLine)
+                    ColumnsModule.AlzadoLocal.Append("TXT90," & ArrEstribLocal(0) + AnchoCajaEstribos & "," & ArrEstribLocal(1) - DisplazarTexto90 & "," & CantidadEstribos & AnotacionDiamEstr & SacarTexto90 & vbNewLine)
                 Else
-                    ColumnsModule.AlzadoLocal.Append("MTXT," & ArrEstribLocal(0) & "," & ArrEstribLocal(1) & "," & Ells & AnotacionDiamEstr & SacarTexto90 & vbNewLine)
+                    ColumnsModule.AlzadoLocal.Append("MTXT," & ArrEstribLocal(0) & "," & ArrEstribLocal(1) & "," & CantidadEstribos & AnotacionDiamEstr & SacarTexto90 & vbNewLine)
                 End If
             End If
 
