@@ -1818,7 +1818,7 @@ SkipTR:
         separacion = Math.Round((Settings.AnclajeF.Text - 0.1) / (CantidadEstribos - 1), 2) * ConstGroupColumnMult
         ' Str puts a leading space before a positive number, so the length test counts that space.
         If Len(Str(separacion)) = 3 Then
-            strSep = CDbl(separacion).ToString(RedCol)
+            strSep = separacion.ToString(RedCol)
         Else
             strSep = separacion
         End If
@@ -1973,7 +1973,7 @@ SkipTR:
             If Not Settings.DiametroEstriboCB.Checked Then AnotacionDiamEstr = Settings.NotacionDeEstriboTB.Text + AddEntreEstCuantitativos
 
             If (Str(separacion).Length = 3) Then
-                strSep = CDbl(separacion * ConstGroupColumnMult).ToString(RedCol)
+                strSep = (separacion * ConstGroupColumnMult).ToString(RedCol)
             Else
                 strSep = separacion * ConstGroupColumnMult
             End If
