@@ -1752,9 +1752,9 @@ SkipTR:
         Dim AnotacionDiamEstrUnLN As String = "\P"
         Dim SPEstribosTB1 As String = Settings.IndicativoSeparacionEstribosTB.Text
         Dim TextHt10 As Double = 10 * ColumnsModule.Maintextheight + (0.5)
-        Dim ConstGroupColumnMult As Double = 1
+        Dim Multiplicador As Double = 1
         Dim RedCol As String = Settings.RedondeoTB.Text
-        Dim TRTypeColumn As String = Settings.NotacionDiamTB.Text
+        Dim NotaciondeDiam As String = Settings.NotacionDiamTB.Text
         Dim SacarTexto90 As String
         Dim CantEstrTotal As Double
 
@@ -1779,12 +1779,12 @@ SkipTR:
         End If
         ReDim ColumnsModule.TRWeight2(0)
 
-        If (Settings.CustomCB1.Checked) Then TRTypeColumn = ""
+        If (Settings.CustomCB1.Checked) Then NotaciondeDiam = ""
 
         ' Spacings are multiplied by 100 and formatted with "00", so 0.15 prints as 15 and 0.05 as
         ' 05.
         If (Settings.SeparacionCMCB.Checked) Then
-            ConstGroupColumnMult = 100
+            Multiplicador = 100
             RedCol = "00"
         End If
 
@@ -1815,7 +1815,7 @@ SkipTR:
         ' even, so 10.5 gives 10.
         CantidadEstribos = Math.Round((Settings.AnclajeF.Text - 0.1) / separacion + 1 + 0.4, 0)
         ' The spacing is recomputed from the count: 0.9 / 5 = 0.18.
-        separacion = Math.Round((Settings.AnclajeF.Text - 0.1) / (CantidadEstribos - 1), 2) * ConstGroupColumnMult
+        separacion = Math.Round((Settings.AnclajeF.Text - 0.1) / (CantidadEstribos - 1), 2) * Multiplicador
         ' Str puts a leading space before a positive number, so the length test counts that space.
         If Len(Str(separacion)) = 3 Then
             strSep = separacion.ToString(RedCol)
@@ -1823,7 +1823,7 @@ SkipTR:
             strSep = separacion
         End If
 
-        AnotacionDiamEstr = Settings.NotacionDeEstriboTB.Text + AddEntreEstCuantitativos + TRTypeColumn + ColumnsModule.NotacionRefuerzo(FormularioPpal.TRANSDATAGRID.Rows.Item(FormularioPpal.TRANSDATAGRID.RowCount - 1).Cells(7).Value)
+        AnotacionDiamEstr = Settings.NotacionDeEstriboTB.Text + AddEntreEstCuantitativos + NotaciondeDiam + ColumnsModule.NotacionRefuerzo(FormularioPpal.TRANSDATAGRID.Rows.Item(FormularioPpal.TRANSDATAGRID.RowCount - 1).Cells(7).Value)
 
         If Not Settings.DiametroEstriboCB.Checked Then
             AnotacionDiamEstr = Settings.NotacionDeEstriboTB.Text + AddEntreEstCuantitativos
@@ -1853,7 +1853,7 @@ SkipTR:
         ' Escritura de estribos por piso
         ''''
         For yCount As Integer = FormularioPpal.TRANSDATAGRID.RowCount - 1 To 0 Step -1
-            AnotacionDiamEstr = Settings.NotacionDeEstriboTB.Text + AddEntreEstCuantitativos + TRTypeColumn + ColumnsModule.NotacionRefuerzo(FormularioPpal.TRANSDATAGRID.Rows.Item(yCount).Cells(7).Value)
+            AnotacionDiamEstr = Settings.NotacionDeEstriboTB.Text + AddEntreEstCuantitativos + NotaciondeDiam + ColumnsModule.NotacionRefuerzo(FormularioPpal.TRANSDATAGRID.Rows.Item(yCount).Cells(7).Value)
 
             If Not Settings.DiametroEstriboCB.Checked Then AnotacionDiamEstr = Settings.NotacionDeEstriboTB.Text + AddEntreEstCuantitativos
 
@@ -1863,9 +1863,9 @@ SkipTR:
                 ArrEstribLocal(1) = CotaNivel + (ColumnsModule.alturas(CuantosEstribos) / 2)
 
                 If (Str(FormularioPpal.TRANSDATAGRID.Rows.Item(yCount).Cells(4).Value).Length = 3) Then
-                    strSep = CDbl(FormularioPpal.TRANSDATAGRID.Rows.Item(yCount).Cells(4).Value * ConstGroupColumnMult).ToString(RedCol)
+                    strSep = CDbl(FormularioPpal.TRANSDATAGRID.Rows.Item(yCount).Cells(4).Value * Multiplicador).ToString(RedCol)
                 Else
-                    strSep = FormularioPpal.TRANSDATAGRID.Rows.Item(yCount).Cells(4).Value * ConstGroupColumnMult
+                    strSep = FormularioPpal.TRANSDATAGRID.Rows.Item(yCount).Cells(4).Value * Multiplicador
                 End If
 
                 If (Settings.CotasEstribosColCB.Checked) Then
@@ -1894,9 +1894,9 @@ SkipTR:
                 ArrEstribLocal(1) = CotaNivel + ColumnsModule.alturas(CuantosEstribos) / 3 - (ColumnsModule.alturas(CuantosEstribos) / 6)
 
                 If (Str(FormularioPpal.TRANSDATAGRID.Rows.Item(yCount).Cells(2).Value).Length = 3) Then
-                    strSep = CDbl(FormularioPpal.TRANSDATAGRID.Rows.Item(yCount).Cells(2).Value * ConstGroupColumnMult).ToString(RedCol)
+                    strSep = CDbl(FormularioPpal.TRANSDATAGRID.Rows.Item(yCount).Cells(2).Value * Multiplicador).ToString(RedCol)
                 Else
-                    strSep = FormularioPpal.TRANSDATAGRID.Rows.Item(yCount).Cells(2).Value * ConstGroupColumnMult
+                    strSep = FormularioPpal.TRANSDATAGRID.Rows.Item(yCount).Cells(2).Value * Multiplicador
                 End If
                 If (Settings.CotasEstribosColCB.Checked) Then
                     ArrYNivCant(1) = CotaNivel + 0.05
@@ -1917,9 +1917,9 @@ SkipTR:
                 ArrEstribLocal(1) = CotaNivel + ColumnsModule.alturas(CuantosEstribos) * 2 / 3 + (ColumnsModule.alturas(CuantosEstribos) / 6)
 
                 If (Str(FormularioPpal.TRANSDATAGRID.Rows.Item(yCount).Cells(2).Value).Length = 3) Then
-                    strSep = CDbl(FormularioPpal.TRANSDATAGRID.Rows.Item(yCount).Cells(2).Value * ConstGroupColumnMult).ToString(RedCol)
+                    strSep = CDbl(FormularioPpal.TRANSDATAGRID.Rows.Item(yCount).Cells(2).Value * Multiplicador).ToString(RedCol)
                 Else
-                    strSep = FormularioPpal.TRANSDATAGRID.Rows.Item(yCount).Cells(2).Value * ConstGroupColumnMult
+                    strSep = FormularioPpal.TRANSDATAGRID.Rows.Item(yCount).Cells(2).Value * Multiplicador
                 End If
 
                 If (Settings.CotasEstribosColCB.Checked) Then
@@ -1937,9 +1937,9 @@ SkipTR:
                 End If
                 ArrEstribLocal(1) = CotaNivel + ColumnsModule.alturas(CuantosEstribos) / 2
                 If (Str(FormularioPpal.TRANSDATAGRID.Rows.Item(yCount).Cells(4).Value).Length = 3) Then
-                    strSep = CDbl(FormularioPpal.TRANSDATAGRID.Rows.Item(yCount).Cells(4).Value * ConstGroupColumnMult).ToString(RedCol)
+                    strSep = CDbl(FormularioPpal.TRANSDATAGRID.Rows.Item(yCount).Cells(4).Value * Multiplicador).ToString(RedCol)
                 Else
-                    strSep = FormularioPpal.TRANSDATAGRID.Rows.Item(yCount).Cells(4).Value * ConstGroupColumnMult
+                    strSep = FormularioPpal.TRANSDATAGRID.Rows.Item(yCount).Cells(4).Value * Multiplicador
                 End If
                 If (Settings.CotasEstribosColCB.Checked) Then
                     ' The middle zone runs from the top of the lower end zone to the bottom of the
@@ -1968,14 +1968,14 @@ SkipTR:
             CantidadEstribos = Math.Round((ColumnsModule.alturasV(CuantosEstribos) - 0.1) / separacion + 1 + 0.4, 0)
             separacion = Math.Round((ColumnsModule.alturasV(CuantosEstribos) - 0.1) / (CantidadEstribos - 1), 2)
 
-            AnotacionDiamEstr = Settings.NotacionDeEstriboTB.Text + AddEntreEstCuantitativos + TRTypeColumn + ColumnsModule.NotacionRefuerzo(DiamEstr)
+            AnotacionDiamEstr = Settings.NotacionDeEstriboTB.Text + AddEntreEstCuantitativos + NotaciondeDiam + ColumnsModule.NotacionRefuerzo(DiamEstr)
 
             If Not Settings.DiametroEstriboCB.Checked Then AnotacionDiamEstr = Settings.NotacionDeEstriboTB.Text + AddEntreEstCuantitativos
 
             If (Str(separacion).Length = 3) Then
-                strSep = (separacion * ConstGroupColumnMult).ToString(RedCol)
+                strSep = (separacion * Multiplicador).ToString(RedCol)
             Else
-                strSep = separacion * ConstGroupColumnMult
+                strSep = separacion * Multiplicador
             End If
 
             SacarTexto90 = AnotacionDiamEstrUnLN + SPEstribosTB1 + strSep
