@@ -708,7 +708,7 @@ Partial Module BeamDrawing
                 ' Selection sort by x, so that consecutive rows form the chain of dimensions. Only
                 ' columns 0 and 1 are swapped; column 2 (the grid row) stays in place. Column 2 is
                 ' read only when AcotarCoordenadasVigaCB is checked, and then no sort runs.
-                For j = 0 To CInt(UBound(CoordsR) - 1)
+                For j = 0 To UBound(CoordsR) - 1
                     For k = j + 1 To UBound(CoordsR)
                         If CoordsR(j, 0) > CoordsR(k, 0) Then
                             Dim tmpx As Double = CoordsR(k, 0)
@@ -721,7 +721,7 @@ Partial Module BeamDrawing
                     Next
                 Next
 
-                For j = 0 To CInt(UBound(SubCoordsR) - 1)
+                For j = 0 To UBound(SubCoordsR) - 1
                     For k = j + 1 To UBound(SubCoordsR)
                         If SubCoordsR(j, 0) > SubCoordsR(k, 0) Then
                             Dim tmpx As Double = SubCoordsR(k, 0)
@@ -741,7 +741,7 @@ Partial Module BeamDrawing
                 If IsTop = False Then
                     ' Draws either coordinate labels or the chain of dimensions between
                     ' consecutive sorted points.
-                    For j As Integer = 0 To CInt(UBound(CoordsR) - 1)
+                    For j As Integer = 0 To UBound(CoordsR) - 1
 
                         Pointb0(0) = CoordsR(j, 0) + Sx + CDbl(Settings.Dist1Vigas.Value)
                         Pointb1(0) = CoordsR(j + 1, 0) + Sx + CDbl(Settings.Dist1Vigas.Value)
@@ -816,7 +816,7 @@ endSub:
                     Next
                 Else
 
-                    For j As Integer = 0 To CInt(UBound(SubCoordsR) - 1)
+                    For j As Integer = 0 To UBound(SubCoordsR) - 1
 
                         Pointb0(0) = SubCoordsR(j, 0) + Sx + CDbl(Settings.Dist1Vigas.Value)
                         Pointb1(0) = SubCoordsR(j + 1, 0) + Sx + CDbl(Settings.Dist1Vigas.Value)

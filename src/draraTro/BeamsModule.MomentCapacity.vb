@@ -170,7 +170,7 @@ Partial Module BeamsModule
                     End If
                     If supBarBottom(2) <= 0 Then supBarBottom(2) = (My.Forms.Settings.RecubrimientoTXT.Text + SysVar(12) + 0.01) * 1000
                     If supBarTop(2) <= 0 Then supBarTop(2) = (My.Forms.Settings.RecubrimientoTXT.Text + SysVar(12) + 0.01) * 1000
-                    supBarTorsion = CDbl(GetTorsionSteel(xi))
+                    supBarTorsion = GetTorsionSteel(xi)
                     ' The torsion row keeps the exact station position. Only the shear-steel
                     ' lookup below is moved 0.1 inside the span at its two ends, so it reads the
                     ' span's stirrups rather than the support's.
@@ -181,7 +181,7 @@ Partial Module BeamsModule
                     supBar2 = GetShearAs(xi, False)
                     ' The two factors of 100 cancel, so the argument is supBar2(2) *
                     ' TorsionValue(1).
-                    BeamTu(j, 2) = CDbl(BeamTorsionResistance_1(x, y, supBarTorsion, 100 * supBar2(2) * TorsionValue(1) / 100, supBar2(1) * 1000, Lz, My.Forms.Settings.FyTB.Value))
+                    BeamTu(j, 2) = BeamTorsionResistance_1(x, y, supBarTorsion, 100 * supBar2(2) * TorsionValue(1) / 100, supBar2(1) * 1000, Lz, My.Forms.Settings.FyTB.Value)
                     ' This undoes the 0.1 shift so the moment rows use the exact station position.
                     If z = 0 Then xi = xi - 0.1
                     If z = (My.Forms.FormularioPpal.BeamGeomDG.Rows(0).Cells(rr).Value / IDUnitsConv(0)) Then xi += 0.1
@@ -189,9 +189,9 @@ Partial Module BeamsModule
                     ' The bottom-steel capacity uses the height minus the bottom-steel depth, with
                     ' the top layer as the second layer. The top-steel call below swaps the two
                     ' layers.
-                    BeamMuBottom(j, 2) = CDbl(BeamMuResistance(x, y - supBarBottom(2), supBarTop(2), My.Forms.Settings.FyTB.Value, 200000, Lz, supBarBottom(1), supBarTop(1), Ec))
+                    BeamMuBottom(j, 2) = BeamMuResistance(x, y - supBarBottom(2), supBarTop(2), My.Forms.Settings.FyTB.Value, 200000, Lz, supBarBottom(1), supBarTop(1), Ec)
                     BeamMuTop(j, 1) = xi
-                    BeamMuTop(j, 2) = CDbl(BeamMuResistance(x, y - supBarTop(2), supBarBottom(2), My.Forms.Settings.FyTB.Value, 200000, Lz, supBarTop(1), supBarBottom(1), Ec))
+                    BeamMuTop(j, 2) = BeamMuResistance(x, y - supBarTop(2), supBarBottom(2), My.Forms.Settings.FyTB.Value, 200000, Lz, supBarTop(1), supBarBottom(1), Ec)
                     j += 1
 
                 Next
@@ -231,25 +231,25 @@ Partial Module BeamsModule
                         If supBarBottom(2) <= 0 Then supBarBottom(2) = (My.Forms.Settings.RecubrimientoTXT.Text + SysVar(12) + 0.01) * 1000
                         If supBarTop(2) <= 0 Then supBarTop(2) = (My.Forms.Settings.RecubrimientoTXT.Text + SysVar(12) + 0.01) * 1000
 
-                        supBarTorsion = CDbl(GetTorsionSteel(BBC(l)))
+                        supBarTorsion = GetTorsionSteel(BBC(l))
                         supBar2 = GetShearAs(BBC(l), True)
                         BeamTu(dim2, 1) = BBC(l)
-                        BeamTu(dim2, 2) = CDbl(BeamTorsionResistance_1(x, y, supBarTorsion, 100 * supBar2(2) * TorsionValue(1) / 100, supBar2(1) * 1000, Lz, My.Forms.Settings.FyTB.Value))
+                        BeamTu(dim2, 2) = BeamTorsionResistance_1(x, y, supBarTorsion, 100 * supBar2(2) * TorsionValue(1) / 100, supBar2(1) * 1000, Lz, My.Forms.Settings.FyTB.Value)
 
                         ' Torsion is sampled 0.02 to either side of each bar point so the diagram
                         ' shows both sides of the change.
-                        supBarTorsion = CDbl(GetTorsionSteel(BBC(l) - 0.02))
+                        supBarTorsion = GetTorsionSteel(BBC(l) - 0.02)
                         supBar2 = GetShearAs(BBC(l) - 0.02, True)
 
                         BeamTu(dim2 + 1, 1) = BBC(l) - 0.02
-                        BeamTu(dim2 + 1, 2) = CDbl(BeamTorsionResistance_1(x, y, supBarTorsion, 100 * supBar2(2) * TorsionValue(1) / 100, supBar2(1) * 1000, Lz, My.Forms.Settings.FyTB.Value))
+                        BeamTu(dim2 + 1, 2) = BeamTorsionResistance_1(x, y, supBarTorsion, 100 * supBar2(2) * TorsionValue(1) / 100, supBar2(1) * 1000, Lz, My.Forms.Settings.FyTB.Value)
 
-                        supBarTorsion = CDbl(GetTorsionSteel(BBC(l) + 0.02))
+                        supBarTorsion = GetTorsionSteel(BBC(l) + 0.02)
                         supBar2 = GetShearAs(BBC(l) + 0.02, True)
                         BeamTu(dim2 + 2, 1) = BBC(l) + 0.02
-                        BeamTu(dim2 + 2, 2) = CDbl(BeamTorsionResistance_1(x, y, supBarTorsion, 100 * supBar2(2) * TorsionValue(1) / 100, supBar2(1) * 1000, Lz, My.Forms.Settings.FyTB.Value))
+                        BeamTu(dim2 + 2, 2) = BeamTorsionResistance_1(x, y, supBarTorsion, 100 * supBar2(2) * TorsionValue(1) / 100, supBar2(1) * 1000, Lz, My.Forms.Settings.FyTB.Value)
                         BeamMuBottom(j, 1) = (BBC(l))
-                        BeamMuBottom(j, 2) = CDbl(BeamMuResistance(x, y - supBarBottom(2), supBarTop(2), My.Forms.Settings.FyTB.Value, 200000, Lz, supBarBottom(1), supBarTop(1), Ec))
+                        BeamMuBottom(j, 2) = BeamMuResistance(x, y - supBarBottom(2), supBarTop(2), My.Forms.Settings.FyTB.Value, 200000, Lz, supBarBottom(1), supBarTop(1), Ec)
                         j += 1
                         dim2 = dim2 + 3
                         Exit For
@@ -279,25 +279,25 @@ Partial Module BeamsModule
                         If supBarBottom(2) <= 0 Then supBarBottom(2) = (My.Forms.Settings.RecubrimientoTXT.Text + SysVar(12) + 0.01) * 1000
                         If supBarTop(2) <= 0 Then supBarTop(2) = (My.Forms.Settings.RecubrimientoTXT.Text + SysVar(12) + 0.01) * 1000
 
-                        supBarTorsion = CDbl(GetTorsionSteel(BBT(l)))
+                        supBarTorsion = GetTorsionSteel(BBT(l))
                         supBar2 = GetShearAs(BBT(l), True)
                         BeamTu(dim2, 1) = (BBT(l))
-                        BeamTu(dim2, 2) = CDbl(BeamTorsionResistance_1(x, y, supBarTorsion, 100 * supBar2(2) * TorsionValue(1) / 100, supBar2(1) * 1000, Lz, My.Forms.Settings.FyTB.Value))
+                        BeamTu(dim2, 2) = BeamTorsionResistance_1(x, y, supBarTorsion, 100 * supBar2(2) * TorsionValue(1) / 100, supBar2(1) * 1000, Lz, My.Forms.Settings.FyTB.Value)
 
-                        supBarTorsion = CDbl(GetTorsionSteel(BBT(l) - 0.02))
+                        supBarTorsion = GetTorsionSteel(BBT(l) - 0.02)
                         supBar2 = GetShearAs(BBT(l) - 0.02, True)
 
                         BeamTu(dim2 + 1, 1) = BBT(l) - 0.02
-                        BeamTu(dim2 + 1, 2) = CDbl(BeamTorsionResistance_1(x, y, supBarTorsion, 100 * supBar2(2) * TorsionValue(1) / 100, supBar2(1) * 1000, Lz, My.Forms.Settings.FyTB.Value))
+                        BeamTu(dim2 + 1, 2) = BeamTorsionResistance_1(x, y, supBarTorsion, 100 * supBar2(2) * TorsionValue(1) / 100, supBar2(1) * 1000, Lz, My.Forms.Settings.FyTB.Value)
 
-                        supBarTorsion = CDbl(GetTorsionSteel(BBT(l) + 0.02))
+                        supBarTorsion = GetTorsionSteel(BBT(l) + 0.02)
                         supBar2 = GetShearAs(BBT(l) + 0.02, True)
                         BeamTu(dim2 + 2, 1) = BBT(l) + 0.02
-                        BeamTu(dim2 + 2, 2) = CDbl(BeamTorsionResistance_1(x, y, supBarTorsion, 100 * supBar2(2) * TorsionValue(1) / 100, supBar2(1) * 1000, Lz, My.Forms.Settings.FyTB.Value))
+                        BeamTu(dim2 + 2, 2) = BeamTorsionResistance_1(x, y, supBarTorsion, 100 * supBar2(2) * TorsionValue(1) / 100, supBar2(1) * 1000, Lz, My.Forms.Settings.FyTB.Value)
                         ' Top-bar rows are counted with BBT_ini, not j, because j has already
                         ' advanced past the bottom-bar rows.
                         BeamMuTop(BBT_ini, 1) = (BBT(l))
-                        BeamMuTop(BBT_ini, 2) = CDbl(BeamMuResistance(x, y - supBarTop(2), supBarBottom(2), My.Forms.Settings.FyTB.Value, 200000, Lz, supBarTop(1), supBarBottom(1), Ec))
+                        BeamMuTop(BBT_ini, 2) = BeamMuResistance(x, y - supBarTop(2), supBarBottom(2), My.Forms.Settings.FyTB.Value, 200000, Lz, supBarTop(1), supBarBottom(1), Ec)
                         BBT_ini += 1
                         dim2 = dim2 + 3
                         Exit For
@@ -325,23 +325,23 @@ Partial Module BeamsModule
                                 supBar2 = GetShearAs(CDbl(My.Forms.FormularioPpal.EstribosVigasDG.Rows(tu).Cells(5).Value / IDUnitsConv(0) - 0.01), True)
                             End If
 
-                            supBarTorsion = CDbl(GetTorsionSteel(CDbl(My.Forms.FormularioPpal.EstribosVigasDG.Rows(tu).Cells(5).Value / IDUnitsConv(0))))
+                            supBarTorsion = GetTorsionSteel(CDbl(My.Forms.FormularioPpal.EstribosVigasDG.Rows(tu).Cells(5).Value / IDUnitsConv(0)))
                             ' Each stirrup zone gives four torsion rows, 0.01 before and after its
                             ' start and 0.01 before and after its end.
                             BeamTu(dim2, 1) = (My.Forms.FormularioPpal.EstribosVigasDG.Rows(tu).Cells(5).Value / IDUnitsConv(0)) - 0.01
-                            BeamTu(dim2, 2) = CDbl(BeamTorsionResistance_1(x, y, supBarTorsion, 100 * supBar2(2) * TorsionValue(1) / 100, supBar2(1) * 1000, Lz, My.Forms.Settings.FyTB.Value))
+                            BeamTu(dim2, 2) = BeamTorsionResistance_1(x, y, supBarTorsion, 100 * supBar2(2) * TorsionValue(1) / 100, supBar2(1) * 1000, Lz, My.Forms.Settings.FyTB.Value)
 
-                            supBarTorsion = CDbl(GetTorsionSteel(CDbl(My.Forms.FormularioPpal.EstribosVigasDG.Rows(tu).Cells(5).Value / IDUnitsConv(0))))
+                            supBarTorsion = GetTorsionSteel(CDbl(My.Forms.FormularioPpal.EstribosVigasDG.Rows(tu).Cells(5).Value / IDUnitsConv(0)))
                             supBar2 = GetShearAs(CDbl(My.Forms.FormularioPpal.EstribosVigasDG.Rows(tu).Cells(5).Value / IDUnitsConv(0) + 0.01), True)
 
                             BeamTu(dim2 + 1, 1) = (My.Forms.FormularioPpal.EstribosVigasDG.Rows(tu).Cells(5).Value / IDUnitsConv(0)) + 0.01
-                            BeamTu(dim2 + 1, 2) = CDbl(BeamTorsionResistance_1(x, y, supBarTorsion, 100 * supBar2(2) * TorsionValue(1) / 100, supBar2(1) * 1000, Lz, My.Forms.Settings.FyTB.Value))
+                            BeamTu(dim2 + 1, 2) = BeamTorsionResistance_1(x, y, supBarTorsion, 100 * supBar2(2) * TorsionValue(1) / 100, supBar2(1) * 1000, Lz, My.Forms.Settings.FyTB.Value)
 
-                            supBarTorsion = CDbl(GetTorsionSteel(CDbl(My.Forms.FormularioPpal.EstribosVigasDG.Rows(tu).Cells(7).Value / IDUnitsConv(0))))
+                            supBarTorsion = GetTorsionSteel(CDbl(My.Forms.FormularioPpal.EstribosVigasDG.Rows(tu).Cells(7).Value / IDUnitsConv(0)))
                             supBar2 = GetShearAs(CDbl(My.Forms.FormularioPpal.EstribosVigasDG.Rows(tu).Cells(7).Value / IDUnitsConv(0) - 0.01), True)
 
                             BeamTu(dim2 + 2, 1) = (My.Forms.FormularioPpal.EstribosVigasDG.Rows(tu).Cells(7).Value / IDUnitsConv(0)) - 0.01
-                            BeamTu(dim2 + 2, 2) = CDbl(BeamTorsionResistance_1(x, y, supBarTorsion, 100 * supBar2(2) * TorsionValue(1) / 100, supBar2(1) * 1000, Lz, My.Forms.Settings.FyTB.Value))
+                            BeamTu(dim2 + 2, 2) = BeamTorsionResistance_1(x, y, supBarTorsion, 100 * supBar2(2) * TorsionValue(1) / 100, supBar2(1) * 1000, Lz, My.Forms.Settings.FyTB.Value)
 
                             ' This mirrors the start case: within 0.1 of the span end, the reading
                             ' is taken at the zone end.
@@ -351,9 +351,9 @@ Partial Module BeamsModule
                                 supBar2 = GetShearAs(CDbl(My.Forms.FormularioPpal.EstribosVigasDG.Rows(tu).Cells(7).Value / IDUnitsConv(0) + 0.01), True)
                             End If
 
-                            supBarTorsion = CDbl(GetTorsionSteel(CDbl(My.Forms.FormularioPpal.EstribosVigasDG.Rows(tu).Cells(7).Value / IDUnitsConv(0))))
+                            supBarTorsion = GetTorsionSteel(CDbl(My.Forms.FormularioPpal.EstribosVigasDG.Rows(tu).Cells(7).Value / IDUnitsConv(0)))
                             BeamTu(dim2 + 3, 1) = (My.Forms.FormularioPpal.EstribosVigasDG.Rows(tu).Cells(7).Value / IDUnitsConv(0)) + 0.01
-                            BeamTu(dim2 + 3, 2) = CDbl(BeamTorsionResistance_1(x, y, supBarTorsion, 100 * supBar2(2) * TorsionValue(1) / 100, supBar2(1) * 1000, Lz, My.Forms.Settings.FyTB.Value))
+                            BeamTu(dim2 + 3, 2) = BeamTorsionResistance_1(x, y, supBarTorsion, 100 * supBar2(2) * TorsionValue(1) / 100, supBar2(1) * 1000, Lz, My.Forms.Settings.FyTB.Value)
 
                             dim2 = dim2 + 4
                             Exit For

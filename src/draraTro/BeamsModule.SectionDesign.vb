@@ -151,10 +151,10 @@ Partial Module BeamsModule
                 With My.Forms.FormularioPpal
                     For j = (Vano - 1) * 11 To (Vano - 1) * 11 + 10
                         If j >= .SolicitacionesVigasDG_ENV.ColumnCount Then Exit For
-                        Vu = Math.Max(Vu, Math.Abs(CDbl(Val(.SolicitacionesVigasDG_ENV.Rows(3).Cells(j).Value))))
+                        Vu = Math.Max(Vu, Math.Abs(Val(.SolicitacionesVigasDG_ENV.Rows(3).Cells(j).Value)))
                         For k = 3 To 4
                             Dim fila As Integer = EQ_Select.SeismicSpecial_Viga(k) * 2 + 2
-                            If fila < .SolicitacionesVigasDG.RowCount Then Ve = Math.Max(Ve, Math.Abs(CDbl(Val(.SolicitacionesVigasDG.Rows(fila).Cells(j).Value))))
+                            If fila < .SolicitacionesVigasDG.RowCount Then Ve = Math.Max(Ve, Math.Abs(Val(.SolicitacionesVigasDG.Rows(fila).Cells(j).Value)))
                         Next
                     Next
                 End With
