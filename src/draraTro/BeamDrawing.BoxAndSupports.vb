@@ -506,7 +506,7 @@ Partial Module BeamDrawing
         DXFid = DXFid + 1
 
         Dim Secc As ArrayList = New ArrayList
-        Dim Materample As ArrayList = New ArrayList
+        Dim SpanMaterials As ArrayList = New ArrayList
         Dim sectionstyle(1) As String
         Dim currentLevel As Double = Sy + 0.56 * BOXHeight - Maintextheight * 3
         Dim GanchoSeccionVig As String
@@ -532,7 +532,7 @@ Partial Module BeamDrawing
 
             ' Distinct concrete values from row 5. More than one turns on the material chain and
             ' lowers the section marks.
-            If Not Materample.Contains(draraTro.FormularioPpal.BeamGeomDG.Rows(5).Cells(i).Value) Then Materample.Add(draraTro.FormularioPpal.BeamGeomDG.Rows(5).Cells(i).Value)
+            If Not SpanMaterials.Contains(draraTro.FormularioPpal.BeamGeomDG.Rows(5).Cells(i).Value) Then SpanMaterials.Add(draraTro.FormularioPpal.BeamGeomDG.Rows(5).Cells(i).Value)
 
         Next
 
@@ -698,7 +698,7 @@ Partial Module BeamDrawing
             CurrentUnits = IDUnits(5)
         End If
 
-        If Materample.Count > 1 Then
+        If SpanMaterials.Count > 1 Then
 
             ' Same walk as the section chain. Concrete_materialCount counts the spans of the
             ' current run and restarts at 1 on the span that changes material.
@@ -1114,7 +1114,7 @@ Partial Module BeamDrawing
 
             ' The lower mark moves down one level for each chain dimension drawn, so it clears
             ' them.
-            If Materample.Count > 1 Then
+            If SpanMaterials.Count > 1 Then
 
                 BeamSLayerCoord += draraTro.Settings.DistanciaVerticalCotasVigasUD.Value
 

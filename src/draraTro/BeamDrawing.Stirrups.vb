@@ -57,7 +57,7 @@ Partial Module BeamDrawing
         Dim ep(2), ep1(2), ep2(2) As Double
         Dim NotacionETB As String = Settings.NotacionDiamTB.Text, SeparadorEn As String = Settings.IndicativoSeparacionEstribosTB.Text
         Dim NotacionGTB As String = Settings.NotacionDiamTB.Text
-        Dim Separadorday As String = "\P" : Dim StirrupsText_AddText As String = ""
+        Dim SeparadorParrafo As String = "\P" : Dim StirrupsText_AddText As String = ""
 
         '========================================================================================================
         ep(1) = Sy + Beam_Height / 2 - Settings.AlturaFlechaEstribosUD.Value + Settings.DesfaceEstribosVigasUD.Value
@@ -113,23 +113,23 @@ Partial Module BeamDrawing
             End If
 
             ' "\P" is the MText paragraph break. Once cleared it stays empty for all later rows.
-            If Settings.EstriboUnNivelCB.Checked Then Separadorday = ""
+            If Settings.EstriboUnNivelCB.Checked Then SeparadorParrafo = ""
             Dim RedondeoLargoEstribo As String
             RedondeoLargoEstribo = Double.Parse(Math.Round(CDbl(FormularioPpal.EstribosVigasDG.Rows(i).Cells(2).Value), 3)).ToString(Settings.Redondeo_EstriboTB.Text)
             ' Drops a single trailing zero when the format has three decimals, so "0.150" becomes
             ' "0.15" and "0.100" becomes "0.10".
             If InStr(RedondeoLargoEstribo, ".") > 0 And RedondeoLargoEstribo.Last = "0" And InStr(Settings.Redondeo_EstriboTB.Text, "000") > 0 Then RedondeoLargoEstribo = RedondeoLargoEstribo.Remove(RedondeoLargoEstribo.Length - 1)
-            Dim stirrupdataday As String = ilargo & StirrupLarge & StirrupsText_AddText & Separadorday & SeparadorEn & RedondeoLargoEstribo & NotacionUS_Draw
+            Dim StirrupDimText As String = ilargo & StirrupLarge & StirrupsText_AddText & SeparadorParrafo & SeparadorEn & RedondeoLargoEstribo & NotacionUS_Draw
             'Dimension DXF text and block record
             DxfHT.AppendText(DXF.DimensionBlockRecord(DXFid, DXFBlockId))
             ' The block record, the block and the dimension all use the same DXFBlockId, so it
             ' advances only after all three are written.
             DXFid += 1
             'DXF code for dimensions with his block
-            DxfBlocks.AppendText(DXF.DimensionBlock(DXFid, DXFBlockId, ep, ep1, ep2, True, stirrupdataday, ScdryTextHeight, True))
+            DxfBlocks.AppendText(DXF.DimensionBlock(DXFid, DXFBlockId, ep, ep1, ep2, True, StirrupDimText, ScdryTextHeight, True))
             'Dimension
             DXFid += 14
-            DxfEntities.AppendText(DXF.DimensionH(DXFid, ReinfDimlayer, DXFBlockId, StirrupDimStyle, ep, ep1, ep2, stirrupdataday, EscalaGeneral))
+            DxfEntities.AppendText(DXF.DimensionH(DXFid, ReinfDimlayer, DXFBlockId, StirrupDimStyle, ep, ep1, ep2, StirrupDimText, EscalaGeneral))
             DXFid += 1
             'DXf Counter for blocks
             DXFBlockId += 1
@@ -140,11 +140,11 @@ Partial Module BeamDrawing
 
     Public Function StirrupPoints(ByVal StartX As Double, ByVal StartY As Double, ByVal B As Double, ByVal H As Double, ByVal Escala As Double)
         Dim ep_short(23) As Double, epe(7) As Double
-        ' Cover includes an extra 0.02 before scaling. CasingB11 uses the section scale setting
+        ' Cover includes an extra 0.02 before scaling. RecubChaflan uses the section scale setting
         ' instead of Escala and has no 0.02 added, so the two offsets differ.
         Dim Recub = (0.02 + Settings.RecubrimientoVigasTXT.Value) * Escala
 
-        Dim CasingB11 As Double = (Settings.EscalaSeccionesVigaUD.Value * Settings.RecubrimientoVigasTXT.Value)
+        Dim RecubChaflan As Double = (Settings.EscalaSeccionesVigaUD.Value * Settings.RecubrimientoVigasTXT.Value)
 
         B *= Escala : H *= Escala
 
@@ -164,27 +164,27 @@ Partial Module BeamDrawing
         ep_short(2) = epe(0) + Recub - 0.0139 * Escala
         ep_short(3) = epe(1) + Recub + 0.0144 * Escala
 
-        ' Each corner is cut by two points, one inset by cover and the other by CasingB11,
+        ' Each corner is cut by two points, one inset by cover and the other by RecubChaflan,
         ' producing chamfers. The first and last pairs form the hook ends.
         ep_short(4) = epe(0) + Recub
-        ep_short(5) = epe(1) + CasingB11
+        ep_short(5) = epe(1) + RecubChaflan
         ep_short(6) = epe(2) - Recub
-        ep_short(7) = epe(3) + CasingB11
+        ep_short(7) = epe(3) + RecubChaflan
 
-        ep_short(8) = epe(2) - CasingB11
+        ep_short(8) = epe(2) - RecubChaflan
         ep_short(9) = epe(3) + Recub
 
-        ep_short(10) = epe(4) - CasingB11
+        ep_short(10) = epe(4) - RecubChaflan
         ep_short(11) = epe(5) - Recub
         ep_short(12) = epe(4) - Recub
-        ep_short(13) = epe(5) - CasingB11
+        ep_short(13) = epe(5) - RecubChaflan
 
         ep_short(14) = epe(6) + Recub
-        ep_short(15) = epe(7) - CasingB11
-        ep_short(16) = epe(6) + CasingB11
+        ep_short(15) = epe(7) - RecubChaflan
+        ep_short(16) = epe(6) + RecubChaflan
         ep_short(17) = epe(7) - Recub
 
-        ep_short(18) = epe(0) + CasingB11
+        ep_short(18) = epe(0) + RecubChaflan
         ep_short(19) = epe(1) + Recub
 
         ep_short(20) = epe(0) + Recub + 0.0147 * Escala

@@ -17,7 +17,7 @@ Partial Module BeamsModule
         Dim FilesArray(0), f1line, line_data_1(), current_beam() As String
         Dim kj As Long, jt As Long, i_line As Integer = 1, IND As Integer = 2, isjoined As Boolean = False, resized As Boolean = False
         Dim tb_temp(,)
-        Dim FileCulverts As String
+        Dim JoinFilePath As String
         Dim DL_BT As New OpenFileDialog With {.DefaultExt = "*.EXC", .Filter = "EXC Files|*.EXC"}
 
         Try
@@ -25,10 +25,10 @@ Partial Module BeamsModule
             If DL_BT.ShowDialog = Windows.Forms.DialogResult.Cancel Then
                 Exit Sub
             End If
-            FileCulverts = System.IO.Path.GetFullPath(DL_BT.FileName)
+            JoinFilePath = System.IO.Path.GetFullPath(DL_BT.FileName)
 
 
-            Dim Rstr2 As New System.IO.StreamReader(FileCulverts)
+            Dim Rstr2 As New System.IO.StreamReader(JoinFilePath)
             Do While Not Rstr2.Peek = -1 ' Hacemos hasta que el archivo no llegue a su fin
                 f1line = Rstr2.ReadLine()
                 ' Lines are stored from index 1, and index 0 stays empty.

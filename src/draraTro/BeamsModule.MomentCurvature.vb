@@ -55,32 +55,32 @@ Partial Module BeamsModule
             AsTopMPHI = Math.Round(AsT / 100, 2)
             AsBotMPHI = Math.Round(AsB / 100, 2)
 
-            Dim VsComputePleaseMan() As Double
-            VsComputePleaseMan = GetShearAs(BeamCoordenadaActual, False)
+            Dim ShearSteel() As Double
+            ShearSteel = GetShearAs(BeamCoordenadaActual, False)
             ' A zero area or spacing is replaced so the ratio below stays finite. A spacing of
             ' 99999 makes it close to zero.
-            If VsComputePleaseMan(0) <= 0 Then VsComputePleaseMan(0) = 0.1
-            If VsComputePleaseMan(1) <= 0 Then VsComputePleaseMan(1) = 99999
-            AsvMPHI = Math.Round(VsComputePleaseMan(0) / VsComputePleaseMan(1), 2)
-            Dim ShearPhiBeams00(1) As Double
-            ShearPhiBeams00 = ShearPhiBeams(CInt(itemCount2), My.Forms.FormularioPpal.BeamGeomDG.Rows(0).Cells(My.Forms.FormularioPpal.BeamGeomDG.CurrentCell.ColumnIndex).Value, b, h - (CDbl(My.Forms.Settings.RecubrimientoVigasTXT.Value) + 0.03) * 1000, fc, My.Forms.Settings.FyTB.Value)
-            My.Forms.MPhiBeams.Phi.Text = ShearPhiBeams00(0)
-            My.Forms.MPhiBeams.Vc.Text = Math.Round(BeamShearResistance(b, h - My.Forms.Settings.RecubrimientoVigasTXT.Value * 1000 - 30, My.Forms.Settings.FyTB.Value, fc, 0, 100, 0, ShearPhiBeams00(0), 1), 2)
-            If ShearPhiBeams00(1) = 0.01 Then My.Forms.MPhiBeams.Vc.Text = "0.00"
-            My.Forms.MPhiBeams.Vs.Text = Math.Round(BeamShearResistance(b, h - My.Forms.Settings.RecubrimientoVigasTXT.Value * 1000 - 30, My.Forms.Settings.FyTB.Value, fc, VsComputePleaseMan(0), VsComputePleaseMan(1), ShearPhiBeams00(0), 0, 1), 2)
+            If ShearSteel(0) <= 0 Then ShearSteel(0) = 0.1
+            If ShearSteel(1) <= 0 Then ShearSteel(1) = 99999
+            AsvMPHI = Math.Round(ShearSteel(0) / ShearSteel(1), 2)
+            Dim ShearFactors(1) As Double
+            ShearFactors = ShearPhiBeams(CInt(itemCount2), My.Forms.FormularioPpal.BeamGeomDG.Rows(0).Cells(My.Forms.FormularioPpal.BeamGeomDG.CurrentCell.ColumnIndex).Value, b, h - (CDbl(My.Forms.Settings.RecubrimientoVigasTXT.Value) + 0.03) * 1000, fc, My.Forms.Settings.FyTB.Value)
+            My.Forms.MPhiBeams.Phi.Text = ShearFactors(0)
+            My.Forms.MPhiBeams.Vc.Text = Math.Round(BeamShearResistance(b, h - My.Forms.Settings.RecubrimientoVigasTXT.Value * 1000 - 30, My.Forms.Settings.FyTB.Value, fc, 0, 100, 0, ShearFactors(0), 1), 2)
+            If ShearFactors(1) = 0.01 Then My.Forms.MPhiBeams.Vc.Text = "0.00"
+            My.Forms.MPhiBeams.Vs.Text = Math.Round(BeamShearResistance(b, h - My.Forms.Settings.RecubrimientoVigasTXT.Value * 1000 - 30, My.Forms.Settings.FyTB.Value, fc, ShearSteel(0), ShearSteel(1), ShearFactors(0), 0, 1), 2)
             My.Forms.MPhiBeams.VuLb.Text = Math.Round(My.Forms.FormularioPpal.SolicitacionesVigasDG_ENV.Rows(3).Cells(Xcrp1).Value, 2)
-            Dim AsTorsionStellPleaseMan As Double
+            Dim AsTorsion As Double
             Dim TorsionResMembers() As Double
 
-            AsTorsionStellPleaseMan = GetTorsionSteel(BeamCoordenadaActual)
-            ' The two factors of 100 cancel, so the torsion stirrup term is VsComputePleaseMan(2)
+            AsTorsion = GetTorsionSteel(BeamCoordenadaActual)
+            ' The two factors of 100 cancel, so the torsion stirrup term is ShearSteel(2)
             ' * TorsionValue(1). Spacing is multiplied by 1000 here.
-            My.Forms.MPhiBeams.TnLB.Text = Math.Round(BeamTorsionResistance_1(b, h, AsTorsionStellPleaseMan, VsComputePleaseMan(2) * 100 * TorsionValue(1) / 100, VsComputePleaseMan(1) * 1000, fc, My.Forms.Settings.FyTB.Value), 2)
-            My.Forms.MPhiBeams.EstribosTorsionLB.Text = Math.Round(VsComputePleaseMan(2) * TorsionValue(1) / 100, 2)
-            My.Forms.MPhiBeams.LongTorsionLB.Text = Math.Round(AsTorsionStellPleaseMan / 100, 2)
+            My.Forms.MPhiBeams.TnLB.Text = Math.Round(BeamTorsionResistance_1(b, h, AsTorsion, ShearSteel(2) * 100 * TorsionValue(1) / 100, ShearSteel(1) * 1000, fc, My.Forms.Settings.FyTB.Value), 2)
+            My.Forms.MPhiBeams.EstribosTorsionLB.Text = Math.Round(ShearSteel(2) * TorsionValue(1) / 100, 2)
+            My.Forms.MPhiBeams.LongTorsionLB.Text = Math.Round(AsTorsion / 100, 2)
             My.Forms.MPhiBeams.PhiTnLB.Text = CStr(My.Forms.Settings.phi1TB.Value & ")")
             My.Forms.MPhiBeams.TuLb.Text = Math.Round(My.Forms.FormularioPpal.SolicitacionesVigasDG_ENV.Rows(4).Cells(Xcrp1).Value, 2)
-            TorsionResMembers = BeamTorsionResistance_Alpha(b, h, AsTorsionStellPleaseMan, VsComputePleaseMan(2) * 100 * TorsionValue(1) / 100, VsComputePleaseMan(1) * 1000, fc, My.Forms.Settings.FyTB.Value)
+            TorsionResMembers = BeamTorsionResistance_Alpha(b, h, AsTorsion, ShearSteel(2) * 100 * TorsionValue(1) / 100, ShearSteel(1) * 1000, fc, My.Forms.Settings.FyTB.Value)
 
             Dim Esf_Vu As Double = My.Forms.FormularioPpal.SolicitacionesVigasDG_ENV.Rows(3).Cells(Xcrp1).Value
             Dim Esf_Tn As Double = My.Forms.FormularioPpal.SolicitacionesVigasDG_ENV.Rows(4).Cells(Xcrp1).Value

@@ -203,8 +203,8 @@ siguiente3:
 
                         ' Two consecutive blank lines end the beam table.
                         If UBound(items, 1) = 0 And items(0) = Nothing Then
-                            Dim foo3 As String() = Split(FileData(i + 6 + 1 + m1 + 1), " ")
-                            Dim items1 = ArrangeIT(foo3)
+                            Dim LineParts As String() = Split(FileData(i + 6 + 1 + m1 + 1), " ")
+                            Dim items1 = ArrangeIT(LineParts)
                             If UBound(items1, 1) = 0 And items1(0) = Nothing Then
                                 ReDim Beamdata(m1, 8)
                                 Exit Do
@@ -236,8 +236,8 @@ siguiente3:
                             items = ArrangeIT(fec_o_mat)
                         End If
                         If UBound(items, 1) = 0 And items(0) = Nothing Then
-                            Dim foo3 As String() = Split(FileData(i + m4 + m3 + 1), " ")
-                            Dim items1 = ArrangeIT(foo3)
+                            Dim LineParts As String() = Split(FileData(i + m4 + m3 + 1), " ")
+                            Dim items1 = ArrangeIT(LineParts)
                             If UBound(items1, 1) = 0 And items1(0) = Nothing Then
                                 Exit Do
                             End If
@@ -287,8 +287,8 @@ siguiente3:
                         ' header. Otherwise reading continues past it.
                         If items(0) = Nothing Then
                             For q = 1 To 4
-                                Dim foo3 As String() = Split(FileData(i + Ln_Nodo + m1 + q), " ")
-                                Dim items1 = ArrangeIT(foo3)
+                                Dim LineParts As String() = Split(FileData(i + Ln_Nodo + m1 + q), " ")
+                                Dim items1 = ArrangeIT(LineParts)
                                 If items1(0) <> Nothing Then
                                     GoTo GO_FD
                                 ElseIf items1(0) = Nothing And q = 4 Then
@@ -317,8 +317,8 @@ Terminada_FD:
                         items = ArrangeIT(fec_o_mat)
                         If items(0) = Nothing Then
                             For q = 1 To 4
-                                Dim foo3 As String() = Split(FileData(i + Ln_Nodo + m1 + q), " ")
-                                Dim items1 = ArrangeIT(foo3)
+                                Dim LineParts As String() = Split(FileData(i + Ln_Nodo + m1 + q), " ")
+                                Dim items1 = ArrangeIT(LineParts)
                                 If items1(0) <> Nothing Then
                                     Exit For
                                 ElseIf items1(0) = Nothing And q = 4 Then
@@ -432,22 +432,22 @@ Terminada:
                         Dim mensaje65 As MsgBoxResult
                         mensaje65 = MsgBox("No fue posible determinar el número de combinaciones. Puede ingresar el número de combinaciones ¿desea continuar?", MsgBoxStyle.YesNo)
                         If mensaje65 = MsgBoxResult.Yes Then
-                            Dim foo4 As String
+                            Dim CombosInput As String
                             Do
                                 ' The prompt repeats until a number is typed. An empty answer
                                 ' cancels the whole load.
-                                foo4 = InputBox("Ingrese el número de combinaciones", "")
-                                If foo4 = "" Then
+                                CombosInput = InputBox("Ingrese el número de combinaciones", "")
+                                If CombosInput = "" Then
                                     MsgBox("Ha cancelado toda la operación. Antes de cargar de nuevo el archivo verifique que los nombres de las vigas no sean demasiado largos", MsgBoxStyle.Critical)
                                     Exit Sub
-                                ElseIf IsNumeric(foo4) = True Then
+                                ElseIf IsNumeric(CombosInput) = True Then
                                     Exit Do
                                 Else
                                     MsgBox("Valor no permitido", MsgBoxStyle.Critical)
 
                                 End If
                             Loop
-                            Ln_Combos = foo4
+                            Ln_Combos = CombosInput
                         Else
                             MsgBox("Ha cancelado toda la operación. Antes de cargar de nuevo el archivo verifique que los nombres de las vigas no sean demasiado largos", MsgBoxStyle.Critical)
                             Exit Sub
@@ -487,8 +487,8 @@ Terminada:
                         items = ArrangeIT(fec_o_mat)
                         ' A single blank line is skipped. Two blank lines in a row end the table.
                         If UBound(items, 1) = 0 And items(0) = Nothing Then
-                            Dim foo As String() = Split(FileData(i + 9 + m + 1), " ")
-                            Dim items1 = ArrangeIT(foo)
+                            Dim LineParts As String() = Split(FileData(i + 9 + m + 1), " ")
+                            Dim items1 = ArrangeIT(LineParts)
                             m = m + 1
 
                             If UBound(items1, 1) = 0 And items1(0) = Nothing Then
@@ -565,9 +565,9 @@ Rep1:
                                 ' field is separated. Example: "0.012.5" becomes "0.0 12.5".
                                 If UBound(items, 1) < 15 Then
                                     If InStr(items(10), "0.0") > 0 Then
-                                        Dim foo1() As String
-                                        foo1 = Split(items(10), "0.0")
-                                        FileData(i + 9 + m + (n - 1)) = FileData(i + 9 + m + (n - 1)).Replace(foo1(1), " " & foo1(1))
+                                        Dim FieldParts() As String
+                                        FieldParts = Split(items(10), "0.0")
+                                        FileData(i + 9 + m + (n - 1)) = FileData(i + 9 + m + (n - 1)).Replace(FieldParts(1), " " & FieldParts(1))
                                     End If
                                     FormularioPpal.Consola.AppendText("El archivo tiene problemas con las solicitaciones de vigas. Esto puede ocurrir si las solicitaciones son muy grandes y RCB no logra separar los datos correctamente. Fila de archivo " & i + 9 + m + (n - 1) & vbCrLf)
                                     fec_o_mat = Split(FileData(i + 9 + m + (n - 1)), " ")
@@ -616,9 +616,9 @@ Rep2:
 
                                 If UBound(items, 1) < 13 Then
                                     If InStr(items(8), "0.0") > 0 Then
-                                        Dim foo1() As String
-                                        foo1 = Split(items(8), "0.0")
-                                        FileData(i + 9 + m + (n - 1)) = FileData(i + 9 + m + (n - 1)).Replace(foo1(1), " " & foo1(1))
+                                        Dim FieldParts() As String
+                                        FieldParts = Split(items(8), "0.0")
+                                        FileData(i + 9 + m + (n - 1)) = FileData(i + 9 + m + (n - 1)).Replace(FieldParts(1), " " & FieldParts(1))
                                     End If
                                     FormularioPpal.Consola.AppendText("El archivo tiene problemas con las solicitaciones de vigas. Fila de archivo " & i + 9 + m + (n - 1) & vbCrLf)
                                     fec_o_mat = Split(FileData(i + 9 + m + (n - 1)), " ")
@@ -688,17 +688,17 @@ Rep2:
                             Exit For
                         End If
                     Next
-                    Dim foo5() As String = Split(Temp_beamID, "-")
+                    Dim IdParts() As String = Split(Temp_beamID, "-")
                     ' If no span starts at the current axis, the beam cannot be assembled and the
                     ' whole load stops.
-                    If foo5(0) = Nothing Then
+                    If IdParts(0) = Nothing Then
                         MsgBox("No es posible ensablar la viga " & DesignRes_Temp(k, 1) & " verifique que la viga está bien definida entre ejes.", MsgBoxStyle.Critical, "Error")
                         Exit Sub
                     End If
-                    foo5 = Split(foo5(1), ")")
+                    IdParts = Split(IdParts(1), ")")
 
-                    TempV = itemsC(0) & "(" & foo5(0) & "-"
-                    If foo5(0) & ")" = TempV2 Then Exit Do
+                    TempV = itemsC(0) & "(" & IdParts(0) & "-"
+                    If IdParts(0) & ")" = TempV2 Then Exit Do
                     m = m + 1
                     If m > UBound(Beamdata, 1) Then Exit Do
                 Loop
@@ -893,16 +893,16 @@ Siguiente2:
                     ' maximum. This assumes exactly 11 stations (0 to 10). The loop runs in order,
                     ' so a replaced value feeds the next average.
                     If sol_ind > 3 Then
-                        Dim foo11() As String = Split(cum_seg00(sols), ",")
+                        Dim StationValues() As String = Split(cum_seg00(sols), ",")
                         For n = 1 To 9
                             If n = MaxM_Loc0 Then
-                            ElseIf foo11(n) = Math.Round(MaxM, 1) Then
-                                foo11(n) = (foo11(n - 1) * 1.0 + foo11(n + 1) * 1.0) / 2.0
+                            ElseIf StationValues(n) = Math.Round(MaxM, 1) Then
+                                StationValues(n) = (StationValues(n - 1) * 1.0 + StationValues(n + 1) * 1.0) / 2.0
                             End If
                         Next
                         cum_seg00(sols) = Nothing
                         For n = 0 To 10
-                            cum_seg00(sols) = cum_seg00(sols) & foo11(n) & ","
+                            cum_seg00(sols) = cum_seg00(sols) & StationValues(n) & ","
                         Next
                         cum_seg00(sols) = cum_seg00(sols).Remove(cum_seg00(sols).Length - 1)
                     End If
