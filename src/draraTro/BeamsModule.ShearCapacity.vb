@@ -11,12 +11,12 @@ Partial Module BeamsModule
 
     Public Sub GetBeamVn()
         Try
-            Dim in1val As Double
+            Dim Station As Double
             Dim Axis As Integer = 1
-            Dim val3(FormularioPpal.BeamGeomDG.ColumnCount) As Double
+            Dim SpanBounds(FormularioPpal.BeamGeomDG.ColumnCount) As Double
             Dim EstribosVigasDGval(0, 5) As Double
             Dim valAgrup(0) As Double
-            Dim val10 As Double = FormularioPpal.BeamGeomDG.Rows(0).Cells(0).Value / Interaction_diagram_code.IDUnitsConv(0)
+            Dim SpanStart As Double = FormularioPpal.BeamGeomDG.Rows(0).Cells(0).Value / Interaction_diagram_code.IDUnitsConv(0)
             Dim SA(1) As Double
             Dim bN As Double
             Dim hN As Double
@@ -31,11 +31,11 @@ Partial Module BeamsModule
             If FormularioPpal.EstribosVigasDG.RowCount - 1 >= 0 Then
                 ReDim EstribosVigasDGval(FormularioPpal.EstribosVigasDG.RowCount - 1, 5)
             End If
-            val3(0) = 0.0
-            ' val3(k) is the running sum of the first k geometry cells. For an odd column G,
-            ' val3(G) is where that span starts and val3(G+1) is where it ends.
+            SpanBounds(0) = 0.0
+            ' SpanBounds(k) is the running sum of the first k geometry cells. For an odd column G,
+            ' SpanBounds(G) is where that span starts and SpanBounds(G+1) is where it ends.
             For G = 0 To FormularioPpal.BeamGeomDG.ColumnCount - 1
-                val3(Axis) = val3(Axis - 1) + FormularioPpal.BeamGeomDG.Rows(0).Cells(G).Value / Interaction_diagram_code.IDUnitsConv(0)
+                SpanBounds(Axis) = SpanBounds(Axis - 1) + FormularioPpal.BeamGeomDG.Rows(0).Cells(G).Value / Interaction_diagram_code.IDUnitsConv(0)
                 Axis += 1
             Next
             For G = 0 To FormularioPpal.EstribosVigasDG.RowCount - 1
@@ -98,25 +98,25 @@ Partial Module BeamsModule
             ' Odd columns are spans and even columns are the lengths before or between them. Each
             ' span is sampled at 0, half and full length.
             For [me] = 1 To FormularioPpal.BeamGeomDG.ColumnCount - 1 Step 2
-                Dim WidthBeam As Double = FormularioPpal.BeamGeomDG.Rows(0).Cells([me]).Value / Interaction_diagram_code.IDUnitsConv(0)
+                Dim SpanLength As Double = FormularioPpal.BeamGeomDG.Rows(0).Cells([me]).Value / Interaction_diagram_code.IDUnitsConv(0)
                 Dim deltaX As Double = FormularioPpal.BeamGeomDG.Rows(0).Cells([me]).Value / Interaction_diagram_code.IDUnitsConv(0) / 2
 
                 ' With a negative width the step is negative, so the loop test flips to keep
-                ' walking toward WidthBeam.
+                ' walking toward SpanLength.
                 Dim signWidth As Boolean = (deltaX >= 0)
 
                 Dim j = 0.0
 
-                Do While If(signWidth, j <= WidthBeam, j >= WidthBeam)
+                Do While If(signWidth, j <= SpanLength, j >= SpanLength)
                     bN = FormularioPpal.BeamGeomDG.Rows(1).Cells([me]).Value / Interaction_diagram_code.IDUnitsConv(9) * 1000
                     hN = (FormularioPpal.BeamGeomDG.Rows(2).Cells([me]).Value / Interaction_diagram_code.IDUnitsConv(9) - My.Forms.Settings.RecubrimientoVigasTXT.Text - 0.03) * 1000
                     d_bN = (FormularioPpal.BeamGeomDG.Rows(5).Cells([me]).Value / Interaction_diagram_code.IDUnitsConv(5))
 
-                    in1val = val10 + j
+                    Station = SpanStart + j
 
                     Dim insideStirrupZone As Boolean = False
                     For k = 0 To UBound(EstribosVigasDGval, 1)
-                        If in1val > EstribosVigasDGval(k, 0) And in1val < EstribosVigasDGval(k, 2) Then
+                        If Station > EstribosVigasDGval(k, 0) And Station < EstribosVigasDGval(k, 2) Then
                             insideStirrupZone = True
                             Exit For
                         End If
@@ -125,12 +125,12 @@ Partial Module BeamsModule
                     ' Points strictly inside a stirrup zone are skipped here, because the zone
                     ' pass supplies their values.
                     If Not insideStirrupZone Then
-                        SA = GetShearAs(in1val, False)
+                        SA = GetShearAs(Station, False)
                         If SA(0) <= 0 Then : SA(0) = 0.1 : End If
                         If SA(1) <= 0 Then : SA(1) = 99999 : End If
 
 
-                        BeamVu(Axis, 1) = in1val
+                        BeamVu(Axis, 1) = Station
 
 
                         Results_beams = ShearPhiBeams(aux_s, FormularioPpal.BeamGeomDG.Rows(0).Cells([me]).Value / Interaction_diagram_code.IDUnitsConv(0), bN, hN, d_bN, Convert.ToDouble(My.Forms.Settings.FyTB.Value))
@@ -144,17 +144,17 @@ Partial Module BeamsModule
                     If deltaX = 0 Then Exit Do
                 Loop
                 ' The next span begins at the end of this span plus the following gap column.
-                val10 = in1val + (FormularioPpal.BeamGeomDG.Rows(0).Cells([me] + 1).Value / Interaction_diagram_code.IDUnitsConv(0))
+                SpanStart = Station + (FormularioPpal.BeamGeomDG.Rows(0).Cells([me] + 1).Value / Interaction_diagram_code.IDUnitsConv(0))
                 aux_s = aux_s + 1
             Next
             'Remaider puntos vigas
             For j = 0 To UBound(EstribosVigasDGval, 1)
                 aux_s = 1
                 ' aux_s counts spans from 1, so it equals (G + 1) / 2 for the span being tested.
-                For G As Integer = 1 To UBound(val3) - 1 Step 2
+                For G As Integer = 1 To UBound(SpanBounds) - 1 Step 2
                     ' A zone belongs only to the first span whose interior contains its midpoint;
                     ' Exit For stops the search there.
-                    If EstribosVigasDGval(j, 1) > val3(G) And EstribosVigasDGval(j, 1) < val3(G + 1) Then
+                    If EstribosVigasDGval(j, 1) > SpanBounds(G) And EstribosVigasDGval(j, 1) < SpanBounds(G + 1) Then
                         bN = FormularioPpal.BeamGeomDG.Rows(1).Cells(G).Value / Interaction_diagram_code.IDUnitsConv(9) * 1000
                         hN = (FormularioPpal.BeamGeomDG.Rows(2).Cells(G).Value / Interaction_diagram_code.IDUnitsConv(9) - My.Forms.Settings.RecubrimientoVigasTXT.Text - 0.03) * 1000
                         Interaction_diagram_code.h = FormularioPpal.BeamGeomDG.Rows(2).Cells(G).Value / Interaction_diagram_code.IDUnitsConv(9) * 1000
@@ -163,11 +163,11 @@ Partial Module BeamsModule
                         ' A zone reaching back to or past the span start gets a point at the span
                         ' start, and flag 4 is set. That stops the later block from adding the
                         ' 0.015 point outside the start.
-                        If EstribosVigasDGval(j, 0) <= val3(G) Then
+                        If EstribosVigasDGval(j, 0) <= SpanBounds(G) Then
                             SA = GetShearAs(EstribosVigasDGval(j, 1) + 0.01, False)
                             If SA(0) <= 0 Then : SA(0) = 0.1 : End If
                             If SA(1) <= 0 Then : SA(1) = 99999 : End If
-                            BeamVu(Axis, 1) = val3(G)
+                            BeamVu(Axis, 1) = SpanBounds(G)
 
                             Results_beams = ShearPhiBeams(aux_s, FormularioPpal.BeamGeomDG.Rows(0).Cells(G).Value / Interaction_diagram_code.IDUnitsConv(0), bN, hN, d_bN, Convert.ToDouble(My.Forms.Settings.FyTB.Value))
                             BeamVu(Axis, 2) = BeamShearResistance(bN, hN, Convert.ToDouble(My.Forms.Settings.FyTB.Value), d_bN, SA(0), SA(1), Results_beams(0), Results_beams(1), 1 - TorsionValue(1) / 100)
@@ -175,11 +175,11 @@ Partial Module BeamsModule
                             Axis += 1
                             EstribosVigasDGval(j, 4) = 1
                         End If
-                        If EstribosVigasDGval(j, 2) >= val3(G + 1) Then
+                        If EstribosVigasDGval(j, 2) >= SpanBounds(G + 1) Then
                             SA = GetShearAs(EstribosVigasDGval(j, 1), False)
                             If SA(0) <= 0 Then : SA(0) = 0.1 : End If
                             If SA(1) <= 0 Then : SA(1) = 99999 : End If
-                            BeamVu(Axis, 1) = val3(G + 1)
+                            BeamVu(Axis, 1) = SpanBounds(G + 1)
 
                             Results_beams = ShearPhiBeams(aux_s, FormularioPpal.BeamGeomDG.Rows(0).Cells(G).Value / Interaction_diagram_code.IDUnitsConv(0), bN, hN, d_bN, Convert.ToDouble(My.Forms.Settings.FyTB.Value))
                             BeamVu(Axis, 2) = BeamShearResistance(bN, hN, Convert.ToDouble(My.Forms.Settings.FyTB.Value), d_bN, SA(0), SA(1), Results_beams(0), Results_beams(1), 1 - TorsionValue(1) / 100)
@@ -189,7 +189,7 @@ Partial Module BeamsModule
                         End If
                         ' When the start equals the span start, both blocks run. Flag 4 is already
                         ' set, so only the point at the start is added.
-                        If EstribosVigasDGval(j, 0) >= val3(G) Then
+                        If EstribosVigasDGval(j, 0) >= SpanBounds(G) Then
                             ' The point 0.015 outside the start is added only when no neighbouring
                             ' zone shares this edge. The 0.015 offset is larger than the 0.01 trim
                             ' gap, so it lies past the trimmed edge.
@@ -214,7 +214,7 @@ Partial Module BeamsModule
 
                             Axis += 1
                         End If
-                        If EstribosVigasDGval(j, 2) <= val3(G + 1) Then
+                        If EstribosVigasDGval(j, 2) <= SpanBounds(G + 1) Then
                             SA = GetShearAs(EstribosVigasDGval(j, 1), False)
                             If SA(0) <= 0 Then : SA(0) = 0.1 : End If
                             If SA(1) <= 0 Then : SA(1) = 99999 : End If
