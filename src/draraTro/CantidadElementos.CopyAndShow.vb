@@ -27,7 +27,7 @@ Partial Public Class CantidadElementos
         ' The Integer 0 is stored as the string "0".
         LosetaAcompresionTemp = 0
 
-        Dim Val3 As Object = ObtenerCantidades()
+        ObtenerCantidades()
         VolumenConcreto()
 
     End Sub
