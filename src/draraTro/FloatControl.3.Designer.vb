@@ -1,4 +1,0 @@
-Partial Class FloatControl
-    Inherits System.Windows.Forms.Form
-
-End Class
