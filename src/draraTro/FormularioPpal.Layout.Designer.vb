@@ -1,5 +1,5 @@
 ' Layout of the main window: creates every control that FormularioPpal's designer pieces and
-' FormularioPpal.13.Designer.vb declare. The beam panel (BeamMainTab) is FloatControl's own layout,
+' FormularioPpal.AddedControls.Designer.vb declare. The beam panel (BeamMainTab) is FloatControl's own layout,
 ' joined in InitializeBeamPanel.
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class FormularioPpal
