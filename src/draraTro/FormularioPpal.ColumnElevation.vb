@@ -88,7 +88,7 @@ Partial Public Class FormularioPpal
             Dim VectorXCol(MaxNumTipCol)
             'calcula las coordenadas de separación según el número de tipologías
 
-            Dim XRecdi As Single
+            Dim XUltimaIzquierda As Single
             Dim Rect_contWidth As Single = 0
             Dim dSeparacion As Integer = 6
 
@@ -175,9 +175,9 @@ Partial Public Class FormularioPpal
             ColDrawHeight = ApoyosDisenoColGP(Apoyoindex - 1).PathPoints(2).Y - 30 - 0.2 * EscalaColumnas
 
 
-            Dim TYat As Single
-            Dim dPosTdafrRect_cont As Integer
-            Dim dDiblyn As Integer = 1
+            Dim XPrimeraDerecha As Single
+            Dim PrimeraTipDerecha As Integer
+            Dim ContadorTip As Integer = 1
             'TIPOLOGÍAS NORMALES
             If Av_Vertical(1, ColumnIndex) = "" Then
                 'MOSTRAR TIPOLOGIAS
@@ -186,18 +186,18 @@ Partial Public Class FormularioPpal
                     e.Graphics.DrawLine(System.Drawing.Pens.Gainsboro, dSeparacionPanel + tip * dSeparacionPanel, 30,
                                         dSeparacionPanel + tip * dSeparacionPanel, CSng(30 + (ColumnLength * EscalaColumnas)))
 
-                    e.Graphics.DrawString("T" & dDiblyn, NumberFont, System.Drawing.Brushes.Black,
+                    e.Graphics.DrawString("T" & ContadorTip, NumberFont, System.Drawing.Brushes.Black,
                                           dSeparacionPanel + tip * dSeparacionPanel - 5, 18)
-                    VectorXCol(dDiblyn) = dSeparacionPanel + tip * dSeparacionPanel
-                    dDiblyn += 1
+                    VectorXCol(ContadorTip) = dSeparacionPanel + tip * dSeparacionPanel
+                    ContadorTip += 1
 
                 Next
 
-                ' XRecdi is the last left-hand line and dPosTdafrRect_cont the number of the first
-                ' right-hand typology. Together with TYat they bound the central gap used for the
+                ' XUltimaIzquierda is the last left-hand line and PrimeraTipDerecha the number of the first
+                ' right-hand typology. Together with XPrimeraDerecha they bound the central gap used for the
                 ' stirrup width.
-                XRecdi = VectorXCol(dDiblyn - 1)
-                dPosTdafrRect_cont = dDiblyn
+                XUltimaIzquierda = VectorXCol(ContadorTip - 1)
+                PrimeraTipDerecha = ContadorTip
 
                 ' Even count: the right half mirrors the left from the right edge, and the loop
                 ' runs downward so numbers rise from left to right. Example: width 400, spacing
@@ -206,29 +206,29 @@ Partial Public Class FormularioPpal
                     For tip = CInt(MaxNumTipCol / 2) - 1 To 0 Step -1
                         e.Graphics.DrawLine(System.Drawing.Pens.Gainsboro, DisenoColumnaPanel.Width - (dSeparacionPanel + tip * dSeparacionPanel),
                                             30, DisenoColumnaPanel.Width - (dSeparacionPanel + tip * dSeparacionPanel), CSng(30 + (ColumnLength * EscalaColumnas)))
-                        e.Graphics.DrawString("T" & dDiblyn, NumberFont, System.Drawing.Brushes.Black,
+                        e.Graphics.DrawString("T" & ContadorTip, NumberFont, System.Drawing.Brushes.Black,
                                               DisenoColumnaPanel.Width - (dSeparacionPanel + tip * dSeparacionPanel) - 5, 18)
-                        VectorXCol(dDiblyn) = DisenoColumnaPanel.Width - (dSeparacionPanel + tip * dSeparacionPanel)
-                        dDiblyn += 1
+                        VectorXCol(ContadorTip) = DisenoColumnaPanel.Width - (dSeparacionPanel + tip * dSeparacionPanel)
+                        ContadorTip += 1
                     Next
 
                 Else
                     ' Odd count: floor(n/2) lines on the right, starting one step further from the
-                    ' right edge than on the left. Numbering continues from dPosTdafrRect_cont.
+                    ' right edge than on the left. Numbering continues from PrimeraTipDerecha.
                     ' Example: width 400, n = 5, spacing 40 gives lines at 40, 80, 120, 280 and
                     ' 320.
-                    dDiblyn = 0
+                    ContadorTip = 0
                     For tip = MaxNumTipCol - CInt(MaxNumTipCol / 2 + 0.1) To 1 Step -1
                         e.Graphics.DrawLine(System.Drawing.Pens.Gainsboro, DisenoColumnaPanel.Width - (dSeparacionPanel + tip * dSeparacionPanel),
                                             30, DisenoColumnaPanel.Width - (dSeparacionPanel + tip * dSeparacionPanel), CSng(30 + (ColumnLength * EscalaColumnas)))
-                        e.Graphics.DrawString("T" & dDiblyn + dPosTdafrRect_cont, NumberFont, System.Drawing.Brushes.Black,
+                        e.Graphics.DrawString("T" & ContadorTip + PrimeraTipDerecha, NumberFont, System.Drawing.Brushes.Black,
                                               DisenoColumnaPanel.Width - (dSeparacionPanel + tip * dSeparacionPanel) - 5, 18)
 
-                        VectorXCol(dDiblyn + dPosTdafrRect_cont) = DisenoColumnaPanel.Width - (dSeparacionPanel + tip * dSeparacionPanel)
-                        dDiblyn = dDiblyn + 1
+                        VectorXCol(ContadorTip + PrimeraTipDerecha) = DisenoColumnaPanel.Width - (dSeparacionPanel + tip * dSeparacionPanel)
+                        ContadorTip = ContadorTip + 1
                     Next
                 End If
-                TYat = VectorXCol(dPosTdafrRect_cont)
+                XPrimeraDerecha = VectorXCol(PrimeraTipDerecha)
             Else
 
                 ' Walls reserve a 40 px strip on the right for the per-floor mesh and
@@ -237,7 +237,7 @@ Partial Public Class FormularioPpal
                 Rect_contWidth = 40
                 dSeparacionPanel = ((DisenoColumnaPanel.Width - Rect_contWidth) * 0.5) / TipologiasMuro.Count
 
-                dDiblyn = 0
+                ContadorTip = 0
                 ' Here CInt(Count / 2) does round a .5 to even (3 gives 2, 5 gives 2). The
                 ' right-hand loops place the rest, so every typology still gets a line. Labels and
                 ' VectorXCol use the numbers stored in TipologiasMuro, not the position.
@@ -247,19 +247,19 @@ Partial Public Class FormularioPpal
                                         30, dSeparacionPanel + tip * dSeparacionPanel, CSng(30 + (ColumnLength * EscalaColumnas)))
 
 
-                    e.Graphics.DrawString("T" & TipologiasMuro(dDiblyn), NumberFont, System.Drawing.Brushes.Black,
+                    e.Graphics.DrawString("T" & TipologiasMuro(ContadorTip), NumberFont, System.Drawing.Brushes.Black,
                                          dSeparacionPanel + tip * dSeparacionPanel - 5, 18)
 
-                    VectorXCol(TipologiasMuro(dDiblyn)) = dSeparacionPanel + tip * dSeparacionPanel
+                    VectorXCol(TipologiasMuro(ContadorTip)) = dSeparacionPanel + tip * dSeparacionPanel
 
-                    XRecdi = dSeparacionPanel + tip * dSeparacionPanel
+                    XUltimaIzquierda = dSeparacionPanel + tip * dSeparacionPanel
 
-                    dDiblyn += 1
+                    ContadorTip += 1
 
                 Next
 
 
-                dPosTdafrRect_cont = dDiblyn
+                PrimeraTipDerecha = ContadorTip
 
                 If TipologiasMuro.Count Mod 2 = 0 Then
 
@@ -269,17 +269,17 @@ Partial Public Class FormularioPpal
                                             30, DisenoColumnaPanel.Width - Rect_contWidth - (dSeparacionPanel + tip * dSeparacionPanel), CSng(30 + (ColumnLength * EscalaColumnas)))
 
 
-                        e.Graphics.DrawString("T" & TipologiasMuro(dDiblyn), NumberFont, System.Drawing.Brushes.Black,
+                        e.Graphics.DrawString("T" & TipologiasMuro(ContadorTip), NumberFont, System.Drawing.Brushes.Black,
                                               DisenoColumnaPanel.Width - Rect_contWidth - (dSeparacionPanel + tip * dSeparacionPanel) - 5, 18)
 
-                        VectorXCol(TipologiasMuro(dDiblyn)) = DisenoColumnaPanel.Width - Rect_contWidth - (dSeparacionPanel + tip * dSeparacionPanel)
+                        VectorXCol(TipologiasMuro(ContadorTip)) = DisenoColumnaPanel.Width - Rect_contWidth - (dSeparacionPanel + tip * dSeparacionPanel)
 
-                        dDiblyn = dDiblyn + 1
+                        ContadorTip = ContadorTip + 1
 
                     Next
                 Else
 
-                    dDiblyn = 0
+                    ContadorTip = 0
 
                     For tip = TipologiasMuro.Count - CInt(TipologiasMuro.Count / 2) To 1 Step -1
 
@@ -287,21 +287,21 @@ Partial Public Class FormularioPpal
                                             30, DisenoColumnaPanel.Width - Rect_contWidth - (dSeparacionPanel + (tip - 1) * dSeparacionPanel), CSng(30 + (ColumnLength * EscalaColumnas)))
 
 
-                        e.Graphics.DrawString("T" & TipologiasMuro(dDiblyn + dPosTdafrRect_cont), NumberFont, System.Drawing.Brushes.Black,
+                        e.Graphics.DrawString("T" & TipologiasMuro(ContadorTip + PrimeraTipDerecha), NumberFont, System.Drawing.Brushes.Black,
                                               DisenoColumnaPanel.Width - Rect_contWidth - (dSeparacionPanel + (tip - 1) * dSeparacionPanel) - 5, 18)
 
-                        VectorXCol(TipologiasMuro(dDiblyn + dPosTdafrRect_cont)) = DisenoColumnaPanel.Width - Rect_contWidth -
+                        VectorXCol(TipologiasMuro(ContadorTip + PrimeraTipDerecha)) = DisenoColumnaPanel.Width - Rect_contWidth -
                             (dSeparacionPanel + (tip - 1) * dSeparacionPanel)
 
-                        dDiblyn = dDiblyn + 1
+                        ContadorTip = ContadorTip + 1
 
                     Next
 
                 End If
 
-                ' With a single wall typology, TYat stays 0.
+                ' With a single wall typology, XPrimeraDerecha stays 0.
                 If TipologiasMuro.Count > 1 Then
-                    TYat = VectorXCol(TipologiasMuro(dPosTdafrRect_cont))
+                    XPrimeraDerecha = VectorXCol(TipologiasMuro(PrimeraTipDerecha))
                 End If
 
                 e.Graphics.DrawLine(System.Drawing.Pens.Black, DisenoColumnaPanel.Width - Rect_contWidth, 0, DisenoColumnaPanel.Width - Rect_contWidth, DisenoColumnaPanel.Height)
@@ -408,7 +408,7 @@ Partial Public Class FormularioPpal
                 EstribosColumnasDG.CurrentCell = EstribosColumnasDG.Rows(0).Cells(0)
             End If
 
-            Dim Gancho As Double
+            Dim LongTraslapo As Double
             Dim SiguienteXmontaJ As Double
 
             'PARA CALCULAR SI HAY BARRAS SUPERPUESTAS (TRASLAPADAS)
@@ -449,20 +449,20 @@ Partial Public Class FormularioPpal
                             ' overlap.
                             If CDbl(ColRefuerzoColocadoDG.Rows(i).Cells(3).Value / IDUnitsConv(0)) + 0.05 >= CDbl(ColRefuerzoColocadoDG.Rows(j).Cells(3).Value / IDUnitsConv(0)) And CDbl(ColRefuerzoColocadoDG.Rows(i).Cells(3).Value / IDUnitsConv(0)) <= CDbl(ColRefuerzoColocadoDG.Rows(j).Cells(3).Value / IDUnitsConv(0)) + CDbl(ColRefuerzoColocadoDG.Rows(j).Cells(2).Value / IDUnitsConv(8)) - SiguienteXmontaJ Then
 
-                                ' Gancho is the overlap length: top of j's straight part minus i's
+                                ' LongTraslapo is the overlap length: top of j's straight part minus i's
                                 ' start, rounded to 2 decimals. In the example above it is 3.00 −
                                 ' 2.40 = 0.60.
-                                Gancho = Math.Round(CDbl(ColRefuerzoColocadoDG.Rows(j).Cells(3).Value) / IDUnitsConv(0) + CDbl(ColRefuerzoColocadoDG.Rows(j).Cells(2).Value) / IDUnitsConv(8) - CDbl(ColRefuerzoColocadoDG.Rows(i).Cells(3).Value) / IDUnitsConv(0), 2) - SiguienteXmontaJ
+                                LongTraslapo = Math.Round(CDbl(ColRefuerzoColocadoDG.Rows(j).Cells(3).Value) / IDUnitsConv(0) + CDbl(ColRefuerzoColocadoDG.Rows(j).Cells(2).Value) / IDUnitsConv(8) - CDbl(ColRefuerzoColocadoDG.Rows(i).Cells(3).Value) / IDUnitsConv(0), 2) - SiguienteXmontaJ
                                 ' If the overlap covers at least 80% of i's full length and i is
                                 ' the shorter bar, i lies inside j instead of splicing with it. It
                                 ' is shifted sideways by dSeparacion and gets no splice length.
                                 ' Example: i of 1.00 inside j of 3.00 with 0.90 overlap, and 0.90
                                 ' ≥ 0.80.
-                                If Gancho >= 0.8 * ColRefuerzoColocadoDG.Rows(i).Cells(2).Value / IDUnitsConv(8) And ColRefuerzoColocadoDG.Rows(i).Cells(2).Value / IDUnitsConv(8) < ColRefuerzoColocadoDG.Rows(j).Cells(2).Value / IDUnitsConv(8) Then
+                                If LongTraslapo >= 0.8 * ColRefuerzoColocadoDG.Rows(i).Cells(2).Value / IDUnitsConv(8) And ColRefuerzoColocadoDG.Rows(i).Cells(2).Value / IDUnitsConv(8) < ColRefuerzoColocadoDG.Rows(j).Cells(2).Value / IDUnitsConv(8) Then
                                     If Not HorOffset(i) = dSeparacion Then HorOffset(i) = dSeparacion
                                     VOffsetTracker(i) = j
                                     VerOffset(i) = 0
-                                ElseIf Gancho >= 0.8 * ColRefuerzoColocadoDG.Rows(j).Cells(2).Value / IDUnitsConv(8) And ColRefuerzoColocadoDG.Rows(j).Cells(2).Value / IDUnitsConv(8) < ColRefuerzoColocadoDG.Rows(i).Cells(2).Value / IDUnitsConv(8) Then
+                                ElseIf LongTraslapo >= 0.8 * ColRefuerzoColocadoDG.Rows(j).Cells(2).Value / IDUnitsConv(8) And ColRefuerzoColocadoDG.Rows(j).Cells(2).Value / IDUnitsConv(8) < ColRefuerzoColocadoDG.Rows(i).Cells(2).Value / IDUnitsConv(8) Then
                                     If Not HorOffset(j) = dSeparacion Then HorOffset(j) = dSeparacion
                                     VOffsetTracker(j) = i
                                     VerOffset(j) = 0
@@ -615,18 +615,18 @@ Partial Public Class FormularioPpal
                     MoveResizeBarB(0) = New Drawing2D.GraphicsPath
                     MoveResizeBarB(1) = New Drawing2D.GraphicsPath
                     MoveResizeBarB(2) = New Drawing2D.GraphicsPath
-                    Dim rec_diboja As Rectangle
-                    rec_diboja.Width = BoxSizeB2B
-                    rec_diboja.Height = BoxSizeB2B
-                    rec_diboja.Y = BarrasColumnas(UBound(BarrasColumnas)).PathData.Points(1).Y - BoxSizeB2B / 2
-                    rec_diboja.X = BarrasColumnas(UBound(BarrasColumnas)).PathData.Points(1).X - BoxSizeB2B / 2
-                    MoveResizeBarB(0).AddRectangle(rec_diboja)
+                    Dim RectManija As Rectangle
+                    RectManija.Width = BoxSizeB2B
+                    RectManija.Height = BoxSizeB2B
+                    RectManija.Y = BarrasColumnas(UBound(BarrasColumnas)).PathData.Points(1).Y - BoxSizeB2B / 2
+                    RectManija.X = BarrasColumnas(UBound(BarrasColumnas)).PathData.Points(1).X - BoxSizeB2B / 2
+                    MoveResizeBarB(0).AddRectangle(RectManija)
 
-                    rec_diboja.Y = (BarrasColumnas(UBound(BarrasColumnas)).PathData.Points(1).Y + BarrasColumnas(UBound(BarrasColumnas)).PathData.Points(2).Y) / 2 - BoxSizeB2B / 2
-                    MoveResizeBarB(1).AddRectangle(rec_diboja)
+                    RectManija.Y = (BarrasColumnas(UBound(BarrasColumnas)).PathData.Points(1).Y + BarrasColumnas(UBound(BarrasColumnas)).PathData.Points(2).Y) / 2 - BoxSizeB2B / 2
+                    MoveResizeBarB(1).AddRectangle(RectManija)
 
-                    rec_diboja.Y = BarrasColumnas(UBound(BarrasColumnas)).PathData.Points(2).Y - BoxSizeB2B / 2
-                    MoveResizeBarB(2).AddRectangle(rec_diboja)
+                    RectManija.Y = BarrasColumnas(UBound(BarrasColumnas)).PathData.Points(2).Y - BoxSizeB2B / 2
+                    MoveResizeBarB(2).AddRectangle(RectManija)
 
                     e.Graphics.FillPath(Brushes.DeepSkyBlue, MoveResizeBarB(0))
                     e.Graphics.FillPath(Brushes.DeepSkyBlue, MoveResizeBarB(1))
@@ -735,7 +735,7 @@ Partial Public Class FormularioPpal
             Dim TamRect As Rectangle, posRect As Single
             ' The block is half as wide as the central gap. Example: lines at 120 and 280 give 80
             ' px.
-            TamRect.Width = (TYat - XRecdi) * 0.5
+            TamRect.Width = (XPrimeraDerecha - XUltimaIzquierda) * 0.5
             TamRect.X = ((VectorXCol(DeltaTMaxind) + VectorXCol(DeltaTMaxind + 1)) / 2) - (TamRect.Width / 2)
             For i = 0 To EstribosColumnasDG.RowCount - 1
                 ReDim Preserve EstribosColBloque(UBound(EstribosColBloque) + 1)
@@ -768,26 +768,26 @@ Partial Public Class FormularioPpal
                         MoveResizeStirrup(0) = New Drawing2D.GraphicsPath
                         MoveResizeStirrup(1) = New Drawing2D.GraphicsPath
                         MoveResizeStirrup(2) = New Drawing2D.GraphicsPath
-                        Dim rec_diboja As Rectangle
-                        rec_diboja.Width = BoxSizeB2B
-                        rec_diboja.Height = BoxSizeB2B
+                        Dim RectManija As Rectangle
+                        RectManija.Width = BoxSizeB2B
+                        RectManija.Height = BoxSizeB2B
                         ' Point 2 gives the bottom and point 0 the left edge. A square handle goes
                         ' at the bottom, and upward-pointing triangles go at mid-height and at the
                         ' top.
-                        rec_diboja.Y = EstribosColBloque(UBound(EstribosColBloque)).PathData.Points(2).Y - BoxSizeB2B / 2
-                        rec_diboja.X = EstribosColBloque(UBound(EstribosColBloque)).PathData.Points(0).X + BoxSizeB2B / 2
-                        MoveResizeStirrup(0).AddRectangle(rec_diboja)
+                        RectManija.Y = EstribosColBloque(UBound(EstribosColBloque)).PathData.Points(2).Y - BoxSizeB2B / 2
+                        RectManija.X = EstribosColBloque(UBound(EstribosColBloque)).PathData.Points(0).X + BoxSizeB2B / 2
+                        MoveResizeStirrup(0).AddRectangle(RectManija)
 
-                        rec_diboja.X = EstribosColBloque(UBound(EstribosColBloque)).PathData.Points(0).X + BoxSizeB2B / 2
+                        RectManija.X = EstribosColBloque(UBound(EstribosColBloque)).PathData.Points(0).X + BoxSizeB2B / 2
 
-                        rec_diboja.Y = (EstribosColBloque(UBound(EstribosColBloque)).PathData.Points(2).Y + EstribosColBloque(UBound(EstribosColBloque)).PathData.Points(0).Y) / 2
+                        RectManija.Y = (EstribosColBloque(UBound(EstribosColBloque)).PathData.Points(2).Y + EstribosColBloque(UBound(EstribosColBloque)).PathData.Points(0).Y) / 2
 
-                        Dim BotonRecorte As PointF() = {New Point(rec_diboja.X, rec_diboja.Y), New Point(rec_diboja.X + BoxSizeB2B, rec_diboja.Y),
-                                  New Point(rec_diboja.X + BoxSizeB2B / 2, rec_diboja.Y - BoxSizeB2B)}
+                        Dim BotonRecorte As PointF() = {New Point(RectManija.X, RectManija.Y), New Point(RectManija.X + BoxSizeB2B, RectManija.Y),
+                                  New Point(RectManija.X + BoxSizeB2B / 2, RectManija.Y - BoxSizeB2B)}
                         MoveResizeStirrup(1).AddPolygon(BotonRecorte)
-                        rec_diboja.Y = EstribosColBloque(UBound(EstribosColBloque)).PathData.Points(0).Y
-                        Dim BotonExtension As PointF() = {New Point(rec_diboja.X, rec_diboja.Y), New Point(rec_diboja.X + BoxSizeB2B, rec_diboja.Y),
-                                  New Point(rec_diboja.X + BoxSizeB2B / 2, rec_diboja.Y - BoxSizeB2B)}
+                        RectManija.Y = EstribosColBloque(UBound(EstribosColBloque)).PathData.Points(0).Y
+                        Dim BotonExtension As PointF() = {New Point(RectManija.X, RectManija.Y), New Point(RectManija.X + BoxSizeB2B, RectManija.Y),
+                                  New Point(RectManija.X + BoxSizeB2B / 2, RectManija.Y - BoxSizeB2B)}
                         MoveResizeStirrup(2).AddPolygon(BotonExtension)
                         e.Graphics.FillPath(Brushes.DeepSkyBlue, MoveResizeStirrup(0))
                         e.Graphics.FillPath(Brushes.DeepSkyBlue, MoveResizeStirrup(1))
@@ -845,7 +845,7 @@ Partial Public Class FormularioPpal
                 Else
                     Call ConsistenciaMuro()
                 End If
-                Dim Advvv As Double
+                Dim CotaMedia As Double
                 For VC = 0 To UBound(WarningVertical)
 
 
@@ -853,16 +853,16 @@ Partial Public Class FormularioPpal
                         ' Markers sit at the midpoint of CoordenadasDeEntrePisos columns 0 and 3,
                         ' measured down from the top. Example: 3.00 and 6.00 on a 9.00 column at
                         ' 50 px per unit give y = 4.5 × 50 + 30 = 255.
-                        Advvv = (CoordenadasDeEntrePisos(VC, 0) + CoordenadasDeEntrePisos(VC, 3)) / 2
-                        WarningVertical(VC, 2).addellipse(2, CSng((ColumnLength - Advvv) * EscalaColumnas + 30), 20, 20)
+                        CotaMedia = (CoordenadasDeEntrePisos(VC, 0) + CoordenadasDeEntrePisos(VC, 3)) / 2
+                        WarningVertical(VC, 2).addellipse(2, CSng((ColumnLength - CotaMedia) * EscalaColumnas + 30), 20, 20)
                         e.Graphics.FillPath(Brushes.Gold, WarningVertical(VC, 2))
                         e.Graphics.DrawPath(Pens.Black, WarningVertical(VC, 2))
-                        e.Graphics.DrawString("L!", Font1, Brushes.Black, 5, CSng((ColumnLength - Advvv) * EscalaColumnas + 30) + 3)
+                        e.Graphics.DrawString("L!", Font1, Brushes.Black, 5, CSng((ColumnLength - CotaMedia) * EscalaColumnas + 30) + 3)
 
                     End If
                     If Not WarningVertical(VC, 1) Is Nothing Then
-                        Advvv = (CoordenadasDeEntrePisos(VC, 0) + CoordenadasDeEntrePisos(VC, 3)) / 2
-                        WarningVertical(VC, 1).addellipse(2, CSng((ColumnLength - Advvv) * EscalaColumnas + 30) - 20, 20, 20)
+                        CotaMedia = (CoordenadasDeEntrePisos(VC, 0) + CoordenadasDeEntrePisos(VC, 3)) / 2
+                        WarningVertical(VC, 1).addellipse(2, CSng((ColumnLength - CotaMedia) * EscalaColumnas + 30) - 20, 20, 20)
                         ' The marker is green only for that exact confinement message and gold for
                         ' any other.
                         If WarningVertical(VC, 3) = "No se verifican condiciones de confinamiento" Then
@@ -872,7 +872,7 @@ Partial Public Class FormularioPpal
                         End If
 
                         e.Graphics.DrawPath(Pens.Black, WarningVertical(VC, 1))
-                        e.Graphics.DrawString("T!", Font1, Brushes.Black, 5, CSng((ColumnLength - Advvv) * EscalaColumnas + 30) - 17)
+                        e.Graphics.DrawString("T!", Font1, Brushes.Black, 5, CSng((ColumnLength - CotaMedia) * EscalaColumnas + 30) - 17)
                     End If
                 Next
             End If
