@@ -149,17 +149,17 @@ Partial Public Class FormularioPpal
                     PlantaTradicionalDatos(1) = Av_Vertical(31, k) : PlantaTradicionalDatos(2) = Av_Vertical(32, k)
                     ' Row k fields used: 11 shape type, 12 polygon coordinates, 14 section size,
                     ' 25 rotation in degrees, 3 name, 1 grouping key.
-                    Dim Select1() = Split(Av_Vertical(11, k), "-")
-                    Dim Select2() = Split(Av_Vertical(12, k), "-")
-                    Dim Select3() = Split(Av_Vertical(14, k), "-")
-                    Dim Select4() = Split(Av_Vertical(25, k), ",")
-                    Dim flotante = e.Graphics.MeasureString(Av_Vertical(3, k), Dfont)
-                    If Select1(0) = "Concrete Rectangular" Then              'Planta Rectangular
-                        Select3 = Split(Select3(0), "x")
+                    Dim FormaSeccion() = Split(Av_Vertical(11, k), "-")
+                    Dim CoordenadasSeccion() = Split(Av_Vertical(12, k), "-")
+                    Dim DimensionesSeccion() = Split(Av_Vertical(14, k), "-")
+                    Dim RotacionSeccion() = Split(Av_Vertical(25, k), ",")
+                    Dim TamanoNombre = e.Graphics.MeasureString(Av_Vertical(3, k), Dfont)
+                    If FormaSeccion(0) = "Concrete Rectangular" Then              'Planta Rectangular
+                        DimensionesSeccion = Split(DimensionesSeccion(0), "x")
                         ' Section "WxH" values are divided by 100 before scaling. Example: "30x50"
                         ' at DrwScale 40 gives 12 x 20 px.
-                        ShapeHeight = Select3(1) / 100 * DrwScale
-                        ShapeWidth = Select3(0) / 100 * DrwScale
+                        ShapeHeight = DimensionesSeccion(1) / 100 * DrwScale
+                        ShapeWidth = DimensionesSeccion(0) / 100 * DrwScale
                         Rect.Width = CInt(ShapeWidth)
                         Rect.Height = CInt(ShapeHeight)
                         Rect.X = (PlantaTradicionalDatos(1) + ShiftX) * ColScale(1) - Rect.Width / 2
@@ -181,8 +181,8 @@ Partial Public Class FormularioPpal
                         ' counterclockwise on screen.
                         Do
                             ' hasta x sea menor o igual que 3, porque ArrPointF tiene 4 puntos 0,1,2,3.
-                            ArrPointF(x).X = FloatX + ((MatrizRotacion.PathPoints(x).X - FloatX) * Cos(-Select4(0) * PI / 180)) - ((MatrizRotacion.PathPoints(x).Y - FloatY) * Sin(-Select4(0) * PI / 180))
-                            ArrPointF(x).Y = FloatY + ((MatrizRotacion.PathPoints(x).X - FloatX) * Sin(-Select4(0) * PI / 180)) + ((MatrizRotacion.PathPoints(x).Y - FloatY) * Cos(-Select4(0) * PI / 180))
+                            ArrPointF(x).X = FloatX + ((MatrizRotacion.PathPoints(x).X - FloatX) * Cos(-RotacionSeccion(0) * PI / 180)) - ((MatrizRotacion.PathPoints(x).Y - FloatY) * Sin(-RotacionSeccion(0) * PI / 180))
+                            ArrPointF(x).Y = FloatY + ((MatrizRotacion.PathPoints(x).X - FloatX) * Sin(-RotacionSeccion(0) * PI / 180)) + ((MatrizRotacion.PathPoints(x).Y - FloatY) * Cos(-RotacionSeccion(0) * PI / 180))
                             x += 1
                         Loop While x <= 3
                         Shape(k).AddLines(ArrPointF)
@@ -194,33 +194,33 @@ Partial Public Class FormularioPpal
                         ' Labels within 15 px of the right edge move to the left of the shape,
                         ' using the measured label size.
                         If TextCoordinateX > ColumnPlan.Width - 15 Then
-                            TextCoordinateX = Rect.X - (flotante.Width + 2)
+                            TextCoordinateX = Rect.X - (TamanoNombre.Width + 2)
                         End If
-                        If TextCoordinateY + flotante.Height > ColumnPlan.Height Then
-                            TextCoordinateY = Rect.Y - flotante.Height
+                        If TextCoordinateY + TamanoNombre.Height > ColumnPlan.Height Then
+                            TextCoordinateY = Rect.Y - TamanoNombre.Height
                         End If
 
-                    ElseIf Select1(0) = "Concrete Circle" Then               'Planta Circular
+                    ElseIf FormaSeccion(0) = "Concrete Circle" Then               'Planta Circular
                         ' The diameter is the text after "ɸ". Example: "ɸ40" at DrwScale 40 gives
                         ' 16 px.
-                        Select3 = Split(Select3(0), "ɸ")
-                        ShapeHeight = Select3(1) / 100 * DrwScale
-                        ShapeWidth = Select3(1) / 100 * DrwScale
+                        DimensionesSeccion = Split(DimensionesSeccion(0), "ɸ")
+                        ShapeHeight = DimensionesSeccion(1) / 100 * DrwScale
+                        ShapeWidth = DimensionesSeccion(1) / 100 * DrwScale
                         Shape(k).AddEllipse(PlantaTradicionalDatos(1) * ColScale(1) - CSng(ShapeHeight) / 2 + ShiftX * ColScale(1), ColumnPlan.Height - PlantaTradicionalDatos(2) * ColScale(2) - CSng(ShapeHeight) / 2 - ShiftY, CSng(ShapeHeight), CSng(ShapeHeight))
                         TextCoordinateX = PlantaTradicionalDatos(1) * ColScale(1) - CSng(ShapeHeight) / 2 + (ShiftX * ColScale(1))
                         TextCoordinateY = ColumnPlan.Height - PlantaTradicionalDatos(2) * ColScale(2) - ShiftY
 
                         If TextCoordinateX > ColumnPlan.Width - 15 Then
-                            TextCoordinateX = PlantaTradicionalDatos(1) * ColScale(1) + CSng(ShapeHeight) / 2 - (flotante.Width + 2) + (ShiftX * ColScale(1))
+                            TextCoordinateX = PlantaTradicionalDatos(1) * ColScale(1) + CSng(ShapeHeight) / 2 - (TamanoNombre.Width + 2) + (ShiftX * ColScale(1))
                         End If
-                        If TextCoordinateY + flotante.Height > ColumnPlan.Height - 15 Then
-                            TextCoordinateY = ColumnPlan.Height - (PlantaTradicionalDatos(2) * ColScale(2)) - CSng(ShapeHeight) - flotante.Width - ShiftY
+                        If TextCoordinateY + TamanoNombre.Height > ColumnPlan.Height - 15 Then
+                            TextCoordinateY = ColumnPlan.Height - (PlantaTradicionalDatos(2) * ColScale(2)) - CSng(ShapeHeight) - TamanoNombre.Width - ShiftY
                         End If
 
                     Else        'Para Planta Irregular
                         ' With no coordinates, a fixed 10 px square is drawn with its top-left
                         ' corner at the position.
-                        If Select2(0) = Nothing Then
+                        If CoordenadasSeccion(0) = Nothing Then
                             Rect.Height = 10
                             Rect.Width = 10
                             Rect.X = PlantaTradicionalDatos(1) * ColScale(1) + (ShiftX * ColScale(1))
@@ -230,10 +230,10 @@ Partial Public Class FormularioPpal
                             TextCoordinateY = Rect.Y + Rect.Height
 
                             If TextCoordinateX > ColumnPlan.Width - 15 Then
-                                TextCoordinateX = Rect.X - (flotante.Width + 2)
+                                TextCoordinateX = Rect.X - (TamanoNombre.Width + 2)
                             End If
-                            If TextCoordinateY + flotante.Height > ColumnPlan.Height - 15 Then
-                                TextCoordinateY = Rect.Y - (flotante.Width + 2)
+                            If TextCoordinateY + TamanoNombre.Height > ColumnPlan.Height - 15 Then
+                                TextCoordinateY = Rect.Y - (TamanoNombre.Width + 2)
                             End If
                         Else
                         ' Xmin/Xmax collect the odd-indexed values and Ymin/Ymax the even-indexed
@@ -241,8 +241,8 @@ Partial Public Class FormularioPpal
                         ' centred on the midpoint of its own coordinate. The list must hold an
                         ' even number of values, and they must lie between -999 and 999 for the
                         ' start bounds to be replaced.
-                        Select2 = Split(Av_Vertical(12, k), "-")
-                        Select2 = Split(Select2(0), ",")
+                        CoordenadasSeccion = Split(Av_Vertical(12, k), "-")
+                        CoordenadasSeccion = Split(CoordenadasSeccion(0), ",")
                         Dim Xmin As Double = 999
                         Dim Xmax As Double = -999
                         Dim Ymin As Double = 999
@@ -250,20 +250,20 @@ Partial Public Class FormularioPpal
                         Dim n As Integer = 0
                         ' One slot per pair plus a closing slot. For 8 values, CInt(4.5) rounds to
                         ' 4, giving slots 0 to 4: four vertices and the closing copy.
-                        Dim puntos(CInt((UBound(Select2) - 1) / 2 + 1)) As Point
-                        For j = 1 To UBound(Select2) Step 2
-                            If CDbl(Select2(j)) < Xmin Then Xmin = CDbl(Select2(j))
-                            If CDbl(Select2(j)) > Xmax Then Xmax = CDbl(Select2(j))
-                            If CDbl(Select2(j - 1)) < Ymin Then Ymin = CDbl(Select2(j - 1))
-                            If CDbl(Select2(j - 1)) > Ymax Then Ymax = CDbl(Select2(j - 1))
+                        Dim puntos(CInt((UBound(CoordenadasSeccion) - 1) / 2 + 1)) As Point
+                        For j = 1 To UBound(CoordenadasSeccion) Step 2
+                            If CDbl(CoordenadasSeccion(j)) < Xmin Then Xmin = CDbl(CoordenadasSeccion(j))
+                            If CDbl(CoordenadasSeccion(j)) > Xmax Then Xmax = CDbl(CoordenadasSeccion(j))
+                            If CDbl(CoordenadasSeccion(j - 1)) < Ymin Then Ymin = CDbl(CoordenadasSeccion(j - 1))
+                            If CDbl(CoordenadasSeccion(j - 1)) > Ymax Then Ymax = CDbl(CoordenadasSeccion(j - 1))
                         Next
-                        For i = 0 To UBound(Select2) Step 2
-                            puntos(n) = New Point((PlantaTradicionalDatos(1) + CDbl(Select2(i)) - (Ymin + Ymax) / 2) * ColScale(1) + (ShiftX * ColScale(1)), ColumnPlan.Height - (PlantaTradicionalDatos(2) + CDbl(Select2(i + 1)) - (Xmin + Xmax) / 2) * ColScale(2) - ShiftY)
+                        For i = 0 To UBound(CoordenadasSeccion) Step 2
+                            puntos(n) = New Point((PlantaTradicionalDatos(1) + CDbl(CoordenadasSeccion(i)) - (Ymin + Ymax) / 2) * ColScale(1) + (ShiftX * ColScale(1)), ColumnPlan.Height - (PlantaTradicionalDatos(2) + CDbl(CoordenadasSeccion(i + 1)) - (Xmin + Xmax) / 2) * ColScale(2) - ShiftY)
                             n = n + 1
                         Next
                         ' Repeats the first vertex to close the polygon.
                         puntos(UBound(puntos)) = puntos(0)
-                        TextCoordinateX = puntos(0).X - flotante.Width
+                        TextCoordinateX = puntos(0).X - TamanoNombre.Width
                         TextCoordinateY = puntos(0).Y
                         Shape(k).AddPolygon(puntos)
 
