@@ -22,7 +22,7 @@ Partial Public Class FormularioPpal
         Try
             If EstribosColumnasDG.RowCount = 0 Then MsgBox("Sin estribos", MsgBoxStyle.Exclamation) : Exit Sub
 
-            Dim sumaDeAlturas, momento, auxdato, factor As Double
+            Dim sumaDeAlturas, Cota, auxdato, SeparacionGrupo As Double
 
             If sender.name = "MostrarOcultarBordesDeEstribosTSCol" Then
                 If Not MostrarOcultarBordesDeEstribosTSCol.Checked Then MostrarOcultarBordesDeEstribosTSCol.Checked = True Else MostrarOcultarBordesDeEstribosTSCol.Checked = False
@@ -31,9 +31,9 @@ Partial Public Class FormularioPpal
             ElseIf sender.name = "UbicarAbajoEstriboColToolStrip" Or sender.name = "UbicarInf_estribo" Then
                 ' Cells 4 and 5 are the group's bottom and top in grid units. The target storey is
                 ' found from their midpoint.
-                momento = ((EstribosColumnasDG.Rows(EstribosColumnasDG.CurrentCell.RowIndex).Cells(4).Value / IDUnitsConv(0)) + (EstribosColumnasDG.Rows(EstribosColumnasDG.CurrentCell.RowIndex).Cells(5).Value / IDUnitsConv(0))) / 2
+                Cota = ((EstribosColumnasDG.Rows(EstribosColumnasDG.CurrentCell.RowIndex).Cells(4).Value / IDUnitsConv(0)) + (EstribosColumnasDG.Rows(EstribosColumnasDG.CurrentCell.RowIndex).Cells(5).Value / IDUnitsConv(0))) / 2
 
-                factor = EstribosColumnasDG.Rows(EstribosColumnasDG.CurrentCell.RowIndex).Cells(2).Value / IDUnitsConv(7)
+                SeparacionGrupo = EstribosColumnasDG.Rows(EstribosColumnasDG.CurrentCell.RowIndex).Cells(2).Value / IDUnitsConv(7)
 
                 Dim nuevaPosicion As Double = 0
                 For i = ColGeomDG.RowCount - 1 To 0 Step -1
@@ -41,7 +41,7 @@ Partial Public Class FormularioPpal
                     ' Heights accumulate from the last row upward, so the last row is the lowest.
                     ' Only odd rows can receive the group, and odd rows are the ones the add-floor
                     ' handler refuses as non-beams.
-                    If momento <= sumaDeAlturas And i Mod 2 <> 0 Then
+                    If Cota <= sumaDeAlturas And i Mod 2 <> 0 Then
 
                         ' This leaves sumaDeAlturas at the storey's bottom and auxdato at its top.
                         sumaDeAlturas -= ColGeomDG.Rows(i).Cells(1).Value / IDUnitsConv(0)
@@ -64,8 +64,8 @@ Partial Public Class FormularioPpal
                             ' The raw cells are compared in grid units, so nuevaPosicion is
                             ' converted back.
                             If (EstribosColumnasDG.Rows(i).Cells(5).Value < EstribosColumnasDG.Rows(EstribosColumnasDG.CurrentCell.RowIndex).Cells(4).Value) And (EstribosColumnasDG.Rows(i).Cells(5).Value > nuevaPosicion * IDUnitsConv(0)) Then
-                                If factor > EstribosColumnasDG.Rows(i).Cells(2).Value / IDUnitsConv(7) Then
-                                    nuevaPosicion = (EstribosColumnasDG.Rows(i).Cells(5).Value / IDUnitsConv(0)) + factor
+                                If SeparacionGrupo > EstribosColumnasDG.Rows(i).Cells(2).Value / IDUnitsConv(7) Then
+                                    nuevaPosicion = (EstribosColumnasDG.Rows(i).Cells(5).Value / IDUnitsConv(0)) + SeparacionGrupo
                                 Else
                                     nuevaPosicion = (EstribosColumnasDG.Rows(i).Cells(5).Value / IDUnitsConv(0)) + (EstribosColumnasDG.Rows(i).Cells(2).Value / IDUnitsConv(7))
                                 End If
@@ -77,8 +77,8 @@ Partial Public Class FormularioPpal
                 AceroT1ColumnasPanel.Refresh()
                 AceroT2ColumnasPanel.Refresh()
             ElseIf sender.name = "UbicarArribaEstriboColToolStrip" Or sender.name = "UbicarSup_estribo" Then
-                momento = (EstribosColumnasDG.Rows(EstribosColumnasDG.CurrentCell.RowIndex).Cells(4).Value / IDUnitsConv(0))
-                factor = EstribosColumnasDG.Rows(EstribosColumnasDG.CurrentCell.RowIndex).Cells(2).Value / IDUnitsConv(7)
+                Cota = (EstribosColumnasDG.Rows(EstribosColumnasDG.CurrentCell.RowIndex).Cells(4).Value / IDUnitsConv(0))
+                SeparacionGrupo = EstribosColumnasDG.Rows(EstribosColumnasDG.CurrentCell.RowIndex).Cells(2).Value / IDUnitsConv(7)
 
                 Dim nuevaPosicion As Double = 0
                 For i = ColGeomDG.RowCount - 1 To 0 Step -1
@@ -86,7 +86,7 @@ Partial Public Class FormularioPpal
                     ' sumaDeAlturas bound the storey that holds the group's bottom.
                     auxdato = sumaDeAlturas
                     sumaDeAlturas += ColGeomDG.Rows(i).Cells(1).Value / IDUnitsConv(0)
-                    If momento <= sumaDeAlturas And i Mod 2 <> 0 Then
+                    If Cota <= sumaDeAlturas And i Mod 2 <> 0 Then
                         Exit For
                     End If
                 Next
@@ -100,8 +100,8 @@ Partial Public Class FormularioPpal
                         ' larger spacing.
                         If (EstribosColumnasDG.Rows(i).Cells(4).Value / IDUnitsConv(0)) > auxdato And (EstribosColumnasDG.Rows(i).Cells(4).Value / IDUnitsConv(0)) < sumaDeAlturas Then
                             If EstribosColumnasDG.Rows(i).Cells(4).Value > EstribosColumnasDG.Rows(EstribosColumnasDG.CurrentCell.RowIndex).Cells(5).Value And (EstribosColumnasDG.Rows(i).Cells(4).Value < nuevaPosicion * IDUnitsConv(0)) Then
-                                If factor > EstribosColumnasDG.Rows(i).Cells(2).Value / IDUnitsConv(7) Then
-                                    nuevaPosicion = (EstribosColumnasDG.Rows(i).Cells(4).Value / IDUnitsConv(0)) - factor
+                                If SeparacionGrupo > EstribosColumnasDG.Rows(i).Cells(2).Value / IDUnitsConv(7) Then
+                                    nuevaPosicion = (EstribosColumnasDG.Rows(i).Cells(4).Value / IDUnitsConv(0)) - SeparacionGrupo
                                 Else
                                     nuevaPosicion = ((EstribosColumnasDG.Rows(i).Cells(4).Value / IDUnitsConv(0)) - (EstribosColumnasDG.Rows(i).Cells(2).Value / IDUnitsConv(7)))
                                 End If
@@ -111,32 +111,32 @@ Partial Public Class FormularioPpal
                 End If
                 ' Bottom = top - (count - 1) × spacing. Example: a top of 5.95 with 5 stirrups at
                 ' 0.15 gives 5.35.
-                EstribosColumnasDG.Rows(EstribosColumnasDG.CurrentCell.RowIndex).Cells(4).Value = (nuevaPosicion - ((EstribosColumnasDG.Rows(EstribosColumnasDG.CurrentCell.RowIndex).Cells(0).Value - 1) * factor)) * IDUnitsConv(0)
+                EstribosColumnasDG.Rows(EstribosColumnasDG.CurrentCell.RowIndex).Cells(4).Value = (nuevaPosicion - ((EstribosColumnasDG.Rows(EstribosColumnasDG.CurrentCell.RowIndex).Cells(0).Value - 1) * SeparacionGrupo)) * IDUnitsConv(0)
                 AceroT1ColumnasPanel.Refresh()
                 AceroT2ColumnasPanel.Refresh()
             ElseIf sender.name = "CentrarEstriboColToolStrip" Or sender.name = "CentrarEstribosCol" Then
-                ' In this branch sumaDeAlturas holds the group's midpoint and momento the running
+                ' In this branch sumaDeAlturas holds the group's midpoint and Cota the running
                 ' bottom of the rows. The group length is (count - 1) × spacing.
                 sumaDeAlturas = CDbl(EstribosColumnasDG.Rows(EstribosColumnasDG.CurrentCell.RowIndex).Cells(4).Value / IDUnitsConv(0)) + ((((EstribosColumnasDG.Rows(EstribosColumnasDG.CurrentCell.RowIndex).Cells(0).Value - 1) * EstribosColumnasDG.Rows(EstribosColumnasDG.CurrentCell.RowIndex).Cells(2).Value) / IDUnitsConv(7)) / 2)
                 Dim i As Integer
                 For i = ColGeomDG.RowCount - 1 To 0 Step -1
-                    momento += ColGeomDG.Rows(i).Cells(1).Value / IDUnitsConv(0)
+                    Cota += ColGeomDG.Rows(i).Cells(1).Value / IDUnitsConv(0)
                     ' Unlike the other two moves, this search accepts any row, not only odd ones.
-                    If sumaDeAlturas <= momento Then
-                        momento -= ColGeomDG.Rows(i).Cells(1).Value / IDUnitsConv(0)
+                    If sumaDeAlturas <= Cota Then
+                        Cota -= ColGeomDG.Rows(i).Cells(1).Value / IDUnitsConv(0)
                         Exit For
                     End If
                 Next
                 ' A midpoint above the total height centres the group in the top row.
                 If i < 0 Then
                     i = 0
-                    momento -= ColGeomDG.Rows(0).Cells(1).Value / IDUnitsConv(0)
+                    Cota -= ColGeomDG.Rows(0).Cells(1).Value / IDUnitsConv(0)
                 End If
 
                 ' New bottom = row bottom + half the row height - half the group length. Example:
                 ' a row from 3.0 to 6.0 and 11 stirrups at 0.10 give a length of 1.0 and a bottom
                 ' of 4.0.
-                EstribosColumnasDG.Rows(EstribosColumnasDG.CurrentCell.RowIndex).Cells(4).Value = (momento + (ColGeomDG.Rows(i).Cells(1).Value / IDUnitsConv(0)) / 2 - (((EstribosColumnasDG.Rows(EstribosColumnasDG.CurrentCell.RowIndex).Cells(0).Value - 1) * EstribosColumnasDG.Rows(EstribosColumnasDG.CurrentCell.RowIndex).Cells(2).Value) / IDUnitsConv(7)) / 2) * IDUnitsConv(0)
+                EstribosColumnasDG.Rows(EstribosColumnasDG.CurrentCell.RowIndex).Cells(4).Value = (Cota + (ColGeomDG.Rows(i).Cells(1).Value / IDUnitsConv(0)) / 2 - (((EstribosColumnasDG.Rows(EstribosColumnasDG.CurrentCell.RowIndex).Cells(0).Value - 1) * EstribosColumnasDG.Rows(EstribosColumnasDG.CurrentCell.RowIndex).Cells(2).Value) / IDUnitsConv(7)) / 2) * IDUnitsConv(0)
                 AceroT1ColumnasPanel.Refresh()
                 AceroT2ColumnasPanel.Refresh()
             End If
@@ -201,35 +201,35 @@ Partial Public Class FormularioPpal
             Av(11) = 37
             Av(12) = 38
             Av(13) = 39
-            ' The lists run from the last grid row upward. nnn is the selected row's storey index
-            ' and qqq its index in the two-per-storey list. Example: 7 rows with row 2 selected
-            ' give nnn = 2 and qqq = 4. The result is exact only when RowCount is odd; otherwise
+            ' The lists run from the last grid row upward. IndicePiso is the selected row's storey index
+            ' and IndiceEnPares its index in the two-per-storey list. Example: 7 rows with row 2 selected
+            ' give IndicePiso = 2 and IndiceEnPares = 4. The result is exact only when RowCount is odd; otherwise
             ' the Integer conversion rounds half to even.
-            Dim nnn As Integer = -0.5 * contador0 + 0.5 * ColGeomDG.RowCount - 0.5
-            Dim qqq As Integer = 0 - contador0 + ColGeomDG.RowCount - 1
+            Dim IndicePiso As Integer = -0.5 * contador0 + 0.5 * ColGeomDG.RowCount - 0.5
+            Dim IndiceEnPares As Integer = 0 - contador0 + ColGeomDG.RowCount - 1
 
-            Dim NPisos_val As Integer = nnn
+            Dim IndiceInsercion As Integer = IndicePiso
 
             Cambios_Col()
             respaldo = New Object(53) {}
             For p As Integer = 4 To 53
                 respaldo(p) = Av_Vertical(p, ColumnIndex)
             Next
-            ' From i = 9 onward NPisos_val stays at qqq, so properties 6 and 36 to 39 all use the
+            ' From i = 9 onward IndiceInsercion stays at IndiceEnPares, so properties 6 and 36 to 39 all use the
             ' row-level index, but only i = 9 inserts two entries per storey.
             For i = 0 To 13
 
                 If i = 9 Then
-                    NPisos_val = qqq
+                    IndiceInsercion = IndiceEnPares
                 End If
                 ' Each property is written back as soon as it is rebuilt, so an exception later in
                 ' the loop leaves earlier properties extended and later ones not. The Catch
                 ' puts the saved values back and reports the error.
                 Av_ = Split(Av_Vertical(Av(i), ColumnIndex), ",")
-                If NPisos_val < UBound(Av_) Then
-                    ReDim Aux_arr((UBound(Av_) - NPisos_val) - 1)
-                    For k = NPisos_val + 1 To UBound(Av_)
-                        Aux_arr(k - NPisos_val - 1) = Av_(k)
+                If IndiceInsercion < UBound(Av_) Then
+                    ReDim Aux_arr((UBound(Av_) - IndiceInsercion) - 1)
+                    For k = IndiceInsercion + 1 To UBound(Av_)
+                        Aux_arr(k - IndiceInsercion - 1) = Av_(k)
                     Next
 
                     If i = 9 Then
@@ -249,30 +249,30 @@ Partial Public Class FormularioPpal
                     End If
 
                     If i = 9 Then
-                        For j = NPisos_val + 1 To NPisos_val + (NPisos * 2) Step 2
-                            If NPisos_val = 0 Then
-                                ' When NPisos_val is 0, each new pair repeats entries 1 and 2.
-                                ' Otherwise it repeats the pair ending at NPisos_val.
-                                Av_(j) = Av_((NPisos_val + 1))
-                                Av_((j + 1)) = Av_((NPisos_val + 2))
+                        For j = IndiceInsercion + 1 To IndiceInsercion + (NPisos * 2) Step 2
+                            If IndiceInsercion = 0 Then
+                                ' When IndiceInsercion is 0, each new pair repeats entries 1 and 2.
+                                ' Otherwise it repeats the pair ending at IndiceInsercion.
+                                Av_(j) = Av_((IndiceInsercion + 1))
+                                Av_((j + 1)) = Av_((IndiceInsercion + 2))
                             Else
-                                Av_(j) = Av_((NPisos_val - 1))
-                                Av_((j + 1)) = Av_(NPisos_val)
+                                Av_(j) = Av_((IndiceInsercion - 1))
+                                Av_((j + 1)) = Av_(IndiceInsercion)
                             End If
                         Next
                     Else
-                        For j = NPisos_val + 1 To NPisos_val + NPisos
+                        For j = IndiceInsercion + 1 To IndiceInsercion + NPisos
                             If i = 0 Then
                                 ' New storeys get a placeholder name in property 4. Every other
                                 ' property copies the selected storey's value.
                                 Av_(j) = "Piso ¿N?"
                             Else
-                                Av_(j) = Av_(NPisos_val)
+                                Av_(j) = Av_(IndiceInsercion)
                             End If
                         Next
                     End If
                 Else
-                    Dim jjj As Integer = UBound(Av_)
+                    Dim UltimoIndice As Integer = UBound(Av_)
                     If i = 9 Then
                         ReDim Preserve Av_((UBound(Av_) + (NPisos * 2)))
                     Else
@@ -280,18 +280,18 @@ Partial Public Class FormularioPpal
                     End If
 
                     If i = 9 Then
-                        For j = jjj + 1 To jjj + (NPisos * 2) Step 2
-                            ' When appending at the end, each new pair is made of entries jjj - 1
-                            ' and NPisos_val.
-                            Av_(j) = Av_(jjj - 1)
-                            Av_(j + 1) = Av_(NPisos_val)
+                        For j = UltimoIndice + 1 To UltimoIndice + (NPisos * 2) Step 2
+                            ' When appending at the end, each new pair is made of entries UltimoIndice - 1
+                            ' and IndiceInsercion.
+                            Av_(j) = Av_(UltimoIndice - 1)
+                            Av_(j + 1) = Av_(IndiceInsercion)
                         Next
                     Else
-                        For j = jjj + 1 To jjj + NPisos
+                        For j = UltimoIndice + 1 To UltimoIndice + NPisos
                             If i = 0 Then
                                 Av_(j) = "Piso ¿N?"
                             Else
-                                Av_(j) = Av_(jjj)
+                                Av_(j) = Av_(UltimoIndice)
                             End If
                         Next
                     End If
@@ -309,32 +309,32 @@ Partial Public Class FormularioPpal
                 Av_Vertical(Av(i), ColumnIndex) = dato
             Next
 
-            NPisos_val = nnn
+            IndiceInsercion = IndicePiso
             For h = 40 To 53 'En la variable h se ingresan los datos de estribos y las cuantías
                 Av_ = Split(Av_Vertical(h, ColumnIndex), "_")
 
-                ' This is the same insertion with "_" separators. It uses the storey index nnn and
+                ' This is the same insertion with "_" separators. It uses the storey index IndicePiso and
                 ' copies the selected storey's value into every new slot.
-                If NPisos_val < UBound(Av_) Then
-                    ReDim Aux_arr((UBound(Av_) - NPisos_val) - 1)
-                    For k = NPisos_val + 1 To UBound(Av_)
-                        Aux_arr(k - NPisos_val - 1) = Av_(k)
+                If IndiceInsercion < UBound(Av_) Then
+                    ReDim Aux_arr((UBound(Av_) - IndiceInsercion) - 1)
+                    For k = IndiceInsercion + 1 To UBound(Av_)
+                        Aux_arr(k - IndiceInsercion - 1) = Av_(k)
                     Next
                     ReDim Preserve Av_((UBound(Av_) + NPisos))
 
                     For j = UBound(Aux_arr) To 0 Step -1
                         Av_((UBound(Av_) - (UBound(Aux_arr) - j))) = Aux_arr(j)
                     Next
-                    For j = NPisos_val + 1 To NPisos_val + NPisos
-                        Av_(j) = Av_(NPisos_val)
+                    For j = IndiceInsercion + 1 To IndiceInsercion + NPisos
+                        Av_(j) = Av_(IndiceInsercion)
                     Next
                 Else
 
-                    Dim jjj As Integer = UBound(Av_)
+                    Dim UltimoIndice As Integer = UBound(Av_)
                     ReDim Preserve Av_((UBound(Av_) + NPisos))
 
-                    For j = jjj + 1 To jjj + NPisos
-                        Av_(j) = Av_(jjj)
+                    For j = UltimoIndice + 1 To UltimoIndice + NPisos
+                        Av_(j) = Av_(UltimoIndice)
                     Next
                 End If
                 dato = Nothing
