@@ -27,20 +27,20 @@ Partial Public Class FormularioPpal
             ' overwrite cells in place. Without the copy, a moved column would read values that
             ' were already overwritten.
             Dim DatosGrillaGeomTemp(BeamGeomDG.ColumnCount - 1, BeamGeomDG.RowCount - 1), DatosGrillaCargasTemp_ENV(SolicitacionesVigasDG_ENV.ColumnCount - 1, SolicitacionesVigasDG_ENV.RowCount - 1), DatosGrillaCargasTemp(SolicitacionesVigasDG.ColumnCount - 1, SolicitacionesVigasDG.RowCount - 1) As Object 'Matrices temporales donde se copian los datos a mover la grilla
-            Dim cupr As Integer = BeamGeomDG.CurrentCell.ColumnIndex 'Retorna la columna acutal de la grilla
+            Dim ColumnaActual As Integer = BeamGeomDG.CurrentCell.ColumnIndex 'Retorna la columna acutal de la grilla
             Dim PistaNoCursada As Integer = 1 'Se emplea para identificar el piso que no se ha cursado
             ' span0 counts the spans to the left of the selected support. For support column 2k,
             ' (2k-1)/2 + 0.5 = k, so column 4 gives 2. For odd columns the sum ends in .5, and
             ' Integer conversion rounds it to the nearest even number.
-            Dim span0 As Integer = (cupr - 1) / 2 + 0.5
+            Dim span0 As Integer = (ColumnaActual - 1) / 2 + 0.5
             Dim SpanAvB As Integer 'Posición en el arreglo de apoyos
             Dim AvBForm() As String = Split(Av_Beams(4, BeamIndex), ",") 'Areglo dinámico de dimensión 1 que guarda los apoyos de las vigas
             Dim AvBFormTemp() As String = Split(Av_Beams(4, BeamIndex), ",") 'Areglo dinámico de dimensión 1 que guarda los apoyos de las vigas
 
             If MultiSelectionBeams.SeleccionPisoMultiple = True Then
-                ' Only cupr takes this value. span0 has already been computed, and SpanAvB reads
+                ' Only ColumnaActual takes this value. span0 has already been computed, and SpanAvB reads
                 ' the grid's current cell.
-                cupr = MultiSelectionBeams.ParametrosCreacionVigasMultiples(0)
+                ColumnaActual = MultiSelectionBeams.ParametrosCreacionVigasMultiples(0)
             End If
 
             For n = 0 To BeamGeomDG.ColumnCount - 1
@@ -67,7 +67,7 @@ Partial Public Class FormularioPpal
             If sender = "AddSpanRight" Then
                 ' Geometry columns alternate: even indexes are supports and odd indexes are spans,
                 ' so the column count is always odd.
-                If cupr Mod 2 <> 0 Then 'significa que el usuario selecciono una columna con el nombre del piso, si es ParImparpar [0]
+                If ColumnaActual Mod 2 <> 0 Then 'significa que el usuario selecciono una columna con el nombre del piso, si es ParImparpar [0]
                     MsgBox("Seleccione un apoyo primero", MsgBoxStyle.Exclamation)
                     Exit Sub
                 End If
@@ -93,28 +93,28 @@ Partial Public Class FormularioPpal
                 BeamGeomDG.Columns(BeamGeomDG.ColumnCount - 1).SortMode = DataGridViewColumnSortMode.NotSortable 'Se quita el modo de ordenamiento automatico
                 BeamGeomDG.Columns(BeamGeomDG.ColumnCount - 2).SortMode = DataGridViewColumnSortMode.NotSortable 'Se quita el modo de ordenamiento automatico
 
-                ' The selected support stays at cupr, the new span goes to cupr+1 and the new
-                ' support to cupr+2. Everything after that moves right by two.
-                For n = 0 To cupr
+                ' The selected support stays at ColumnaActual, the new span goes to ColumnaActual+1 and the new
+                ' support to ColumnaActual+2. Everything after that moves right by two.
+                For n = 0 To ColumnaActual
                     For m = 0 To BeamGeomDG.RowCount - 1
                         BeamGeomDG.Rows(m).Cells(n).Value = DatosGrillaGeomTemp(n, m)
                     Next
                 Next
 
-                ' Column cupr+2 is not written by this loop, so its rows below row 0 keep whatever
+                ' Column ColumnaActual+2 is not written by this loop, so its rows below row 0 keep whatever
                 ' that column held before the insert.
-                For n = cupr + 3 To BeamGeomDG.ColumnCount - 1
+                For n = ColumnaActual + 3 To BeamGeomDG.ColumnCount - 1
                     For m = 0 To BeamGeomDG.RowCount - 1
                         BeamGeomDG.Rows(m).Cells(n).Value = DatosGrillaGeomTemp(n - 2, m)
                     Next
                 Next
 
                 For m = 0 To BeamGeomDG.RowCount - 1
-                    BeamGeomDG.Rows(m).Cells(cupr + 1).Value = Nothing 'La celda de la grilla se pone vacia
+                    BeamGeomDG.Rows(m).Cells(ColumnaActual + 1).Value = Nothing 'La celda de la grilla se pone vacia
                 Next
 
-                BeamGeomDG.Rows(0).Cells(cupr + 1).Value = 1.0 * IDUnitsConv(0) 'Espacio de pista
-                BeamGeomDG.Rows(0).Cells(cupr + 2).Value = 0.3 * IDUnitsConv(0) 'ancho del vano
+                BeamGeomDG.Rows(0).Cells(ColumnaActual + 1).Value = 1.0 * IDUnitsConv(0) 'Espacio de pista
+                BeamGeomDG.Rows(0).Cells(ColumnaActual + 2).Value = 0.3 * IDUnitsConv(0) 'ancho del vano
 
                 ' The column count is odd, so the loop ends on a support and exits before naming a
                 ' span past the last column.
@@ -177,7 +177,7 @@ Partial Public Class FormularioPpal
                 Next
                 ' +++++++++++++ vvvvvvvvvvv--------------- +++++++++++++++++++++++++++++
             ElseIf sender = "AddSpanLeft" Then 'Se agrega un vano a la izquierda del apoyo actualmente en cuestion
-                If cupr Mod 2 <> 0 Then 'significa que el usuario selecciono una columna con el nombre del piso, si es ParImparpar [0]
+                If ColumnaActual Mod 2 <> 0 Then 'significa que el usuario selecciono una columna con el nombre del piso, si es ParImparpar [0]
                     MsgBox("Seleccione un apoyo primero", MsgBoxStyle.Exclamation)
                     Exit Sub
                 End If
@@ -209,26 +209,26 @@ Partial Public Class FormularioPpal
                 BeamGeomDG.Columns(BeamGeomDG.ColumnCount - 1).SortMode = DataGridViewColumnSortMode.NotSortable 'Se quita el modo de ordenamiento automatico
                 BeamGeomDG.Columns(BeamGeomDG.ColumnCount - 2).SortMode = DataGridViewColumnSortMode.NotSortable 'Se quita el modo de ordenamiento automatico
 
-                ' The new support goes to column cupr and the new span to cupr+1. The selected
-                ' support ends up at cupr+2, so every column from cupr on shifts right by two.
-                For n = 0 To cupr - 1
+                ' The new support goes to column ColumnaActual and the new span to ColumnaActual+1. The selected
+                ' support ends up at ColumnaActual+2, so every column from ColumnaActual on shifts right by two.
+                For n = 0 To ColumnaActual - 1
                     For m = 0 To BeamGeomDG.RowCount - 1
                         BeamGeomDG.Rows(m).Cells(n).Value = DatosGrillaGeomTemp(n, m)
                     Next
                 Next
 
-                For n = cupr + 2 To BeamGeomDG.ColumnCount - 1
+                For n = ColumnaActual + 2 To BeamGeomDG.ColumnCount - 1
                     For m = 0 To BeamGeomDG.RowCount - 1
                         BeamGeomDG.Rows(m).Cells(n).Value = DatosGrillaGeomTemp(n - 2, m)
                     Next
                 Next
 
                 For m = 0 To BeamGeomDG.RowCount - 1
-                    BeamGeomDG.Rows(m).Cells(cupr + 1).Value = Nothing 'La celda de la grilla se pone vacia
+                    BeamGeomDG.Rows(m).Cells(ColumnaActual + 1).Value = Nothing 'La celda de la grilla se pone vacia
                 Next
 
-                BeamGeomDG.Rows(0).Cells(cupr + 1).Value = 1.0 * IDUnitsConv(0) 'Espacio de pista
-                BeamGeomDG.Rows(0).Cells(cupr).Value = 0.3 * IDUnitsConv(0) 'ancho del vano, se coloca en la columna inmediatamente anterior
+                BeamGeomDG.Rows(0).Cells(ColumnaActual + 1).Value = 1.0 * IDUnitsConv(0) 'Espacio de pista
+                BeamGeomDG.Rows(0).Cells(ColumnaActual).Value = 0.3 * IDUnitsConv(0) 'ancho del vano, se coloca en la columna inmediatamente anterior
 
                 For n = 0 To BeamGeomDG.ColumnCount - 1 Step 2 'Se renombran los encabezados de la grilla
                     BeamGeomDG.Columns(n).HeaderText = "Apoyo"
@@ -285,7 +285,7 @@ Partial Public Class FormularioPpal
                 Next
 
             ElseIf sender = "RemoveSpan" Then 'Se elimina el vano y el apoyo a la derecha
-                If cupr Mod 2 = 0 Then 'Significa que el usuario selecciono una columna con a pista es para par [1] o impar[0]
+                If ColumnaActual Mod 2 = 0 Then 'Significa que el usuario selecciono una columna con a pista es para par [1] o impar[0]
                     MsgBox("Seleccione un vano primero", MsgBoxStyle.Exclamation)
                     Exit Sub
                 End If
@@ -296,15 +296,15 @@ Partial Public Class FormularioPpal
                     Exit Sub
                 End If
 
-                ' Both calls remove index cupr. The first drops the span, and the second drops the
+                ' Both calls remove index ColumnaActual. The first drops the span, and the second drops the
                 ' support that slid into its place.
-                BeamGeomDG.Columns.Remove(BeamGeomDG.Columns(cupr)) 'Se elimina la columna actual
-                BeamGeomDG.Columns.Remove(BeamGeomDG.Columns(cupr)) 'Se elimina la columna actual
+                BeamGeomDG.Columns.Remove(BeamGeomDG.Columns(ColumnaActual)) 'Se elimina la columna actual
+                BeamGeomDG.Columns.Remove(BeamGeomDG.Columns(ColumnaActual)) 'Se elimina la columna actual
                 ReDim Preserve AvBForm(UBound(AvBForm) - 1)
 
-                If cupr = BeamGeomDG.ColumnCount Then 'Se seleccionó el último vano para borrar
+                If ColumnaActual = BeamGeomDG.ColumnCount Then 'Se seleccionó el último vano para borrar
                     'no se hace nada
-                ElseIf cupr = 1 Then 'Se seleccionó el primer vano para borrar
+                ElseIf ColumnaActual = 1 Then 'Se seleccionó el primer vano para borrar
                     For n = 1 To UBound(AvBFormTemp)
                         AvBForm(n - 1) = AvBFormTemp(n)
                     Next n
@@ -321,7 +321,7 @@ Partial Public Class FormularioPpal
                 ' Span column 2j+1 gives 5.5*2j = 11j, the first of that span's 11 load columns,
                 ' so column 3 gives 11. Removing at the same index eleven times works because each
                 ' Remove shifts the later columns left.
-                Dim ColumnaCargas As Integer = 5.5 * (cupr - 1)
+                Dim ColumnaCargas As Integer = 5.5 * (ColumnaActual - 1)
                 For n = ColumnaCargas To ColumnaCargas + 10
                     SolicitacionesVigasDG_ENV.Columns.Remove(SolicitacionesVigasDG_ENV.Columns(ColumnaCargas))
                     SolicitacionesVigasDG.Columns.Remove(SolicitacionesVigasDG.Columns(ColumnaCargas))
