@@ -736,10 +736,7 @@ Partial Public Class FormularioPpal
         'Pintar advertencias de longitud
         Try
             If OcultarAdvertenciasToolStripMenuItem.Checked = False Then
-                Dim myAv As String
-                myAv = Av_Beams(6, BeamIndex)
-
-                Dim myAvarray() As String = Split(myAv, ",")
+                Dim myAvarray() As String = Split(Av_Beams(6, BeamIndex), ",")
                 Dim DimavCircleX As Rectangle
                 DimavCircleX.Width = 25
                 DimavCircleX.Height = 14

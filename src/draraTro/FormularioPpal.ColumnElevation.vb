@@ -568,12 +568,11 @@ Partial Public Class FormularioPpal
                 ' unless the bar was shifted by +dSeparacion.
                 If RectBarrasTam > DisenoColumnaPanel.Width / 2 And Not HorOffset(i) = dSeparacion Then IZQDER = -22
 
-                Dim GancH As Single = HorOffset(i)
                 ' The four points are bottom hook end, bottom, top, top hook end. A straight end
                 ' repeats the bar end, so the path always has four points, and points 1 and 2 are
                 ' the bottom and top read further down. Cells(4) takes "0" or "90"; Cells(5) can
                 ' also be "Mecánico".
-                Vrtx(2) = RectBarrasTam + GancH
+                Vrtx(2) = RectBarrasTam + HorOffset(i)
                 Vrtx(3) = RectBarrasPos
                 Vrtx(4) = Vrtx(2)
                 Vrtx(5) = RectBarrasPos - SeparacionRefHori
