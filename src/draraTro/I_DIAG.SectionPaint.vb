@@ -213,27 +213,27 @@ Partial Public Class I_DIAG
             Next
 
             If DrawOnREF_Panel And UBound(Rbar) > 0 Then
-                Dim CMapObj As Object
+                Dim CamposBarra As Object
                 ' Bar paths follow the grid row count. Preserve keeps existing selection flags.
                 ReDim Bar(RDataGrid.RowCount)
                 ReDim Preserve SelectedBars(UBound(Bar))
                 e.Graphics.SmoothingMode = SmoothingMode.AntiAlias
 
                 For i = 1 To UBound(Bar)
-                    CMapObj = Split(Rbar(i), ";")
+                    CamposBarra = Split(Rbar(i), ";")
                     ' Bars under 0.32 after conversion get a fixed minimum size. Otherwise the
                     ' diameter is sqrt(4A / 10000 / pi): an area of 5.07 gives 0.0254 units, drawn
                     ' 20% larger.
-                    If CMapObj(2) / IDUnitsConv(1) < 0.32 Then
+                    If CamposBarra(2) / IDUnitsConv(1) < 0.32 Then
                         Rellipse.Height = 0.008 * Col_Scale * 1.2
                     Else
-                        Rellipse.Height = (4 * CMapObj(2) / IDUnitsConv(1) / 10000 / Math.PI) ^ (1 / 2) * Col_Scale * 1.2
+                        Rellipse.Height = (4 * CamposBarra(2) / IDUnitsConv(1) / 10000 / Math.PI) ^ (1 / 2) * Col_Scale * 1.2
                     End If
                     Rellipse.Width = Rellipse.Height
-                    Rellipse.X = CMapObj(0) * Col_Scale - Rellipse.Width / 2 + MinXf
-                    ' CMapObj(1) now holds the screen Y, not the section Y.
-                    CMapObj(1) = Cpanel.Height - (CMapObj(1) * Col_Scale + MinYf)
-                    Rellipse.Y = CMapObj(1) - Rellipse.Height / 2
+                    Rellipse.X = CamposBarra(0) * Col_Scale - Rellipse.Width / 2 + MinXf
+                    ' CamposBarra(1) now holds the screen Y, not the section Y.
+                    CamposBarra(1) = Cpanel.Height - (CamposBarra(1) * Col_Scale + MinYf)
+                    Rellipse.Y = CamposBarra(1) - Rellipse.Height / 2
                     Bar(i) = New GraphicsPath
                     Bar(i).AddEllipse(Rellipse)
                     e.Graphics.DrawPath(Pens.Black, Bar(i))
@@ -242,24 +242,24 @@ Partial Public Class I_DIAG
                     Else
                         e.Graphics.FillPath(Brushes.Gold, Bar(i))
                     End If
-                    If CDbl(CMapObj(2)) / IDUnitsConv(1) < 0.32 And OcultarTextosDeBarrasInferiores.Checked Then Continue For
-                    If CDbl(CMapObj(2)) / IDUnitsConv(1) < 0.32 And ConvertirBarrasInferioresA2EnEquivalentesEnMMToolStripMenuItem.Checked Then
+                    If CDbl(CamposBarra(2)) / IDUnitsConv(1) < 0.32 And OcultarTextosDeBarrasInferiores.Checked Then Continue For
+                    If CDbl(CamposBarra(2)) / IDUnitsConv(1) < 0.32 And ConvertirBarrasInferioresA2EnEquivalentesEnMMToolStripMenuItem.Checked Then
                         ' Equivalent diameter label: 0.28 gives Round(sqrt(0.3565) * 10, 1) = 6,
                         ' shown as "6M".
-                        CMapObj(2) = Math.Round((4 * CMapObj(2) / IDUnitsConv(1) / Math.PI) ^ (1 / 2) * 10, 1) & "M"
+                        CamposBarra(2) = Math.Round((4 * CamposBarra(2) / IDUnitsConv(1) / Math.PI) ^ (1 / 2) * 10, 1) & "M"
                     Else
                         ' The label becomes the name in column 1 of the first settings row whose
                         ' column 2 is within 2% of the area. With no match, the area itself is
                         ' shown.
                         For k = 0 To My.Forms.Settings.DG.RowCount - 1
-                            If (My.Forms.Settings.DG.Rows(k).Cells(2).Value / (CMapObj(2) / IDUnitsConv(1)) > 0.98) And (My.Forms.Settings.DG.Rows(k).Cells(2).Value / (CMapObj(2) / IDUnitsConv(1)) < 1.02) Then
-                                CMapObj(2) = My.Forms.Settings.DG.Rows(k).Cells(1).Value
+                            If (My.Forms.Settings.DG.Rows(k).Cells(2).Value / (CamposBarra(2) / IDUnitsConv(1)) > 0.98) And (My.Forms.Settings.DG.Rows(k).Cells(2).Value / (CamposBarra(2) / IDUnitsConv(1)) < 1.02) Then
+                                CamposBarra(2) = My.Forms.Settings.DG.Rows(k).Cells(1).Value
                                 Exit For
                             End If
                         Next
                     End If
                     If Not DfontEnable_Disable Then
-                        e.Graphics.DrawString(CMapObj(2), Dfont, Brushes.Black, Rellipse.X + Rellipse.Width, Rellipse.Y + Rellipse.Height * 0.5)
+                        e.Graphics.DrawString(CamposBarra(2), Dfont, Brushes.Black, Rellipse.X + Rellipse.Width, Rellipse.Y + Rellipse.Height * 0.5)
                     End If
                 Next
             End If
