@@ -8,7 +8,7 @@ using System.Security;
 public struct BufferDescriptionUnion
 {
     [FieldOffset(0)]
-    public anl Format;
+    public DxgiFormat Format;
     [FieldOffset(4)]
     public aru Dimension;
     /// <summary>

@@ -8,7 +8,7 @@ using System.Security;
 internal struct BufferUnion
 {
     [FieldOffset(0)]
-    public anl Format;
+    public DxgiFormat Format;
     [FieldOffset(4)]
     public tz Dimension;
     [FieldOffset(8)]

@@ -7,10 +7,10 @@ public struct DescriptionRecord
     public int Height;
     public int MipLevels;
     public int ArraySize;
-    public anl Format;
-    public li Sample;
-    public nf Usage;
-    public amg BindFlags;
-    public he CpuAccessFlags;
-    public adg MiscFlags;
+    public DxgiFormat Format;
+    public SampleDescription Sample;
+    public ResourceUsage Usage;
+    public BindFlags BindFlags;
+    public CpuAccessFlags CpuAccessFlags;
+    public ResourceMiscFlags MiscFlags;
 }

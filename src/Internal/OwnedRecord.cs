@@ -6,6 +6,6 @@ internal struct OwnedRecord
 {
     public int First;
     public int Second;
-    public anl Format;
+    public DxgiFormat Format;
     public tg Detail;
 }

@@ -5,7 +5,7 @@ using System;
 public struct PipelineDescription
 {
     public su State;
-    public li Sample;
+    public SampleDescription Sample;
     public ps Kind;
     public int Count;
     public IntPtr Pointer;

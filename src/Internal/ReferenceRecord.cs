@@ -4,6 +4,6 @@ using System.Security;
 /// </summary>
 internal struct ReferenceRecord
 {
-    public anl Format;
+    public DxgiFormat Format;
     public zw Reference;
 }

@@ -8,7 +8,7 @@ using System.Security;
 internal struct ResourceDataUnion
 {
     [FieldOffset(0)]
-    public anl Format;
+    public DxgiFormat Format;
     [FieldOffset(4)]
     public nh Dimension;
     [FieldOffset(8)]

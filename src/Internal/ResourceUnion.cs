@@ -9,7 +9,7 @@ using System.Security;
 public struct ResourceUnion
 {
     [FieldOffset(0)]
-    public anl Format;
+    public DxgiFormat Format;
     [FieldOffset(4)]
     public nh Dimension;
     /// <summary>

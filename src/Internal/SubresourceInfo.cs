@@ -9,9 +9,9 @@ public struct SubresourceInfo
     public int Height;
     public int Depth;
     public int MipLevels;
-    public anl Format;
-    public nf Usage;
-    public amg BindFlags;
-    public he CpuAccessFlags;
-    public adg MiscFlags;
+    public DxgiFormat Format;
+    public ResourceUsage Usage;
+    public BindFlags BindFlags;
+    public CpuAccessFlags CpuAccessFlags;
+    public ResourceMiscFlags MiscFlags;
 }

@@ -8,7 +8,7 @@ using System.Security;
 internal struct TextureUnion
 {
     [FieldOffset(0)]
-    public anl Format;
+    public DxgiFormat Format;
     [FieldOffset(4)]
     public aru Dimension;
     [FieldOffset(8)]

@@ -4,11 +4,11 @@
 using System;
 
 // Enumerations of the Direct3D 11 descriptions (format, usage, flags, dimensions, blend settings).
-public enum anl { }
-public enum nf { }
-public enum amg { }
-public enum he { }
-public enum adg { }
+public enum DxgiFormat { }
+public enum ResourceUsage { }
+public enum BindFlags { }
+public enum CpuAccessFlags { }
+public enum ResourceMiscFlags { }
 public enum aru { }
 public enum nh { }
 public enum tz { }
@@ -49,7 +49,7 @@ public struct hf { }
 public struct hy { }
 public struct iu { }
 public struct kc { }
-public struct li { }
+public struct SampleDescription { }
 public struct lo { }
 public struct sc { }
 public struct sf { }
