@@ -21,7 +21,7 @@ internal sealed partial class ComObjectHandle : ComObjectBase
 	public IntPtr GetPointer()
 	{
 		IntPtr pointer;
-		nov(out pointer);
+		GetNativePointer(out pointer);
 		return pointer;
 	}
 }

@@ -97,7 +97,7 @@ public abstract class ComObjectBase
 
     protected ComObjectBase(IntPtr handle) { this.handle = handle; }
 
-    protected void nov(out IntPtr pointer) { pointer = handle; }
+    protected void GetNativePointer(out IntPtr pointer) { pointer = handle; }
 }
 
 public interface IInteropInterface { }
