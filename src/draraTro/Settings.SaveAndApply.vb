@@ -3,7 +3,7 @@ Imports System.IO
 ''' <summary>
 ''' Guardar y aplicar la configuración, tabla de barras por defecto, colores, listas de capas,
 ''' estilos, alturas, traslapos y ganchos, y los manejadores de los controles de la configuración.
-''' El archivo que escribe GuardarConfiguracion es el que lee LoadSettings (Settings.2.vb).
+''' El archivo que escribe GuardarConfiguracion es el que lee LoadSettings (Settings.LoadFile.vb).
 ''' </summary>
 Partial Public Class Settings
     Inherits System.Windows.Forms.Form
