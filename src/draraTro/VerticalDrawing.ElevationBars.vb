@@ -119,14 +119,14 @@ Partial Module VerticalDrawing
                     Dim TypMult() = Split(Av_Vertical(10, i), "-")
                     'Para columnas multirelleno, se marcan todos los rellenos que son simétricos, y se repiten en cada muro
                     Dim FillersTyp = Split(Av_Vertical(16, i), "-")
-                    Dim FiresQueRepiten As New ArrayList
+                    Dim RellenosQueRepiten As New ArrayList
                     ' Each "-" group of Av_Vertical(16) is a "," list read in triplets. The third
                     ' value of each triplet is a 1-based filler index, stored 0-based.
                     For K As Integer = 0 To UBound(FillersTyp)
                         Dim aux = Split(FillersTyp(K), ",")
                         For J As Integer = 0 To UBound(aux) Step 3
                             If aux(0) = "" Then Exit For
-                            If Not FiresQueRepiten.Contains(CInt(aux(J + 2)) - 1) Then FiresQueRepiten.Add(CInt(aux(J + 2)) - 1)
+                            If Not RellenosQueRepiten.Contains(CInt(aux(J + 2)) - 1) Then RellenosQueRepiten.Add(CInt(aux(J + 2)) - 1)
                         Next
                     Next
                     'Guarda la cuantía en función del tipo, y lo hace buscando entre todos los muros a dibujar
@@ -135,7 +135,7 @@ Partial Module VerticalDrawing
                         ' non-empty entry overwrites an earlier one, across all walls drawn.
                         Dim aux1 = Split(TypMult(Z), ",")
                         For F As Integer = 0 To UBound(aux1)
-                            If FiresQueRepiten.Contains(F) Then
+                            If RellenosQueRepiten.Contains(F) Then
                                 If aux1(F) <> "" Then
                                     Nmatriz(F) = aux1(F)
                                 End If
@@ -151,19 +151,19 @@ Partial Module VerticalDrawing
             Dim TypMult() = Split(Av_Vertical(10, ColumnIndex), "-")
             'Para columnas multirelleno, se marcan todos los rellenos que son simétricos, y se repiten en cada muro
             Dim FillersTyp = Split(Av_Vertical(16, ColumnIndex), "-")
-            Dim FiresQueRepiten As New ArrayList
+            Dim RellenosQueRepiten As New ArrayList
             For K As Integer = 0 To UBound(FillersTyp)
                 Dim aux = Split(FillersTyp(K), ",")
                 For J As Integer = 0 To UBound(aux) Step 3
                     If aux(0) = "" Then Exit For
-                    If Not FiresQueRepiten.Contains(CInt(aux(J + 2)) - 1) Then FiresQueRepiten.Add(CInt(aux(J + 2)) - 1)
+                    If Not RellenosQueRepiten.Contains(CInt(aux(J + 2)) - 1) Then RellenosQueRepiten.Add(CInt(aux(J + 2)) - 1)
                 Next
             Next
             'Guarda la cuantía en función del tipo, y lo hace buscando entre todos los muros a dibujar
             For Z As Integer = 0 To UBound(TypMult)
                 Dim aux1 = Split(TypMult(Z), ",")
                 For F As Integer = 0 To UBound(aux1)
-                    If FiresQueRepiten.Contains(F) Then
+                    If RellenosQueRepiten.Contains(F) Then
                         If aux1(F) <> "" Then
                             Nmatriz(F) = aux1(F)
                         End If

@@ -5,10 +5,10 @@ Partial Module VerticalDrawing
                       ByVal Xo As Double, ByVal Yo As Double, ByVal Puntos2 As Object)
 
         'dibuja estribos en VMuros
-        Dim rvm As Double
-        If Av_Vertical(1, ColumnIndex) = "" Then rvm = Settings.RecubrimientoTXT.Value Else rvm = Settings.RecubrimientoMurosTXT.Value
+        Dim Recubrimiento As Double
+        If Av_Vertical(1, ColumnIndex) = "" Then Recubrimiento = Settings.RecubrimientoTXT.Value Else Recubrimiento = Settings.RecubrimientoMurosTXT.Value
         Dim pl1(24), b(23), acc As Double
-        acc = Settings.EstriboABarraUD.Value + rvm
+        acc = Settings.EstriboABarraUD.Value + Recubrimiento
 
         Dim MuroW1, MuroL1 As Double
         Dim gbReal As Double 'grosor del gancho de estribo
@@ -27,20 +27,20 @@ Partial Module VerticalDrawing
         b(3) = puntos(1) + acc * Escala + 0.0144 * Escala
 
         b(4) = puntos(0) + acc * Escala
-        b(5) = puntos(1) + rvm * Escala
+        b(5) = puntos(1) + Recubrimiento * Escala
         b(6) = puntos(2) - acc * Escala
-        b(7) = puntos(3) + rvm * Escala
-        b(8) = puntos(2) - rvm * Escala
+        b(7) = puntos(3) + Recubrimiento * Escala
+        b(8) = puntos(2) - Recubrimiento * Escala
         b(9) = puntos(3) + acc * Escala
-        b(10) = puntos(4) - rvm * Escala
+        b(10) = puntos(4) - Recubrimiento * Escala
         b(11) = puntos(5) - acc * Escala
         b(12) = puntos(4) - acc * Escala
-        b(13) = puntos(5) - rvm * Escala
+        b(13) = puntos(5) - Recubrimiento * Escala
         b(14) = puntos(6) + acc * Escala
-        b(15) = puntos(7) - rvm * Escala
-        b(16) = puntos(6) + rvm * Escala
+        b(15) = puntos(7) - Recubrimiento * Escala
+        b(16) = puntos(6) + Recubrimiento * Escala
         b(17) = puntos(7) - acc * Escala
-        b(18) = puntos(0) + rvm * Escala
+        b(18) = puntos(0) + Recubrimiento * Escala
         b(19) = puntos(1) + acc * Escala
         b(20) = puntos(0) + acc * Escala + 0.0147 * Escala
         b(21) = puntos(1) + acc * Escala - 0.0132 * Escala
@@ -129,13 +129,13 @@ Partial Module VerticalDrawing
             Dim tosx As String
             ' The drawn span is divided by the scale factor, minus both covers. For example, 2.0
             ' with factor 5 and cover 0.05 gives 0.3.
-            tosx = Double.Parse(Math.Round(((puntos(2) - puntos(0)) / CDbl(Settings.FactorEscalaSeccionCOLUD.Value) - rvm * 2), 2) * IDUnitsConv(8)).ToString(Settings.Redondeo_RefTB.Text)
+            tosx = Double.Parse(Math.Round(((puntos(2) - puntos(0)) / CDbl(Settings.FactorEscalaSeccionCOLUD.Value) - Recubrimiento * 2), 2) * IDUnitsConv(8)).ToString(Settings.Redondeo_RefTB.Text)
             DxfEntities.AppendText(DXF.Mtext_MidCenter(DXFid, Sdrytextlayer, (b(4) + b(6)) / 2, b(5) - ScdryTextHeight * ColumnsModule.EscalaSeccion / EscalaGeneral * CDbl(Settings.FactorEscalaSeccionCOLUD.Value),
                                                         ScdryTextHeight * ColumnsModule.EscalaSeccion / EscalaGeneral * CDbl(Settings.FactorEscalaSeccionCOLUD.Value), 0, tosx & NotacionUS_Draw, TextStyle)) : DXFid += 1
 
             'ancho izq
             Dim Wmurot As Double = CDbl(tosx) * 2 'es el largo total del muro
-            tosx = Double.Parse(Math.Round(((puntos(5) - puntos(3)) / CDbl(Settings.FactorEscalaSeccionCOLUD.Value) - rvm * 2), 2) * IDUnitsConv(8)).ToString(Settings.Redondeo_RefTB.Text)
+            tosx = Double.Parse(Math.Round(((puntos(5) - puntos(3)) / CDbl(Settings.FactorEscalaSeccionCOLUD.Value) - Recubrimiento * 2), 2) * IDUnitsConv(8)).ToString(Settings.Redondeo_RefTB.Text)
             ' The X offset grows by 0.65 text heights per character, so longer labels sit farther
             ' from the edge.
             DxfEntities.AppendText(DXF.Mtext_MidCenter(DXFid, Sdrytextlayer, b(8) + tosx.Length * 0.65 * ScdryTextHeight * ColumnsModule.EscalaSeccion / EscalaGeneral * CDbl(Settings.FactorEscalaSeccionCOLUD.Value), (b(9) + b(11)) / 2,

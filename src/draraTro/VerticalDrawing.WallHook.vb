@@ -174,12 +174,12 @@ Partial Module VerticalDrawing
             Else
                 By_String = Settings.DG.Rows(Diam).Cells(6).Value
             End If
-            Dim TextoAleloGamma As String
+            Dim TextoGancho As String
             Dim Cantidad_De_Varilla As String = ""
             If Cantidad > 0 Then Cantidad_De_Varilla = Cantidad
-            TextoAleloGamma = Cantidad_De_Varilla & Settings.NotacionDeGanchoTB.Text & NotacionLineasRef & Settings.DG.Rows(Diam).Cells(1).Value & Settings.NotacionLongitudTB.Text & (Longitud * IDUnitsConv(8)) + (2 * ((By_String * IDUnitsConv(8)))) & NotacionUS_Draw
-            If TXTG = "VARIA" Then TextoAleloGamma = Cantidad_De_Varilla & Settings.NotacionDeGanchoTB.Text & NotacionLineasRef & Settings.DG.Rows(Diam).Cells(1).Value & Settings.NotacionLongitudTB.Text & TXTG
-            DxfEntities.AppendText(DXF.Mtext(DXFid, Sdrytextlayer, ptsD_Hook(0) + (Longitud.Length * 0.65 * ScdryTextHeight * EscalaSeccion / EscalaGeneral * Convert.ToDouble(Settings.FactorEscalaSeccionCOLUD.Value)), (ptsD_Hook(1) + ptsD_Hook(11)) / 2, ScdryTextHeight * EscalaSeccion / EscalaGeneral * Convert.ToDouble(Settings.FactorEscalaSeccionCOLUD.Value), 0, TextoAleloGamma, TextStyle))
+            TextoGancho = Cantidad_De_Varilla & Settings.NotacionDeGanchoTB.Text & NotacionLineasRef & Settings.DG.Rows(Diam).Cells(1).Value & Settings.NotacionLongitudTB.Text & (Longitud * IDUnitsConv(8)) + (2 * ((By_String * IDUnitsConv(8)))) & NotacionUS_Draw
+            If TXTG = "VARIA" Then TextoGancho = Cantidad_De_Varilla & Settings.NotacionDeGanchoTB.Text & NotacionLineasRef & Settings.DG.Rows(Diam).Cells(1).Value & Settings.NotacionLongitudTB.Text & TXTG
+            DxfEntities.AppendText(DXF.Mtext(DXFid, Sdrytextlayer, ptsD_Hook(0) + (Longitud.Length * 0.65 * ScdryTextHeight * EscalaSeccion / EscalaGeneral * Convert.ToDouble(Settings.FactorEscalaSeccionCOLUD.Value)), (ptsD_Hook(1) + ptsD_Hook(11)) / 2, ScdryTextHeight * EscalaSeccion / EscalaGeneral * Convert.ToDouble(Settings.FactorEscalaSeccionCOLUD.Value), 0, TextoGancho, TextStyle))
             DXFid += 1
         End If
     End Sub
