@@ -54,8 +54,7 @@ Partial Public Class SolidView
         Dim rRotate As Rotation = New Rotation(theta, Vector3D.AxisZ)
         ' The arrow is rotated about the origin first, then moved to the start point and raised
         ' 0.25 in Z.
-        Dim trans As Transformation = tToCenter * rRotate
-        m.TransformBy(trans)
+        m.TransformBy(tToCenter * rRotate)
 
         ModelObject.Entities.Add(m, Color.Red)
     End Sub

@@ -58,8 +58,7 @@ Partial Public Class SolidView
 
             ElseIf sender.name = "PlanoDeCorteToolStripMenuItem" Then
                 If sender.Checked Then
-                    Dim rojito As Color = Color.Transparent
-                    Model1.ClippingPlane1.Edit(rojito)
+                    Model1.ClippingPlane1.Edit(Color.Transparent)
                     Model1.ClippingPlane1.CappingColor = Color.LightGray
                 Else
                     Model1.ClippingPlane1.Cancel()

@@ -91,8 +91,7 @@ Partial Module VerticalDrawing
                     End If
 
                         If EstribosVerticalNudoSTR <> Nothing Then
-                            Dim EstribosNudoArray_Length As Integer = UBound(EstribosVerticalNudoArray)
-                            For a As Integer = 0 To EstribosNudoArray_Length Step 6
+                            For a As Integer = 0 To UBound(EstribosVerticalNudoArray) Step 6
 
                                 ' Multiplying by 1 turns each text field into a number, so the two
                                 ' elevations are added rather than joined as text.
@@ -112,8 +111,7 @@ Partial Module VerticalDrawing
                             Next
 
                             If n = 0 Then
-                                Dim EstribosNudoArray_Length2 As Integer = UBound(EstribosVerticalNudoArray)
-                                For b As Integer = 0 To EstribosNudoArray_Length2 Step 6
+                                For b As Integer = 0 To UBound(EstribosVerticalNudoArray) Step 6
                                     If 0 < (EstribosVerticalNudoArray(b + 4) * 1 + EstribosVerticalNudoArray(b + 5) * 1) / 2 And CoordenadasDeEntrePisos(n, 0) > (EstribosVerticalNudoArray(b + 4) * 1 + EstribosVerticalNudoArray(b + 5) * 1) / 2 Then
                                         TextVerti_PReinf(n, 0) &= VerticalString_Stirrup(EstribosVerticalNudoArray(b), EstribosVerticalNudoArray(b + 2), EstribosVerticalNudoArray(b + 1), EstribosVerticalNudoArray(b + 3), True) + " (" & Convert.ToChar(i + 65) + ")\P"
                                         TextVerti_PReinf(n, 1) = (EstribosVerticalNudoArray(b + 4) * 1 + EstribosVerticalNudoArray(b + 5) * 1) / 2 + CDbl(Settings.BordeinferiorAlRefuerzoUD.Value)
