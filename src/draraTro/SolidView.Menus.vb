@@ -303,7 +303,7 @@ Partial Public Class SolidView
 
         End Try
     End Sub
-    Private Sub ToolStripButton1_Click(sender As Object, e As EventArgs) Handles Exportar.Click
+    Private Sub Exportar_Click(sender As Object, e As EventArgs) Handles Exportar.Click
         Dim saveFileDialog1 As SaveFileDialog = New System.Windows.Forms.SaveFileDialog
         saveFileDialog1.Filter = "CAD drawings (*.dwg)|*.dwg|Drawing Exchange Format (*.dxf)|*.dxf|3D PDF (*.pdf)|*.pdf"
         saveFileDialog1.AddExtension = True
