@@ -184,9 +184,9 @@ Public Class CloudMerge
             ReDim CheckBoxes2(0)
             ReDim CheckBoxes3(0)
             Dim i2 = 0
-            Dim CrashOptions As New System.Collections.ArrayList
-            For CODH2 = 0 To UBound(Av_Vertical, 2)
-                If Av_Vertical(3, CODH2) <> "" Then
+            Dim NivelesDistintos As New System.Collections.ArrayList
+            For Indice = 0 To UBound(Av_Vertical, 2)
+                If Av_Vertical(3, Indice) <> "" Then
                     ReDim Preserve CheckBoxes2(i2)
                     CheckBoxes2(i2) = New CheckBox
                     CheckBoxes2(i2).Checked = False
@@ -196,17 +196,17 @@ Public Class CloudMerge
                         CheckBoxes2(i2).CheckState = CheckState.Checked
                     End If
 
-                    If Av_Vertical(1, CODH2) <> "" Then
-                        CheckBoxes2(i2).Text = Av_Vertical(3, CODH2) & "//" & Av_Vertical(1, CODH2)
+                    If Av_Vertical(1, Indice) <> "" Then
+                        CheckBoxes2(i2).Text = Av_Vertical(3, Indice) & "//" & Av_Vertical(1, Indice)
 
                     Else
-                        CheckBoxes2(i2).Text = Av_Vertical(3, CODH2)
+                        CheckBoxes2(i2).Text = Av_Vertical(3, Indice)
 
                     End If
 
                     ' The position follows the source index, so rows skipped for an empty column 3
                     ' leave a gap in the list.
-                    CheckBoxes2(i2).Location = New Point(3, 21 * CODH2)
+                    CheckBoxes2(i2).Location = New Point(3, 21 * Indice)
                     CheckBoxes2(i2).Width = 210
                     Panel2.Controls.Add(CheckBoxes2(i2))
                     AddHandler CheckBoxes2(i2).Click, AddressOf SeleccionarMuros2
@@ -217,8 +217,8 @@ Public Class CloudMerge
             Next
             i2 = 0
 
-            For CODH2 = 0 To UBound(Av_Temp_Vertical, 2)
-                If Av_Temp_Vertical(3, CODH2) <> "" Then
+            For Indice = 0 To UBound(Av_Temp_Vertical, 2)
+                If Av_Temp_Vertical(3, Indice) <> "" Then
                     ReDim Preserve CheckBoxes(i2)
                     CheckBoxes(i2) = New CheckBox
                     CheckBoxes(i2).Checked = True
@@ -227,13 +227,13 @@ Public Class CloudMerge
                         CheckBoxes(i2).Checked = True
                         CheckBoxes(i2).CheckState = CheckState.Checked
                     End If
-                    If Av_Temp_Vertical(1, CODH2) <> "" Then
-                        CheckBoxes(i2).Text = Av_Temp_Vertical(3, CODH2) & "//" & Av_Temp_Vertical(1, CODH2)
+                    If Av_Temp_Vertical(1, Indice) <> "" Then
+                        CheckBoxes(i2).Text = Av_Temp_Vertical(3, Indice) & "//" & Av_Temp_Vertical(1, Indice)
                     Else
-                        CheckBoxes(i2).Text = Av_Temp_Vertical(3, CODH2)
+                        CheckBoxes(i2).Text = Av_Temp_Vertical(3, Indice)
                     End If
 
-                    CheckBoxes(i2).Location = New Point(3, 21 * CODH2)
+                    CheckBoxes(i2).Location = New Point(3, 21 * Indice)
                     CheckBoxes(i2).Width = 210
                     Panel1.Controls.Add(CheckBoxes(i2))
                     AddHandler CheckBoxes(i2).Click, AddressOf SeleccionarMuros
@@ -243,16 +243,16 @@ Public Class CloudMerge
 
             Next
             i2 = 0
-            CrashOptions.Clear()
+            NivelesDistintos.Clear()
             ' Beams get one box per distinct value of column 3, not one per beam.
-            For CODH2 = 0 To UBound(Av_Beams, 2)
-                If Av_Beams(3, CODH2) <> "" Then
-                    If CrashOptions.Contains(Av_Beams(3, CODH2)) = False Then
-                        CrashOptions.Add(Av_Beams(3, CODH2))
+            For Indice = 0 To UBound(Av_Beams, 2)
+                If Av_Beams(3, Indice) <> "" Then
+                    If NivelesDistintos.Contains(Av_Beams(3, Indice)) = False Then
+                        NivelesDistintos.Add(Av_Beams(3, Indice))
                     End If
                 End If
             Next
-            For CODH2 = 0 To CrashOptions.Count - 1
+            For Indice = 0 To NivelesDistintos.Count - 1
                 ReDim Preserve CheckBoxes3(i2)
                 CheckBoxes3(i2) = New CheckBox
                 CheckBoxes3(i2).Checked = False
@@ -261,7 +261,7 @@ Public Class CloudMerge
                     CheckBoxes3(i2).Checked = True
                     CheckBoxes3(i2).CheckState = CheckState.Checked
                 End If
-                CheckBoxes3(i2).Text = "Elementos nivel " & CrashOptions(CODH2)
+                CheckBoxes3(i2).Text = "Elementos nivel " & NivelesDistintos(Indice)
                 CheckBoxes3(i2).Location = New Point(3, 21 * i2)
                 CheckBoxes3(i2).Width = 210
                 Panel3.Controls.Add(CheckBoxes3(i2))
@@ -269,15 +269,15 @@ Public Class CloudMerge
 
             Next
             i2 = 0
-            CrashOptions.Clear()
-            For CODH2 = 0 To UBound(Av_Temp_Beam, 2)
-                If Av_Temp_Beam(3, CODH2) <> "" Then
-                    If CrashOptions.Contains(Av_Temp_Beam(3, CODH2)) = False Then
-                        CrashOptions.Add(Av_Temp_Beam(3, CODH2))
+            NivelesDistintos.Clear()
+            For Indice = 0 To UBound(Av_Temp_Beam, 2)
+                If Av_Temp_Beam(3, Indice) <> "" Then
+                    If NivelesDistintos.Contains(Av_Temp_Beam(3, Indice)) = False Then
+                        NivelesDistintos.Add(Av_Temp_Beam(3, Indice))
                     End If
                 End If
             Next
-            For CODH2 = 0 To CrashOptions.Count - 1
+            For Indice = 0 To NivelesDistintos.Count - 1
                 ReDim Preserve CheckBoxes4(i2)
                 CheckBoxes4(i2) = New CheckBox
                 CheckBoxes4(i2).Checked = True
@@ -286,7 +286,7 @@ Public Class CloudMerge
                     CheckBoxes4(i2).Checked = True
                     CheckBoxes4(i2).CheckState = CheckState.Checked
                 End If
-                CheckBoxes4(i2).Text = "Elementos nivel " & CrashOptions(CODH2)
+                CheckBoxes4(i2).Text = "Elementos nivel " & NivelesDistintos(Indice)
                 CheckBoxes4(i2).Location = New Point(3, 21 * i2)
                 CheckBoxes4(i2).Width = 210
                 Panel4.Controls.Add(CheckBoxes4(i2))
