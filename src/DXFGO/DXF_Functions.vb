@@ -570,9 +570,9 @@ Public Class DXF_Functions
     Public Function DimensionBlock(ByVal identifier As Double, ByVal BlockID As Double, ByVal p1() As Double, ByVal p2() As Double, ByVal ptext() As Double, ByVal H_orientation As Boolean, ByVal TextVal As String, ByVal TextHeight As Double, ByVal Mirror As Boolean)
         ' Mirror flips the sign of the 0.15 offset added to the extension lines, moving them to
         ' the other side of the measured points.
-        Dim MirrowD As Integer = 1
+        Dim MirrorSign As Integer = 1
         If Mirror = True Then
-            MirrowD = -1
+            MirrorSign = -1
         End If
 
         DimBlock = "  0" & vbCrLf & "BLOCK" & vbCrLf & _
@@ -595,8 +595,8 @@ Public Class DXF_Functions
             ' (0, 0), p2 = (0, 4) and ptext X = -1 put the text at (-1, 2). The dimension line
             ' halves run from Y 0 to 1.825 and from Y 4 to 2.175, leaving a 0.35 gap for the text.
             ptext(1) = (p2(1) + p1(1)) / 2.0
-            DimBlock = DimBlock & DimensionLine(identifier + 1, p1(0) + 0.15 * MirrowD, p1(1), ptext(0) + 0.15 * MirrowD, p1(1))
-            DimBlock = DimBlock & DimensionLine(identifier + 2, p2(0) + 0.15 * MirrowD, p2(1), ptext(0) + 0.15 * MirrowD, p2(1))
+            DimBlock = DimBlock & DimensionLine(identifier + 1, p1(0) + 0.15 * MirrorSign, p1(1), ptext(0) + 0.15 * MirrorSign, p1(1))
+            DimBlock = DimBlock & DimensionLine(identifier + 2, p2(0) + 0.15 * MirrorSign, p2(1), ptext(0) + 0.15 * MirrorSign, p2(1))
             DimBlock = DimBlock & DimensionLine(identifier + 3, ptext(0), p1(1), ptext(0), (p2(1) + p1(1)) / 2.0 - 0.175)
             DimBlock = DimBlock & DimensionLine(identifier + 4, ptext(0), p2(1), ptext(0), (p2(1) + p1(1)) / 2.0 + 0.175)
             DimBlock = DimBlock & DimensionDot(identifier + 5, ptext(0), p1(1), 0.08, 270.0)
@@ -610,8 +610,8 @@ Public Class DXF_Functions
             ' = (0, 0), p2 = (5, 0) and ptext Y = 1 put the text at (2.5, 1). The halves run from
             ' X 0 to 2.25 and from X 5 to 2.75, a 0.5 gap.
             ptext(0) = (p2(0) + p1(0)) / 2.0
-            DimBlock = DimBlock & DimensionLine(identifier + 1, p1(0), p1(1) + 0.15 * MirrowD, p1(0), ptext(1) + 0.15 * MirrowD)
-            DimBlock = DimBlock & DimensionLine(identifier + 2, p2(0), p2(1) + 0.15 * MirrowD, p2(0), ptext(1) + 0.15 * MirrowD)
+            DimBlock = DimBlock & DimensionLine(identifier + 1, p1(0), p1(1) + 0.15 * MirrorSign, p1(0), ptext(1) + 0.15 * MirrorSign)
+            DimBlock = DimBlock & DimensionLine(identifier + 2, p2(0), p2(1) + 0.15 * MirrorSign, p2(0), ptext(1) + 0.15 * MirrorSign)
             DimBlock = DimBlock & DimensionLine(identifier + 3, p1(0), ptext(1), (p1(0) + p2(0)) / 2.0 - 0.25, ptext(1))
             DimBlock = DimBlock & DimensionLine(identifier + 4, p2(0), ptext(1), (p1(0) + p2(0)) / 2.0 + 0.25, ptext(1))
             DimBlock = DimBlock & DimensionDot(identifier + 5, p1(0), ptext(1), 0.08, 0.0)
