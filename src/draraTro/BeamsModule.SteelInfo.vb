@@ -60,12 +60,12 @@ Partial Module BeamsModule
 
                         ' Diameter from area: sqrt(4A/pi), rounded to 2 decimals, then divided by
                         ' 100. For example, A = 1.27 gives 1.27 and then 0.0127.
-                        Dim ATbars As Double = Math.Round((4 * Settings.DG.Rows(FormularioPpal.RefuerzoColocadoDG.Rows(ReinfIdx).Cells(1).Value).Cells(2).Value / Math.PI) ^ (1 / 2), 2) / 100
+                        Dim BarDiameter As Double = Math.Round((4 * Settings.DG.Rows(FormularioPpal.RefuerzoColocadoDG.Rows(ReinfIdx).Cells(1).Value).Cells(2).Value / Math.PI) ^ (1 / 2), 2) / 100
                         Beam_SteelInfo(16) = Settings.DG.Rows(FormularioPpal.RefuerzoColocadoDG.Rows(ReinfIdx).Cells(1).Value).Cells(2).Value * FormularioPpal.RefuerzoColocadoDG.Rows(ReinfIdx).Cells(0).Value + Beam_SteelInfo(16) 'Suma el área de estribos para toda la sección independientemente de si es o no acero de refuerzo
                         ' Area-weighted moment of cover + SysVar(12) + half diameter + (layer - 1)
                         ' * SysVar(13). It is divided by the area sum in index 16 further down to
                         ' give the centroid.
-                        Beam_SteelInfo(2) = (Settings.RecubrimientoVigasTXT.Text + ColumnsModule.SysVar(12) + ATbars / 2 + (FormularioPpal.RefuerzoColocadoDG.Rows(ReinfIdx).Cells(8).Value - 1) * ColumnsModule.SysVar(13)) * Settings.DG.Rows(FormularioPpal.RefuerzoColocadoDG.Rows(ReinfIdx).Cells(1).Value).Cells(2).Value * FormularioPpal.RefuerzoColocadoDG.Rows(ReinfIdx).Cells(0).Value + Beam_SteelInfo(2) 'Suma la distancia al centroide de las barras de refuerzo
+                        Beam_SteelInfo(2) = (Settings.RecubrimientoVigasTXT.Text + ColumnsModule.SysVar(12) + BarDiameter / 2 + (FormularioPpal.RefuerzoColocadoDG.Rows(ReinfIdx).Cells(8).Value - 1) * ColumnsModule.SysVar(13)) * Settings.DG.Rows(FormularioPpal.RefuerzoColocadoDG.Rows(ReinfIdx).Cells(1).Value).Cells(2).Value * FormularioPpal.RefuerzoColocadoDG.Rows(ReinfIdx).Cells(0).Value + Beam_SteelInfo(2) 'Suma la distancia al centroide de las barras de refuerzo
                     End If
                 ElseIf FormularioPpal.RefuerzoColocadoDG.Rows(ReinfIdx).Cells(6).Value = "Superior" And FormularioPpal.RefuerzoColocadoDG.Rows(ReinfIdx).Cells(9).Value <> 1 Then 'Bloque para medir refuerzo longitudinal superior
                     If X >= FormularioPpal.RefuerzoColocadoDG.Rows(ReinfIdx).Cells(3).Value / IDUnitsConv(0) And X <= FormularioPpal.RefuerzoColocadoDG.Rows(ReinfIdx).Cells(3).Value / IDUnitsConv(0) + FormularioPpal.RefuerzoColocadoDG.Rows(ReinfIdx).Cells(2).Value / IDUnitsConv(8) - Dist1Stl - Dist2Stl Then
@@ -81,9 +81,9 @@ Partial Module BeamsModule
                             Beam_SteelInfo(7) = FormularioPpal.RefuerzoColocadoDG.Rows(ReinfIdx).Cells(1).Value
                         End If
 
-                        Dim ATbars As Double = Math.Round((4 * Settings.DG.Rows(FormularioPpal.RefuerzoColocadoDG.Rows(ReinfIdx).Cells(1).Value).Cells(2).Value / Math.PI) ^ (1 / 2), 2) / 100
+                        Dim BarDiameter As Double = Math.Round((4 * Settings.DG.Rows(FormularioPpal.RefuerzoColocadoDG.Rows(ReinfIdx).Cells(1).Value).Cells(2).Value / Math.PI) ^ (1 / 2), 2) / 100
                         Beam_SteelInfo(17) = Settings.DG.Rows(FormularioPpal.RefuerzoColocadoDG.Rows(ReinfIdx).Cells(1).Value).Cells(2).Value * FormularioPpal.RefuerzoColocadoDG.Rows(ReinfIdx).Cells(0).Value + Beam_SteelInfo(17) 'Suma el área de estribos para toda la sección independientemente de si es o no acero de refuerzo
-                        Beam_SteelInfo(5) = (Settings.RecubrimientoVigasTXT.Text + ColumnsModule.SysVar(12) + ATbars / 2 + (FormularioPpal.RefuerzoColocadoDG.Rows(ReinfIdx).Cells(8).Value - 1) * ColumnsModule.SysVar(13)) * Settings.DG.Rows(FormularioPpal.RefuerzoColocadoDG.Rows(ReinfIdx).Cells(1).Value).Cells(2).Value * FormularioPpal.RefuerzoColocadoDG.Rows(ReinfIdx).Cells(0).Value + Beam_SteelInfo(5) 'Suma la distancia al centroide de las barras de refuerzo
+                        Beam_SteelInfo(5) = (Settings.RecubrimientoVigasTXT.Text + ColumnsModule.SysVar(12) + BarDiameter / 2 + (FormularioPpal.RefuerzoColocadoDG.Rows(ReinfIdx).Cells(8).Value - 1) * ColumnsModule.SysVar(13)) * Settings.DG.Rows(FormularioPpal.RefuerzoColocadoDG.Rows(ReinfIdx).Cells(1).Value).Cells(2).Value * FormularioPpal.RefuerzoColocadoDG.Rows(ReinfIdx).Cells(0).Value + Beam_SteelInfo(5) 'Suma la distancia al centroide de las barras de refuerzo
                     End If
                 End If
             Next
