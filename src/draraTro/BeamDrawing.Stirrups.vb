@@ -98,28 +98,28 @@ Partial Module BeamDrawing
             ep1(0) = StirrupEndX + StirrupOffsetX
             ep2(0) = (ep(0) + ep1(0)) / 2
 
-            Dim ilargo As Double = FormularioPpal.EstribosVigasDG.Rows(i).Cells(0).Value
+            Dim CantidadEstribos As Double = FormularioPpal.EstribosVigasDG.Rows(i).Cells(0).Value
             'Showing the information of each Stirrup
-            Dim StirrupLarge As String = Settings.NotacionDeEstriboTB.Text & NotacionGTB & Settings.DG.Rows(FormularioPpal.EstribosVigasDG.Rows(i).Cells(1).Value).Cells(1).Value
+            Dim StirrupNotation As String = Settings.NotacionDeEstriboTB.Text & NotacionGTB & Settings.DG.Rows(FormularioPpal.EstribosVigasDG.Rows(i).Cells(1).Value).Cells(1).Value
             ' A value of 1 in cell 3 replaces the stirrup notation with the hook notation. Above
             ' 2, the hook bar from cell 4 is appended when hooks are enabled.
-            If FormularioPpal.EstribosVigasDG.Rows(i).Cells(3).Value = 1 Then StirrupLarge = Settings.NotacionDeGanchoTB.Text & NotacionGTB & Settings.DG.Rows(FormularioPpal.EstribosVigasDG.Rows(i).Cells(1).Value).Cells(1).Value
-            If FormularioPpal.EstribosVigasDG.Rows(i).Cells(3).Value > 2 Then If Settings.GanchosEnEstribosCB.Checked = True Then StirrupLarge += Settings.SeparadorEstriboGanchoTB.Text & Settings.NotacionDeGanchoTB.Text & NotacionGTB & Settings.DG.Rows(FormularioPpal.EstribosVigasDG.Rows(i).Cells(4).Value).Cells(1).Value
+            If FormularioPpal.EstribosVigasDG.Rows(i).Cells(3).Value = 1 Then StirrupNotation = Settings.NotacionDeGanchoTB.Text & NotacionGTB & Settings.DG.Rows(FormularioPpal.EstribosVigasDG.Rows(i).Cells(1).Value).Cells(1).Value
+            If FormularioPpal.EstribosVigasDG.Rows(i).Cells(3).Value > 2 Then If Settings.GanchosEnEstribosCB.Checked = True Then StirrupNotation += Settings.SeparadorEstriboGanchoTB.Text & Settings.NotacionDeGanchoTB.Text & NotacionGTB & Settings.DG.Rows(FormularioPpal.EstribosVigasDG.Rows(i).Cells(4).Value).Cells(1).Value
             ' Without diameters only the notation letters remain, and the hook letter is still
             ' appended above 2.
             If Settings.DiametroEstriboCB.Checked = False Then
-                StirrupLarge = Settings.NotacionDeEstriboTB.Text
-                If FormularioPpal.EstribosVigasDG.Rows(i).Cells(3).Value > 2 Then If Settings.GanchosEnEstribosCB.Checked = True Then StirrupLarge += Settings.NotacionDeGanchoTB.Text
+                StirrupNotation = Settings.NotacionDeEstriboTB.Text
+                If FormularioPpal.EstribosVigasDG.Rows(i).Cells(3).Value > 2 Then If Settings.GanchosEnEstribosCB.Checked = True Then StirrupNotation += Settings.NotacionDeGanchoTB.Text
             End If
 
             ' "\P" is the MText paragraph break. Once cleared it stays empty for all later rows.
             If Settings.EstriboUnNivelCB.Checked Then SeparadorParrafo = ""
-            Dim RedondeoLargoEstribo As String
-            RedondeoLargoEstribo = Double.Parse(Math.Round(CDbl(FormularioPpal.EstribosVigasDG.Rows(i).Cells(2).Value), 3)).ToString(Settings.Redondeo_EstriboTB.Text)
+            Dim RedondeoSeparacionEstribo As String
+            RedondeoSeparacionEstribo = Double.Parse(Math.Round(CDbl(FormularioPpal.EstribosVigasDG.Rows(i).Cells(2).Value), 3)).ToString(Settings.Redondeo_EstriboTB.Text)
             ' Drops a single trailing zero when the format has three decimals, so "0.150" becomes
             ' "0.15" and "0.100" becomes "0.10".
-            If InStr(RedondeoLargoEstribo, ".") > 0 And RedondeoLargoEstribo.Last = "0" And InStr(Settings.Redondeo_EstriboTB.Text, "000") > 0 Then RedondeoLargoEstribo = RedondeoLargoEstribo.Remove(RedondeoLargoEstribo.Length - 1)
-            Dim StirrupDimText As String = ilargo & StirrupLarge & StirrupsText_AddText & SeparadorParrafo & SeparadorEn & RedondeoLargoEstribo & NotacionUS_Draw
+            If InStr(RedondeoSeparacionEstribo, ".") > 0 And RedondeoSeparacionEstribo.Last = "0" And InStr(Settings.Redondeo_EstriboTB.Text, "000") > 0 Then RedondeoSeparacionEstribo = RedondeoSeparacionEstribo.Remove(RedondeoSeparacionEstribo.Length - 1)
+            Dim StirrupDimText As String = CantidadEstribos & StirrupNotation & StirrupsText_AddText & SeparadorParrafo & SeparadorEn & RedondeoSeparacionEstribo & NotacionUS_Draw
             'Dimension DXF text and block record
             DxfHT.AppendText(DXF.DimensionBlockRecord(DXFid, DXFBlockId))
             ' The block record, the block and the dimension all use the same DXFBlockId, so it
