@@ -11,9 +11,9 @@ Partial Module BeamDrawing
 
     Public Sub DrawBeamBoxAndSupports(ByVal Sx As Double, ByVal Sy As Double)
 
-        ' SupportForce starts with one unused slot at index 0. Entry k (from 1) holds the summed
+        ' StirrupCounts starts with one unused slot at index 0. Entry k (from 1) holds the summed
         ' quantity for the k-th key in BeamSectionsArranged, so both lists must grow together.
-        Dim FilletXY(16), SupportForce(0), SBoxtextheight As Double, LugF, Lug2 As Double
+        Dim FilletXY(16), StirrupCounts(0), SectionScale As Double, LugF, Lug2 As Double
 
         Dim LugC(15) As Double
 
@@ -120,13 +120,13 @@ Partial Module BeamDrawing
 
                         End If
 
-                        ReDim Preserve SupportForce(UBound(SupportForce) + 1)
+                        ReDim Preserve StirrupCounts(UBound(StirrupCounts) + 1)
 
-                        SupportForce(UBound(SupportForce)) = draraTro.FormularioPpal.EstribosVigasDG.Rows(i).Cells(0).Value
+                        StirrupCounts(UBound(StirrupCounts)) = draraTro.FormularioPpal.EstribosVigasDG.Rows(i).Cells(0).Value
 
                     Else
 
-                        ' m starts at 1 so it points at the SupportForce slot that matches the
+                        ' m starts at 1 so it points at the StirrupCounts slot that matches the
                         ' key's position in BeamSectionsArranged.
                         Dim m As Integer = 1
 
@@ -134,7 +134,7 @@ Partial Module BeamDrawing
 
                             If StirrupReference = ArrangedSection Then
 
-                                SupportForce(m) += draraTro.FormularioPpal.EstribosVigasDG.Rows(i).Cells(0).Value
+                                StirrupCounts(m) += draraTro.FormularioPpal.EstribosVigasDG.Rows(i).Cells(0).Value
 
                                 Exit For
 
@@ -815,7 +815,7 @@ Partial Module BeamDrawing
 
         Dim StirrupLenght, StirrupLenghttotal, HookLenghttotal As Double
 
-        Dim Longstringlablestir As Double
+        Dim StirrupLabelX As Double
 
         ' Fixed arc values for the stirrup outline. The others stay 0.
         BarHookENDSTIRRUP(3) = 0.7
@@ -917,20 +917,20 @@ Partial Module BeamDrawing
 
                     If CDbl(BeamSectionSuppW(2)) = 2 Then
 
-                        Longstringlablestir = (StarStirrupC + CoordToSectionRebar * draraTro.Settings.EscalaSeccionesVigaUD.Value / 2 - (draraTro.Settings.RecubrimientoVigasTXT.Value * draraTro.Settings.EscalaSeccionesVigaUD.Value / 2))
+                        StirrupLabelX = (StarStirrupC + CoordToSectionRebar * draraTro.Settings.EscalaSeccionesVigaUD.Value / 2 - (draraTro.Settings.RecubrimientoVigasTXT.Value * draraTro.Settings.EscalaSeccionesVigaUD.Value / 2))
 
                     ElseIf CDbl(BeamSectionSuppW(2)) > 2 Then
 
-                        Longstringlablestir = (StarStirrupC + CoordToSectionRebar * draraTro.Settings.EscalaSeccionesVigaUD.Value / 2 + 0.3 - (draraTro.Settings.RecubrimientoVigasTXT.Value * draraTro.Settings.EscalaSeccionesVigaUD.Value / 2))
+                        StirrupLabelX = (StarStirrupC + CoordToSectionRebar * draraTro.Settings.EscalaSeccionesVigaUD.Value / 2 + 0.3 - (draraTro.Settings.RecubrimientoVigasTXT.Value * draraTro.Settings.EscalaSeccionesVigaUD.Value / 2))
 
                         ' Hook quantity is the stirrup quantity times (count − 2). Four legs and
                         ' 10 stirrups give 20.
-                        HookAndInstruction = "\P" & SupportForce(IndexBarHookENDSTIRRUP) * (CDbl(BeamSectionSuppW(2)) - 2) & RebarNotationHook & HookInstruction & draraTro.Settings.NotacionLongitudTB.Text & StirrupLenghttotal & VerticalDrawing.NotacionUS_Draw
+                        HookAndInstruction = "\P" & StirrupCounts(IndexBarHookENDSTIRRUP) * (CDbl(BeamSectionSuppW(2)) - 2) & RebarNotationHook & HookInstruction & draraTro.Settings.NotacionLongitudTB.Text & StirrupLenghttotal & VerticalDrawing.NotacionUS_Draw
 
                     End If
 
                     ' Text width equals the drawn section width.
-                    DxfEntities.AppendText(DXF.Mtext_MidTop(DXFid, Sdrytextlayer, Longstringlablestir, FinalStirrupB, ScdryTextHeight, CoordToSectionRebar * draraTro.Settings.EscalaSeccionesVigaUD.Value, SupportForce(IndexBarHookENDSTIRRUP) & StirrupNotation & HookInstruction & draraTro.Settings.NotacionLongitudTB.Text & StirrupLenght & VerticalDrawing.NotacionUS_Draw & HookAndInstruction, TextStyle))
+                    DxfEntities.AppendText(DXF.Mtext_MidTop(DXFid, Sdrytextlayer, StirrupLabelX, FinalStirrupB, ScdryTextHeight, CoordToSectionRebar * draraTro.Settings.EscalaSeccionesVigaUD.Value, StirrupCounts(IndexBarHookENDSTIRRUP) & StirrupNotation & HookInstruction & draraTro.Settings.NotacionLongitudTB.Text & StirrupLenght & VerticalDrawing.NotacionUS_Draw & HookAndInstruction, TextStyle))
                     DXFid = DXFid + 1
 
                     If CDbl(BeamSectionSuppW(2)) = 2 Then
@@ -1030,11 +1030,11 @@ Partial Module BeamDrawing
                     ' Drops the bar notation from the label when diameter display is off.
                     If Not draraTro.Settings.DiametroEstriboCB.Checked Then RebarNotationHook = ""
 
-                    HookAndInstruction = SupportForce(IndexBarHookENDSTIRRUP) & RebarNotationHook & HookInstruction & draraTro.Settings.NotacionLongitudTB.Text & HookLenghttotal
+                    HookAndInstruction = StirrupCounts(IndexBarHookENDSTIRRUP) & RebarNotationHook & HookInstruction & draraTro.Settings.NotacionLongitudTB.Text & HookLenghttotal
 
-                    Longstringlablestir = StarStirrupC + CoordToSectionRebar * draraTro.Settings.EscalaSeccionesVigaUD.Value / 2 - 0.4
+                    StirrupLabelX = StarStirrupC + CoordToSectionRebar * draraTro.Settings.EscalaSeccionesVigaUD.Value / 2 - 0.4
 
-                    DxfEntities.AppendText(DXF.Text(DXFid, Sdrytextlayer, Longstringlablestir, FinalStirrupB - 0.35, ScdryTextHeight, HookAndInstruction, 0, TextStyle))
+                    DxfEntities.AppendText(DXF.Text(DXFid, Sdrytextlayer, StirrupLabelX, FinalStirrupB - 0.35, ScdryTextHeight, HookAndInstruction, 0, TextStyle))
 
                     DXFid = DXFid + 1
 
@@ -1042,7 +1042,7 @@ Partial Module BeamDrawing
 
                 End If
                 ' Advances on every key, including hook-only ones, so it stays aligned with
-                ' SupportForce, which was filled in the same order.
+                ' StirrupCounts, which was filled in the same order.
                 IndexBarHookENDSTIRRUP = IndexBarHookENDSTIRRUP + 1
 
             Next
@@ -1146,58 +1146,58 @@ Partial Module BeamDrawing
 
             DXFid = DXFid + 1
 
-            Dim SectEscale(7), ScrBoxDim(11) As Double
+            Dim SectionOutline(7), HookPolyline(11) As Double
 
             ' Scale used for every part of this cross-section. When the scaled height passes the
             ' box height it becomes box × 0.8 / height. Box 3, scale 10, height 0.5 give
             ' 4.8 and a drawn height of 2.4.
             If ReferenceToSectionRebar * draraTro.Settings.EscalaSeccionesVigaUD.Value > draraTro.Settings.AlturaCajaViga.Value Then
 
-                SBoxtextheight = draraTro.Settings.AlturaCajaViga.Value * 0.8 / ReferenceToSectionRebar
+                SectionScale = draraTro.Settings.AlturaCajaViga.Value * 0.8 / ReferenceToSectionRebar
 
             Else
 
-                SBoxtextheight = draraTro.Settings.EscalaSeccionesVigaUD.Value
+                SectionScale = draraTro.Settings.EscalaSeccionesVigaUD.Value
 
             End If
 
-            FinalStirrupB = Sy + (draraTro.Settings.AlturaCajaViga.Value - ReferenceToSectionRebar * SBoxtextheight) / 2
+            FinalStirrupB = Sy + (draraTro.Settings.AlturaCajaViga.Value - ReferenceToSectionRebar * SectionScale) / 2
 
-            SectEscale(0) = StarStirrupC
+            SectionOutline(0) = StarStirrupC
 
-            SectEscale(1) = FinalStirrupB + 0.3
+            SectionOutline(1) = FinalStirrupB + 0.3
 
-            SectEscale(2) = StarStirrupC + CoordToSectionRebar * SBoxtextheight
+            SectionOutline(2) = StarStirrupC + CoordToSectionRebar * SectionScale
 
-            SectEscale(3) = FinalStirrupB + 0.3
+            SectionOutline(3) = FinalStirrupB + 0.3
 
-            SectEscale(4) = StarStirrupC + CoordToSectionRebar * SBoxtextheight
+            SectionOutline(4) = StarStirrupC + CoordToSectionRebar * SectionScale
 
-            SectEscale(5) = FinalStirrupB + ReferenceToSectionRebar * SBoxtextheight + 0.3
+            SectionOutline(5) = FinalStirrupB + ReferenceToSectionRebar * SectionScale + 0.3
 
-            SectEscale(6) = StarStirrupC
+            SectionOutline(6) = StarStirrupC
 
-            SectEscale(7) = FinalStirrupB + ReferenceToSectionRebar * SBoxtextheight + 0.3
+            SectionOutline(7) = FinalStirrupB + ReferenceToSectionRebar * SectionScale + 0.3
 
-            DxfEntities.AppendText(DXF.LWpolyline(DXFid, sectionLayer, SectEscale, True, 0))
+            DxfEntities.AppendText(DXF.LWpolyline(DXFid, sectionLayer, SectionOutline, True, 0))
 
             DXFid = DXFid + 1
 
-            LugF_i(0) = SectEscale(0)
+            LugF_i(0) = SectionOutline(0)
 
-            LugF_i(1) = SectEscale(1)
+            LugF_i(1) = SectionOutline(1)
 
             LugF_i(2) = 0
 
-            LugL_i(0) = SectEscale(2)
+            LugL_i(0) = SectionOutline(2)
 
-            LugL_i(1) = SectEscale(3)
+            LugL_i(1) = SectionOutline(3)
 
             LugL_i(2) = 0
 
-            LugL_ii(0) = (SectEscale(0) + SectEscale(2)) / 2
+            LugL_ii(0) = (SectionOutline(0) + SectionOutline(2)) / 2
 
-            LugL_ii(1) = SectEscale(3) - 0.2
+            LugL_ii(1) = SectionOutline(3) - 0.2
 
             LugL_ii(2) = 0
 
@@ -1215,21 +1215,21 @@ Partial Module BeamDrawing
 
             DXFBlockId = DXFBlockId + 1
 
-            LugF_i(0) = SectEscale(2)
+            LugF_i(0) = SectionOutline(2)
 
-            LugF_i(1) = SectEscale(3)
+            LugF_i(1) = SectionOutline(3)
 
             LugF_i(2) = 0
 
-            LugL_i(0) = SectEscale(4)
+            LugL_i(0) = SectionOutline(4)
 
-            LugL_i(1) = SectEscale(5)
+            LugL_i(1) = SectionOutline(5)
 
             LugL_i(2) = 0
 
-            LugL_ii(0) = SectEscale(2) + 0.25
+            LugL_ii(0) = SectionOutline(2) + 0.25
 
-            LugL_ii(1) = (SectEscale(3) + SectEscale(5)) / 2
+            LugL_ii(1) = (SectionOutline(3) + SectionOutline(5)) / 2
 
             LugL_ii(2) = 0
 
@@ -1248,7 +1248,7 @@ Partial Module BeamDrawing
             DXFBlockId = DXFBlockId + 1
 
             ' Centres the title: half the section width minus half an estimated title width.
-            Dim SecTextCoordX As Double = (CoordToSectionRebar * SBoxtextheight) / 2 - (1.4 * ScdryTextHeight / 0.1325) / 2
+            Dim SecTextCoordX As Double = (CoordToSectionRebar * SectionScale) / 2 - (1.4 * ScdryTextHeight / 0.1325) / 2
 
             DxfEntities.AppendText(DXF.Text(DXFid, Sdrytextlayer, StarStirrupC + SecTextCoordX + 0.1, FinalStirrupB - 0.8 + 0.4, ScdryTextHeight, "SECCION" & " " & Convert.ToChar(65 + i) & "-" & Convert.ToChar(65 + i), 0, TextStyle))
 
@@ -1258,7 +1258,7 @@ Partial Module BeamDrawing
             ' index 1.
             If draraTro.BeamSection.BeamSectionHookCoordinates(0) = 1 Then
 
-                StirrupCoords = StirrupPoints(StarStirrupC, FinalStirrupB + 0.3, CoordToSectionRebar, ReferenceToSectionRebar, SBoxtextheight)
+                StirrupCoords = StirrupPoints(StarStirrupC, FinalStirrupB + 0.3, CoordToSectionRebar, ReferenceToSectionRebar, SectionScale)
 
                 DxfEntities.AppendText(DXF.LWpolylineB(DXFid, StirrupLayer, StirrupCoords, False, BarHookENDSTIRRUP, 0))
 
@@ -1278,9 +1278,9 @@ Partial Module BeamDrawing
 
                     ' Each hook entry is "x1,y1,x2,y2" in section units, scaled from the
                     ' lower-left corner of the section box.
-                    ScrBoxDim = HookPointsFull(StarStirrupC + (ETCEstCoords(0) * SBoxtextheight), FinalStirrupB + 0.3 + (ETCEstCoords(1) * SBoxtextheight), StarStirrupC + (ETCEstCoords(2) * SBoxtextheight), FinalStirrupB + 0.3 + (ETCEstCoords(3) * SBoxtextheight), SBoxtextheight)
+                    HookPolyline = HookPointsFull(StarStirrupC + (ETCEstCoords(0) * SectionScale), FinalStirrupB + 0.3 + (ETCEstCoords(1) * SectionScale), StarStirrupC + (ETCEstCoords(2) * SectionScale), FinalStirrupB + 0.3 + (ETCEstCoords(3) * SectionScale), SectionScale)
 
-                    DxfEntities.AppendText(DXF.LWpolylineB(DXFid, HookLayer, ScrBoxDim, False, BarHookLissCoords, 0))
+                    DxfEntities.AppendText(DXF.LWpolylineB(DXFid, HookLayer, HookPolyline, False, BarHookLissCoords, 0))
 
                     DXFid = DXFid + 1
 
@@ -1296,14 +1296,14 @@ Partial Module BeamDrawing
                 ' scale).
                 ETCEstCoords = Split(draraTro.BeamSection.BeamSectionBarCoordinates(k), ",")
 
-                DxfEntities.AppendText(DXF.Circle(DXFid, Reinforcementlayer, StarStirrupC + (ETCEstCoords(0) * SBoxtextheight), FinalStirrupB + 0.3 + (ETCEstCoords(1) * SBoxtextheight), 0.012 * SBoxtextheight))
+                DxfEntities.AppendText(DXF.Circle(DXFid, Reinforcementlayer, StarStirrupC + (ETCEstCoords(0) * SectionScale), FinalStirrupB + 0.3 + (ETCEstCoords(1) * SectionScale), 0.012 * SectionScale))
 
                 DXFid = DXFid + 1
 
             Next
 
             ' The next cross-section starts 0.8 right of this one.
-            StarStirrupC = StarStirrupC + CoordToSectionRebar * SBoxtextheight + 0.8
+            StarStirrupC = StarStirrupC + CoordToSectionRebar * SectionScale + 0.8
 
             draraTro.BeamSection.Close()
 
