@@ -530,12 +530,12 @@ Partial Module BeamDrawing
                 End If
             End If
 
-            Dim tcount As String = Nothing
+            Dim LongitudRectaTXT As String = Nothing
             ' With LongitudRectaLongitudTotal checked, the straight length a is printed before the
             ' total, but only for bars with a hook.
             If Settings.LongitudRectaLongitudTotal.Checked = True Then
                 If hr1 <> 0 Or ldot <> 0 Then   'como uso los ganchos de d, lo tengo que tomar como la long-recta
-                    tcount = Double.Parse(a * IDUnitsConv(8)).ToString(Settings.Redondeo_RefTB.Text) + "/"
+                    LongitudRectaTXT = Double.Parse(a * IDUnitsConv(8)).ToString(Settings.Redondeo_RefTB.Text) + "/"
                 End If
             End If
 
@@ -544,7 +544,7 @@ Partial Module BeamDrawing
             DxfEntities.AppendText(DXF.Mtext_MidCenter(DXFid, textlayer, b1(0), b1(1) + Cota, Maintextheight, MtextWidth, _
                                                    ProtecTXT & FormularioPpal.RefuerzoColocadoDG.Rows(n).Cells(0).Value & id & _
                                                     Settings.DG.Rows(FormularioPpal.RefuerzoColocadoDG.Rows(n).Cells(1).Value).Cells(1).Value & _
-                                                    Settings.NotacionLongitudTB.Text & tcount & Double.Parse((hr2 * IDUnitsConv(8))).ToString(Settings.Redondeo_RefTB.Text) & NotacionUS_Draw & TextoFila & " ", TextStyle))
+                                                    Settings.NotacionLongitudTB.Text & LongitudRectaTXT & Double.Parse((hr2 * IDUnitsConv(8))).ToString(Settings.Redondeo_RefTB.Text) & NotacionUS_Draw & TextoFila & " ", TextStyle))
 
             DXFid += 1
 
@@ -586,7 +586,7 @@ Partial Module BeamDrawing
         Dim SubCoordsR(0, 0) As Double
         Dim CoordsTS As New ArrayList
         Dim CoordsTI As New ArrayList
-        Dim numx As New ArrayList
+        Dim PlacedRows As New ArrayList
         Dim con As Integer = 0
 
         For i = 0 To FormularioPpal.BeamGeomDG.ColumnCount - 1 Step 2
@@ -606,11 +606,11 @@ Partial Module BeamDrawing
             CoordsTS.Clear()
             CoordsTI.Clear()
 
-            ' Places each bar in the first group that takes it. numx holds the rows already
+            ' Places each bar in the first group that takes it. PlacedRows holds the rows already
             ' placed, so no bar is dimensioned twice. On the last column, rows outside the
             ' boundaries are left out.
             For n = 0 To FormularioPpal.RefuerzoColocadoDG.RowCount - 1
-                If numx.Contains(n) Then Continue For
+                If PlacedRows.Contains(n) Then Continue For
                 If ctBeamNumber = 1 Then
                     ' The first group also takes any bar starting before twice
                     ' Recubrimiento2VigasTB.
@@ -622,7 +622,7 @@ Partial Module BeamDrawing
                         If FormularioPpal.RefuerzoColocadoDG.Rows(n).Cells(6).Value = "Superior" Then
                             CoordsTS.Add(n)
                         End If
-                        numx.Add(n)
+                        PlacedRows.Add(n)
                     Else
                         If i <> FormularioPpal.BeamGeomDG.ColumnCount - 1 Then
                             ' Rows starting before the middle of the following segment also join
@@ -636,7 +636,7 @@ Partial Module BeamDrawing
                                 If FormularioPpal.RefuerzoColocadoDG.Rows(n).Cells(6).Value = "Superior" Then
                                     CoordsTS.Add(n)
                                 End If
-                                numx.Add(n)
+                                PlacedRows.Add(n)
                             Else
                                 Continue For
                             End If
@@ -650,7 +650,7 @@ Partial Module BeamDrawing
                         If FormularioPpal.RefuerzoColocadoDG.Rows(n).Cells(6).Value = "Superior" Then
                             CoordsTS.Add(n)
                         End If
-                        numx.Add(n)
+                        PlacedRows.Add(n)
                     Else
                         If i <> FormularioPpal.BeamGeomDG.ColumnCount - 1 Then
                             If FormularioPpal.RefuerzoColocadoDG.Rows(n).Cells(3).Value / IDUnitsConv(0) < AcumXE + FormularioPpal.BeamGeomDG.Rows(0).Cells(i).Value / IDUnitsConv(0) + FormularioPpal.BeamGeomDG.Rows(0).Cells(i + 1).Value / IDUnitsConv(0) / 2 Then
@@ -660,7 +660,7 @@ Partial Module BeamDrawing
                                 If FormularioPpal.RefuerzoColocadoDG.Rows(n).Cells(6).Value = "Superior" Then
                                     CoordsTS.Add(n)
                                 End If
-                                numx.Add(n)
+                                PlacedRows.Add(n)
                             Else
                                 Continue For
                             End If
