@@ -264,7 +264,7 @@ Partial Module BeamsModule
             Dim combos1(10) As Double
             Dim combos2(10) As Double
             Dim nn As Integer = 0
-            Dim mmm As Double = 1
+            Dim FilaDelPar As Double = 1
             Dim mgs As MsgBoxResult
 
             For n As Integer = 0 To UBound(Av_Beams, 2)
@@ -307,13 +307,13 @@ Partial Module BeamsModule
                                 End If
                             Next
                         End If
-                        ' mmm counts the two rows of each combination, so nn moves on every second
+                        ' FilaDelPar counts the two rows of each combination, so nn moves on every second
                         ' row.
-                        If mmm = 2 Then
-                            mmm = 1
+                        If FilaDelPar = 2 Then
+                            FilaDelPar = 1
                             nn = nn + 1
                         Else
-                            mmm += 1
+                            FilaDelPar += 1
                         End If
                     Next
 
