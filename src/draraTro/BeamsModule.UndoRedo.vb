@@ -59,12 +59,12 @@ Partial Module BeamsModule
             For i = 0 To UBound(DisBeams, 2)
                 DisBeams(33, i) = 0
                 For j = 0 To UBound(Av_Beams, 2)
-                    Dim Prods() As String = Split(Av_Beams(2, j), ",")
-                    For kk = 0 To UBound(Prods, 1)
+                    Dim TramosDeViga() As String = Split(Av_Beams(2, j), ",")
+                    For kk = 0 To UBound(TramosDeViga, 1)
                         ' Entry i is in use when its field 1 matches any comma-separated item
                         ' of Av_Beams(2, j), e.g. "B" in "A,B", and field 2 equals Av_Beams(3,
                         ' j).
-                        If DisBeams(1, i) = Prods(kk) And DisBeams(2, i) = Av_Beams(3, j) Then
+                        If DisBeams(1, i) = TramosDeViga(kk) And DisBeams(2, i) = Av_Beams(3, j) Then
                             DisBeams(33, i) = 1
                             GoTo SiguienteViga
                         End If
