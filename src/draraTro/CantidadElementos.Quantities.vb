@@ -468,7 +468,7 @@ P_Loop1:                'Recorrido para asignar los estribos y clavos de corte e
                                                 End If
                                             End If
 
-                                            Dim indexku As Integer
+                                            Dim Pasada As Integer
                                             Dim x1, x2, b1, Nr1 As Double
 
                                             DimGH = Split(RefTyp(j), ",")
@@ -477,7 +477,7 @@ P_Loop1:                'Recorrido para asignar los estribos y clavos de corte e
                                             Dim NoX = New ArrayList
                                             Dim NoRamas = New ArrayList
 
-                                            indexku = 1
+                                            Pasada = 1
 
 ' Paloop runs twice for the matched level. The first pass takes tie segments from RefTyp(j) and
 ' the second from Sizes(j). NoPn, NoX and NoRamas are cleared between the passes so the groups
@@ -523,9 +523,9 @@ Paloop:                                     'Recorrido para la asiganción de lo
                                                 ContVarDG2 += 1
                                             Next
 
-                                            If indexku = 1 Then
+                                            If Pasada = 1 Then
 
-                                                indexku = 2
+                                                Pasada = 2
                                                 DimGH = Split(Sizes(j), ",")
                                                 NoPn.Clear()
                                                 NoX.Clear()
