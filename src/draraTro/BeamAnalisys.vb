@@ -14,7 +14,7 @@ Public Class BeamAnalisys
         ' BeamGeomDG alternates support and span columns, so 2n + 1 columns hold n spans. Each
         ' span is meshed into 10 beam elements.
         Dim nap As Integer = (FormularioPpal.BeamGeomDG.ColumnCount - 1) / 2
-        Dim celg As Integer = 1
+        Dim Tramo As Integer = 1
         DG1.RowCount = nap
         ' Ten point-load rows per span, one for each beam element.
         DG2.RowCount = nap * 10
@@ -70,12 +70,12 @@ Public Class BeamAnalisys
         For ct As Integer = 0 To nap * 10 - 1
             ' The label names the element's node pair and its length, a tenth of the span
             ' converted back to display units.
-            DG2.Rows(ct).Cells(0).Value = (ct & "-" & ct + 1 & " L=" & Math.Round(DG1.Rows(celg - 1).Cells(3).Value / 10 * IDUnitsConv(0), 3) & " " & IDUnits(0))
+            DG2.Rows(ct).Cells(0).Value = (ct & "-" & ct + 1 & " L=" & Math.Round(DG1.Rows(Tramo - 1).Cells(3).Value / 10 * IDUnitsConv(0), 3) & " " & IDUnits(0))
             For col2 As Integer = 1 To 3
                 DG2.Rows(ct).Cells(col2).Value = 0
             Next
-            If ct = 9 + (celg - 1) * 10 Then
-                celg += 1
+            If ct = 9 + (Tramo - 1) * 10 Then
+                Tramo += 1
             End If
         Next
         For ct As Integer = 0 To 4
