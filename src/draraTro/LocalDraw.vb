@@ -1746,11 +1746,11 @@ SkipTR:
         Dim separacion, DiamEstr, CantidadEstribos As Double
         Dim UltimaFila As Double = FormularioPpal.TRANSDATAGRID.RowCount - 1
         Dim strSep As String
-        Dim AddEntreEstCuantitativos As String = ""
-        If (Settings.GanchosEnEstribosCB.Checked) Then AddEntreEstCuantitativos = "+" & Settings.NotacionDeGanchoTB.Text
+        Dim NotacionGancho As String = ""
+        If (Settings.GanchosEnEstribosCB.Checked) Then NotacionGancho = "+" & Settings.NotacionDeGanchoTB.Text
         Dim AnotacionDiamEstr As String
-        Dim AnotacionDiamEstrUnLN As String = "\P"
-        Dim SPEstribosTB1 As String = Settings.IndicativoSeparacionEstribosTB.Text
+        Dim SaltoLinea As String = "\P"
+        Dim IndicativoSeparacion As String = Settings.IndicativoSeparacionEstribosTB.Text
         Dim TextHt10 As Double = 10 * ColumnsModule.Maintextheight + (0.5)
         Dim Multiplicador As Double = 1
         Dim RedCol As String = Settings.RedondeoTB.Text
@@ -1823,29 +1823,29 @@ SkipTR:
             strSep = separacion
         End If
 
-        AnotacionDiamEstr = Settings.NotacionDeEstriboTB.Text + AddEntreEstCuantitativos + NotaciondeDiam + ColumnsModule.NotacionRefuerzo(FormularioPpal.TRANSDATAGRID.Rows.Item(FormularioPpal.TRANSDATAGRID.RowCount - 1).Cells(7).Value)
+        AnotacionDiamEstr = Settings.NotacionDeEstriboTB.Text + NotacionGancho + NotaciondeDiam + ColumnsModule.NotacionRefuerzo(FormularioPpal.TRANSDATAGRID.Rows.Item(FormularioPpal.TRANSDATAGRID.RowCount - 1).Cells(7).Value)
 
         If Not Settings.DiametroEstriboCB.Checked Then
-            AnotacionDiamEstr = Settings.NotacionDeEstriboTB.Text + AddEntreEstCuantitativos
+            AnotacionDiamEstr = Settings.NotacionDeEstriboTB.Text + NotacionGancho
         End If
 
         If (Settings.EstriboUnNivelCB.Checked) Then
-            AnotacionDiamEstrUnLN = ""
+            SaltoLinea = ""
         End If
 
         If (Settings.CotasEstribosColCB.Checked) Then
             ArrYNivCant(1) = DibujoRefuerzoDXF.puntoinicial(1) + 0.4
             ArrYNivAjuste(1) = DibujoRefuerzoDXF.puntoinicial(1) + 0.4 + Settings.AnclajeF.Text - (0.05)
 
-            ColumnsModule.AlzadoLocal.Append("DIMTE," & ArrYNivCant(0) & "," & ArrYNivCant(1) & "," & ArrYNivAjuste(0) & "," & ArrYNivAjuste(1) & ",\A1;" & CantidadEstribos & AnotacionDiamEstr & AnotacionDiamEstrUnLN & SPEstribosTB1 & strSep & vbNewLine)
+            ColumnsModule.AlzadoLocal.Append("DIMTE," & ArrYNivCant(0) & "," & ArrYNivCant(1) & "," & ArrYNivAjuste(0) & "," & ArrYNivAjuste(1) & ",\A1;" & CantidadEstribos & AnotacionDiamEstr & SaltoLinea & IndicativoSeparacion & strSep & vbNewLine)
         Else
 
             If (Settings.CustomCB1.Checked) Then
                 ColumnsModule.AlzadoLocal.Append("TXT90," & ArrEstribLocal(0) & "," & ArrEstribLocal(1) - 0.5 & "," & CantidadEstribos & " E" & vbNewLine)
             ElseIf (Settings.TextoEstribos90Cl.Checked) Then
-                ColumnsModule.AlzadoLocal.Append("TXT90," & ArrEstribLocal(0) + AnchoCajaEstribos & "," & ArrEstribLocal(1) - DisplazarTexto90 & "," & CantidadEstribos & AnotacionDiamEstr & AnotacionDiamEstrUnLN & SPEstribosTB1 & strSep & vbNewLine)
+                ColumnsModule.AlzadoLocal.Append("TXT90," & ArrEstribLocal(0) + AnchoCajaEstribos & "," & ArrEstribLocal(1) - DisplazarTexto90 & "," & CantidadEstribos & AnotacionDiamEstr & SaltoLinea & IndicativoSeparacion & strSep & vbNewLine)
             Else
-                ColumnsModule.AlzadoLocal.Append("MTXT," & ArrEstribLocal(0) & "," & ArrEstribLocal(1) & "," & CantidadEstribos & AnotacionDiamEstr & AnotacionDiamEstrUnLN & SPEstribosTB1 & strSep & vbNewLine)
+                ColumnsModule.AlzadoLocal.Append("MTXT," & ArrEstribLocal(0) & "," & ArrEstribLocal(1) & "," & CantidadEstribos & AnotacionDiamEstr & SaltoLinea & IndicativoSeparacion & strSep & vbNewLine)
             End If
         End If
 
@@ -1853,9 +1853,9 @@ SkipTR:
         ' Escritura de estribos por piso
         ''''
         For yCount As Integer = FormularioPpal.TRANSDATAGRID.RowCount - 1 To 0 Step -1
-            AnotacionDiamEstr = Settings.NotacionDeEstriboTB.Text + AddEntreEstCuantitativos + NotaciondeDiam + ColumnsModule.NotacionRefuerzo(FormularioPpal.TRANSDATAGRID.Rows.Item(yCount).Cells(7).Value)
+            AnotacionDiamEstr = Settings.NotacionDeEstriboTB.Text + NotacionGancho + NotaciondeDiam + ColumnsModule.NotacionRefuerzo(FormularioPpal.TRANSDATAGRID.Rows.Item(yCount).Cells(7).Value)
 
-            If Not Settings.DiametroEstriboCB.Checked Then AnotacionDiamEstr = Settings.NotacionDeEstriboTB.Text + AddEntreEstCuantitativos
+            If Not Settings.DiametroEstriboCB.Checked Then AnotacionDiamEstr = Settings.NotacionDeEstriboTB.Text + NotacionGancho
 
             ' A row with no end-zone count gets one note at mid-storey: count from cell 3, spacing
             ' from cell 4.
@@ -1871,15 +1871,15 @@ SkipTR:
                 If (Settings.CotasEstribosColCB.Checked) Then
                     ArrYNivCant(1) = CotaNivel + 0.05
                     ArrYNivAjuste(1) = CotaNivel + ColumnsModule.alturas(CuantosEstribos) - (0.05)
-                    ColumnsModule.AlzadoLocal.Append("DIMTE," & ArrYNivCant(0) & "," & ArrYNivCant(1) & "," & ArrYNivAjuste(0) & "," & ArrYNivAjuste(1) & ",\A1;" & FormularioPpal.TRANSDATAGRID.Rows.Item(yCount).Cells(3).Value & AnotacionDiamEstr & AnotacionDiamEstrUnLN & SPEstribosTB1 & strSep & vbNewLine)
+                    ColumnsModule.AlzadoLocal.Append("DIMTE," & ArrYNivCant(0) & "," & ArrYNivCant(1) & "," & ArrYNivAjuste(0) & "," & ArrYNivAjuste(1) & ",\A1;" & FormularioPpal.TRANSDATAGRID.Rows.Item(yCount).Cells(3).Value & AnotacionDiamEstr & SaltoLinea & IndicativoSeparacion & strSep & vbNewLine)
                 Else
 
                     If Settings.CustomCB1.Checked Then
-                        ColumnsModule.AlzadoLocal.Append("TXT90," & ArrEstribLocal(0) & "," & ArrEstribLocal(1) - 0.5 & "," & FormularioPpal.TRANSDATAGRID.Rows.Item(yCount).Cells(3).Value & AnotacionDiamEstr & SPEstribosTB1 & strSep & vbNewLine)
+                        ColumnsModule.AlzadoLocal.Append("TXT90," & ArrEstribLocal(0) & "," & ArrEstribLocal(1) - 0.5 & "," & FormularioPpal.TRANSDATAGRID.Rows.Item(yCount).Cells(3).Value & AnotacionDiamEstr & IndicativoSeparacion & strSep & vbNewLine)
                     ElseIf Settings.TextoEstribos90Cl.Checked Then
-                        ColumnsModule.AlzadoLocal.Append("TXT90," & ArrEstribLocal(0) + AnchoCajaEstribos & "," & ArrEstribLocal(1) - DisplazarTexto90 & "," & FormularioPpal.TRANSDATAGRID.Rows.Item(yCount).Cells(3).Value & AnotacionDiamEstr & AnotacionDiamEstrUnLN & SPEstribosTB1 & strSep & vbNewLine)
+                        ColumnsModule.AlzadoLocal.Append("TXT90," & ArrEstribLocal(0) + AnchoCajaEstribos & "," & ArrEstribLocal(1) - DisplazarTexto90 & "," & FormularioPpal.TRANSDATAGRID.Rows.Item(yCount).Cells(3).Value & AnotacionDiamEstr & SaltoLinea & IndicativoSeparacion & strSep & vbNewLine)
                     Else
-                        ColumnsModule.AlzadoLocal.Append("MTXT," & ArrEstribLocal(0) & "," & ArrEstribLocal(1) & "," & FormularioPpal.TRANSDATAGRID.Rows.Item(yCount).Cells(3).Value & AnotacionDiamEstr & AnotacionDiamEstrUnLN & SPEstribosTB1 & strSep & vbNewLine)
+                        ColumnsModule.AlzadoLocal.Append("MTXT," & ArrEstribLocal(0) & "," & ArrEstribLocal(1) & "," & FormularioPpal.TRANSDATAGRID.Rows.Item(yCount).Cells(3).Value & AnotacionDiamEstr & SaltoLinea & IndicativoSeparacion & strSep & vbNewLine)
                     End If
                 End If
 
@@ -1903,14 +1903,14 @@ SkipTR:
                     ' The end zone spans (count - 1) × spacing, trimmed 0.05 at each end. Six
                     ' stirrups at 0.10 give 0.05 to 0.45.
                     ArrYNivAjuste(1) = CotaNivel + (FormularioPpal.TRANSDATAGRID.Rows.Item(yCount).Cells(1).Value - 1) * (FormularioPpal.TRANSDATAGRID.Rows.Item(yCount).Cells(2).Value) - (0.05)
-                    ColumnsModule.AlzadoLocal.Append("DIMTE," & ArrYNivCant(0) & "," & ArrYNivCant(1) & "," & ArrYNivAjuste(0) & "," & ArrYNivAjuste(1) & ",\A1;" & FormularioPpal.TRANSDATAGRID.Rows.Item(yCount).Cells(1).Value & AnotacionDiamEstr & AnotacionDiamEstrUnLN & SPEstribosTB1 & strSep & vbNewLine)
+                    ColumnsModule.AlzadoLocal.Append("DIMTE," & ArrYNivCant(0) & "," & ArrYNivCant(1) & "," & ArrYNivAjuste(0) & "," & ArrYNivAjuste(1) & ",\A1;" & FormularioPpal.TRANSDATAGRID.Rows.Item(yCount).Cells(1).Value & AnotacionDiamEstr & SaltoLinea & IndicativoSeparacion & strSep & vbNewLine)
                 Else
                     If Settings.CustomCB1.Checked Then
-                        ColumnsModule.AlzadoLocal.Append("TXT90," & ArrEstribLocal(0) & "," & ArrEstribLocal(1) - 0.5 & "," & FormularioPpal.TRANSDATAGRID.Rows.Item(yCount).Cells(1).Value & AnotacionDiamEstr & SPEstribosTB1 & strSep & vbNewLine)
+                        ColumnsModule.AlzadoLocal.Append("TXT90," & ArrEstribLocal(0) & "," & ArrEstribLocal(1) - 0.5 & "," & FormularioPpal.TRANSDATAGRID.Rows.Item(yCount).Cells(1).Value & AnotacionDiamEstr & IndicativoSeparacion & strSep & vbNewLine)
                     ElseIf Settings.TextoEstribos90Cl.Checked Then
-                        ColumnsModule.AlzadoLocal.Append("TXT90," & ArrEstribLocal(0) + AnchoCajaEstribos & "," & ArrEstribLocal(1) - DisplazarTexto90 & "," & FormularioPpal.TRANSDATAGRID.Rows.Item(yCount).Cells(1).Value & AnotacionDiamEstr & AnotacionDiamEstrUnLN & SPEstribosTB1 & strSep & vbNewLine)
+                        ColumnsModule.AlzadoLocal.Append("TXT90," & ArrEstribLocal(0) + AnchoCajaEstribos & "," & ArrEstribLocal(1) - DisplazarTexto90 & "," & FormularioPpal.TRANSDATAGRID.Rows.Item(yCount).Cells(1).Value & AnotacionDiamEstr & SaltoLinea & IndicativoSeparacion & strSep & vbNewLine)
                     Else
-                        ColumnsModule.AlzadoLocal.Append("MTXT," & ArrEstribLocal(0) & "," & ArrEstribLocal(1) & "," & FormularioPpal.TRANSDATAGRID.Rows.Item(yCount).Cells(1).Value & AnotacionDiamEstr & AnotacionDiamEstrUnLN & SPEstribosTB1 & strSep & vbNewLine)
+                        ColumnsModule.AlzadoLocal.Append("MTXT," & ArrEstribLocal(0) & "," & ArrEstribLocal(1) & "," & FormularioPpal.TRANSDATAGRID.Rows.Item(yCount).Cells(1).Value & AnotacionDiamEstr & SaltoLinea & IndicativoSeparacion & strSep & vbNewLine)
                     End If
                 End If
 
@@ -1925,14 +1925,14 @@ SkipTR:
                 If (Settings.CotasEstribosColCB.Checked) Then
                     ArrYNivCant(1) = CotaNivel + ColumnsModule.alturas(CuantosEstribos) + 0.05 - ((FormularioPpal.TRANSDATAGRID.Rows.Item(yCount).Cells(1).Value - 1) * (FormularioPpal.TRANSDATAGRID.Rows.Item(yCount).Cells(2).Value))
                     ArrYNivAjuste(1) = CotaNivel + ColumnsModule.alturas(CuantosEstribos) - (0.05)
-                    ColumnsModule.AlzadoLocal.Append("DIMTE," & ArrYNivCant(0) & "," & ArrYNivCant(1) & "," & ArrYNivAjuste(0) & "," & ArrYNivAjuste(1) & ",\A1;" & FormularioPpal.TRANSDATAGRID.Rows.Item(yCount).Cells(1).Value & AnotacionDiamEstr & AnotacionDiamEstrUnLN & SPEstribosTB1 & strSep & vbNewLine)
+                    ColumnsModule.AlzadoLocal.Append("DIMTE," & ArrYNivCant(0) & "," & ArrYNivCant(1) & "," & ArrYNivAjuste(0) & "," & ArrYNivAjuste(1) & ",\A1;" & FormularioPpal.TRANSDATAGRID.Rows.Item(yCount).Cells(1).Value & AnotacionDiamEstr & SaltoLinea & IndicativoSeparacion & strSep & vbNewLine)
                 Else
                     If Settings.CustomCB1.Checked Then
-                        ColumnsModule.AlzadoLocal.Append("TXT90," & ArrEstribLocal(0) & "," & ArrEstribLocal(1) - 0.5 & "," & FormularioPpal.TRANSDATAGRID.Rows.Item(yCount).Cells(1).Value & AnotacionDiamEstr & SPEstribosTB1 & strSep & vbNewLine)
+                        ColumnsModule.AlzadoLocal.Append("TXT90," & ArrEstribLocal(0) & "," & ArrEstribLocal(1) - 0.5 & "," & FormularioPpal.TRANSDATAGRID.Rows.Item(yCount).Cells(1).Value & AnotacionDiamEstr & IndicativoSeparacion & strSep & vbNewLine)
                     ElseIf Settings.TextoEstribos90Cl.Checked Then
-                        ColumnsModule.AlzadoLocal.Append("TXT90," & ArrEstribLocal(0) + AnchoCajaEstribos & "," & ArrEstribLocal(1) - DisplazarTexto90 & "," & FormularioPpal.TRANSDATAGRID.Rows.Item(yCount).Cells(1).Value & AnotacionDiamEstr & AnotacionDiamEstrUnLN & SPEstribosTB1 & strSep & vbNewLine)
+                        ColumnsModule.AlzadoLocal.Append("TXT90," & ArrEstribLocal(0) + AnchoCajaEstribos & "," & ArrEstribLocal(1) - DisplazarTexto90 & "," & FormularioPpal.TRANSDATAGRID.Rows.Item(yCount).Cells(1).Value & AnotacionDiamEstr & SaltoLinea & IndicativoSeparacion & strSep & vbNewLine)
                     Else
-                        ColumnsModule.AlzadoLocal.Append("MTXT," & ArrEstribLocal(0) & "," & ArrEstribLocal(1) & "," & FormularioPpal.TRANSDATAGRID.Rows.Item(yCount).Cells(1).Value & AnotacionDiamEstr & AnotacionDiamEstrUnLN & SPEstribosTB1 & strSep & vbNewLine)
+                        ColumnsModule.AlzadoLocal.Append("MTXT," & ArrEstribLocal(0) & "," & ArrEstribLocal(1) & "," & FormularioPpal.TRANSDATAGRID.Rows.Item(yCount).Cells(1).Value & AnotacionDiamEstr & SaltoLinea & IndicativoSeparacion & strSep & vbNewLine)
                     End If
                 End If
                 ArrEstribLocal(1) = CotaNivel + ColumnsModule.alturas(CuantosEstribos) / 2
@@ -1946,14 +1946,14 @@ SkipTR:
                     ' upper one.
                     ArrYNivCant(1) = CotaNivel + ((FormularioPpal.TRANSDATAGRID.Rows.Item(yCount).Cells(1).Value - 1) * (FormularioPpal.TRANSDATAGRID.Rows.Item(yCount).Cells(2).Value))
                     ArrYNivAjuste(1) = CotaNivel + ColumnsModule.alturas(CuantosEstribos) - ((FormularioPpal.TRANSDATAGRID.Rows.Item(yCount).Cells(1).Value - 1) * (FormularioPpal.TRANSDATAGRID.Rows.Item(yCount).Cells(2).Value))
-                    ColumnsModule.AlzadoLocal.Append("DIMTE," & ArrYNivCant(0) & "," & ArrYNivCant(1) & "," & ArrYNivAjuste(0) & "," & ArrYNivAjuste(1) & ",\A1;" & FormularioPpal.TRANSDATAGRID.Rows.Item(yCount).Cells(3).Value & AnotacionDiamEstr & AnotacionDiamEstrUnLN & SPEstribosTB1 & strSep & vbNewLine)
+                    ColumnsModule.AlzadoLocal.Append("DIMTE," & ArrYNivCant(0) & "," & ArrYNivCant(1) & "," & ArrYNivAjuste(0) & "," & ArrYNivAjuste(1) & ",\A1;" & FormularioPpal.TRANSDATAGRID.Rows.Item(yCount).Cells(3).Value & AnotacionDiamEstr & SaltoLinea & IndicativoSeparacion & strSep & vbNewLine)
                 Else
                     If Settings.CustomCB1.Checked Then
-                        ColumnsModule.AlzadoLocal.Append("TXT90," & ArrEstribLocal(0) & "," & ArrEstribLocal(1) - 0.5 & "," & FormularioPpal.TRANSDATAGRID.Rows.Item(yCount).Cells(3).Value & AnotacionDiamEstr & SPEstribosTB1 & strSep & vbNewLine)
+                        ColumnsModule.AlzadoLocal.Append("TXT90," & ArrEstribLocal(0) & "," & ArrEstribLocal(1) - 0.5 & "," & FormularioPpal.TRANSDATAGRID.Rows.Item(yCount).Cells(3).Value & AnotacionDiamEstr & IndicativoSeparacion & strSep & vbNewLine)
                     ElseIf Settings.TextoEstribos90Cl.Checked Then
-                        ColumnsModule.AlzadoLocal.Append("TXT90," & ArrEstribLocal(0) + AnchoCajaEstribos & "," & ArrEstribLocal(1) - DisplazarTexto90 & "," & FormularioPpal.TRANSDATAGRID.Rows.Item(yCount).Cells(3).Value & AnotacionDiamEstr & AnotacionDiamEstrUnLN & SPEstribosTB1 & strSep & vbNewLine)
+                        ColumnsModule.AlzadoLocal.Append("TXT90," & ArrEstribLocal(0) + AnchoCajaEstribos & "," & ArrEstribLocal(1) - DisplazarTexto90 & "," & FormularioPpal.TRANSDATAGRID.Rows.Item(yCount).Cells(3).Value & AnotacionDiamEstr & SaltoLinea & IndicativoSeparacion & strSep & vbNewLine)
                     Else
-                        ColumnsModule.AlzadoLocal.Append("MTXT," & ArrEstribLocal(0) & "," & ArrEstribLocal(1) & "," & FormularioPpal.TRANSDATAGRID.Rows.Item(yCount).Cells(3).Value & AnotacionDiamEstr & AnotacionDiamEstrUnLN & SPEstribosTB1 & strSep & vbNewLine)
+                        ColumnsModule.AlzadoLocal.Append("MTXT," & ArrEstribLocal(0) & "," & ArrEstribLocal(1) & "," & FormularioPpal.TRANSDATAGRID.Rows.Item(yCount).Cells(3).Value & AnotacionDiamEstr & SaltoLinea & IndicativoSeparacion & strSep & vbNewLine)
                     End If
                 End If
                 ' For zoned rows, separacion carries the end-zone spacing into the joint count.
@@ -1968,9 +1968,9 @@ SkipTR:
             CantidadEstribos = Math.Round((ColumnsModule.alturasV(CuantosEstribos) - 0.1) / separacion + 1 + 0.4, 0)
             separacion = Math.Round((ColumnsModule.alturasV(CuantosEstribos) - 0.1) / (CantidadEstribos - 1), 2)
 
-            AnotacionDiamEstr = Settings.NotacionDeEstriboTB.Text + AddEntreEstCuantitativos + NotaciondeDiam + ColumnsModule.NotacionRefuerzo(DiamEstr)
+            AnotacionDiamEstr = Settings.NotacionDeEstriboTB.Text + NotacionGancho + NotaciondeDiam + ColumnsModule.NotacionRefuerzo(DiamEstr)
 
-            If Not Settings.DiametroEstriboCB.Checked Then AnotacionDiamEstr = Settings.NotacionDeEstriboTB.Text + AddEntreEstCuantitativos
+            If Not Settings.DiametroEstriboCB.Checked Then AnotacionDiamEstr = Settings.NotacionDeEstriboTB.Text + NotacionGancho
 
             If (Str(separacion).Length = 3) Then
                 strSep = (separacion * Multiplicador).ToString(RedCol)
@@ -1978,11 +1978,11 @@ SkipTR:
                 strSep = separacion * Multiplicador
             End If
 
-            SacarTexto90 = AnotacionDiamEstrUnLN + SPEstribosTB1 + strSep
+            SacarTexto90 = SaltoLinea + IndicativoSeparacion + strSep
 
             ' The short joint note keeps only the line break, without the indicator and the
             ' spacing.
-            If (Settings.EstribosNudosCortoCB.Checked) Then SacarTexto90 = AnotacionDiamEstrUnLN
+            If (Settings.EstribosNudosCortoCB.Checked) Then SacarTexto90 = SaltoLinea
 
             If (Settings.CotasEstribosColCB.Checked) Then
                 ArrYNivCant(1) = CotaNivel + ColumnsModule.alturas(CuantosEstribos) + (0.03)
