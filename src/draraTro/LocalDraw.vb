@@ -2009,7 +2009,7 @@ SkipTR:
 
         If (Settings.CustomCB1.Checked) Then
             Dim EstriboStg(7) As Double
-            Dim arrx(), EstriboStgP(), estrub() As String
+            Dim arrx(), EstriboStgP(), LadosEstribo() As String
             Dim ag135 As Double
             Dim TR2String As String
             Dim cariter1 As Integer = 1, cariter2 As Integer
@@ -2032,11 +2032,11 @@ SkipTR:
                         EstriboStg(4) = EstriboStgP(5)
 
                         If InStr(arrx(0), "x") > 0 Then
-                            estrub = Split(arrx(0), "x")
+                            LadosEstribo = Split(arrx(0), "x")
                             ' Perimeter: both sides of the section in metres, less eight covers,
                             ' plus two hooks. Example "30x40" with cover 0.04 and hook 0.10: 0.6 +
                             ' 0.8 - 0.32 + 0.20 = 1.28.
-                            EstriboStg(5) = Math.Round(((estrub(0) / 100 * 2) + (estrub(1) / 100 * 2)) - (Settings.RecubrimientoTXT.Text * 8) + (ColumnsModule.ganchos135(EstriboStgP(5)) * 2), 2)
+                            EstriboStg(5) = Math.Round(((LadosEstribo(0) / 100 * 2) + (LadosEstribo(1) / 100 * 2)) - (Settings.RecubrimientoTXT.Text * 8) + (ColumnsModule.ganchos135(EstriboStgP(5)) * 2), 2)
 
                             If Settings.Seismic180CB.Checked Then
                                 ag135 = ColumnsModule.ganchos180(EstriboStgP(5)) * 2
@@ -2046,8 +2046,8 @@ SkipTR:
 
                             ' Crosstie length: one side less two covers plus two hooks; ganchos180
                             ' replaces ganchos135 when Seismic180CB is checked.
-                            EstriboStg(6) = Math.Round(estrub(0) / 100 - (Settings.RecubrimientoTXT.Text * 2) + ag135, 2)
-                            EstriboStg(7) = Math.Round(estrub(1) / 100 - (Settings.RecubrimientoTXT.Text * 2) + ag135, 2)
+                            EstriboStg(6) = Math.Round(LadosEstribo(0) / 100 - (Settings.RecubrimientoTXT.Text * 2) + ag135, 2)
+                            EstriboStg(7) = Math.Round(LadosEstribo(1) / 100 - (Settings.RecubrimientoTXT.Text * 2) + ag135, 2)
                         End If
 
                     Else
@@ -2056,7 +2056,7 @@ SkipTR:
 
                 Next
 
-                Dim EstriboStgs(3) As String
+                Dim CerosIzquierda(3) As String
                 For ImC As Integer = 5 To 7
                     If Len(Str(EstriboStg(ImC))) = 4 Then
                         EstriboStg(ImC) = Math.Round(EstriboStg(ImC), 2) * 10
@@ -2066,12 +2066,12 @@ SkipTR:
                     End If
 
                     If EstriboStg(ImC) < 10 Then
-                        EstriboStgs(ImC - 4) = "0"
+                        CerosIzquierda(ImC - 4) = "0"
                         EstriboStg(ImC) = EstriboStg(ImC) * 10
                     End If
                 Next
 
-                TR2String = TR2String & EstriboStg(1) & " E # " & EstriboStg(4) & EstriboStgs(1) & EstriboStg(5) & " + " & EstriboStg(2) & " # " & EstriboStg(4) & EstriboStgs(2) & EstriboStg(6) & " + " & EstriboStg(3) & " # " & EstriboStg(4) & EstriboStgs(3) & EstriboStg(7) & " + "
+                TR2String = TR2String & EstriboStg(1) & " E # " & EstriboStg(4) & CerosIzquierda(1) & EstriboStg(5) & " + " & EstriboStg(2) & " # " & EstriboStg(4) & CerosIzquierda(2) & EstriboStg(6) & " + " & EstriboStg(3) & " # " & EstriboStg(4) & CerosIzquierda(3) & EstriboStg(7) & " + "
 
                 cariter1 = cariter1 + cariter2 - 1
             Loop
