@@ -1061,7 +1061,7 @@ L2:
     Sub DibujoConvencionLocal(ByVal X As Double, ByVal Y As Double, ByVal ConventionType As String)
         Dim LPCantidadInfo
         Dim arrConv1(2), arrConv2(2), arrConv3(2) As Double
-        Dim contdb As Integer = 1
+        Dim Signo As Integer = 1
         Dim nconven As Double = 0.09
 
         ' The marker radius grows by 1.4 to 0.126 when ConvecionMuro is set.
@@ -1111,21 +1111,21 @@ L2:
                 ' right and left.
                 For numconv As Integer = 1 To 2 Step 1
                     If numconv = 2 Then
-                        contdb = -1
+                        Signo = -1
                     End If
 
                     arrConv2(0) = X
-                    arrConv2(1) = (nconven * contdb) + Y
+                    arrConv2(1) = (nconven * Signo) + Y
 
                     arrConv3(0) = X
-                    arrConv3(1) = (1.9 * nconven * contdb) + Y
+                    arrConv3(1) = (1.9 * nconven * Signo) + Y
 
                     ColumnsModule.AlzadoLocal.Append("LINE," & arrConv2(0) & "," & arrConv2(1) & "," & arrConv3(0) & "," & arrConv3(1) & vbNewLine)
 
-                    arrConv2(0) = X + (nconven * contdb)
+                    arrConv2(0) = X + (nconven * Signo)
                     arrConv2(1) = Y
 
-                    arrConv3(0) = X + (1.9 * nconven * contdb)
+                    arrConv3(0) = X + (1.9 * nconven * Signo)
                     arrConv3(1) = Y
                     ColumnsModule.AlzadoLocal.Append("LINE," & arrConv2(0) & "," & arrConv2(1) & "," & arrConv3(0) & "," & arrConv3(1) & vbNewLine)
 
