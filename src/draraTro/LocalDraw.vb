@@ -1183,7 +1183,7 @@ L2:
         Dim LimSup, LimInf As Double
         Dim AjusteContinuo As Boolean = False
         Dim AjusteSuperior As Boolean
-        Dim rblbl As Double
+        Dim CotaIntercambio As Double
 
         '*******************************************************************************************************************************************************************************************************************************************************
         ' Creación de un Array para tomar las alturas acumuladas
@@ -1656,9 +1656,9 @@ SkipTR:
                     If UBound(ColumnsModule.barras) = 0 Then
                         ArrYNivTraslap(1) = ColumnsModule.alturaAcumulada(ArrAj(ArrElev, 5)) - ColumnsModule.alturasV(ArrAj(ArrElev, 5))
                         If ArrYNivAjuste(1) < ArrYNivTraslap(1) Then
-                            rblbl = ArrYNivTraslap(1)
+                            CotaIntercambio = ArrYNivTraslap(1)
                             ArrYNivTraslap(1) = ArrYNivAjuste(1)
-                            ArrYNivAjuste(1) = rblbl
+                            ArrYNivAjuste(1) = CotaIntercambio
                         End If
                         ColumnsModule.AlzadoLocal.Append("DIMR," & ArrYNivTraslap(0) & "," & ArrY5Y1(1) & "," & ArrYNivAjuste(0) & "," & ArrYNivAjuste(1) & vbNewLine)
                         AjustesArrPlist(0) = ArrYNivTraslap(0)
