@@ -552,11 +552,11 @@ Partial Public Class FormularioPpal
                     SiguienteXmonta = SiguienteXmonta + Settings.DG.Rows(ColRefuerzoColocadoDG.Rows(i).Cells(1).Value).Cells(5).Value
                 End If
 
-                Dim RectBarrasPos, RectBarrasTam As Single
-                RectBarrasTam = VectorXCol(ColRefuerzoColocadoDG.Rows(i).Cells(6).Value)
+                Dim YInicioBarra, XBarra As Single
+                XBarra = VectorXCol(ColRefuerzoColocadoDG.Rows(i).Cells(6).Value)
                 ' Y of the bar start, measured up from the bottom of the last support. Example:
                 ' ColDrawHeight 400, start 1.00, scale 100 give 430 − 100 = 330.
-                RectBarrasPos = (-ColRefuerzoColocadoDG.Rows(i).Cells(3).Value / IDUnitsConv(0)) * EscalaColumnas + 30 + ColDrawHeight
+                YInicioBarra = (-ColRefuerzoColocadoDG.Rows(i).Cells(3).Value / IDUnitsConv(0)) * EscalaColumnas + 30 + ColDrawHeight
 
                 Dim SeparacionRefHori As Single
                 SeparacionRefHori = (ColRefuerzoColocadoDG.Rows(i).Cells(2).Value / IDUnitsConv(8) - SiguienteXmonta) * EscalaColumnas
@@ -566,23 +566,23 @@ Partial Public Class FormularioPpal
                 Dim IZQDER As Single = 22
                 ' Hooks point 22 px to the right. On the right half of the panel they point left,
                 ' unless the bar was shifted by +dSeparacion.
-                If RectBarrasTam > DisenoColumnaPanel.Width / 2 And Not HorOffset(i) = dSeparacion Then IZQDER = -22
+                If XBarra > DisenoColumnaPanel.Width / 2 And Not HorOffset(i) = dSeparacion Then IZQDER = -22
 
                 ' The four points are bottom hook end, bottom, top, top hook end. A straight end
                 ' repeats the bar end, so the path always has four points, and points 1 and 2 are
                 ' the bottom and top read further down. Cells(4) takes "0" or "90"; Cells(5) can
                 ' also be "Mecánico".
-                Vrtx(2) = RectBarrasTam + HorOffset(i)
-                Vrtx(3) = RectBarrasPos
+                Vrtx(2) = XBarra + HorOffset(i)
+                Vrtx(3) = YInicioBarra
                 Vrtx(4) = Vrtx(2)
-                Vrtx(5) = RectBarrasPos - SeparacionRefHori
+                Vrtx(5) = YInicioBarra - SeparacionRefHori
 
                 If ColRefuerzoColocadoDG.Rows(i).Cells(4).Value = "0" Then
                     Vrtx(0) = Vrtx(2)
                     Vrtx(1) = Vrtx(3)
                 ElseIf ColRefuerzoColocadoDG.Rows(i).Cells(4).Value = "90" Then
-                    Vrtx(0) = RectBarrasTam + IZQDER
-                    Vrtx(1) = RectBarrasPos
+                    Vrtx(0) = XBarra + IZQDER
+                    Vrtx(1) = YInicioBarra
                 End If
 
                 If ColRefuerzoColocadoDG.Rows(i).Cells(5).Value = "0" Or ColRefuerzoColocadoDG.Rows(i).Cells(5).Value = "Mecánico" Then
@@ -590,7 +590,7 @@ Partial Public Class FormularioPpal
                     Vrtx(7) = Vrtx(5)
 
                 ElseIf ColRefuerzoColocadoDG.Rows(i).Cells(5).Value = "90" Then
-                    Vrtx(6) = RectBarrasTam + IZQDER
+                    Vrtx(6) = XBarra + IZQDER
                     Vrtx(7) = Vrtx(5)
                 End If
 
