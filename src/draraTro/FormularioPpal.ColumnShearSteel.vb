@@ -29,7 +29,7 @@ Partial Public Class FormularioPpal
         Dim VanosContador, PosVanosReforzados As Integer
         Dim TipoRefuerzo As Boolean = False
         Dim MarcasMaximo() As String
-        Dim RecorryExterno As Double = 0.9
+        Dim FactorAncho As Double = 0.9
         Dim PointsG(), Points() As Point
         Dim PenReforzado2Caras As New Pen(Color.Green, 2)
         Dim PenReforzado As New Pen(Color.Red, 2)
@@ -120,7 +120,7 @@ Partial Public Class FormularioPpal
             Next
             ' ReforzadoLen becomes 90% of the largest value found, and sets the width of the frame
             ' rectangles and the text offset.
-            ReforzadoLen *= RecorryExterno
+            ReforzadoLen *= FactorAncho
             ' This is the horizontal pixels per unit. With a width of 450 and a largest value of
             ' 10, it gives (400 / 10) * 0.8 = 32. That value then plots at 10 * 32 * 0.9 + 50 =
             ' 338 px.
@@ -131,7 +131,7 @@ Partial Public Class FormularioPpal
             ii = 0
             For jj = 0 To UBound(RefuerzoGrafico, 2)
                 ReDim Preserve Points(ii)
-                Points(ii) = New Point(RefuerzoGrafico(1, jj) * LongitudMaximaReforzada * RecorryExterno + AnchoGrafico, RefuerzoGrafico(0, jj) * EscalaColumnas + 30)
+                Points(ii) = New Point(RefuerzoGrafico(1, jj) * LongitudMaximaReforzada * FactorAncho + AnchoGrafico, RefuerzoGrafico(0, jj) * EscalaColumnas + 30)
                 ii += 1
             Next
 
@@ -157,7 +157,7 @@ Partial Public Class FormularioPpal
                     ReDim Preserve PointsG(ii)
                     ' Y is measured from the opposite end, matching the flipped positions used for
                     ' the segment polygon.
-                    PointsG(ii) = New Point(ColAsVu(jj, 2) * LongitudMaximaReforzada * RecorryExterno + AnchoGrafico, ((ColumnLength - ColAsVu(jj, 1)) * EscalaColumnas + 30))
+                    PointsG(ii) = New Point(ColAsVu(jj, 2) * LongitudMaximaReforzada * FactorAncho + AnchoGrafico, ((ColumnLength - ColAsVu(jj, 1)) * EscalaColumnas + 30))
                     ii += 1
                 End If
             Next
