@@ -383,14 +383,14 @@ Partial Module Interaction_diagram_code
         ' so the last interpolated row is overwritten.
         ReDim M_P(UBound(MAux, 1) - 1, 1)
         Dim Letra(UBound(MAux, 1) - 1) As String
-        Dim teststeped As Boolean = False
+        Dim CorteEncontrado As Boolean = False
 
 
         ' Row 1 is the -Tmax point, which is written directly at the end. Rows without a crossing
         ' do not advance numberPoinsOnCurve and leave zero rows before the final endpoint.
         For i1 = 2 To UBound(MAux, 1)
 
-            teststeped = False
+            CorteEncontrado = False
             'flag for not doing a curve
 
             For j = 2 To UBound(MAux, 2)
@@ -452,7 +452,7 @@ Partial Module Interaction_diagram_code
 
 
                     numberPoinsOnCurve += 1
-                    teststeped = True
+                    CorteEncontrado = True
                     Exit For
 
 
@@ -460,7 +460,7 @@ Partial Module Interaction_diagram_code
 
             Next
 
-            If teststeped = False Then
+            If CorteEncontrado = False Then
 
             End If
 
