@@ -502,8 +502,8 @@ Partial Module Interaction_diagram_code
             Dim AX As Integer = 1
             Dim Min As Double = +999.0#
             Dim Max As Double = -999.0#
-            Dim Mint1 As Integer
-            Dim Maxt1 As Integer
+            Dim CuadranteMin As Integer
+            Dim CuadranteMax As Integer
 
 
             ' This holds one curve per block of d1_limit1 * d1_limit2 rows, meaning one per angle.
@@ -579,11 +579,11 @@ Partial Module Interaction_diagram_code
                 If DMatrix(Z, 1) < (0.87 * Pmax) And DMatrix(Z, 1) > 0 Then
                     If DMatrix(Z, 10) < Min Then
                         Min = DMatrix(Z, 10)
-                        Mint1 = DMatrix(Z, 13)
+                        CuadranteMin = DMatrix(Z, 13)
                     End If
                     If DMatrix(Z, 10) > Max Then
                         Max = DMatrix(Z, 10)
-                        Maxt1 = DMatrix(Z, 13)
+                        CuadranteMax = DMatrix(Z, 13)
                     End If
                 End If
 
@@ -594,8 +594,8 @@ Partial Module Interaction_diagram_code
                     CurvasAngulos(RC, 0) = Min
                     CurvasAngulos(RC, 1) = Max
                     CurvasAngulos(RC, 2) = (Max + Min) / 2
-                    CurvasAngulos(RC, 3) = Mint1
-                    CurvasAngulos(RC, 4) = Maxt1
+                    CurvasAngulos(RC, 3) = CuadranteMin
+                    CurvasAngulos(RC, 4) = CuadranteMax
 
                     AX = 0
                     RC = RC + 1
