@@ -20,7 +20,7 @@ Partial Module Interaction_diagram_code
         Dim Almacenador() As Double = New Double(90) {}
 
         Dim Str_Areglos() As String
-        Dim Design_Meth As String = Nothing
+        Dim TextoResultados As String = Nothing
         Dim Cargas_C(0 To 0) As Double
         Dim d1_b(0 To 0) As Double
         Dim Section_Angles As Integer = 4
@@ -81,9 +81,9 @@ Partial Module Interaction_diagram_code
             Pmax = Math.Round(FcRed * FC * (Atotal - WW) + WW * Fy, 3)
 
             'Save rows
-            Design_Meth = Design_Meth & "Complete interaction results" & vbCrLf
-            Design_Meth = Design_Meth & "ɸ: Reduction factor" & vbCrLf
-            Design_Meth = Design_Meth & "Mx" & vbTab & "My" & vbTab & "P" & vbTab & "C" & vbTab & "α[°]" & vbTab & "ɸ" & vbTab & "ɸMx" & vbTab & "ɸMy" & vbTab & "ɸP" & vbCrLf
+            TextoResultados = TextoResultados & "Complete interaction results" & vbCrLf
+            TextoResultados = TextoResultados & "ɸ: Reduction factor" & vbCrLf
+            TextoResultados = TextoResultados & "Mx" & vbTab & "My" & vbTab & "P" & vbTab & "C" & vbTab & "α[°]" & vbTab & "ɸ" & vbTab & "ɸMx" & vbTab & "ɸMy" & vbTab & "ɸP" & vbCrLf
 
             ' This sentinel ensures the first absolute moment replaces it.
             Mmax = -9999999999.0#
@@ -372,7 +372,7 @@ Partial Module Interaction_diagram_code
 
                             ' Design keeps internal units; only this table is converted with
                             ' IDUnitsConv.
-                            Design_Meth = Design_Meth & CStr(Math.Round(j * IDUnitsConv(4), 2)) & vbTab & CStr(Math.Round(k * IDUnitsConv(4), 2)) & vbTab & CStr(Math.Round(i * IDUnitsConv(3), 2)) & vbTab & CStr(Math.Round(NA_Depth * IDUnitsConv(9), 2)) & vbTab & CStr(Angle2) & vbTab & CStr(Math.Round(Phi, 2)) & vbTab & CStr(Math.Round(Phi * j * IDUnitsConv(4), 2)) & vbTab & CStr(Math.Round(Phi * k * IDUnitsConv(4), 2)) & vbTab & CStr(Math.Round(PhiP * IDUnitsConv(3), 2)) & vbCrLf
+                            TextoResultados = TextoResultados & CStr(Math.Round(j * IDUnitsConv(4), 2)) & vbTab & CStr(Math.Round(k * IDUnitsConv(4), 2)) & vbTab & CStr(Math.Round(i * IDUnitsConv(3), 2)) & vbTab & CStr(Math.Round(NA_Depth * IDUnitsConv(9), 2)) & vbTab & CStr(Angle2) & vbTab & CStr(Math.Round(Phi, 2)) & vbTab & CStr(Math.Round(Phi * j * IDUnitsConv(4), 2)) & vbTab & CStr(Math.Round(Phi * k * IDUnitsConv(4), 2)) & vbTab & CStr(Math.Round(PhiP * IDUnitsConv(3), 2)) & vbCrLf
 
                             If Math.Abs(j) > Mmax Then    'Update Mmax flexacion
                                 Mmax = Math.Abs(j)
@@ -670,7 +670,7 @@ Partial Module Interaction_diagram_code
             I_DIAG.Angle_right.Enabled = True
 
             'Imprime datos en resumen
-            I_DIAG.RichTextBox1.Text = Design_Meth
+            I_DIAG.RichTextBox1.Text = TextoResultados
             I_DIAG.MxmaxLB.Text = CStr(MMC(1) * IDUnitsConv(4)) & " " & IDUnits(4)
             I_DIAG.MymaxLB.Text = CStr(MMC(2) * IDUnitsConv(4)) & " " & IDUnits(4)
             I_DIAG.MaxCLB.Text = CStr(MMC(3) * IDUnitsConv(9)) & " " & IDUnits(9)
