@@ -165,7 +165,7 @@ Public Class DIMateriales
         Dim fco, eco, Ec, Ept, esp, ecap As Double
         Dim Ents, Aeh, Bc, Hc, Svc As Double
         Dim KMander1, KMander2, Cuan1, Cuan2, pcc, pcs As Double
-        Dim K9int As Integer
+        Dim FilaMander As Integer
         Dim Ui As Integer
         Try
             fco = Convert.ToDouble(T1.Value) / IDUnitsConv(5)
@@ -185,7 +185,7 @@ Public Class DIMateriales
                 KMander2 = (2 * Ents + Convert.ToDouble(GY.Value) * Aeh) / (Bc * Svc * 10000)
                 'Revisar si los hx son diferentes o no
                 Dim DumCuadro As Double
-                Dim hx1, hx2, dumK1, dumK2, S1d3 As Double
+                Dim hx1, hx2, dumK1, dumK2, AreaNoConfinada As Double
                 ' Gaps between adjacent tie legs across the base and the height, less 0.018 m.
                 ' With BaseE 0.3 m and GY 1 the gap is 0.3/2 - 0.018 = 0.132 m.
                 hx1 = Bc / Convert.ToDouble(GY.Value + 1) - 0.018
@@ -194,8 +194,8 @@ Public Class DIMateriales
                 dumK2 = Convert.ToDouble((GX.Value + 1) * 2)
                 ' Sums the parabolic unconfined areas hx²/6 over the 2·(n+1) gaps in each
                 ' direction, as in Mander's confinement effectiveness coefficient.
-                S1d3 = hx1 ^ 2 / 6 * dumK1 + hx2 ^ 2 / 6 * dumK2
-                DumCuadro = (Bc * Hc - S1d3) * (1 - Svc / (2 * Bc))
+                AreaNoConfinada = hx1 ^ 2 / 6 * dumK1 + hx2 ^ 2 / 6 * dumK2
+                DumCuadro = (Bc * Hc - AreaNoConfinada) * (1 - Svc / (2 * Bc))
                 DumCuadro = DumCuadro * (1 - Svc / (2 * Hc))
                 '*******************CUANTIA
                 Cuan1 = DumCuadro / (Bc * Hc) / Convert.ToDouble(1 - Cuantia.Value)
@@ -208,21 +208,21 @@ Public Class DIMateriales
                     pcs = Cuan1 * KMander1 * Ept
                 End If
                 'Calculo del KMander
-                Dim PcfDumo As Double
+                Dim RelacionPresionMenor As Double
                 ' Both ratios are rounded to two decimals and capped at 0.3, the last row of the
                 ' table.
-                PcfDumo = Math.Round(pcc / fco, 2)
-                Dim dumv As Double
-                dumv = Math.Round(pcs / fco, 2)
-                If PcfDumo > 0.3 Then PcfDumo = 0.3
-                If dumv > 0.3 Then dumv = 0.3
+                RelacionPresionMenor = Math.Round(pcc / fco, 2)
+                Dim RelacionPresionMayor As Double
+                RelacionPresionMayor = Math.Round(pcs / fco, 2)
+                If RelacionPresionMenor > 0.3 Then RelacionPresionMenor = 0.3
+                If RelacionPresionMayor > 0.3 Then RelacionPresionMayor = 0.3
                 ' Maps the smaller pressure ratio onto a table row: a ratio of 0 gives row 1 and
                 ' 0.3 gives row 16, so CoeficientesMander must hold rows 1 to 16.
-                K9int = CInt(50 * PcfDumo + 1)
-                If K9int < 0 Then K9int = 0
+                FilaMander = CInt(50 * RelacionPresionMenor + 1)
+                If FilaMander < 0 Then FilaMander = 0
                 ' Cubic in the larger pressure ratio, using the four coefficients of that row. An
                 ' unfilled table evaluates to 0, and the next line lifts the factor to 1.
-                FactorKMander = CoeficientesMander(K9int, 1) * dumv ^ 3 + CoeficientesMander(K9int, 2) * dumv ^ 2 + CoeficientesMander(K9int, 3) * dumv + CoeficientesMander(K9int, 4)
+                FactorKMander = CoeficientesMander(FilaMander, 1) * RelacionPresionMayor ^ 3 + CoeficientesMander(FilaMander, 2) * RelacionPresionMayor ^ 2 + CoeficientesMander(FilaMander, 3) * RelacionPresionMayor + CoeficientesMander(FilaMander, 4)
                 If FactorKMander < 1 Then FactorKMander = 1
             Else
                 'Casos circulares
