@@ -9,7 +9,7 @@ Imports devDept.CustomControls
 Partial Module ColumnsModule
 
     Public Function GetWallConfineAs(ByVal Y As Double, ByVal Sentido As Integer) As Object
-        Dim retableft(4) As Double
+        Dim AceroEstribos(4) As Double
         Try
             'Rutina para obtener el acero de confinamiento de pantallas
             Dim RetColVini As Integer
@@ -56,36 +56,36 @@ Partial Module ColumnsModule
                         ' Area = RetColVfin × area of the bar in column 1 + RetColVini × area of
                         ' the bar in column 3. For example, 2×0.71 + 3×0.71 = 3.55; with spacing
                         ' 0.10, the ratio is 35.5.
-                        retableft(0) = RetColVfin * Settings.DG.Rows(FormularioPpal.EstribosColumnasDG.Rows(i).Cells(1).Value).Cells(2).Value + RetColVini * Settings.DG.Rows(FormularioPpal.EstribosColumnasDG.Rows(i).Cells(3).Value).Cells(2).Value
-                        retableft(1) = FormularioPpal.EstribosColumnasDG.Rows(i).Cells(2).Value / IDUnitsConv(7)
-                        retableft(2) = FormularioPpal.EstribosColumnasDG.Rows(i).Cells(1).Value
-                        retableft(3) = FormularioPpal.EstribosColumnasDG.Rows(i).Cells(3).Value
-                        Ap1 = retableft(0) / retableft(1)
+                        AceroEstribos(0) = RetColVfin * Settings.DG.Rows(FormularioPpal.EstribosColumnasDG.Rows(i).Cells(1).Value).Cells(2).Value + RetColVini * Settings.DG.Rows(FormularioPpal.EstribosColumnasDG.Rows(i).Cells(3).Value).Cells(2).Value
+                        AceroEstribos(1) = FormularioPpal.EstribosColumnasDG.Rows(i).Cells(2).Value / IDUnitsConv(7)
+                        AceroEstribos(2) = FormularioPpal.EstribosColumnasDG.Rows(i).Cells(1).Value
+                        AceroEstribos(3) = FormularioPpal.EstribosColumnasDG.Rows(i).Cells(3).Value
+                        Ap1 = AceroEstribos(0) / AceroEstribos(1)
                     End If
                     Exit For
                 End If
             Next i
 
-            If retableft(0) <= 0 Then
-                retableft(0) = 0.0#
+            If AceroEstribos(0) <= 0 Then
+                AceroEstribos(0) = 0.0#
             End If
             ' A missing or zero spacing becomes 9999, so callers dividing by it get a near-zero
             ' ratio instead of an error.
-            If retableft(1) <= 0 Then
-                retableft(1) = 9999.0#
+            If AceroEstribos(1) <= 0 Then
+                AceroEstribos(1) = 9999.0#
             End If
 
-            Return retableft
+            Return AceroEstribos
         Catch ex As Exception
             FormularioPpal.Consola.AppendText("No fue posible obtener el acero de confinamiento" + vbNewLine)
-            If retableft(1) <= 0 Then
-                retableft(1) = 9999.0#
+            If AceroEstribos(1) <= 0 Then
+                AceroEstribos(1) = 9999.0#
             End If
-            Return retableft
+            Return AceroEstribos
         End Try
     End Function
     Public Function GetColShearAs(ByVal Y As Double, ByVal Sentido As Integer) As Object
-        Dim retableft(4) As Double
+        Dim AceroEstribos(4) As Double
         ' These splits run before the Try, so a failure here is not caught by this function.
         Dim TopedelVanoMurolistos() As String = Split(Av_Vertical(22, ColumnIndex), ",")
         Dim Vanomurolistos() As String = Split(Av_Vertical(21, ColumnIndex), ",")
@@ -140,7 +140,7 @@ Partial Module ColumnsModule
                         Axsmayor = 0.0#
                         Aysmayor = 0.0#
 
-                        retableft(4) = 0.0#
+                        AceroEstribos(4) = 0.0#
 
                         If Lista_FTAsColM(0) <> "" Then
                             For i = 0 To UBound(Lista_FTAsColM, 1)
@@ -242,14 +242,14 @@ Partial Module ColumnsModule
                         End If
 
 
-                        ' retableft(4) is set only in the direction whose dimension is strictly
+                        ' AceroEstribos(4) is set only in the direction whose dimension is strictly
                         ' larger. With equal dimensions it stays 0.
                         If Sentido = 1 And CDbl(LineItemDos(0)) > CDbl(LineItemDos(1)) Then
                             If j <= UBound(TopedelVanoMurolistos, 1) Then
                                 Estriboderefuerzo = Split(TopedelVanoMurolistos(j), "_")
                                 If Estriboderefuerzo(0) <> "" Then
                                     'Columna inicio
-                                    retableft(4) = Settings.DG.Rows(Estriboderefuerzo(1)).Cells(2).Value / Estriboderefuerzo(2) * Estriboderefuerzo(0)
+                                    AceroEstribos(4) = Settings.DG.Rows(Estriboderefuerzo(1)).Cells(2).Value / Estriboderefuerzo(2) * Estriboderefuerzo(0)
                                 End If
                             End If
 
@@ -257,7 +257,7 @@ Partial Module ColumnsModule
                                 Estriboderefuerzo = Split(Vanomurolistos(j), "_")
                                 If Estriboderefuerzo(0) <> "" Then
                                     'Columna final
-                                    retableft(4) = retableft(4) + (Math.PI / 4 * (Mallas(2, Estriboderefuerzo(2)) / 10) ^ 2) / Mallas(4, Estriboderefuerzo(2)) * Estriboderefuerzo(0)
+                                    AceroEstribos(4) = AceroEstribos(4) + (Math.PI / 4 * (Mallas(2, Estriboderefuerzo(2)) / 10) ^ 2) / Mallas(4, Estriboderefuerzo(2)) * Estriboderefuerzo(0)
                                 End If
                             End If
 
@@ -269,7 +269,7 @@ Partial Module ColumnsModule
                                 Estriboderefuerzo = Split(TopedelVanoMurolistos(j), "_")
                                 If Estriboderefuerzo(0) <> "" Then
                                     'Columna inicio
-                                    retableft(4) = Settings.DG.Rows(Estriboderefuerzo(1)).Cells(2).Value / Estriboderefuerzo(2) * Estriboderefuerzo(0)
+                                    AceroEstribos(4) = Settings.DG.Rows(Estriboderefuerzo(1)).Cells(2).Value / Estriboderefuerzo(2) * Estriboderefuerzo(0)
                                 End If
                             End If
 
@@ -277,7 +277,7 @@ Partial Module ColumnsModule
                                 Estriboderefuerzo = Split(Vanomurolistos(j), "_")
                                 If Estriboderefuerzo(0) <> "" Then
                                     'Columna final
-                                    retableft(4) = retableft(4) + (Math.PI / 4 * (Mallas(2, Estriboderefuerzo(2)) / 10) ^ 2) / Mallas(4, Estriboderefuerzo(2)) * Estriboderefuerzo(0)
+                                    AceroEstribos(4) = AceroEstribos(4) + (Math.PI / 4 * (Mallas(2, Estriboderefuerzo(2)) / 10) ^ 2) / Mallas(4, Estriboderefuerzo(2)) * Estriboderefuerzo(0)
                                 End If
                             End If
                         End If
@@ -302,30 +302,30 @@ Partial Module ColumnsModule
                 If Y >= (FormularioPpal.EstribosColumnasDG.Rows(i).Cells(4).Value / IDUnitsConv(0)) And Y <= (FormularioPpal.EstribosColumnasDG.Rows(i).Cells(5).Value / IDUnitsConv(0)) Then
                     'Si el estribo hace parte de la selección de angulación actualmente anglenumeric.value
                     If (((RetColVfin * Settings.DG.Rows(FormularioPpal.EstribosColumnasDG.Rows(i).Cells(1).Value).Cells(2).Value + RetColVini * Settings.DG.Rows(FormularioPpal.EstribosColumnasDG.Rows(i).Cells(3).Value).Cells(2).Value) / (FormularioPpal.EstribosColumnasDG.Rows(i).Cells(2).Value / IDUnitsConv(7))) > Ap1) Then
-                        retableft(0) = RetColVfin * Settings.DG.Rows(FormularioPpal.EstribosColumnasDG.Rows(i).Cells(1).Value).Cells(2).Value + RetColVini * Settings.DG.Rows(FormularioPpal.EstribosColumnasDG.Rows(i).Cells(3).Value).Cells(2).Value
-                        retableft(1) = FormularioPpal.EstribosColumnasDG.Rows(i).Cells(2).Value / IDUnitsConv(7)
-                        retableft(2) = FormularioPpal.EstribosColumnasDG.Rows(i).Cells(1).Value
-                        retableft(3) = FormularioPpal.EstribosColumnasDG.Rows(i).Cells(3).Value
-                        Ap1 = retableft(0) / retableft(1)
+                        AceroEstribos(0) = RetColVfin * Settings.DG.Rows(FormularioPpal.EstribosColumnasDG.Rows(i).Cells(1).Value).Cells(2).Value + RetColVini * Settings.DG.Rows(FormularioPpal.EstribosColumnasDG.Rows(i).Cells(3).Value).Cells(2).Value
+                        AceroEstribos(1) = FormularioPpal.EstribosColumnasDG.Rows(i).Cells(2).Value / IDUnitsConv(7)
+                        AceroEstribos(2) = FormularioPpal.EstribosColumnasDG.Rows(i).Cells(1).Value
+                        AceroEstribos(3) = FormularioPpal.EstribosColumnasDG.Rows(i).Cells(3).Value
+                        Ap1 = AceroEstribos(0) / AceroEstribos(1)
                     End If
                     Exit For
                 End If
             Next i
 
-            If retableft(0) <= 0 Then
-                retableft(0) = 0.0#
+            If AceroEstribos(0) <= 0 Then
+                AceroEstribos(0) = 0.0#
             End If
-            If retableft(1) <= 0 Then
-                retableft(1) = 9999.0#
+            If AceroEstribos(1) <= 0 Then
+                AceroEstribos(1) = 9999.0#
             End If
 
-            Return retableft
+            Return AceroEstribos
         Catch ex As Exception
             FormularioPpal.Consola.AppendText("No fue posible obtener el acero tranversal" + vbNewLine)
-            If retableft(1) <= 0 Then
-                retableft(1) = 9999.0#
+            If AceroEstribos(1) <= 0 Then
+                AceroEstribos(1) = 9999.0#
             End If
-            Return retableft
+            Return AceroEstribos
         End Try
     End Function
     Function ArrangeIT(ByVal LineItems As String()) As Object
