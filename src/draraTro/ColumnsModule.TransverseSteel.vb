@@ -330,19 +330,19 @@ Partial Module ColumnsModule
     End Function
     Function ArrangeIT(ByVal LineItems As String()) As Object
         Dim Temporal(0) As Object
-        Dim iali As Integer = 0
+        Dim Conservados As Integer = 0
 
         ' Emptiness is tested before line breaks are removed, so an item that held only vbNewLine
         ' remains as "".
         For i = 0 To UBound(LineItems, 1)
             If LineItems(i) <> "" Then
-                ReDim Preserve Temporal(iali)
+                ReDim Preserve Temporal(Conservados)
                 'Colocar los resultados en Temporal para eliminar los \r\n
-                Temporal(iali) = LineItems(i)
+                Temporal(Conservados) = LineItems(i)
 
-                Temporal(iali) = Temporal(iali).replace(vbNewLine, "")
+                Temporal(Conservados) = Temporal(Conservados).replace(vbNewLine, "")
 
-                iali = iali + 1
+                Conservados = Conservados + 1
             End If
         Next i
         ' If no item is kept, this is a one-element array whose only entry is Nothing.
