@@ -32,7 +32,7 @@ Partial Module ColumnsModule
             Dim custom_funcl As Object()
             Dim AmpFactor As Double
             Dim ms As Double()
-            Dim llaves, URef, ZId, RefY As String()
+            Dim llaves, URef, CentersX, CentersY As String()
             Dim ubicacs As String
             Dim Conf_Self_Length, NumBars, MDCD, MDZCD, BLX, BLY As Double
 
@@ -64,8 +64,8 @@ Partial Module ColumnsModule
             NumBars = 0
             MDCD = 0
             MDZCD = 0
-            ZId = Split(Av_Vertical(19, ColumnIndex), ",")
-            RefY = Split(Av_Vertical(20, ColumnIndex), ",")
+            CentersX = Split(Av_Vertical(19, ColumnIndex), ",")
+            CentersY = Split(Av_Vertical(20, ColumnIndex), ",")
             BLX = 0
             BLY = 0
             ' For Location 0 of row RowCount-2, the position comes from the last grid row and
@@ -152,8 +152,8 @@ Partial Module ColumnsModule
                     ' Finds the storey that holds eccnty, with a 0.1 tolerance at both bounds and
                     ' eccnty rounded to 3 decimals. Only the first match is used.
                     If CoordenadasDeEntrePisos(w, 0) - 0.1 < Math.Round(eccnty, 3) And CoordenadasDeEntrePisos(w, 3) + 0.1 > Math.Round(eccnty, 3) Then
-                        BLX = ZId(w)
-                        BLY = RefY(w)
+                        BLX = CentersX(w)
+                        BLY = CentersY(w)
                         vertasd = Split(If(w <= UBound(URef), URef(w), ""), "_")
                         For reed As Integer = 0 To UBound(vertasc, 1)
                             ' If the storey's section name is not in field 9, SecIdx keeps its

@@ -196,15 +196,15 @@ lbl:
         ' TypeCount and AreaSlope hold bar counts per bar type at end 1 and end 2. They are
         ' indexed by the third value of each confinement triplet.
         Dim TypeCount(), AreaSlope() As Integer
-        Dim BornBarsX(), BornBarsY() As String
+        Dim CentersX(), CentersY() As String
         Dim SrcTypContNumCol() As String
 
         Level = Split(Av_Vertical(8, ColumnIndex), ",")
         SppV = Split(Av_Vertical(9, ColumnIndex), "-")
         ReDim TypeCount(MaxNumTipCol)
         ReDim AreaSlope(MaxNumTipCol)
-        BornBarsX = Split(Av_Vertical(19, ColumnIndex), ",")
-        BornBarsY = Split(Av_Vertical(20, ColumnIndex), ",")
+        CentersX = Split(Av_Vertical(19, ColumnIndex), ",")
+        CentersY = Split(Av_Vertical(20, ColumnIndex), ",")
 
         Try
 
@@ -267,9 +267,9 @@ lbl:
                         Dim DisX, DisY As Double
 
                         ' This shifts coordinates so that 0 falls half a side (cm / 200) before
-                        ' BornBarsX, which makes 0 the wall's start.
-                        DisX = BornBarsX(PisoCont) - SrcTypContNumCol(0) / 200
-                        DisY = BornBarsY(PisoCont) - SrcTypContNumCol(1) / 200
+                        ' CentersX, which makes 0 the wall's start.
+                        DisX = CentersX(PisoCont) - SrcTypContNumCol(0) / 200
+                        DisY = CentersY(PisoCont) - SrcTypContNumCol(1) / 200
 
                         For Bar As Integer = 0 To UBound(confinement, 1) Step 3
 

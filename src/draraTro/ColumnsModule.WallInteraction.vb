@@ -49,8 +49,8 @@ Partial Module ColumnsModule
         Dim ASrH As Double
         Dim dsh As Double
         Dim WallDims As String()
-        Dim ListOfReinY As String()
-        Dim ListOfReinA As String()
+        Dim CentersX As String()
+        Dim CentersY As String()
         Dim ListOfAcen As String()
         Dim PosSeccion As String
         Dim RebarsD As String()
@@ -153,10 +153,10 @@ Partial Module ColumnsModule
                 AfbArray(j) = 99
             Next
             For Each Elem In VerticalElementList
-                ListOfReinY = Split(Av_Vertical(19, Elem), ",")
-                ListOfReinA = Split(Av_Vertical(20, Elem), ",")
-                XD = ListOfReinY(jstory)
-                YD = ListOfReinA(jstory)
+                CentersX = Split(Av_Vertical(19, Elem), ",")
+                CentersY = Split(Av_Vertical(20, Elem), ",")
+                XD = CentersX(jstory)
+                YD = CentersY(jstory)
                 ' The first element sets the length of the running totals (RebarY, Rebar1, Rebar2,
                 ' Sfibras1, FX, FY). Each later element is added to them entry by entry and must
                 ' have at least as many entries. Column values hold storeys separated by "_" and
