@@ -129,7 +129,7 @@ Partial Module ColumnsModule
             ' size.
             ReDim AlpaPoints(0, 0), ElementCentroids(1, 0)
             Dim Aflejes(7) As Object
-            Dim tipologys(4) As Double
+            Dim ConfineSteel(4) As Double
             ' for each element of wallID find Rebar and Fiber geometry and 
             ' Find Common Centroid in section (Axisymmetric only)
             Dim Asw As Double = 0
@@ -592,7 +592,7 @@ Partial Module ColumnsModule
             I_DIAG.DiagramaAutomatico()
             ' DEFINE CONFINEMENT ZONES
 
-            tipologys = GetWallConfineAs(Midpoint, 1)
+            ConfineSteel = GetWallConfineAs(Midpoint, 1)
 
             ' Reset confinement zones lists
             Dim ConfConcret(1) As Double
@@ -679,16 +679,16 @@ Partial Module ColumnsModule
                     Centroide2(1)
                     ' A zone is recorded only when GetWallConfineAs returns a type below 10. Its
                     ' sizes are the box widened by 0.04. ZC_Drawn rows start at 1.
-                    If tipologys(1) < 10 Then
+                    If ConfineSteel(1) < 10 Then
                         ZonasConfinadas(cz, 0) = "Zona " & cz + 1
                         ZonasConfinadas(cz, 1) = True
                         ZonasConfinadas(cz, 2) = (ConfConcret(1) - ConfConcret(0) + 0.04)
                         ZonasConfinadas(cz, 3) = (RangoY(1) - RangoY(0) + 0.04)
-                        ZonasConfinadas(cz, 4) = tipologys(1)
+                        ZonasConfinadas(cz, 4) = ConfineSteel(1)
                         ZonasConfinadas(cz, 5) = Cumple
                         ZonasConfinadas(cz, 6) = cumple2
-                        ZonasConfinadas(cz, 7) = Settings.DG.Rows(tipologys(2)).Cells(2).Value
-                        ZonasConfinadas(cz, 8) = Settings.DG.Rows(tipologys(3)).Cells(2).Value
+                        ZonasConfinadas(cz, 7) = Settings.DG.Rows(ConfineSteel(2)).Cells(2).Value
+                        ZonasConfinadas(cz, 8) = Settings.DG.Rows(ConfineSteel(3)).Cells(2).Value
                         ' The added 0.0001 keeps this ratio above zero even when Asw is 0.
                         ZonasConfinadas(cz, 10) = Round((Asw / (Atotal * 1000000)), 4) + 0.0001
                         ZonasConfinadas(cz, 11) = False
