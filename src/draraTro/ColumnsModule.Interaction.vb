@@ -33,7 +33,7 @@ Partial Module ColumnsModule
             Dim AmpFactor As Double
             Dim ms As Double()
             Dim llaves, URef, CentersX, CentersY As String()
-            Dim ubicacs As String
+            Dim PosSeccion As String
             Dim Conf_Self_Length, NumBars, MDCD, MDZCD, BLX, BLY As Double
 
             For w As Integer = 0 To UBound(CoordenadasDeEntrePisos, 1)
@@ -58,7 +58,7 @@ Partial Module ColumnsModule
             AmpFactor = CDbl(Settings.MomentAmplificationTB.Text)
             ms = New Double(4) {}
             llaves = Split(Av_Vertical(8, ColumnIndex), ",")
-            ubicacs = llaves(xi)
+            PosSeccion = llaves(xi)
             Conf_Self_Length = 0
             URef = Split(Av_Vertical(21, ColumnIndex), ",")
             NumBars = 0
@@ -83,10 +83,10 @@ Partial Module ColumnsModule
             llaves = Split(Av_Vertical(9, ColumnIndex), "-")
             For w As Integer = 0 To UBound(llaves, 1)
                 ' Replaces the section name with its position in field 9. If the name is absent,
-                ' ubicacs keeps the text, and the lookups below throw into the Catch unless that
+                ' PosSeccion keeps the text, and the lookups below throw into the Catch unless that
                 ' text is numeric.
-                If ubicacs = llaves(w) Then
-                    ubicacs = w
+                If PosSeccion = llaves(w) Then
+                    PosSeccion = w
                     Exit For
                 End If
             Next
@@ -99,10 +99,10 @@ Partial Module ColumnsModule
             d1 = Split(Av_Vertical(16, ColumnIndex), "-")
             LRef = Split(Av_Vertical(17, ColumnIndex), "-")
             TRef = Split(Av_Vertical(18, ColumnIndex), "-")
-            mp = Split(mp(ubicacs), ",")
-            Mo = Split(Mo(ubicacs), "_")
-            Cm = Split(Cm(ubicacs), ",")
-            d1 = Split(d1(ubicacs), ",")
+            mp = Split(mp(PosSeccion), ",")
+            Mo = Split(Mo(PosSeccion), "_")
+            Cm = Split(Cm(PosSeccion), ",")
+            d1 = Split(d1(PosSeccion), ",")
             infodiagrama = New Object(10) {}
 
             'Lee el refuerzo de la sección
@@ -395,10 +395,10 @@ Partial Module ColumnsModule
 
             ' A layout is proposed only when there are neither stored bars nor mesh bars.
             If UBound(d1, 1) = 0 And d1(0) = Nothing And NumBars = 0 Then
-                If BuildSection = True And WCombo(ubicacs) = "Concrete Rectangular" Then
+                If BuildSection = True And WCombo(PosSeccion) = "Concrete Rectangular" Then
 
 
-                    Dim cv = Split(vh(ubicacs), "x")
+                    Dim cv = Split(vh(PosSeccion), "x")
                     Dim sectray(6) As Double
                     Dim dx As Double
                     Dim dy As Double
@@ -583,8 +583,8 @@ Partial Module ColumnsModule
             Dim vc, abeam, aprevbeam As String()
             Dim prev_cov_pos, cov_pos As Integer
 
-            If WCombo(ubicacs) = "Concrete Rectangular" Then
-                Dim q = Split(vh(ubicacs), "x")
+            If WCombo(PosSeccion) = "Concrete Rectangular" Then
+                Dim q = Split(vh(PosSeccion), "x")
                 infodiagrama(9) = CDbl(q(0)) / 100
                 infodiagrama(10) = CDbl(q(1)) / 100
                 ' Gross area in the stored units, without the /100 used for infodiagrama.
@@ -608,8 +608,8 @@ Partial Module ColumnsModule
                             If CDbl(vc(nn)) > Sw_Cent(1) Then Sw_Cent(1) = CDbl(vc(nn))
                             If CDbl(vc(nn + 1)) > Sh_Cent(1) Then Sh_Cent(1) = CDbl(vc(nn + 1))
                         Next
-                        abeam = Split(LRef(ubicacs), ",")
-                        aprevbeam = Split(TRef(ubicacs), ",")
+                        abeam = Split(LRef(PosSeccion), ",")
+                        aprevbeam = Split(TRef(PosSeccion), ",")
                         If abeam(0) <> Nothing Then
                             For i1 As Integer = 0 To UBound(abeam, 1) Step 4 'Leyendo cada elemento confinado
                                 ' A beam, given by four values x1,y1,x2,y2, counts for this region
@@ -689,10 +689,10 @@ Partial Module ColumnsModule
                 Next
                 DIMateriales.GuardarZ_Click(Nothing, EventArgs.Empty)
                 DIMateriales.Aceptar_Click(Nothing, EventArgs.Empty)
-            ElseIf WCombo(ubicacs) = "Concrete Circle" Then
+            ElseIf WCombo(PosSeccion) = "Concrete Circle" Then
                 If custom_funcl(1) > custom_funcl(2) Then custom_funcl(2) = custom_funcl(1)
 
-                Dim d = Split(vh(ubicacs), "ɸ")
+                Dim d = Split(vh(PosSeccion), "ɸ")
                 ' Circular sections store the diameter after "ɸ", and both dimensions take that
                 ' diameter.
                 infodiagrama(9) = CDbl(d(1)) / 100
@@ -767,8 +767,8 @@ Partial Module ColumnsModule
                             If CDbl(vc(qw + 1)) > Sh_Cent(1) Then Sh_Cent(1) = CDbl(vc(qw + 1))
                         Next
 
-                        abeam = Split(LRef(ubicacs), ",")
-                        aprevbeam = Split(TRef(ubicacs), ",")
+                        abeam = Split(LRef(PosSeccion), ",")
+                        aprevbeam = Split(TRef(PosSeccion), ",")
                         If abeam(0) <> Nothing Then
                             For i1 As Integer = 0 To UBound(abeam, 1) Step 4 'Leyendo cada elemento confinado
                                 If (CDbl(abeam(i1)) + CDbl(abeam(i1 + 2))) / 2 > Sw_Cent(0) And (CDbl(abeam(i1)) + CDbl(abeam(i1 + 2))) / 2 < Sw_Cent(1) Then 'Parte del pier que contiene al elemento
