@@ -143,7 +143,7 @@ Partial Module ColumnsModule
             ' A non-empty field 1 marks a wall; columns have it empty.
             If Av_Vertical(1, ColumnIndex) <> "" Then
 
-                Dim posxyz As String() = Split(Av_Vertical(8, ColumnIndex), ",")
+                Dim StoreySections As String() = Split(Av_Vertical(8, ColumnIndex), ",")
                 Dim vertasc As String() = Split(Av_Vertical(9, ColumnIndex), "-")
                 Dim vertasd, wallbar As String()
 
@@ -158,7 +158,7 @@ Partial Module ColumnsModule
                         For reed As Integer = 0 To UBound(vertasc, 1)
                             ' If the storey's section name is not in field 9, SecIdx keeps its
                             ' earlier value, which is 0 unless set.
-                            If posxyz(w) = vertasc(reed) Then
+                            If StoreySections(w) = vertasc(reed) Then
                                 SecIdx = reed
                                 Exit For
                             End If
