@@ -169,14 +169,14 @@ Inicio:
             Dim Row0() As String
             Dim Rowtip() As String
             Dim Tipologías(,) As Object
-            Dim UnterCant() As String
+            Dim BarrasSeccion() As String
             Dim Num_Tipologia() As String
             Row0 = Split(Av_Vertical(8, ColumnIndex), ",")
             Rowtip = Split(Av_Vertical(9, ColumnIndex), "-")
             ' Column 0 stays unused because typology numbers start at 1. Empty cells act as 0 in
             ' the += and < below.
             ReDim Tipologías(UBound(Row0), MaxNumTipCol)
-            UnterCant = Split(Av_Vertical(16, ColumnIndex), "-")
+            BarrasSeccion = Split(Av_Vertical(16, ColumnIndex), "-")
             If MaxNumTipCol = 0 Then
                 MsgBox("Error al determinar las tipologías, verifique la sección", MsgBoxStyle.Critical)
                 Exit Sub
@@ -184,7 +184,7 @@ Inicio:
             For k = 0 To UBound(Row0)
                 For kk = 0 To UBound(Rowtip)
                     If Row0(k) = Rowtip(kk) Then
-                        Num_Tipologia = Split(UnterCant(kk), ",")
+                        Num_Tipologia = Split(BarrasSeccion(kk), ",")
                         ' In each group, every third entry from index 2 is a typology number,
                         ' counted once per span.
                         For kkk = 2 To UBound(Num_Tipologia) Step 3
