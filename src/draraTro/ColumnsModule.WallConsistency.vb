@@ -210,12 +210,12 @@ Next1:
         Dim jac As Integer
 
         'Si se cumple, verifica que no se tengan menos estribos que los requeridos
-        Dim Estados2 As Boolean = False, EstribosPorFilaColocado As Double, CoefZonaConf() As String, LeftInquirie() As String, SectionCol As Double, CantRefConf As Integer
+        Dim Estados2 As Boolean = False, EstribosPorFilaColocado As Double, CoefZonaConf() As String, PartesZonaConf() As String, SectionCol As Double, CantRefConf As Integer
         CoefZonaConf = Split(Av_Vertical(5, ColumnIndex), ",") 'Divide los coeficientes de inicio y fin de la zona de confinamiento
 
         If UBound(CoefZonaConf) <> UBound(DimEstrCoeff) Then
             ' If the counts differ, every entry becomes "-". Splitting that gives two empty
-            ' strings, so LeftInquirie(1) matches neither stirrup type and that storey gets no
+            ' strings, so PartesZonaConf(1) matches neither stirrup type and that storey gets no
             ' stirrup check or warning.
             ReDim CoefZonaConf(UBound(DimEstrCoeff))
             For f = 0 To UBound(DimEstrCoeff)
@@ -228,7 +228,7 @@ Next1:
             ' This maps the storey's section coordinate to an index into CoefZonaConf. For
             ' example, a value of 0 with 4 geometry rows gives 0 + 1.5 - 0.5 = 1.
             SectionCol = -CoordenadasDeEntrePisos(z, 2) / 2 + (FormularioPpal.ColGeomDG.RowCount - 1) / 2 - 0.5
-            LeftInquirie = Split(CoefZonaConf(SectionCol), "-") 'Se usa: Tipo de estribo ordinario o especial
+            PartesZonaConf = Split(CoefZonaConf(SectionCol), "-") 'Se usa: Tipo de estribo ordinario o especial
             Estados2 = False
             For jac = 0 To FormularioPpal.EstribosColumnasDG.RowCount - 1
                 ' The first stirrup row whose range contains the storey mid-height is used, and
@@ -243,7 +243,7 @@ Next1:
             ' With no stirrup found, a warning is raised only for a confined-zone type. Either
             ' way, the spacing checks are skipped.
             If Estados2 = False Then
-                If LeftInquirie(1) = "Ordinario" Or LeftInquirie(1) = "Especial" Then
+                If PartesZonaConf(1) = "Ordinario" Or PartesZonaConf(1) = "Especial" Then
                     WarningVertical(z, 1) = New GraphicsPath
                     WarningVertical(z, 3) = WarningVertical(z, 3) & " Sin estribos " & vbCrLf & vbCrLf
                 End If
@@ -253,7 +253,7 @@ Next1:
             ' "x". Barras(0) and Barras(1) are those dimensions.
             If InStr(ActualWallIndexArray(z, MaxNumTipCol + 4), "x") > 0 Then 'Necesario para verificar que se cumpla la continuidad del estribo.
                 Barras = Split(ActualWallIndexArray(z, MaxNumTipCol + 4), "x")
-                If LeftInquirie(1) = "Especial" Then
+                If PartesZonaConf(1) = "Especial" Then
                     If Settings.CB_DMO.Checked Then    'DMO 
                         'Y si bastan los estribos requeridos en X 
                         If EstribosPorFilaColocado * 100 > 16 * Math.Round(((4 * Settings.DG.Rows(CantRefConf).Cells(2).Value / Math.PI) ^ 0.5), 2) Or EstribosPorFilaColocado * 100 > Barras(0) / 2 Or EstribosPorFilaColocado * 100 > Barras(1) / 2 Or EstribosPorFilaColocado * 100 > 15 Then
@@ -272,7 +272,7 @@ Next1:
                             End If
                         End If
                     End If
-                ElseIf LeftInquirie(1) = "Ordinario" Then
+                ElseIf PartesZonaConf(1) = "Ordinario" Then
                     'Y si bastan los estribos requeridos en X
                     If EstribosPorFilaColocado * 100 > (45 * CantRefConf / 8) * 2.54 Or EstribosPorFilaColocado * 100 > Barras(0) Or EstribosPorFilaColocado * 100 > Barras(1) Or EstribosPorFilaColocado * 100 > 45 Then
                         WarningVertical(z, 1) = New GraphicsPath
