@@ -657,12 +657,12 @@ Partial Module ColumnsModule
                         ' element, row 1 the material id and row 2 the section id, as matched
                         ' later against Mat and Sec.
                         fila = -1
-                        Dim Ksta = 1                                                                'Estación actual
+                        Dim EstacionActual = 1                                                                'Estación actual
                         Dim FuerzasInicio As String = Nothing
                         Dim FuerzasFin As String = Nothing
                         For j As Long = 8 To UBound(DatosFuerzas)
                             If DatosFuerzas(contdatos + j) = "" Then
-                                Ksta = 1
+                                EstacionActual = 1
                                 FuerzasInicio = Nothing
                                 FuerzasFin = Nothing
                                 If DatosFuerzas(contdatos + j + 1) = "" Then Exit For
@@ -705,19 +705,19 @@ Partial Module ColumnsModule
                                 ElseIf UBound(trozos2) = 7 Then
                                     aux(3, fila) = aux(3, fila) & Math.Round(trozos2(2) / -10, 1) & ","
 
-                                    If Ksta = 1 Then FuerzasInicio &= Math.Round(trozos2(2) / -10, 1) & ","
+                                    If EstacionActual = 1 Then FuerzasInicio &= Math.Round(trozos2(2) / -10, 1) & ","
 
                                     For i = 2 To 6
                                         aux(i + 2, fila) &= Math.Round(trozos2(i + 1) / 10, 1) & ","
-                                        If Ksta = 1 Then FuerzasInicio &= Math.Round(trozos2(i + 1) / 10, 1) & ","
+                                        If EstacionActual = 1 Then FuerzasInicio &= Math.Round(trozos2(i + 1) / 10, 1) & ","
                                     Next i
                                 ElseIf UBound(trozos2) = 6 Then
                                     aux(3, fila) = aux(3, fila) & Math.Round(trozos2(1) / -10, 1) & ","
-                                    If Ksta = 5 Then FuerzasFin &= Math.Round(trozos2(1) / -10, 1) & ","
+                                    If EstacionActual = 5 Then FuerzasFin &= Math.Round(trozos2(1) / -10, 1) & ","
 
                                     For i = 2 To 6
                                         aux(i + 2, fila) &= Math.Round(trozos2(i) / 10, 1) & ","
-                                        If Ksta = 5 Then FuerzasFin &= Math.Round(trozos2(i) / 10, 1) & ","
+                                        If EstacionActual = 5 Then FuerzasFin &= Math.Round(trozos2(i) / 10, 1) & ","
                                     Next
 
                                 End If
@@ -725,11 +725,11 @@ Partial Module ColumnsModule
                                 ' end followed by the last end, and row 10 gets them in reverse
                                 ' order. A blank line resets the station count and both buffers
                                 ' for the next element.
-                                If Ksta = 5 Then
+                                If EstacionActual = 5 Then
                                     aux(9, fila) &= FuerzasInicio & FuerzasFin
                                     aux(10, fila) = aux(10, fila) & FuerzasFin & FuerzasInicio
                                 End If
-                                Ksta += 1
+                                EstacionActual += 1
                             End If
                         Next j
                     End If
