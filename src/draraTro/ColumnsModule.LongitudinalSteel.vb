@@ -133,27 +133,27 @@ lbl:
                                 If B_Slope > BigVarYS Then BigVarYS = B_Slope
                                 If A_Slope > BigVarXS Then BigVarXS = A_Slope
 
-                                Dim B_Jam As Double
+                                Dim MeshLength As Double
 
                                 ' The longer section side sets the mesh length; the value is
                                 ' divided by 100. On equal sides the second dimension is used.
                                 If CDbl(SrcTypContNumCol(0)) > CDbl(SrcTypContNumCol(1)) Then
-                                    B_Jam = SrcTypContNumCol(0) / 100 - (Settings.RecubrimientoMurosTXT.Value * 2) - BigVarXS
-                                    If BigVarXS > 0 Then B_Jam = B_Jam - 0.2
+                                    MeshLength = SrcTypContNumCol(0) / 100 - (Settings.RecubrimientoMurosTXT.Value * 2) - BigVarXS
+                                    If BigVarXS > 0 Then MeshLength = MeshLength - 0.2
                                 Else
-                                    B_Jam = SrcTypContNumCol(1) / 100 - (Settings.RecubrimientoMurosTXT.Value * 2) - BigVarYS
-                                    If BigVarYS > 0 Then B_Jam = B_Jam - 0.2
+                                    MeshLength = SrcTypContNumCol(1) / 100 - (Settings.RecubrimientoMurosTXT.Value * 2) - BigVarYS
+                                    If BigVarYS > 0 Then MeshLength = MeshLength - 0.2
                                 End If
 
                                 Dim BarInHoop As Double = 0
 
                                 ' Below 0.35, no mesh bars are counted.
-                                If B_Jam >= 0.35 Then
-                                    ' Worked example: B_Jam 2.9, wall cover 0.05 and spacing 0.2
+                                If MeshLength >= 0.35 Then
+                                    ' Worked example: MeshLength 2.9, wall cover 0.05 and spacing 0.2
                                     ' give (2.8 / 0.2) + 1 - 0.5 = 14.5. Math.Round rounds half to
                                     ' even, so the count is 14 bars. The cover is taken off again
-                                    ' here, on top of the two covers already in B_Jam.
-                                    BarInHoop = (((B_Jam - (Settings.RecubrimientoMurosTXT.Value * 2)) / Mallas(3, SppV2(2))) + 1) - 0.5
+                                    ' here, on top of the two covers already in MeshLength.
+                                    BarInHoop = (((MeshLength - (Settings.RecubrimientoMurosTXT.Value * 2)) / Mallas(3, SppV2(2))) + 1) - 0.5
                                     BarInHoop = Math.Round(BarInHoop, 0)
                                 End If
 
