@@ -71,11 +71,11 @@ Partial Module ColumnsModule
 
             For ii = 0 To UBound(Av_Vertical, 2) 'Iteramos todos los elementos de Av_Vertical
                 If BBeam.Contains(Av_Vertical(3, ii)) Then
-                    Dim WID(), LLE(), HTA() As String
+                    Dim WID(), BaseX(), BaseY() As String
                     Dim AzimutC(), ColLev(), BeamID(), BeamGeo(), dStat() As String
                     WID = Split(Av_Vertical(6, ii), ",")    'Ancho del o los tramos de la columna
-                    LLE = Split(Av_Vertical(28, ii), ",")   'Coordenadas en "X" de la columna (nodo inferior) (En caso de haber n tramos, tendremos: n coordenadas)
-                    HTA = Split(Av_Vertical(29, ii), ",")   'Coordenadas en "Y" de la columna (nodo inferior) (En caso de haber n tramos, tendremos: n coordenadas)
+                    BaseX = Split(Av_Vertical(28, ii), ",")   'Coordenadas en "X" de la columna (nodo inferior) (En caso de haber n tramos, tendremos: n coordenadas)
+                    BaseY = Split(Av_Vertical(29, ii), ",")   'Coordenadas en "Y" de la columna (nodo inferior) (En caso de haber n tramos, tendremos: n coordenadas)
                     ColLev = Split(Av_Vertical(30, ii), ",") 'Niveles de los n tramos de la columna (n valores)
 
                     AzimutC = Split(Av_Vertical(25, ii), ",") 'Azimut
@@ -87,7 +87,7 @@ Partial Module ColumnsModule
                     dStat = Split(Av_Vertical(14, ii), "-") 'matriz que me dice si la columna "ii" está o no en un dominio
 
                     'Ahora, a cada nivel de la columna me crea una nueva fila con la información de columnas
-                    For kk = 0 To UBound(LLE, 1)
+                    For kk = 0 To UBound(BaseX, 1)
 
                         'CANCELAR PROCESAR INFORMACIÓN DE LA COLUMNA KK SI LA EXTRUDEMOS JUSTAMENTE EN ESE NIVEL
                         If Nivel <> "" Then
@@ -119,7 +119,7 @@ Partial Module ColumnsModule
 
                         ' Missing coordinates end the whole run, so the dialog is not shown and
                         ' the table keeps only the rows built so far.
-                        If LLE(kk) = "" Or HTA(kk) = "" Or ColLev(kk) = "" Then
+                        If BaseX(kk) = "" Or BaseY(kk) = "" Or ColLev(kk) = "" Then
                             MsgBox("La columna " & Av_Vertical(3, ii) & " no tiene coordenadas definidas", MsgBoxStyle.Critical)
                             Exit Sub
                         End If
@@ -140,7 +140,7 @@ Partial Module ColumnsModule
                             ' taken counter-clockwise from (−A, −B). Each half side is the dStat
                             ' value divided by 200, so "40x30" gives ±0.2 and ±0.15. The following
                             ' lines rotate them by the column azimuth and move them to the column
-                            ' base (LLE, HTA).
+                            ' base (BaseX, BaseY).
                             CArr(0) = -AuxVec0(0) / 200
                             CArr(1) = -AuxVec0(1) / 200
                             CArr(2) = AuxVec0(0) / 200
@@ -150,14 +150,14 @@ Partial Module ColumnsModule
                             CArr(6) = -AuxVec0(0) / 200
                             CArr(7) = AuxVec0(1) / 200
 
-                            CBC(0) = CArr(0) * Math.Cos(AzimutC(kk) * Math.PI / 180) - CArr(1) * Math.Sin(AzimutC(kk) * Math.PI / 180) + LLE(kk)
-                            CBC(1) = CArr(0) * Math.Sin(AzimutC(kk) * Math.PI / 180) + CArr(1) * Math.Cos(AzimutC(kk) * Math.PI / 180) + HTA(kk)
-                            CBC(2) = CArr(2) * Math.Cos(AzimutC(kk) * Math.PI / 180) - CArr(3) * Math.Sin(AzimutC(kk) * Math.PI / 180) + LLE(kk)
-                            CBC(3) = CArr(2) * Math.Sin(AzimutC(kk) * Math.PI / 180) + CArr(3) * Math.Cos(AzimutC(kk) * Math.PI / 180) + HTA(kk)
-                            CBC(4) = CArr(4) * Math.Cos(AzimutC(kk) * Math.PI / 180) - CArr(5) * Math.Sin(AzimutC(kk) * Math.PI / 180) + LLE(kk)
-                            CBC(5) = CArr(4) * Math.Sin(AzimutC(kk) * Math.PI / 180) + CArr(5) * Math.Cos(AzimutC(kk) * Math.PI / 180) + HTA(kk)
-                            CBC(6) = CArr(6) * Math.Cos(AzimutC(kk) * Math.PI / 180) - CArr(7) * Math.Sin(AzimutC(kk) * Math.PI / 180) + LLE(kk)
-                            CBC(7) = CArr(6) * Math.Sin(AzimutC(kk) * Math.PI / 180) + CArr(7) * Math.Cos(AzimutC(kk) * Math.PI / 180) + HTA(kk)
+                            CBC(0) = CArr(0) * Math.Cos(AzimutC(kk) * Math.PI / 180) - CArr(1) * Math.Sin(AzimutC(kk) * Math.PI / 180) + BaseX(kk)
+                            CBC(1) = CArr(0) * Math.Sin(AzimutC(kk) * Math.PI / 180) + CArr(1) * Math.Cos(AzimutC(kk) * Math.PI / 180) + BaseY(kk)
+                            CBC(2) = CArr(2) * Math.Cos(AzimutC(kk) * Math.PI / 180) - CArr(3) * Math.Sin(AzimutC(kk) * Math.PI / 180) + BaseX(kk)
+                            CBC(3) = CArr(2) * Math.Sin(AzimutC(kk) * Math.PI / 180) + CArr(3) * Math.Cos(AzimutC(kk) * Math.PI / 180) + BaseY(kk)
+                            CBC(4) = CArr(4) * Math.Cos(AzimutC(kk) * Math.PI / 180) - CArr(5) * Math.Sin(AzimutC(kk) * Math.PI / 180) + BaseX(kk)
+                            CBC(5) = CArr(4) * Math.Sin(AzimutC(kk) * Math.PI / 180) + CArr(5) * Math.Cos(AzimutC(kk) * Math.PI / 180) + BaseY(kk)
+                            CBC(6) = CArr(6) * Math.Cos(AzimutC(kk) * Math.PI / 180) - CArr(7) * Math.Sin(AzimutC(kk) * Math.PI / 180) + BaseX(kk)
+                            CBC(7) = CArr(6) * Math.Sin(AzimutC(kk) * Math.PI / 180) + CArr(7) * Math.Cos(AzimutC(kk) * Math.PI / 180) + BaseY(kk)
 
                             'CBC Contiene las coordenadas del rectángulo asociado al dominio designado a la columna II.
                             'En este orden (Punto 1, punto 2, ...) definimos las rectas asociadas a cada lado del dominio(r, r, r, r)
@@ -270,12 +270,12 @@ Partial Module ColumnsModule
                                 MyC = 0
 
                                 'Iguales LR (Left-Right)?
-                                If Not ((DisBeams(20, r) + 0.000001) / (LLE(kk) + 0.000001) > 1 - Vr And (DisBeams(20, r) + 0.000001) / (LLE(kk) + 0.000001) < 1 + Vr) Then
+                                If Not ((DisBeams(20, r) + 0.000001) / (BaseX(kk) + 0.000001) > 1 - Vr And (DisBeams(20, r) + 0.000001) / (BaseX(kk) + 0.000001) < 1 + Vr) Then
                                     GoTo jump3
                                 End If
 
                                 'Iguales TD (Top-Down)?
-                                If Not ((DisBeams(21, r) + 0.000001) / (HTA(kk) + 0.000001) > 1 - Vr And (DisBeams(21, r) + 0.000001) / (HTA(kk) + 0.000001) < 1 + Vr) Then
+                                If Not ((DisBeams(21, r) + 0.000001) / (BaseY(kk) + 0.000001) > 1 - Vr And (DisBeams(21, r) + 0.000001) / (BaseY(kk) + 0.000001) < 1 + Vr) Then
                                     GoTo jump2
                                 End If
 
@@ -457,8 +457,8 @@ jump2:
 jump3:
 
                             MyC = 0
-                            If Not ((DisBeams(23, r) + 0.000001) / (LLE(kk) + 0.000001) > 1 - Vr And (DisBeams(23, r) + 0.000001) / (LLE(kk) + 0.000001) < 1 + Vr) Then Continue For
-                            If Not ((DisBeams(24, r) + 0.000001) / (HTA(kk) + 0.000001) > 1 - Vr And (DisBeams(24, r) + 0.000001) / (HTA(kk) + 0.000001) < 1 + Vr) Then Continue For
+                            If Not ((DisBeams(23, r) + 0.000001) / (BaseX(kk) + 0.000001) > 1 - Vr And (DisBeams(23, r) + 0.000001) / (BaseX(kk) + 0.000001) < 1 + Vr) Then Continue For
+                            If Not ((DisBeams(24, r) + 0.000001) / (BaseY(kk) + 0.000001) > 1 - Vr And (DisBeams(24, r) + 0.000001) / (BaseY(kk) + 0.000001) < 1 + Vr) Then Continue For
                             If Not (((DisBeams(25, r) + 0.000001) / (ColLev(kk) * 1 + WID(2 * kk + 1) * 1 + WID(2 * kk + 2) * 1 + 0.000001) > 1 - Vr) And ((DisBeams(25, r) + 0.000001) / (ColLev(kk) * 1 + WID(2 * kk + 1) * 1 + WID(2 * kk + 2) * 1 + 0.000001) < 1 + Vr)) Then Continue For
 
 jump4:
