@@ -28,7 +28,7 @@ Partial Public Class FormularioPpal
             ' were already overwritten.
             Dim DatosGrillaGeomTemp(BeamGeomDG.ColumnCount - 1, BeamGeomDG.RowCount - 1), DatosGrillaCargasTemp_ENV(SolicitacionesVigasDG_ENV.ColumnCount - 1, SolicitacionesVigasDG_ENV.RowCount - 1), DatosGrillaCargasTemp(SolicitacionesVigasDG.ColumnCount - 1, SolicitacionesVigasDG.RowCount - 1) As Object 'Matrices temporales donde se copian los datos a mover la grilla
             Dim ColumnaActual As Integer = BeamGeomDG.CurrentCell.ColumnIndex 'Retorna la columna acutal de la grilla
-            Dim PistaNoCursada As Integer = 1 'Se emplea para identificar el piso que no se ha cursado
+            Dim NumeroEstacion As Integer = 1 'Se emplea para identificar el piso que no se ha cursado
             ' span0 counts the spans to the left of the selected support. For support column 2k,
             ' (2k-1)/2 + 0.5 = k, so column 4 gives 2. For odd columns the sum ends in .5, and
             ' Integer conversion rounds it to the nearest even number.
@@ -134,14 +134,14 @@ Partial Public Class FormularioPpal
                 ' Headers are renumbered x1 to x11 over every column, because inserting 11 columns
                 ' in the middle shifts positions. Each span owns one block of 11.
                 For n = 0 To SolicitacionesVigasDG_ENV.ColumnCount - 1
-                    SolicitacionesVigasDG_ENV.Columns(n).HeaderText = "x" + CStr(PistaNoCursada)
+                    SolicitacionesVigasDG_ENV.Columns(n).HeaderText = "x" + CStr(NumeroEstacion)
                     SolicitacionesVigasDG_ENV.Columns(n).SortMode = DataGridViewColumnSortMode.NotSortable 'Se quita el modo de ordenamiento automatico
 
-                    SolicitacionesVigasDG.Columns(n).HeaderText = "x" + CStr(PistaNoCursada)
+                    SolicitacionesVigasDG.Columns(n).HeaderText = "x" + CStr(NumeroEstacion)
                     SolicitacionesVigasDG.Columns(n).SortMode = DataGridViewColumnSortMode.NotSortable 'Se quita el modo de ordenamiento automatico
 
-                    PistaNoCursada += 1
-                    If PistaNoCursada = 12 Then PistaNoCursada = 1
+                    NumeroEstacion += 1
+                    If NumeroEstacion = 12 Then NumeroEstacion = 1
                 Next
 
                 For n = 0 To (span0 * 11) - 1
@@ -242,16 +242,16 @@ Partial Public Class FormularioPpal
                 SolicitacionesVigasDG_ENV.ColumnCount += 11 'se crean 11 columnas nuevas
                 SolicitacionesVigasDG.ColumnCount = SolicitacionesVigasDG_ENV.ColumnCount
                 For n = 0 To SolicitacionesVigasDG_ENV.ColumnCount - 1
-                    SolicitacionesVigasDG_ENV.Columns(n).HeaderText = "x" + CStr(PistaNoCursada)
+                    SolicitacionesVigasDG_ENV.Columns(n).HeaderText = "x" + CStr(NumeroEstacion)
                     SolicitacionesVigasDG_ENV.Columns(n).SortMode = DataGridViewColumnSortMode.NotSortable 'Se quita el modo de ordenamiento automatico
                     SolicitacionesVigasDG_ENV.Columns(n).Width = 42
 
-                    SolicitacionesVigasDG.Columns(n).HeaderText = "x" + CStr(PistaNoCursada)
+                    SolicitacionesVigasDG.Columns(n).HeaderText = "x" + CStr(NumeroEstacion)
                     SolicitacionesVigasDG.Columns(n).SortMode = DataGridViewColumnSortMode.NotSortable 'Se quita el modo de ordenamiento automatico
                     SolicitacionesVigasDG.Columns(n).Width = 42
 
-                    PistaNoCursada += 1
-                    If PistaNoCursada = 12 Then PistaNoCursada = 1
+                    NumeroEstacion += 1
+                    If NumeroEstacion = 12 Then NumeroEstacion = 1
                 Next
 
                 For n = 0 To (span0 * 11) - 1
