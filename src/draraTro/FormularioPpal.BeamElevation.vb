@@ -737,10 +737,10 @@ Partial Public Class FormularioPpal
         Try
             If OcultarAdvertenciasToolStripMenuItem.Checked = False Then
                 Dim myAvarray() As String = Split(Av_Beams(6, BeamIndex), ",")
-                Dim DimavCircleX As Rectangle
-                DimavCircleX.Width = 25
-                DimavCircleX.Height = 14
-                DimavCircleX.Y = 0
+                Dim RectAdvertencia As Rectangle
+                RectAdvertencia.Width = 25
+                RectAdvertencia.Height = 14
+                RectAdvertencia.Y = 0
 
                 ' The warning table's rows scale with the number of comma-separated items. For
                 ' example, 5 items give UBound 4 and rows 0 to 6, with five columns.
@@ -755,15 +755,15 @@ Partial Public Class FormularioPpal
                         ' Column 0 holds the abscissa. Column 2 gets the "L!" badge and column 1
                         ' the "T!" badge 25 px to its right, both 25 x 14 at the top edge. Entries
                         ' left as Nothing draw nothing.
-                        DimavCircleX.X = CSng(WarningHorizontal(i, 0) * EscalaVigas + 70)
-                        WarningHorizontal(i, 2).AddRectangle(DimavCircleX)
+                        RectAdvertencia.X = CSng(WarningHorizontal(i, 0) * EscalaVigas + 70)
+                        WarningHorizontal(i, 2).AddRectangle(RectAdvertencia)
                         e.Graphics.FillPath(Brushes.Gold, WarningHorizontal(i, 2))
                         e.Graphics.DrawPath(Pens.Black, WarningHorizontal(i, 2))
                         e.Graphics.DrawString("L!", Font1, Brushes.Black, WarningHorizontal(i, 0) * EscalaVigas + 75, 1)
                     End If
                     If Not WarningHorizontal(i, 1) Is Nothing Then
-                        DimavCircleX.X = CSng(WarningHorizontal(i, 0) * EscalaVigas + 70 + 25)
-                        WarningHorizontal(i, 1).AddRectangle(DimavCircleX)
+                        RectAdvertencia.X = CSng(WarningHorizontal(i, 0) * EscalaVigas + 70 + 25)
+                        WarningHorizontal(i, 1).AddRectangle(RectAdvertencia)
                         e.Graphics.FillPath(Brushes.Gold, WarningHorizontal(i, 1))
                         e.Graphics.DrawPath(Pens.Black, WarningHorizontal(i, 1))
                         e.Graphics.DrawString("T!", Font1, Brushes.Black, CSng(WarningHorizontal(i, 0) * EscalaVigas + 75) + 25, 1)
