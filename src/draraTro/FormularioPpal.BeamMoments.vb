@@ -216,7 +216,7 @@ Partial Public Class FormularioPpal
                 ' With no placed reinforcement, the uncovered zones are not drawn and only the
                 ' beam geometry follows.
                 If RefuerzoColocadoDG.RowCount = 0 Then
-                    GoTo NoTouchyPlease
+                    GoTo DibujarBarras
                 End If
 
                 If My.Forms.Settings.FillDiagrams.Checked = True Then
@@ -255,7 +255,7 @@ Partial Public Class FormularioPpal
 
             End If
 
-NoTouchyPlease:
+DibujarBarras:
 
             'Draw REBARS
             For i = 0 To (BeamGeomDG.ColumnCount - 1) Step 2
