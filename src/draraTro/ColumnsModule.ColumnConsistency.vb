@@ -106,7 +106,7 @@ Rep:
                             If BarrasEmpalmaCon(n, 0) = f Then
                                 If RefConfC > BarrasEmpalmaCon(n, 2) And RefConfC < BarrasEmpalmaCon(n, 3) Then
                                     If CDbl(FormularioPpal.ColRefuerzoColocadoDG.Rows(n).Cells(3).Value / IDUnitsConv(0)) > CDbl(FormularioPpal.ColRefuerzoColocadoDG.Rows(f).Cells(3).Value / IDUnitsConv(0)) Then
-                                        GoTo Algo
+                                        GoTo SiguienteBarra
                                     End If
                                 End If
                             End If
@@ -118,7 +118,7 @@ Rep:
                         End If
                         IndiceP += FormularioPpal.ColRefuerzoColocadoDG.Rows(f).Cells(0).Value
                     End If
-Algo:
+SiguienteBarra:
                 Next
 
                 For j As Integer = 1 To UBound(IndiceLocal)
