@@ -10,7 +10,7 @@ Partial Module ColumnsModule
 
             Dim c As Integer = 1
             Dim bb As Integer = 1
-            Dim siin As Boolean = True
+            Dim SeccionNueva As Boolean = True
             Dim Grupo(1) As Integer
             Dim Obra(1) As String
             Dim aa As Integer = 0
@@ -32,16 +32,16 @@ Partial Module ColumnsModule
                 ' ordered by it. A key that appears again later starts a new group.
                 While DisCol(c, 1) = DisCol(bb, 1)
 
-                    siin = True
+                    SeccionNueva = True
                     ' Within a group only the first row of each section (column 3) is used,
                     ' and later rows with the same section are skipped.
                     For i = 1 To UBound(Grupo, 1)
                         If Grupo(i) = DisCol(bb, 3) Then
-                            siin = False
+                            SeccionNueva = False
                         End If
                     Next
 
-                    If siin = True Then
+                    If SeccionNueva = True Then
 
                         ReDim Preserve Grupo(UBound(Grupo, 1) + 1)
                         ReDim Preserve Obra(UBound(Obra, 1) + 1)
