@@ -602,10 +602,10 @@ Salir:
                     If FormularioPpal.ColGeomDG.RowCount > 3 Then
                         ' The text in the row after the level is read before the removal handler
                         ' runs and written to the row before it afterwards.
-                        Dim col_txt_raft As String = FormularioPpal.ColGeomDG.Rows(i + 1).Cells(0).Value
+                        Dim TextoFilaSiguiente As String = FormularioPpal.ColGeomDG.Rows(i + 1).Cells(0).Value
                         FormularioPpal.ColGeomDG.CurrentCell = FormularioPpal.ColGeomDG.Rows(i).Cells(1)
                         FormularioPpal.RemoveCol_Beam_Floor_Click(FormularioPpal.ToolStripEliminarPisoCol, System.EventArgs.Empty)
-                        FormularioPpal.ColGeomDG.Rows(i - 1).Cells(0).Value = col_txt_raft
+                        FormularioPpal.ColGeomDG.Rows(i - 1).Cells(0).Value = TextoFilaSiguiente
                     Else
                         FormularioPpal.ColGeomDG.Rows(i).Cells(1).Value = 1
                     End If
