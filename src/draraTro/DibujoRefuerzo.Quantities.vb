@@ -14,7 +14,7 @@ Partial Module DibujoRefuerzo
         ' those bar numbers give zero weight, and numbers above 11 fall outside the array.
         Dim PesoBars(11) As Double
         Dim Elements As String
-        Dim Greater As Double
+        Dim LongitudGancho As Double
         Dim MultiplicationFactor As Integer = 1
 
         PesoBars(2) = 0.25
@@ -30,9 +30,9 @@ Partial Module DibujoRefuerzo
 
         If gancho = True Then
             'Greater Extra Length in Terms of the diameter.
-            Greater = ColumnsModule.ganchos(BarNum)
+            LongitudGancho = ColumnsModule.ganchos(BarNum)
         Else
-            Greater = 0
+            LongitudGancho = 0
         End If
 
         ' The array grows by one before each record, so records start at index 1. That matches
@@ -59,13 +59,13 @@ Partial Module DibujoRefuerzo
 
         If DobleG Then
             ' ExportRbar reads exactly six fields in this order. The weight uses the unrounded
-            ' longitud, and Greater is only reported.
+            ' longitud, and LongitudGancho is only reported.
             ColumnsModule.VRWeight(UBound(ColumnsModule.VRWeight)) = Cantidad & ";" & ColumnsModule.NotacionRefuerzo(BarNum) & _
-                ";" & Math.Round(longitud, 1) & ";" & Greater & "x2" & ";" & _
+                ";" & Math.Round(longitud, 1) & ";" & LongitudGancho & "x2" & ";" & _
                 PesoBars(BarNum) * Cantidad * longitud * MultiplicationFactor & ";" & Elements
         Else
             ColumnsModule.VRWeight(UBound(ColumnsModule.VRWeight)) = Cantidad & ";" & ColumnsModule.NotacionRefuerzo(BarNum) & _
-               ";" & Math.Round(longitud, 1) & ";" & Greater & ";" &
+               ";" & Math.Round(longitud, 1) & ";" & LongitudGancho & ";" &
                PesoBars(BarNum) * Cantidad * longitud * MultiplicationFactor & ";" & Elements
         End If
 
