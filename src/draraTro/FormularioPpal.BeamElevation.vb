@@ -298,7 +298,7 @@ Partial Public Class FormularioPpal
                 End If
                 Dim distcentro As Single 'Distancia de arranque al centro del elemento
                 Dim distRenglon As Single 'Separación entre renglones
-                Dim ToffY As Single 'Longitud horizontal de la barra en el dibujo
+                Dim LongitudBarra As Single 'Longitud horizontal de la barra en el dibujo
 
 
                 ' Bottom bars count rows up from the panel bottom and top bars count down from the
@@ -307,11 +307,11 @@ Partial Public Class FormularioPpal
                 If RefuerzoColocadoDG.Rows(i).Cells(6).Value = "Inferior" Then
                     distcentro = ((RefuerzoColocadoDG.Rows(i).Cells(3).Value / IDUnitsConv(0)) * EscalaVigas) + 70
                     distRenglon = sender.Height - (Offset + (RefuerzoColocadoDG.Rows(i).Cells(7).Value - 1) * Offset)
-                    ToffY = (RefuerzoColocadoDG.Rows(i).Cells(2).Value / IDUnitsConv(8) - Xoff_j) * EscalaVigas
+                    LongitudBarra = (RefuerzoColocadoDG.Rows(i).Cells(2).Value / IDUnitsConv(8) - Xoff_j) * EscalaVigas
                 ElseIf RefuerzoColocadoDG.Rows(i).Cells(6).Value = "Superior" Then
                     distcentro = ((RefuerzoColocadoDG.Rows(i).Cells(3).Value / IDUnitsConv(0)) * EscalaVigas) + 70
                     distRenglon = Offset + (RefuerzoColocadoDG.Rows(i).Cells(7).Value - 1) * Offset
-                    ToffY = (RefuerzoColocadoDG.Rows(i).Cells(2).Value / IDUnitsConv(8) - Xoff_j) * EscalaVigas
+                    LongitudBarra = (RefuerzoColocadoDG.Rows(i).Cells(2).Value / IDUnitsConv(8) - Xoff_j) * EscalaVigas
 
                 End If
                 ReDim Preserve BarrasVigas(0 To UBound(BarrasVigas, 1) + 1)
@@ -333,7 +333,7 @@ Partial Public Class FormularioPpal
 
                 Coordenadas(4) = distcentro 'coordenada X inicial. La cara del apoyo
                 Coordenadas(5) = distRenglon + OffAlt 'coordenada Y inicial. Altura tal a la que está el renglón del elemento
-                Coordenadas(6) = distcentro + ToffY
+                Coordenadas(6) = distcentro + LongitudBarra
                 Coordenadas(7) = distRenglon + OffAlt
 
                 'Dibujar gancho izquierdo
