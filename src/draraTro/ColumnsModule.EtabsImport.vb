@@ -1005,7 +1005,7 @@ Sal:
 
             Dim LinesWSheet1() As String = File.ReadAllLines(SysVar(10) & "WSheet1.txt")
             Dim pierlist As New ArrayList
-            Dim pierwishlvl As New ArrayList
+            Dim pierstorylist As New ArrayList
             Dim elemtype2 As New ArrayList
             Dim pierconfig As New ArrayList
             Dim pierloads As New ArrayList
@@ -1020,8 +1020,8 @@ Sal:
                 If Not pierlist.Contains(separar(0)) Then
                     pierlist.Add(separar(0))
                 End If
-                If Not pierwishlvl.Contains(separar(0) + "," + separar(3)) Then
-                    pierwishlvl.Add(separar(0) + "," + separar(3))
+                If Not pierstorylist.Contains(separar(0) + "," + separar(3)) Then
+                    pierstorylist.Add(separar(0) + "," + separar(3))
                 End If
                 elemtype2.Add(separar(0) + "," + separar(2) + "," + separar(3))
             Next
@@ -1029,9 +1029,9 @@ Sal:
             ' reverse order of first appearance in WSheet1.
             ReDim WallMain(29, 0)
             Dim AuxVar() As String
-            For k = pierwishlvl.Count - 1 To 0 Step -1
+            For k = pierstorylist.Count - 1 To 0 Step -1
                 ReDim Preserve WallMain(29, UBound(WallMain, 2) + 1)
-                AuxVar = Split(pierwishlvl(k), ",")
+                AuxVar = Split(pierstorylist(k), ",")
                 WallMain(0, UBound(WallMain, 2)) = AuxVar(1) 'story lable
                 WallMain(1, UBound(WallMain, 2)) = AuxVar(0) 'Pier lable
             Next
