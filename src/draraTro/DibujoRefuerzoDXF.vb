@@ -1593,7 +1593,7 @@ fin:
                 'FRACCION EN  SILLA Y O ESTRIBO INDIVIDUAL
                 '*****************************************************************************************
 
-                Dim uno As Double = FormularioPpal.TRANSDATAGRID.Rows(i).Cells(1).Value * 2 + FormularioPpal.TRANSDATAGRID.Rows(i).Cells(3).Value
+                Dim EstribosPiso As Double = FormularioPpal.TRANSDATAGRID.Rows(i).Cells(1).Value * 2 + FormularioPpal.TRANSDATAGRID.Rows(i).Cells(3).Value
 
                 'ESTRIBO INICIAL
                 If Str(FormularioPpal.TRANSDATAGRID.Rows(i).Cells(2).Value).Length = 3 Then
@@ -1732,8 +1732,8 @@ fin:
                     End If
 
                 End If
-                ' uno counts both end zones plus the centre. For example, 5 + 5 + 8 = 18.
-                PesoEstribos(FormularioPpal.GeomGrid.Rows(i + 1).Cells(4).Value, False, False, uno, CInt(FormularioPpal.TRANSDATAGRID.Rows(i).Cells(7).Value), DisCol(N_columna_reporte + i, 11), DisCol(N_columna_reporte + i, 10), FormularioPpal.GeomGrid.Rows(i + 1).Cells(0).Value)
+                ' EstribosPiso counts both end zones plus the centre. For example, 5 + 5 + 8 = 18.
+                PesoEstribos(FormularioPpal.GeomGrid.Rows(i + 1).Cells(4).Value, False, False, EstribosPiso, CInt(FormularioPpal.TRANSDATAGRID.Rows(i).Cells(7).Value), DisCol(N_columna_reporte + i, 11), DisCol(N_columna_reporte + i, 10), FormularioPpal.GeomGrid.Rows(i + 1).Cells(0).Value)
 
                 separacion = FormularioPpal.TRANSDATAGRID.Rows(i).Cells(2).Value
                 diametroestribo = FormularioPpal.TRANSDATAGRID.Rows(i).Cells(7).Value
