@@ -28,7 +28,7 @@ Partial Public Class FormularioPpal
             ' were already overwritten.
             Dim DatosGrillaGeomTemp(BeamGeomDG.ColumnCount - 1, BeamGeomDG.RowCount - 1), DatosGrillaCargasTemp_ENV(SolicitacionesVigasDG_ENV.ColumnCount - 1, SolicitacionesVigasDG_ENV.RowCount - 1), DatosGrillaCargasTemp(SolicitacionesVigasDG.ColumnCount - 1, SolicitacionesVigasDG.RowCount - 1) As Object 'Matrices temporales donde se copian los datos a mover la grilla
             Dim ColumnaActual As Integer = BeamGeomDG.CurrentCell.ColumnIndex 'Retorna la columna acutal de la grilla
-            Dim NumeroEstacion As Integer = 1 'Se emplea para identificar el piso que no se ha cursado
+            Dim NumeroEstacion As Integer = 1 'Número de estación de los encabezados x1 a x11 de las grillas de solicitaciones
             ' span0 counts the spans to the left of the selected support. For support column 2k,
             ' (2k-1)/2 + 0.5 = k, so column 4 gives 2. For odd columns the sum ends in .5, and
             ' Integer conversion rounds it to the nearest even number.
