@@ -9,14 +9,14 @@ Module WordExport
     ''' in the ribbon, and its text is not used.
     ''' </summary>
     Public Sub BeamReportGraphic(ByVal Nivel As String)
-        Dim enyWord As Word.Application = CreateObject("Word.Application")
-        Dim docs As Word.Documents = enyWord.Documents
-        Dim nodoc As Word.Document = docs.Add()
+        Dim AppWord As Word.Application = CreateObject("Word.Application")
+        Dim docs As Word.Documents = AppWord.Documents
+        Dim Documento As Word.Document = docs.Add()
         Dim enParrafo As Word.Paragraph
-        nodoc.PageSetup.Orientation = WdOrientation.wdOrientLandscape
+        Documento.PageSetup.Orientation = WdOrientation.wdOrientLandscape
         ' Word margins are in points, so 25 is about 0.35 inch on each side.
-        nodoc.PageSetup.LeftMargin = 25
-        nodoc.PageSetup.RightMargin = 25
+        Documento.PageSetup.LeftMargin = 25
+        Documento.PageSetup.RightMargin = 25
         For x As Integer = 0 To FormularioPpal.RibbonPisoViga.DropDownItems.Count - 1
             ' The floor selection is moved only in all-floors mode. Otherwise the outer loop runs
             ' once on the current floor.
@@ -30,7 +30,7 @@ Module WordExport
                 If FormularioPpal.RefuerzoColocadoDG.RowCount = 0 Then
                     Continue For
                 End If
-                enParrafo = nodoc.Content.Paragraphs.Add()
+                enParrafo = Documento.Content.Paragraphs.Add()
                 enParrafo.Range.Text = "ELEMENTO " & FormularioPpal.RibbonVigaActual.TextBoxText & " " & "NIVEL " & FormularioPpal.RibbonPisoViga.TextBoxText
                 enParrafo.Alignment = WdParagraphAlignment.wdAlignParagraphJustify
                 enParrafo.Range.InsertParagraphAfter()
@@ -41,7 +41,7 @@ Module WordExport
                 SolidView.GetTopView(ExternalBeamPanels.Model1)
                 SolidView.ModifyEnt(ExternalBeamPanels.Model1, FormularioPpal.RibbonVigaActual.TextBoxText, -1)
                 SolidView.Zoomfit(ExternalBeamPanels.Model1)
-                enParrafo = nodoc.Content.Paragraphs.Add()
+                enParrafo = Documento.Content.Paragraphs.Add()
 
                 enParrafo.Alignment = WdParagraphAlignment.wdAlignParagraphCenter
                 If MemoriasVigas.PlantaCB.Checked Then
@@ -49,67 +49,67 @@ Module WordExport
                     ' saving, before the next beam replaces it.
                     Interaction_diagram_code.TakeScreenShot(ExternalBeamPanels.Model1).Save(SysVar(10) & "plantavigas.png", System.Drawing.Imaging.ImageFormat.Png)
                     enParrafo.Range.InlineShapes.AddPicture(SysVar(10) & "plantavigas.png")
-                    enParrafo = nodoc.Content.Paragraphs.Add()
+                    enParrafo = Documento.Content.Paragraphs.Add()
                     enParrafo.Range.Text = vbCrLf
                 End If
                 If MemoriasVigas.Esquema.Checked = True Then
-                    enParrafo = nodoc.Content.Paragraphs.Add()
+                    enParrafo = Documento.Content.Paragraphs.Add()
                     enParrafo.Range.Text = "ESQUEMA" & vbCrLf
-                    enParrafo = nodoc.Content.Paragraphs.Add()
+                    enParrafo = Documento.Content.Paragraphs.Add()
                     ' The diagram files 1V.png to 6V.png are read from SysVar(10) and are not
                     ' written in this routine. They must exist for each checked diagram.
                     enParrafo.Range.InlineShapes.AddPicture(SysVar(10) & "1V.png")
-                    enParrafo = nodoc.Content.Paragraphs.Add()
+                    enParrafo = Documento.Content.Paragraphs.Add()
                     enParrafo.Range.Text = vbCrLf
                 End If
                 If MemoriasVigas.MomentosCB.Checked Then
-                    enParrafo = nodoc.Content.Paragraphs.Add()
+                    enParrafo = Documento.Content.Paragraphs.Add()
                     enParrafo.Range.Text = "MOMENTOS (TONF-M)" & vbCrLf
 
-                    enParrafo = nodoc.Content.Paragraphs.Add()
+                    enParrafo = Documento.Content.Paragraphs.Add()
                     enParrafo.Range.InlineShapes.AddPicture(SysVar(10) & "2V.png")
-                    enParrafo = nodoc.Content.Paragraphs.Add()
+                    enParrafo = Documento.Content.Paragraphs.Add()
                     enParrafo.Range.Text = vbCrLf
                 End If
                 If MemoriasVigas.DisenoCB.Checked Then
-                    enParrafo = nodoc.Content.Paragraphs.Add()
+                    enParrafo = Documento.Content.Paragraphs.Add()
                     enParrafo.Range.Text = "DISEÑO" & vbCrLf
 
-                    enParrafo = nodoc.Content.Paragraphs.Add()
+                    enParrafo = Documento.Content.Paragraphs.Add()
                     enParrafo.Range.InlineShapes.AddPicture(SysVar(10) & "3V.png")
-                    enParrafo = nodoc.Content.Paragraphs.Add()
+                    enParrafo = Documento.Content.Paragraphs.Add()
                     enParrafo.Range.Text = vbCrLf
                 End If
                 If MemoriasVigas.CortantesCB.Checked Then
-                    enParrafo = nodoc.Content.Paragraphs.Add()
+                    enParrafo = Documento.Content.Paragraphs.Add()
                     enParrafo.Range.Text = "CORTANTES (TONF)" & vbCrLf
 
-                    enParrafo = nodoc.Content.Paragraphs.Add()
+                    enParrafo = Documento.Content.Paragraphs.Add()
                     enParrafo.Range.InlineShapes.AddPicture(SysVar(10) & "4V.png")
                 End If
                 If MemoriasVigas.TorsionesCB.Checked Then
-                    enParrafo = nodoc.Content.Paragraphs.Add()
+                    enParrafo = Documento.Content.Paragraphs.Add()
                     enParrafo.Range.Text = "TORSIONES (TONF-M)" & vbCrLf
 
-                    enParrafo = nodoc.Content.Paragraphs.Add()
+                    enParrafo = Documento.Content.Paragraphs.Add()
                     enParrafo.Range.InlineShapes.AddPicture(SysVar(10) & "5V.png")
-                    enParrafo = nodoc.Content.Paragraphs.Add()
+                    enParrafo = Documento.Content.Paragraphs.Add()
                     enParrafo.Range.Text = vbCrLf
                 End If
                 If MemoriasVigas.DeflexionesCB.Checked Then
-                    enParrafo = nodoc.Content.Paragraphs.Add()
+                    enParrafo = Documento.Content.Paragraphs.Add()
                     enParrafo.Range.Text = "DEFLEXIONES (MM)" & vbCrLf
 
-                    enParrafo = nodoc.Content.Paragraphs.Add()
+                    enParrafo = Documento.Content.Paragraphs.Add()
                     ' GetDeflections runs before 6V.png is inserted, and this order is kept.
                     GetDeflections()
                     FormularioPpal.RibbonLimitesDeflexiones.Checked = True
                     enParrafo.Range.InlineShapes.AddPicture(SysVar(10) & "6V.png")
-                    enParrafo = nodoc.Content.Paragraphs.Add()
+                    enParrafo = Documento.Content.Paragraphs.Add()
                     enParrafo.Range.Text = vbCrLf
                 End If
 
-                enParrafo = nodoc.Content.Paragraphs.Add()
+                enParrafo = Documento.Content.Paragraphs.Add()
                 ' This break starts each beam on a new page.
                 enParrafo.Range.InsertBreak()
 
@@ -124,7 +124,7 @@ Module WordExport
         Dim rangoEncabezado As Microsoft.Office.Interop.Word.Range
         Dim rangoSubPie As Microsoft.Office.Interop.Word.Range
 
-        seccion = nodoc.Sections(1) ' La primera sección
+        seccion = Documento.Sections(1) ' La primera sección
         rangoEncabezado = seccion.Headers(Microsoft.Office.Interop.Word.WdHeaderFooterIndex.wdHeaderFooterPrimary).Range
         rangoSubPie = seccion.Footers(Microsoft.Office.Interop.Word.WdHeaderFooterIndex.wdHeaderFooterPrimary).Range
 
@@ -140,7 +140,7 @@ Module WordExport
         ExternalBeamPanels.Close()
         MsgBox("Se ha creado un documendo de MS Word activo", vbInformation)
         ' Word is shown only after the document is built. The document is left open and unsaved.
-        enyWord.Visible = True
+        AppWord.Visible = True
     End Sub
     ''' <summary>
     ''' Memoria de cálculo de vigas en texto: por cada viga con refuerzo, su geometría, solicitaciones,
@@ -148,12 +148,12 @@ Module WordExport
     ''' reporta todos los pisos; otro valor, solo el piso de ese nombre.
     ''' </summary>
     Public Sub BeamReport(ByVal Nivel As String)
-        Dim enyWord As Word.Application = CreateObject("Word.Application")
-        Dim nodoc As Word.Document = enyWord.Documents.Add()
+        Dim AppWord As Word.Application = CreateObject("Word.Application")
+        Dim Documento As Word.Document = AppWord.Documents.Add()
         Dim enParrafo As Word.Paragraph
-        nodoc.PageSetup.Orientation = WdOrientation.wdOrientLandscape
-        nodoc.PageSetup.LeftMargin = 25
-        nodoc.PageSetup.RightMargin = 25
+        Documento.PageSetup.Orientation = WdOrientation.wdOrientLandscape
+        Documento.PageSetup.LeftMargin = 25
+        Documento.PageSetup.RightMargin = 25
         For x As Integer = 0 To FormularioPpal.RibbonPisoViga.DropDownItems.Count - 1
             If Nivel <> "" AndAlso FormularioPpal.RibbonPisoViga.DropDownItems(x).Text <> Nivel Then Continue For
             FormularioPpal.RibbonPisoViga.SelectedIndex = x
@@ -162,54 +162,54 @@ Module WordExport
                 If FormularioPpal.RefuerzoColocadoDG.RowCount = 0 Then
                     Continue For
                 End If
-                enParrafo = nodoc.Content.Paragraphs.Add()
+                enParrafo = Documento.Content.Paragraphs.Add()
                 enParrafo.Range.Text = "ELEMENTO " & FormularioPpal.RibbonVigaActual.TextBoxText & " " & "NIVEL " & FormularioPpal.RibbonPisoViga.TextBoxText
-                TablaReporte(nodoc, "GEOMETRÍA", FormularioPpal.BeamGeomDG)
-                TablaReporte(nodoc, "SOLICITACIONES", FormularioPpal.SolicitacionesVigasDG)
-                TablaReporte(nodoc, "REFUERZO LONGITUDINAL", FormularioPpal.RefuerzoColocadoDG)
-                TablaReporte(nodoc, "ESTRIBOS", FormularioPpal.EstribosVigasDG)
-                enParrafo = nodoc.Content.Paragraphs.Add()
+                TablaReporte(Documento, "GEOMETRÍA", FormularioPpal.BeamGeomDG)
+                TablaReporte(Documento, "SOLICITACIONES", FormularioPpal.SolicitacionesVigasDG)
+                TablaReporte(Documento, "REFUERZO LONGITUDINAL", FormularioPpal.RefuerzoColocadoDG)
+                TablaReporte(Documento, "ESTRIBOS", FormularioPpal.EstribosVigasDG)
+                enParrafo = Documento.Content.Paragraphs.Add()
                 enParrafo.Range.InsertBreak()
             Next
         Next
-        nodoc.Sections(1).Headers(WdHeaderFooterIndex.wdHeaderFooterPrimary).Range.Text = "MEMORIA DE CÁLCULO DE VIGAS"
-        enyWord.Visible = True
+        Documento.Sections(1).Headers(WdHeaderFooterIndex.wdHeaderFooterPrimary).Range.Text = "MEMORIA DE CÁLCULO DE VIGAS"
+        AppWord.Visible = True
     End Sub
     ''' <summary>
     ''' Reporte columna fuerte - viga débil de BC_TABLE: la tabla de nudos y las listas de columnas sin
     ''' solicitaciones y de columnas que no cumplen.
     ''' </summary>
     Public Sub ColumnaVigaReport()
-        Dim enyWord As Word.Application = CreateObject("Word.Application")
-        Dim nodoc As Word.Document = enyWord.Documents.Add()
+        Dim AppWord As Word.Application = CreateObject("Word.Application")
+        Dim Documento As Word.Document = AppWord.Documents.Add()
         Dim enParrafo As Word.Paragraph
-        nodoc.PageSetup.Orientation = WdOrientation.wdOrientLandscape
-        nodoc.PageSetup.LeftMargin = 25
-        nodoc.PageSetup.RightMargin = 25
-        TablaReporte(nodoc, BC_TABLE.GroupBox1.Text, BC_TABLE.ResultsDGTop)
+        Documento.PageSetup.Orientation = WdOrientation.wdOrientLandscape
+        Documento.PageSetup.LeftMargin = 25
+        Documento.PageSetup.RightMargin = 25
+        TablaReporte(Documento, BC_TABLE.GroupBox1.Text, BC_TABLE.ResultsDGTop)
         For Each Lista As ListBox In {BC_TABLE.No_BC, BC_TABLE.No_BC2}
-            enParrafo = nodoc.Content.Paragraphs.Add()
+            enParrafo = Documento.Content.Paragraphs.Add()
             enParrafo.Range.Text = Lista.Parent.Text
             For Each Columna As Object In Lista.Items
-                enParrafo = nodoc.Content.Paragraphs.Add()
+                enParrafo = Documento.Content.Paragraphs.Add()
                 enParrafo.Range.Text = CStr(Columna)
             Next
         Next
-        nodoc.Sections(1).Headers(WdHeaderFooterIndex.wdHeaderFooterPrimary).Range.Text = BC_TABLE.Text
-        enyWord.Visible = True
+        Documento.Sections(1).Headers(WdHeaderFooterIndex.wdHeaderFooterPrimary).Range.Text = BC_TABLE.Text
+        AppWord.Visible = True
     End Sub
     ''' <summary>
     ''' Escribe una tabla de la pantalla como párrafos: el título, los encabezados y una línea por fila,
     ''' con las celdas separadas por tabulaciones.
     ''' </summary>
-    Private Sub TablaReporte(nodoc As Word.Document, Titulo As String, Tabla As DataGridView)
-        Dim enParrafo As Word.Paragraph = nodoc.Content.Paragraphs.Add()
+    Private Sub TablaReporte(Documento As Word.Document, Titulo As String, Tabla As DataGridView)
+        Dim enParrafo As Word.Paragraph = Documento.Content.Paragraphs.Add()
         enParrafo.Range.Text = Titulo
         Dim Linea As New List(Of String) From {""}
         For Each Columna As DataGridViewColumn In Tabla.Columns
             Linea.Add(Columna.HeaderText)
         Next
-        enParrafo = nodoc.Content.Paragraphs.Add()
+        enParrafo = Documento.Content.Paragraphs.Add()
         enParrafo.Range.Text = String.Join(vbTab, Linea)
         For Each Fila As DataGridViewRow In Tabla.Rows
             If Fila.IsNewRow Then Continue For
@@ -217,10 +217,10 @@ Module WordExport
             For Each Celda As DataGridViewCell In Fila.Cells
                 Linea.Add(CStr(Celda.Value))
             Next
-            enParrafo = nodoc.Content.Paragraphs.Add()
+            enParrafo = Documento.Content.Paragraphs.Add()
             enParrafo.Range.Text = String.Join(vbTab, Linea)
         Next
-        nodoc.Content.Paragraphs.Add()
+        Documento.Content.Paragraphs.Add()
     End Sub
     Public Sub ClearPics()
         ' A missing file does not throw. Any other failure stops the remaining deletes and is
