@@ -79,17 +79,17 @@ Partial Module VerticalDrawing
             c = Math.Round(TWC * 2 + BW * 2 + (Settings.DG.Rows(Diam).Cells(6).Value) * 2, 2)
             dsr = Settings.NotacionDiamTB.Text
             Dim Cantidadtext, DescripcionT As String
-            Dim sxg As String = ""
+            Dim PrefijoCantidad As String = ""
             Dim dbxt(1) As Double
             ' A count of zero or less leaves the quantity prefix empty.
-            If Cantidad > 0 Then sxg = Cantidad
+            If Cantidad > 0 Then PrefijoCantidad = Cantidad
             Dim Escala1 As Double
             Escala1 = ColumnsModule.ScdryTextHeight * ColumnsModule.EscalaSeccion / ColumnsModule.EscalaGeneral * CDbl(Settings.FactorEscalaSeccionCOLUD.Value) * 0.0875 / 0.0265
             DescripcionT = Settings.NotacionDeEstriboTB.Text & dsr & Settings.DG.Rows(Diam).Cells(1).Value & Settings.NotacionLongitudTB.Text & Double.Parse(c * IDUnitsConv(8)).ToString(Settings.Redondeo_RefTB.Text) & NotacionUS_Draw
             If TXTG = "VARIA" Then
                 DescripcionT = Settings.NotacionDeEstriboTB.Text & dsr & "VARIA" & Settings.NotacionLongitudTB.Text & TXTG
             End If
-            Cantidadtext = sxg & DescripcionT
+            Cantidadtext = PrefijoCantidad & DescripcionT
 
             ' b now holds the outer tie, so every label after this line is placed from the outer
             ' points.
@@ -126,38 +126,38 @@ Partial Module VerticalDrawing
 
         If InsertionX <> 0 And CotaID = False Then
             'ancho abajo
-            Dim tosx As String
+            Dim TextoAncho As String
             ' The drawn span is divided by the scale factor, minus both covers. For example, 2.0
             ' with factor 5 and cover 0.05 gives 0.3.
-            tosx = Double.Parse(Math.Round(((puntos(2) - puntos(0)) / CDbl(Settings.FactorEscalaSeccionCOLUD.Value) - Recubrimiento * 2), 2) * IDUnitsConv(8)).ToString(Settings.Redondeo_RefTB.Text)
+            TextoAncho = Double.Parse(Math.Round(((puntos(2) - puntos(0)) / CDbl(Settings.FactorEscalaSeccionCOLUD.Value) - Recubrimiento * 2), 2) * IDUnitsConv(8)).ToString(Settings.Redondeo_RefTB.Text)
             DxfEntities.AppendText(DXF.Mtext_MidCenter(DXFid, Sdrytextlayer, (b(4) + b(6)) / 2, b(5) - ScdryTextHeight * ColumnsModule.EscalaSeccion / EscalaGeneral * CDbl(Settings.FactorEscalaSeccionCOLUD.Value),
-                                                        ScdryTextHeight * ColumnsModule.EscalaSeccion / EscalaGeneral * CDbl(Settings.FactorEscalaSeccionCOLUD.Value), 0, tosx & NotacionUS_Draw, TextStyle)) : DXFid += 1
+                                                        ScdryTextHeight * ColumnsModule.EscalaSeccion / EscalaGeneral * CDbl(Settings.FactorEscalaSeccionCOLUD.Value), 0, TextoAncho & NotacionUS_Draw, TextStyle)) : DXFid += 1
 
             'ancho izq
-            Dim Wmurot As Double = CDbl(tosx) * 2 'es el largo total del muro
-            tosx = Double.Parse(Math.Round(((puntos(5) - puntos(3)) / CDbl(Settings.FactorEscalaSeccionCOLUD.Value) - Recubrimiento * 2), 2) * IDUnitsConv(8)).ToString(Settings.Redondeo_RefTB.Text)
+            Dim LargoEstribo As Double = CDbl(TextoAncho) * 2 'es el largo total del estribo
+            TextoAncho = Double.Parse(Math.Round(((puntos(5) - puntos(3)) / CDbl(Settings.FactorEscalaSeccionCOLUD.Value) - Recubrimiento * 2), 2) * IDUnitsConv(8)).ToString(Settings.Redondeo_RefTB.Text)
             ' The X offset grows by 0.65 text heights per character, so longer labels sit farther
             ' from the edge.
-            DxfEntities.AppendText(DXF.Mtext_MidCenter(DXFid, Sdrytextlayer, b(8) + tosx.Length * 0.65 * ScdryTextHeight * ColumnsModule.EscalaSeccion / EscalaGeneral * CDbl(Settings.FactorEscalaSeccionCOLUD.Value), (b(9) + b(11)) / 2,
-                                                        ScdryTextHeight * ColumnsModule.EscalaSeccion / EscalaGeneral * CDbl(Settings.FactorEscalaSeccionCOLUD.Value), 0, tosx & NotacionUS_Draw, TextStyle)) : DXFid += 1
+            DxfEntities.AppendText(DXF.Mtext_MidCenter(DXFid, Sdrytextlayer, b(8) + TextoAncho.Length * 0.65 * ScdryTextHeight * ColumnsModule.EscalaSeccion / EscalaGeneral * CDbl(Settings.FactorEscalaSeccionCOLUD.Value), (b(9) + b(11)) / 2,
+                                                        ScdryTextHeight * ColumnsModule.EscalaSeccion / EscalaGeneral * CDbl(Settings.FactorEscalaSeccionCOLUD.Value), 0, TextoAncho & NotacionUS_Draw, TextStyle)) : DXFid += 1
             ' The total is built from the formatted width strings, so it carries their rounding
             ' and unit conversion.
-            Wmurot = CDbl(tosx) * 2 + Wmurot + Settings.DG.Rows(Diam).Cells(6).Value * 2 * IDUnitsConv(8)
+            LargoEstribo = CDbl(TextoAncho) * 2 + LargoEstribo + Settings.DG.Rows(Diam).Cells(6).Value * 2 * IDUnitsConv(8)
             DxfEntities.AppendText(DXF.Mtext_MidCenter(DXFid, Sdrytextlayer, b(4), b(5) - ScdryTextHeight * ColumnsModule.EscalaSeccion / EscalaGeneral * CDbl(Settings.FactorEscalaSeccionCOLUD.Value),
                                                         ScdryTextHeight * ColumnsModule.EscalaSeccion / EscalaGeneral * CDbl(Settings.FactorEscalaSeccionCOLUD.Value), 0, TXTG, TextStyle)) : DXFid += 1
             'Notacion de estribo a lo largo
 
-            Dim sxg As String = ""
+            Dim PrefijoCantidad As String = ""
             Dim dsr As String
             dsr = Settings.NotacionDiamTB.Text
             Dim Cantidadtext, DescripcionT As String
-            If Cantidad > 0 Then sxg = Cantidad
+            If Cantidad > 0 Then PrefijoCantidad = Cantidad
 
-            DescripcionT = Settings.NotacionDeEstriboTB.Text & dsr & Settings.DG.Rows(Diam).Cells(1).Value & Settings.NotacionLongitudTB.Text & Wmurot.ToString(Settings.Redondeo_RefTB.Text) & NotacionUS_Draw
+            DescripcionT = Settings.NotacionDeEstriboTB.Text & dsr & Settings.DG.Rows(Diam).Cells(1).Value & Settings.NotacionLongitudTB.Text & LargoEstribo.ToString(Settings.Redondeo_RefTB.Text) & NotacionUS_Draw
             If TXTG = "VARIA" Then
                 DescripcionT = Settings.NotacionDeEstriboTB.Text & dsr & Settings.DG.Rows(Diam).Cells(1).Value & Settings.NotacionLongitudTB.Text & TXTG
             End If
-            Cantidadtext = sxg & DescripcionT
+            Cantidadtext = PrefijoCantidad & DescripcionT
 
 
             ' This line sits 2.5 text heights below the bottom edge, under the width label.
