@@ -417,7 +417,7 @@ Partial Module VerticalDrawing
         Dim iteracion1 As Integer
         Dim Mp1x, Mp2x As Double
         Dim AngMp1, AngMp2, AngMa2 As Double
-        Dim Razon As Double
+        Dim LongitudArco As Double
         ' Barras holds flat triplets; only the first two values of each are scaled, and they are
         ' written back into the caller's array. The length must be a multiple of 3, or Barras(i +
         ' 1) runs past the end.
@@ -453,22 +453,22 @@ Partial Module VerticalDrawing
         AngMa2 = System.Math.Abs(System.Math.Atan((DistorsY - Radio) / ((UnicoY - Radio) + 0.000001)))
         ' This is the arc length between the two bars on the circle inset by cover. For example,
         ' Radio 0.25, cover 0.04, Escala 1 and an angle of 0.5 rad give 0.21 × 0.5 = 0.105.
-        Razon = (Radio - (Settings.RecubrimientoTXT.Value * Escala)) * AngMp1
+        LongitudArco = (Radio - (Settings.RecubrimientoTXT.Value * Escala)) * AngMp1
 
         ' Layout: 0-1 is the first bar's point on the cover circle, 2-3 its offset and 4-5 its
         ' point on the inner circle. 8-13 hold the same for the second bar, 6-7 and 14-15 are
-        ' scaled copies, and 16 is Razon.
+        ' scaled copies, and 16 is LongitudArco.
         Dim PtsArr(16) As Double
-        Dim Ncha1, Ncha2 As Double
+        Dim Intercepto1, Intercepto2 As Double
         ' rFI keeps the original radius as the centre coordinate while Radio is shrunk below.
         Dim rFI As Double = Radio
-        Ncha1 = DistorsX - Mp1x * UnicoX
-        Ncha2 = DistorsY - Mp2x * UnicoY
+        Intercepto1 = DistorsX - Mp1x * UnicoX
+        Intercepto2 = DistorsY - Mp2x * UnicoY
         Radio = Radio - (Settings.RecubrimientoTXT.Value * Escala)
-        ' This is the x where the line y = Mp1x·x + Ncha1 meets the circle of radius Radio centred
+        ' This is the x where the line y = Mp1x·x + Intercepto1 meets the circle of radius Radio centred
         ' at (rFI, rFI), taking the + root. If the line misses the circle, the root is of a
         ' negative number and the result is NaN.
-        PtsArr(0) = (-(rFI ^ 2 * -(Mp1x ^ 2) + 2 * rFI ^ 2 * Mp1x - rFI ^ 2 - 2 * rFI * Ncha1 * Mp1x + 2 * rFI * Ncha1 - Ncha1 ^ 2 + Mp1x ^ 2 * Radio ^ 2 + Radio ^ 2) ^ 0.5 + rFI * Mp1x + rFI - Ncha1 * Mp1x) / (Mp1x ^ 2 + 1)
+        PtsArr(0) = (-(rFI ^ 2 * -(Mp1x ^ 2) + 2 * rFI ^ 2 * Mp1x - rFI ^ 2 - 2 * rFI * Intercepto1 * Mp1x + 2 * rFI * Intercepto1 - Intercepto1 ^ 2 + Mp1x ^ 2 * Radio ^ 2 + Radio ^ 2) ^ 0.5 + rFI * Mp1x + rFI - Intercepto1 * Mp1x) / (Mp1x ^ 2 + 1)
         ' Only the upper half of the circle is used.
         PtsArr(1) = ((Radio ^ 2 - (PtsArr(0) - (rFI)) ^ 2) ^ 0.5) + (rFI)
         ' RadioBar·√2·sin(45° − θ) equals RadioBar·(cos θ − sin θ).
@@ -480,15 +480,15 @@ Partial Module VerticalDrawing
         ' The radius shrinks to an inner circle for the hook end. It must be restored before
         ' PtsArr(8) so the second bar's point lies on the cover circle again.
         Radio = Radio - (Settings.RadioConvSeccionUD.Value * Escala * 2) - 0.015
-        PtsArr(4) = (-(rFI ^ 2 * -(Mp1x ^ 2) + 2 * rFI ^ 2 * Mp1x - rFI ^ 2 - 2 * rFI * Ncha1 * Mp1x + 2 * rFI * Ncha1 - Ncha1 ^ 2 + Mp1x ^ 2 * Radio ^ 2 + Radio ^ 2) ^ 0.5 + rFI * Mp1x + rFI - Ncha1 * Mp1x) / (Mp1x ^ 2 + 1)
+        PtsArr(4) = (-(rFI ^ 2 * -(Mp1x ^ 2) + 2 * rFI ^ 2 * Mp1x - rFI ^ 2 - 2 * rFI * Intercepto1 * Mp1x + 2 * rFI * Intercepto1 - Intercepto1 ^ 2 + Mp1x ^ 2 * Radio ^ 2 + Radio ^ 2) ^ 0.5 + rFI * Mp1x + rFI - Intercepto1 * Mp1x) / (Mp1x ^ 2 + 1)
         PtsArr(5) = ((Radio ^ 2 - (PtsArr(4) - (rFI)) ^ 2) ^ 0.5) + (rFI)
         Radio = Radio + (Settings.RadioConvSeccionUD.Value * Escala * 2) + 0.015
-        PtsArr(8) = (-(rFI ^ 2 * -(Mp2x ^ 2) + 2 * rFI ^ 2 * Mp2x - rFI ^ 2 - 2 * rFI * Ncha2 * Mp2x + 2 * rFI * Ncha2 - Ncha2 ^ 2 + Mp2x ^ 2 * Radio ^ 2 + Radio ^ 2) ^ 0.5 + rFI * Mp2x + rFI - Ncha2 * Mp2x) / (Mp2x ^ 2 + 1)
+        PtsArr(8) = (-(rFI ^ 2 * -(Mp2x ^ 2) + 2 * rFI ^ 2 * Mp2x - rFI ^ 2 - 2 * rFI * Intercepto2 * Mp2x + 2 * rFI * Intercepto2 - Intercepto2 ^ 2 + Mp2x ^ 2 * Radio ^ 2 + Radio ^ 2) ^ 0.5 + rFI * Mp2x + rFI - Intercepto2 * Mp2x) / (Mp2x ^ 2 + 1)
         PtsArr(9) = ((Radio ^ 2 - (PtsArr(8) - (rFI)) ^ 2) ^ 0.5) + (rFI)
         PtsArr(10) = PtsArr(8) + (RadioBar * Math.Sqrt(2) * System.Math.Cos(AngMa2 - (45 * Math.PI / 180)))
         PtsArr(11) = PtsArr(9) - (RadioBar * Math.Sqrt(2) * System.Math.Sin(AngMa2 - (45 * Math.PI / 180)))
         Radio = Radio - (Settings.RadioConvSeccionUD.Value * Escala * 2) - 0.015
-        PtsArr(12) = (-(rFI ^ 2 * -(Mp2x ^ 2) + 2 * rFI ^ 2 * Mp2x - rFI ^ 2 - 2 * rFI * Ncha2 * Mp2x + 2 * rFI * Ncha2 - Ncha2 ^ 2 + Mp2x ^ 2 * Radio ^ 2 + Radio ^ 2) ^ 0.5 + rFI * Mp2x + rFI - Ncha2 * Mp2x) / (Mp2x ^ 2 + 1)
+        PtsArr(12) = (-(rFI ^ 2 * -(Mp2x ^ 2) + 2 * rFI ^ 2 * Mp2x - rFI ^ 2 - 2 * rFI * Intercepto2 * Mp2x + 2 * rFI * Intercepto2 - Intercepto2 ^ 2 + Mp2x ^ 2 * Radio ^ 2 + Radio ^ 2) ^ 0.5 + rFI * Mp2x + rFI - Intercepto2 * Mp2x) / (Mp2x ^ 2 + 1)
         PtsArr(13) = ((Radio ^ 2 - (PtsArr(12) - (rFI)) ^ 2) ^ 0.5) + (rFI)
         ' These points are scaled about (0, 0), not the circle centre; for example, x 0.3 becomes
         ' 0.333.
@@ -496,7 +496,7 @@ Partial Module VerticalDrawing
         PtsArr(15) = PtsArr(5) / 0.9
         PtsArr(6) = PtsArr(12) * 0.9
         PtsArr(7) = PtsArr(13) * 0.9
-        PtsArr(16) = Razon
+        PtsArr(16) = LongitudArco
         Return PtsArr
     End Function
 
