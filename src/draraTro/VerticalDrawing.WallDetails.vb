@@ -412,8 +412,8 @@ Partial Module VerticalDrawing
     Public Function GanchosEstriboCircular(ByVal Barras As String(), ByVal Radio As Double, ByVal RadioBar As Double, ByVal Escala As Double)
 
         Dim Captura As New ArrayList
-        Dim DistorsX, DistorsY As Double
-        Dim UnicoX, UnicoY As Double
+        Dim YBarra1, YBarra2 As Double
+        Dim XBarra1, XBarra2 As Double
         Dim iteracion1 As Integer
         Dim Mp1x, Mp2x As Double
         Dim AngMp1, AngMp2, AngMa2 As Double
@@ -434,23 +434,23 @@ Partial Module VerticalDrawing
         Captura.Sort()
         ' With fewer than two distinct x entries, these stay 0 and both slopes come out near 1.
         If Captura.Count > 1 Then
-            UnicoX = Captura(iteracion1)
+            XBarra1 = Captura(iteracion1)
             For i As Integer = 1 To UBound(Barras) Step 3
-                If CDbl(Barras(i - 1)) = UnicoX Then DistorsX = CDbl(Barras(i)) : Exit For
+                If CDbl(Barras(i - 1)) = XBarra1 Then YBarra1 = CDbl(Barras(i)) : Exit For
             Next
-            UnicoY = Captura(iteracion1 + 1)
+            XBarra2 = Captura(iteracion1 + 1)
             For i As Integer = 1 To UBound(Barras) Step 3
-                If CDbl(Barras(i - 1)) = UnicoY Then DistorsY = CDbl(Barras(i)) : Exit For
+                If CDbl(Barras(i - 1)) = XBarra2 Then YBarra2 = CDbl(Barras(i)) : Exit For
             Next
         End If
         ' This is the slope from the centre (Radio, Radio) to a bar. The 0.000001 keeps a bar
         ' directly above the centre from dividing by zero.
-        Mp1x = (DistorsX - Radio) / ((UnicoX - Radio) + 0.000001)
-        Mp2x = (DistorsY - Radio) / ((UnicoY - Radio) + 0.000001)
+        Mp1x = (YBarra1 - Radio) / ((XBarra1 - Radio) + 0.000001)
+        Mp2x = (YBarra2 - Radio) / ((XBarra2 - Radio) + 0.000001)
         ' This is the angle between the two lines, from tan θ = |(m2 − m1)/(1 + m1·m2)|.
         AngMp1 = System.Math.Abs(System.Math.Atan((Mp2x - Mp1x) / (1 + (Mp2x * Mp1x))))
-        AngMp2 = System.Math.Abs(System.Math.Atan((DistorsX - Radio) / ((UnicoX - Radio) + 0.000001)))
-        AngMa2 = System.Math.Abs(System.Math.Atan((DistorsY - Radio) / ((UnicoY - Radio) + 0.000001)))
+        AngMp2 = System.Math.Abs(System.Math.Atan((YBarra1 - Radio) / ((XBarra1 - Radio) + 0.000001)))
+        AngMa2 = System.Math.Abs(System.Math.Atan((YBarra2 - Radio) / ((XBarra2 - Radio) + 0.000001)))
         ' This is the arc length between the two bars on the circle inset by cover. For example,
         ' Radio 0.25, cover 0.04, Escala 1 and an angle of 0.5 rad give 0.21 × 0.5 = 0.105.
         LongitudArco = (Radio - (Settings.RecubrimientoTXT.Value * Escala)) * AngMp1
@@ -462,8 +462,8 @@ Partial Module VerticalDrawing
         Dim Intercepto1, Intercepto2 As Double
         ' rFI keeps the original radius as the centre coordinate while Radio is shrunk below.
         Dim rFI As Double = Radio
-        Intercepto1 = DistorsX - Mp1x * UnicoX
-        Intercepto2 = DistorsY - Mp2x * UnicoY
+        Intercepto1 = YBarra1 - Mp1x * XBarra1
+        Intercepto2 = YBarra2 - Mp2x * XBarra2
         Radio = Radio - (Settings.RecubrimientoTXT.Value * Escala)
         ' This is the x where the line y = Mp1x·x + Intercepto1 meets the circle of radius Radio centred
         ' at (rFI, rFI), taking the + root. If the line misses the circle, the root is of a
