@@ -188,17 +188,17 @@ Partial Module VerticalDrawing
 
             For PuntosGanchos = 0 To UBound(EstribosCount)
                 If EstribosCount(PuntosGanchos) = MT Then
-                    For ALOR = 0 To FormularioPpal.EstribosColumnasDG.RowCount - 1
+                    For FilaEstribos = 0 To FormularioPpal.EstribosColumnasDG.RowCount - 1
                         ' Here a grid row belongs to a floor when its midpoint lies strictly
                         ' inside the floor, not when the whole row fits as in the counting above.
-                        If (FormularioPpal.EstribosColumnasDG.Rows(ALOR).Cells(4).Value / IDUnitsConv(0) + FormularioPpal.EstribosColumnasDG.Rows(ALOR).Cells(5).Value / IDUnitsConv(0)) / 2 > CoordenadasDeEntrePisos(PuntosGanchos, 0) And (FormularioPpal.EstribosColumnasDG.Rows(ALOR).Cells(4).Value / IDUnitsConv(0) + FormularioPpal.EstribosColumnasDG.Rows(ALOR).Cells(5).Value / IDUnitsConv(0)) / 2 < CoordenadasDeEntrePisos(PuntosGanchos, 1) Then
+                        If (FormularioPpal.EstribosColumnasDG.Rows(FilaEstribos).Cells(4).Value / IDUnitsConv(0) + FormularioPpal.EstribosColumnasDG.Rows(FilaEstribos).Cells(5).Value / IDUnitsConv(0)) / 2 > CoordenadasDeEntrePisos(PuntosGanchos, 0) And (FormularioPpal.EstribosColumnasDG.Rows(FilaEstribos).Cells(4).Value / IDUnitsConv(0) + FormularioPpal.EstribosColumnasDG.Rows(FilaEstribos).Cells(5).Value / IDUnitsConv(0)) / 2 < CoordenadasDeEntrePisos(PuntosGanchos, 1) Then
 
-                            If HooksList.Contains(CInt(FormularioPpal.EstribosColumnasDG.Rows(ALOR).Cells(1).Value)) = False Then
-                                HooksList.Add(CInt(FormularioPpal.EstribosColumnasDG.Rows(ALOR).Cells(1).Value))
+                            If HooksList.Contains(CInt(FormularioPpal.EstribosColumnasDG.Rows(FilaEstribos).Cells(1).Value)) = False Then
+                                HooksList.Add(CInt(FormularioPpal.EstribosColumnasDG.Rows(FilaEstribos).Cells(1).Value))
                             End If
 
-                            If TiesList.Contains(CInt(FormularioPpal.EstribosColumnasDG.Rows(ALOR).Cells(3).Value)) = False Then
-                                TiesList.Add(CInt(FormularioPpal.EstribosColumnasDG.Rows(ALOR).Cells(3).Value))
+                            If TiesList.Contains(CInt(FormularioPpal.EstribosColumnasDG.Rows(FilaEstribos).Cells(3).Value)) = False Then
+                                TiesList.Add(CInt(FormularioPpal.EstribosColumnasDG.Rows(FilaEstribos).Cells(3).Value))
                             End If
 
                         End If
@@ -603,8 +603,8 @@ Partial Module VerticalDrawing
             Dim RealEstribodim As Double
             Dim CountStirrup As Double
 
-            Dim StirrupAreaList As New ArrayList
-            Dim StirrupSizeList As New ArrayList
+            Dim StirrupCountList As New ArrayList
+            Dim TieCountList As New ArrayList
 
             EstribosSeccionDimList.Clear()
             TieSeccionDimList.Clear()
@@ -625,15 +625,15 @@ Partial Module VerticalDrawing
                     RealEstribodim = Math.Round(Math.Pow(Math.Pow(CornersList(2) - CornersList(0), 2) + Math.Pow(CornersList(3) - CornersList(1), 2), 0.5), 2)
 
 
-                    ' StirrupAreaList counts ties per length and stays index-aligned with
+                    ' StirrupCountList counts ties per length and stays index-aligned with
                     ' EstribosSeccionDimList.
                     If Not EstribosSeccionDimList.Contains(RealEstribodim) Then
                         EstribosSeccionDimList.Add(RealEstribodim)
-                        StirrupAreaList.Add(1)
+                        StirrupCountList.Add(1)
                     Else
                         For PP = 0 To EstribosSeccionDimList.Count - 1
                             If EstribosSeccionDimList(PP) = RealEstribodim Then
-                                StirrupAreaList(PP) = StirrupAreaList(PP) + 1
+                                StirrupCountList(PP) = StirrupCountList(PP) + 1
                             End If
                         Next
                     End If
@@ -656,14 +656,14 @@ Partial Module VerticalDrawing
 
                     RealEstribodim = Math.Round(Math.Pow(Math.Pow(CornersList(2) - CornersList(0), 2) + Math.Pow(CornersList(3) - CornersList(1), 2), 0.5), 2)
 
-                    ' Second tie kind: StirrupSizeList stays index-aligned with TieSeccionDimList.
+                    ' Second tie kind: TieCountList stays index-aligned with TieSeccionDimList.
                     If Not TieSeccionDimList.Contains(RealEstribodim) Then
                         TieSeccionDimList.Add(RealEstribodim)
-                        StirrupSizeList.Add(1)
+                        TieCountList.Add(1)
                     Else
                         For PP = 0 To TieSeccionDimList.Count - 1
                             If TieSeccionDimList(PP) = RealEstribodim Then
-                                StirrupSizeList(PP) = StirrupSizeList(PP) + 1
+                                TieCountList(PP) = TieCountList(PP) + 1
                             End If
                         Next
                     End If
@@ -681,26 +681,26 @@ Partial Module VerticalDrawing
 
             If EstribosSeccionDimList.Count > 0 Then
 
-                For Each lalal In EstribosSeccionDimList
+                For Each LongitudEstribo In EstribosSeccionDimList
 
                     CornersList(0) = 0
                     CornersList(1) = 0
 
-                    CornersList(2) = lalal
+                    CornersList(2) = LongitudEstribo
                     CornersList(3) = 0
 
                     ' Each distinct length is drawn once as a horizontal legend to the right of
                     ' the copy, stacked down by 0.15 × scale. The label length adds 2 ×
                     ' EstriboABarra. Quantity is the section total times ties per section; for
                     ' example, 18 × 2 gives 36.
-                    GanchoSeccion1(CornersList, Xmax + (Xmax - Xmin) + 0.5 + 0.1 * Settings.FactorEscalaSeccionCOLUD.Value, PosicionYSeccionCOL - 0.15 * (indexCounter - 1) * Settings.FactorEscalaSeccionCOLUD.Value, Settings.FactorEscalaSeccionCOLUD.Value, IDties, lalal + Decimal.Multiply(Settings.EstriboABarraUD.Value, 2), Ties_index, False, 0, NumberKeysList(sectionindex) * StirrupAreaList(indexCounter - 1), Nothing)
+                    GanchoSeccion1(CornersList, Xmax + (Xmax - Xmin) + 0.5 + 0.1 * Settings.FactorEscalaSeccionCOLUD.Value, PosicionYSeccionCOL - 0.15 * (indexCounter - 1) * Settings.FactorEscalaSeccionCOLUD.Value, Settings.FactorEscalaSeccionCOLUD.Value, IDties, LongitudEstribo + Decimal.Multiply(Settings.EstriboABarraUD.Value, 2), Ties_index, False, 0, NumberKeysList(sectionindex) * StirrupCountList(indexCounter - 1), Nothing)
 
                     indexCounter = indexCounter + 1
 
                     ' XfinalSeccion only grows here, tracking the rightmost drawn x across
                     ' sections.
-                    If XfinalSeccion < Xmax + (Xmax - Xmin) + 0.5 + 0.1 * Settings.FactorEscalaSeccionCOLUD.Value + lalal * Settings.FactorEscalaSeccionCOLUD.Value Then
-                        XfinalSeccion = Xmax + (Xmax - Xmin) + 0.5 + 0.1 * Settings.FactorEscalaSeccionCOLUD.Value + lalal * Settings.FactorEscalaSeccionCOLUD.Value
+                    If XfinalSeccion < Xmax + (Xmax - Xmin) + 0.5 + 0.1 * Settings.FactorEscalaSeccionCOLUD.Value + LongitudEstribo * Settings.FactorEscalaSeccionCOLUD.Value Then
+                        XfinalSeccion = Xmax + (Xmax - Xmin) + 0.5 + 0.1 * Settings.FactorEscalaSeccionCOLUD.Value + LongitudEstribo * Settings.FactorEscalaSeccionCOLUD.Value
                     End If
 
                 Next
@@ -710,18 +710,18 @@ Partial Module VerticalDrawing
             indexCounter = 0
 
             If TieSeccionDimList.Count > 0 Then
-                For Each lalema In TieSeccionDimList
+                For Each LongitudTie In TieSeccionDimList
 
 
                     CornersList(0) = 0
                     CornersList(1) = 0
 
                     CornersList(2) = 0
-                    CornersList(3) = lalema
+                    CornersList(3) = LongitudTie
 
                     ' Second-kind ties are drawn vertically, spaced 0.33 × scale apart to the
                     ' right.
-                    GanchoSeccion2(CornersList, Xmax + (Xmax - Xmin) + 0.5 + 0.33 * (indexCounter + 1) * Settings.FactorEscalaSeccionCOLUD.Value, PosicionYSeccionCOL + 0.15 * Settings.FactorEscalaSeccionCOLUD.Value, Settings.FactorEscalaSeccionCOLUD.Value, IDties, lalema + Decimal.Multiply(Settings.EstriboABarraUD.Value, 2), Ties_index, False, 0, NumberKeysList(sectionindex) * StirrupSizeList(indexCounter), Nothing)
+                    GanchoSeccion2(CornersList, Xmax + (Xmax - Xmin) + 0.5 + 0.33 * (indexCounter + 1) * Settings.FactorEscalaSeccionCOLUD.Value, PosicionYSeccionCOL + 0.15 * Settings.FactorEscalaSeccionCOLUD.Value, Settings.FactorEscalaSeccionCOLUD.Value, IDties, LongitudTie + Decimal.Multiply(Settings.EstriboABarraUD.Value, 2), Ties_index, False, 0, NumberKeysList(sectionindex) * TieCountList(indexCounter), Nothing)
 
                     indexCounter = indexCounter + 1
 
