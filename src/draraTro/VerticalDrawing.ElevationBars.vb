@@ -67,7 +67,7 @@ Partial Module VerticalDrawing
         Dim PtoKAyudaTraslapo(2) As Double
         Dim PtoKInicioAyudaTraslapo(2) As Double
 
-        Dim circlevar As String
+        Dim TextoBarra As String
 
         Dim LinTunit As Double = Settings.DistanciaCotaATraslapoUD.Value
         Dim Rfmt As String = Settings.RedondeoTB.Text 'No. decimals
@@ -507,8 +507,8 @@ Partial Module VerticalDrawing
 
 
             'Texto
-            circlevar = FormularioPpal.ColRefuerzoColocadoDG.Rows(i).Cells(0).Value & [sepchar] & Settings.DG.Rows(FormularioPpal.ColRefuerzoColocadoDG.Rows(i).Cells(1).Value).Cells(1).Value & Settings.NotacionLongitudTB.Text & InitialLength & Double.Parse(RefuerzoTotalii * IDUnitsConv(8)).ToString(Settings.Redondeo_RefTB.Text) & NotacionUS_Draw
-            DxfEntities.AppendText(DXF.MtextROT_MidCenter(DXFid, textlayer, SeparacionRefuerzoVerticalAux(0), SeparacionRefuerzoVerticalAux(1), Maintextheight, MtextWidth, circlevar, TextStyle, 90))
+            TextoBarra = FormularioPpal.ColRefuerzoColocadoDG.Rows(i).Cells(0).Value & [sepchar] & Settings.DG.Rows(FormularioPpal.ColRefuerzoColocadoDG.Rows(i).Cells(1).Value).Cells(1).Value & Settings.NotacionLongitudTB.Text & InitialLength & Double.Parse(RefuerzoTotalii * IDUnitsConv(8)).ToString(Settings.Redondeo_RefTB.Text) & NotacionUS_Draw
+            DxfEntities.AppendText(DXF.MtextROT_MidCenter(DXFid, textlayer, SeparacionRefuerzoVerticalAux(0), SeparacionRefuerzoVerticalAux(1), Maintextheight, MtextWidth, TextoBarra, TextStyle, 90))
             DXFid += 1
 
             If SysVar(16) = True Then FormularioPpal.Consola.AppendText("Vertical Rbar: symbol" + vbNewLine)
@@ -516,7 +516,7 @@ Partial Module VerticalDrawing
             ' Nmatriz is indexed by Tipologia − 1, so Tipologia must be at least 1. Here 0.73 ×
             ' text height per character estimates the rotated label's length, and half of that
             ' places the symbol below the label's lower end.
-            DibujoConvencion(SeparacionRefuerzoVerticalAux(0) - 0.03, SeparacionRefuerzoVerticalAux(1) - 0.73 * Maintextheight * circlevar.Length / 2 - (Settings.RadioConvAlzadoUD.Value * 5), Nmatriz(Tipologia - 1), Settings.RadioConvAlzadoUD.Value, SeparacionRefuerzoVerticalAux(0), SeparacionRefuerzoVerticalAux(1) - 0.73 * Maintextheight * circlevar.Length / 2 - (Settings.RadioConvAlzadoUD.Value * 3) - (Settings.RadioEncierraTextoUD.Value * 1.5), 90, 1, False, True)
+            DibujoConvencion(SeparacionRefuerzoVerticalAux(0) - 0.03, SeparacionRefuerzoVerticalAux(1) - 0.73 * Maintextheight * TextoBarra.Length / 2 - (Settings.RadioConvAlzadoUD.Value * 5), Nmatriz(Tipologia - 1), Settings.RadioConvAlzadoUD.Value, SeparacionRefuerzoVerticalAux(0), SeparacionRefuerzoVerticalAux(1) - 0.73 * Maintextheight * TextoBarra.Length / 2 - (Settings.RadioConvAlzadoUD.Value * 3) - (Settings.RadioEncierraTextoUD.Value * 1.5), 90, 1, False, True)
 
             ' A "Mecánico" end is marked by a 0.1 × 0.2 hatched rectangle centred on the bar's
             ' last point.
