@@ -49,7 +49,7 @@ Partial Module VerticalDrawing
 
 
         Dim Ubicacion As Double = CDbl(EstribosNodo(0)) + NudoBMI
-        Dim Lestribos As Double
+        Dim CantidadEstribos As Double
         For I = 0 To UBound(EstribosNodo) Step 2
             Dim Espaciamiento As String
             Dim NumA As Integer
@@ -86,7 +86,7 @@ Partial Module VerticalDrawing
 
                 ' Count is (height - 0.1) / spacing + 1, rounded; for example a 0.6 joint at 0.1
                 ' spacing gives 6.
-                Lestribos = CInt((CDbl(EstribosNodo(0)) - 0.1) / Espaciamiento + 1)
+                CantidadEstribos = CInt((CDbl(EstribosNodo(0)) - 0.1) / Espaciamiento + 1)
 
             Else
                 Ubicacion += CDbl(EstribosNodo(I - 1))
@@ -112,16 +112,16 @@ Partial Module VerticalDrawing
                         Exit For
                     End If
                 Next
-                Lestribos = CInt((CDbl(EstribosNodo(I)) - 0.1) / Espaciamiento + 1)
+                CantidadEstribos = CInt((CDbl(EstribosNodo(I)) - 0.1) / Espaciamiento + 1)
                 Ubicacion += CDbl(EstribosNodo(I))
             End If
 
-            If Lestribos > 1 And CDbl(EstribosNodo(I)) > 0.12 And CDbl(Espaciamiento) < 99 Then
+            If CantidadEstribos > 1 And CDbl(EstribosNodo(I)) > 0.12 And CDbl(Espaciamiento) < 99 Then
                 If Draw = True Then
-                    VerticalDXF_Stirrup(Lestribos, CDbl(Espaciamiento) * IDUnitsConv(7), NumA, NumL, Y1, Y2, Xestribos, True)
+                    VerticalDXF_Stirrup(CantidadEstribos, CDbl(Espaciamiento) * IDUnitsConv(7), NumA, NumL, Y1, Y2, Xestribos, True)
                 Else
                     ' Six values per joint: count, NumA, spacing, NumL, Y1, Y2.
-                    EstribosVerticalNudoSTR = EstribosVerticalNudoSTR & Lestribos & "," & NumA & "," & Espaciamiento & "," & NumL & "," & Y1 & "," & Y2 & ","
+                    EstribosVerticalNudoSTR = EstribosVerticalNudoSTR & CantidadEstribos & "," & NumA & "," & Espaciamiento & "," & NumL & "," & Y1 & "," & Y2 & ","
                 End If
             End If
 siguiente:
