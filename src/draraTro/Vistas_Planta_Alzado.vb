@@ -130,17 +130,17 @@ Public Class Vistas_Planta_Alzado
                 Next
 
                 Dim TipoColumna As String() = Split(Av_Vertical(8, i), ",")
-                Dim DescAxctr As String() = Split(Av_Vertical(9, i), "-")
+                Dim TiposPresentes As String() = Split(Av_Vertical(9, i), "-")
                 Dim SectionType As String() = Split(Av_Vertical(11, i), "-")
                 Dim SectionDim As String() = Split(Av_Vertical(12, i), "-")
                 Dim SectionDim2 As String() = Split(Av_Vertical(14, i), "-")
 
                 ' Clamps to the last column type when there are fewer types than storeys.
                 If selection > UBound(TipoColumna, 1) Then selection = UBound(TipoColumna, 1)
-                ' Stays 0 when no DescAxctr entry matches the column type.
+                ' Stays 0 when no TiposPresentes entry matches the column type.
                 Dim DescColm As Integer = 0
-                For j2 = 0 To UBound(DescAxctr, 1)
-                    If TipoColumna(selection) = DescAxctr(j2) Then
+                For j2 = 0 To UBound(TiposPresentes, 1)
+                    If TipoColumna(selection) = TiposPresentes(j2) Then
                         DescColm = j2
                         Exit For
                     End If
@@ -195,9 +195,9 @@ Public Class Vistas_Planta_Alzado
             Next
 
             For i = 0 To If(UBound(Av_Vertical) = 0, -1, UBound(Av_Vertical, 2))
-                Dim IMO As String() = Split(Av_Vertical(27, i), ",")
+                Dim PosicionesY As String() = Split(Av_Vertical(27, i), ",")
                 ' Only the first value of field 27 is compared.
-                If Math.Abs(CDbl(IMO(0)) - Convert.ToDouble(Coordenada.Value)) < 0.05 Then
+                If Math.Abs(CDbl(PosicionesY(0)) - Convert.ToDouble(Coordenada.Value)) < 0.05 Then
                     SolidView.DibujoColumnaMesh(FormularioPpal.MyModel1, i)
                     SolidView.DrawFrameElements(FormularioPpal.MyModel1, -2, i, "", "", -1)
                 End If
@@ -225,8 +225,8 @@ Public Class Vistas_Planta_Alzado
                 End If
             Next
             For i = 0 To If(UBound(Av_Vertical) = 0, -1, UBound(Av_Vertical, 2))
-                Dim IMO As String() = Split(Av_Vertical(26, i), ",")
-                If Math.Abs(CDbl(IMO(0)) - Convert.ToDouble(Coordenada.Value)) < 0.05 Then
+                Dim PosicionesX As String() = Split(Av_Vertical(26, i), ",")
+                If Math.Abs(CDbl(PosicionesX(0)) - Convert.ToDouble(Coordenada.Value)) < 0.05 Then
                     SolidView.DibujoColumnaMesh(FormularioPpal.MyModel1, i)
                     SolidView.DrawFrameElements(FormularioPpal.MyModel1, -2, i, "", "", -1)
                 End If
