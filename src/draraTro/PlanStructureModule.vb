@@ -277,7 +277,7 @@ Finish_DynamicInput:
     Public Sub LoadelementProperties()
         Dim EmptyPropertyGridObject As Object = New EmptyObject
         Dim SelElementProperty As New StructuralComponent
-        Dim SEPY As Long = 0, SEPC As Long = 0
+        Dim SelectedCount As Long = 0, EntityPosition As Long = 0
         ' Properties are not loaded while a line is being drawn.
         If FormularioPpal.MyModel1.drawingLine Then
             Exit Sub
@@ -298,14 +298,14 @@ Finish_DynamicInput:
                         ' Each entry is "<position in Entities> <beam index>". EditElementProperty
                         ' splits on the space and uses the position to find the entity, so
                         ' Entities must not be reordered between loading and editing.
-                        SelectedEntities.Add(SEPC & " " & entity.XData(0).Value)
+                        SelectedEntities.Add(EntityPosition & " " & entity.XData(0).Value)
                         ElementoAgregando_Editando = "Beam"
                         Dim TempCol() As String
                         TempCol = Split(DisBeams(6, entity.XData(0).Value), "-")
-                        ' SEPY counts every selected entity, not only beams. The first selected
+                        ' SelectedCount counts every selected entity, not only beams. The first selected
                         ' entity fills the grid; later beams go to the branch below, which
                         ' replaces any differing field with "*VBLE*".
-                        If SEPY = 0 Then
+                        If SelectedCount = 0 Then
                             SelElementProperty.Name_Of_Element = DisBeams(1, entity.XData(0).Value)
                             SelElementProperty.Type_Of_Element = StructuralComponent.Element.Beam
                             SelElementProperty.Material = TempCol(1)
@@ -428,9 +428,9 @@ Finish_DynamicInput:
                     ElseIf entity.XData(1).Value = "Column" Then
                     End If
                 End If
-                SEPY += 1
+                SelectedCount += 1
             End If
-            SEPC += 1
+            EntityPosition += 1
         Next
 
     End Sub
@@ -655,7 +655,7 @@ Finish_DynamicInput:
     ''' </summary>
     Sub CheckIfElementsInBeamsAreCompleted()
         Dim TempCol As String()
-        Dim SELPY As Long = 0
+        Dim EntityPosition As Long = 0
 
         Dim TempListSelEntites2 As New ArrayList
         For Each PrevSelEnt In SelectedEntities
@@ -666,18 +666,18 @@ Finish_DynamicInput:
 
             TempCol = Split(element, " ")
 
-            SELPY = 0
+            EntityPosition = 0
             For Each Entity1 As devDept.Eyeshot.Entities.Entity In FormularioPpal.MyModel1.Entities
                 If Not Entity1.XData Is Nothing Then
                     If Entity1.XData(1).Value = "Beam" And Entity1.XData(0).Value = TempCol(1) Then
                         ' Contains keeps an entity from being listed twice when several selected
                         ' entries name the same beam.
-                        If Not TempListSelEntites2.Contains(SELPY & " " & TempCol(1)) Then
-                            TempListSelEntites2.Add(SELPY & " " & TempCol(1))
+                        If Not TempListSelEntites2.Contains(EntityPosition & " " & TempCol(1)) Then
+                            TempListSelEntites2.Add(EntityPosition & " " & TempCol(1))
                         End If
                     End If
                 End If
-                SELPY += 1
+                EntityPosition += 1
             Next
 
         Next
