@@ -49,7 +49,7 @@ Imports device
 Partial Module VerticalDrawing
 
     Public Sub VerticalR_Draw(ByVal Tipologia As Integer)
-        Dim [sepchar] As String = Settings.NotacionDiamTB.Text
+        Dim NotaciondeDiam As String = Settings.NotacionDiamTB.Text
         ' The design panel's paint fills VOffsetTracker; a column printed before that panel was
         ' painted gets no offsets.
         If VOffsetTracker Is Nothing OrElse UBound(VOffsetTracker) < FormularioPpal.ColRefuerzoColocadoDG.RowCount - 1 Then
@@ -507,7 +507,7 @@ Partial Module VerticalDrawing
 
 
             'Texto
-            TextoBarra = FormularioPpal.ColRefuerzoColocadoDG.Rows(i).Cells(0).Value & [sepchar] & Settings.DG.Rows(FormularioPpal.ColRefuerzoColocadoDG.Rows(i).Cells(1).Value).Cells(1).Value & Settings.NotacionLongitudTB.Text & InitialLength & Double.Parse(RefuerzoTotalii * IDUnitsConv(8)).ToString(Settings.Redondeo_RefTB.Text) & NotacionUS_Draw
+            TextoBarra = FormularioPpal.ColRefuerzoColocadoDG.Rows(i).Cells(0).Value & NotaciondeDiam & Settings.DG.Rows(FormularioPpal.ColRefuerzoColocadoDG.Rows(i).Cells(1).Value).Cells(1).Value & Settings.NotacionLongitudTB.Text & InitialLength & Double.Parse(RefuerzoTotalii * IDUnitsConv(8)).ToString(Settings.Redondeo_RefTB.Text) & NotacionUS_Draw
             DxfEntities.AppendText(DXF.MtextROT_MidCenter(DXFid, textlayer, SeparacionRefuerzoVerticalAux(0), SeparacionRefuerzoVerticalAux(1), Maintextheight, MtextWidth, TextoBarra, TextStyle, 90))
             DXFid += 1
 
