@@ -94,7 +94,7 @@ Partial Module VerticalDrawing
 
             Dim TXTcant As String
             Dim AlturaCota As Double = ScdryTextHeight * EscalaSeccion / EscalaGeneral * Convert.ToDouble(settings.FactorEscalaSeccionCOLUD.Value) * 0.0875 / 0.0265
-            Dim Adherencia As String  'se suma 2 recubrimientos a la longitud
+            Dim TextoGancho As String  'se suma 2 recubrimientos a la longitud
             If Cantidad > 0 Then
                 TXTcant = Cantidad
             Else
@@ -109,12 +109,12 @@ Partial Module VerticalDrawing
 
             ' The printed length adds two bend radii. For example, 1.20 with a radius of 0.05
             ' gives 1.30 before unit conversion. "\P" starts a new MText line.
-            Adherencia = settings.NotacionDeGanchoTB.Text & StrAcot & settings.DG.Rows(Diam).Cells(1).Value & "\P" & settings.NotacionLongitudTB.Text & Double.Parse((Longitud + 2 * EstribRadio) * IDUnitsConv(8)).ToString(settings.Redondeo_RefTB.Text) & NotacionUS_Draw
+            TextoGancho = settings.NotacionDeGanchoTB.Text & StrAcot & settings.DG.Rows(Diam).Cells(1).Value & "\P" & settings.NotacionLongitudTB.Text & Double.Parse((Longitud + 2 * EstribRadio) * IDUnitsConv(8)).ToString(settings.Redondeo_RefTB.Text) & NotacionUS_Draw
             If TXTG = "VARIA" Then
-                Adherencia = settings.NotacionDeGanchoTB.Text & StrAcot & settings.DG.Rows(Diam).Cells(1).Value & "\P" & settings.NotacionLongitudTB.Text & TXTG
+                TextoGancho = settings.NotacionDeGanchoTB.Text & StrAcot & settings.DG.Rows(Diam).Cells(1).Value & "\P" & settings.NotacionLongitudTB.Text & TXTG
             End If
 
-            Adherencia = TXTcant & Adherencia
+            TextoGancho = TXTcant & TextoGancho
             ' Arrays are references even when passed ByVal, so the caller's txt is overwritten
             ' here.
             txt(0) = Datos(4)
@@ -176,7 +176,7 @@ Partial Module VerticalDrawing
             DxfEntities.AppendText(DXF.Mtext_General(DXFid, Sdrytextlayer, lwp(4), (lwp(11) + lwp(1)) / 2, ScdryTextHeight * EscalaSeccion / EscalaGeneral * Convert.ToDouble(settings.FactorEscalaSeccionCOLUD.Value), 0.1, Double.Parse(CDbl(Datos(1)) * IDUnitsConv(8)).ToString(settings.Redondeo_RefTB.Text) & NotacionUS_Draw, TextStyle, 4)) 'Anchura
             DXFid += 1
 
-            DxfEntities.AppendText(DXF.Mtext_General(DXFid, Sdrytextlayer, lwp(0), lwp(3), ScdryTextHeight * EscalaSeccion / EscalaGeneral * Convert.ToDouble(settings.FactorEscalaSeccionCOLUD.Value), 0.6, Adherencia & WallLabel, TextStyle, 1))
+            DxfEntities.AppendText(DXF.Mtext_General(DXFid, Sdrytextlayer, lwp(0), lwp(3), ScdryTextHeight * EscalaSeccion / EscalaGeneral * Convert.ToDouble(settings.FactorEscalaSeccionCOLUD.Value), 0.6, TextoGancho & WallLabel, TextStyle, 1))
             DXFid += 1
 
             'Dibuja el rectangulo con la cota al lado, representando el estribo
@@ -201,7 +201,7 @@ Partial Module VerticalDrawing
 
             '18/11/2020
             Dim StrAcot As String = settings.NotacionDiamTB.Text
-            Dim Adherencia As String
+            Dim TextoGancho As String
             Dim EstribRadio As Double
             If settings.Seismic180CB.Checked Then
                 EstribRadio = settings.DG.Rows(Diam).Cells(7).Value 'radio estribo
@@ -215,12 +215,12 @@ Partial Module VerticalDrawing
                 TXTcant = ""
             End If
             ' Converting each term on its own gives the same total as the stirrup label above.
-            Adherencia = TXTcant & settings.NotacionDeGanchoTB.Text & StrAcot & settings.DG.Rows(Diam).Cells(1).Value & settings.NotacionLongitudTB.Text & Double.Parse(CDbl(Longitud) * IDUnitsConv(8) + 2 * EstribRadio * IDUnitsConv(8)).ToString(settings.Redondeo_RefTB.Text) & NotacionUS_Draw
+            TextoGancho = TXTcant & settings.NotacionDeGanchoTB.Text & StrAcot & settings.DG.Rows(Diam).Cells(1).Value & settings.NotacionLongitudTB.Text & Double.Parse(CDbl(Longitud) * IDUnitsConv(8) + 2 * EstribRadio * IDUnitsConv(8)).ToString(settings.Redondeo_RefTB.Text) & NotacionUS_Draw
             If TXTG = "VARIA" Then
                 ' For a varying length, the label replaces the number with the label text itself.
-                Adherencia = TXTcant & settings.NotacionDeGanchoTB.Text & StrAcot & settings.DG.Rows(Diam).Cells(1).Value & settings.NotacionLongitudTB.Text & TXTG
+                TextoGancho = TXTcant & settings.NotacionDeGanchoTB.Text & StrAcot & settings.DG.Rows(Diam).Cells(1).Value & settings.NotacionLongitudTB.Text & TXTG
             End If
-            DxfEntities.AppendText(DXF.Mtext_MidCenter(DXFid, Sdrytextlayer, (lwp(0) + lwp(10)) / 2, lwp(5) - ScdryTextHeight * EscalaSeccion / EscalaGeneral * Convert.ToDouble(settings.FactorEscalaSeccionCOLUD.Value) * 1.5, ScdryTextHeight * EscalaSeccion / EscalaGeneral * Convert.ToDouble(settings.FactorEscalaSeccionCOLUD.Value), 0, Adherencia, TextStyle))
+            DxfEntities.AppendText(DXF.Mtext_MidCenter(DXFid, Sdrytextlayer, (lwp(0) + lwp(10)) / 2, lwp(5) - ScdryTextHeight * EscalaSeccion / EscalaGeneral * Convert.ToDouble(settings.FactorEscalaSeccionCOLUD.Value) * 1.5, ScdryTextHeight * EscalaSeccion / EscalaGeneral * Convert.ToDouble(settings.FactorEscalaSeccionCOLUD.Value), 0, TextoGancho, TextStyle))
             DXFid += 1
         End If
     End Sub
