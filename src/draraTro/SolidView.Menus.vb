@@ -220,26 +220,27 @@ Partial Public Class SolidView
         End If
     End Sub
     ''' <summary>
-    ''' Same routing as AddEnt, applied to the label name arrays, growing two slots per call.
+    ''' Same routing as AddEnt, applied to the label name arrays, growing one slot per call so
+    ''' that EyeS_Labels(k) names Labels(k).
     ''' </summary>
     Sub AddLabel(Value, ModelObject)
         If ModelObject.Parent.Name = "SolidView" Then
 
             If UBound(EyeS_Labels) = 0 Then
                 EyeS_Labels(0) = Value
-                ReDim Preserve EyeS_Labels(UBound(EyeS_Labels) + 1 + 1)
+                ReDim Preserve EyeS_Labels(UBound(EyeS_Labels) + 1)
             Else
                 EyeS_Labels(UBound(EyeS_Labels)) = Value
-                ReDim Preserve EyeS_Labels(UBound(EyeS_Labels) + 1 + 1)
+                ReDim Preserve EyeS_Labels(UBound(EyeS_Labels) + 1)
             End If
 
         Else
             If UBound(EyeS_Labels_Aux) = 0 Then
                 EyeS_Labels_Aux(0) = Value
-                ReDim Preserve EyeS_Labels_Aux(UBound(EyeS_Labels_Aux) + 1 + 1)
+                ReDim Preserve EyeS_Labels_Aux(UBound(EyeS_Labels_Aux) + 1)
             Else
                 EyeS_Labels_Aux(UBound(EyeS_Labels_Aux)) = Value
-                ReDim Preserve EyeS_Labels_Aux(UBound(EyeS_Labels_Aux) + 1 + 1)
+                ReDim Preserve EyeS_Labels_Aux(UBound(EyeS_Labels_Aux) + 1)
             End If
 
         End If
