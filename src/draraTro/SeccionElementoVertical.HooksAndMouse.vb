@@ -384,8 +384,8 @@ Malla As Boolean, Offset As Boolean, Off1 As Double, Off2 As Double, ByRef ValGa
 
                     x = (Xo + scallhook * scallbarinv) * Section_Scale + Cpanel.Width / 2 - Base * Section_Scale / 2 + BarDiam * scallbarinv
                     y = PointsRT(8).Y
-                    ' Posicion 3 bends this hook the same way as Posicion 1. Everywhere else, 3
-                    ' falls to the Else branches.
+                    ' Posicion 3 bends and flips this hook the same way as Posicion 1. Everywhere
+                    ' else, 3 falls to the Else branches.
                     If Posicion = 1 Or Posicion = 3 Then
                         x += (CType(G_arr(6), Double) * Section_Scale)
                     Else
@@ -406,11 +406,11 @@ Malla As Boolean, Offset As Boolean, Off1 As Double, Off2 As Double, ByRef ValGa
                             End If
                         Next
                         If Not Automatico Then
-                            If Posicion = 1 Then
-                                PointsRT(9).X += ((2 * CType(G_arr(6), Double) * Section_Scale))
+                            If Posicion = 1 Or Posicion = 3 Then
+                                PointsRT(9).X -= ((2 * CType(G_arr(6), Double) * Section_Scale))
                                 ValGancho &= "Su_1_Izquierda/"
                             Else
-                                PointsRT(9).X -= ((2 * CType(G_arr(6), Double) * Section_Scale))
+                                PointsRT(9).X += ((2 * CType(G_arr(6), Double) * Section_Scale))
                                 ValGancho &= "Su_2_Derecha/"
                             End If
                             PointsRT(10) = PointsRT(9)
