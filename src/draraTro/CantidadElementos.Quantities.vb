@@ -428,12 +428,12 @@ P_Loop1:                'Recorrido para asignar los estribos y clavos de corte e
                                                     ' D = 50 cm, c = 0.04 and a 0.10 hook: 0.42π + 0.20
                                                     ' = 1.52.
                                                     Pn = Math.Round(((DimGH(1) / 100 - 2 * Coverextx) * 3.1415926535897931) + (Settings.DG.Rows(Xdim(i + 1)).Cells(6).Value * 2), 2)
-                                                    DimGH = Split(Mixsec(j), ",")
+                                                    Dim DimMix = Split(Mixsec(j), ",")
                                                     Dim pna As Double = 0
                                                     ' When Mixsec has at least 9 fields, the distance
                                                     ' between points (3, 4) and (6, 7) is added to the
                                                     ' length together with two more hooks.
-                                                    If UBound(DimGH) >= 8 Then pna = Math.Round(((DimGH(6) - DimGH(3)) ^ 2 + ((DimGH(7) - DimGH(4)) ^ 2)) ^ 0.5, 2)
+                                                    If UBound(DimMix) >= 8 Then pna = Math.Round(((DimMix(6) - DimMix(3)) ^ 2 + ((DimMix(7) - DimMix(4)) ^ 2)) ^ 0.5, 2)
 
                                                     Pn = Pn + pna + (Settings.DG.Rows(Xdim(i + 1)).Cells(6).Value * 2)
                                                     ADDST(ContVarDG2, "", Av_Vertical(3, c), Xdim(i) & "E" & Settings.NotacionDiamTB.Text & Settings.DG.Rows(Xdim(i + 1)).Cells(1).Value & " L=" & Pn * IDUnitsConv(8) & " B=" & (DimGH(1) - Coverextx * 200) / 100 * IDUnitsConv(8) & " H=" & (DimGH(1) - Coverextx * 200) / 100 * IDUnitsConv(8) & LengthL, Math.Round(Xdim(i) * Settings.DG.Rows(Xdim(i + 1)).Cells(2).Value / 10000 * 7850 * Pn * IDUnitsConv(10), 2), Xdim(i), Xdim(i + 1), Pn, "EC", DimGH(1) / 100 - Coverextx * 2, pna, Settings.DG.Rows(Xdim(i + 1)).Cells(6).Value)

@@ -79,6 +79,25 @@ Public Class QuantitiesFoundationsTests
     End Sub
 
     ''' <summary>
+    ''' Columna circular de 50 cm sin barras de sección mixta: el aro mide D − 2·0.04 = 0.42 de
+    ''' diámetro, tanto en el texto como en la cota A.
+    ''' </summary>
+    <Fact>
+    Public Sub EstriboColumnaCircular_ConSuDiametro()
+        Preparar()
+        CrearColumna()
+        ColumnsModule.Av_Vertical(11, 0) = "Concrete Circular"
+        ColumnsModule.Av_Vertical(14, 0) = "ɸ50"
+        ' 10 aros #3 a 0.10 entre 0.5 y 1.4 m y 5 entre 1.5 y 1.9 m.
+        ColumnsModule.Av_Vertical(34, 0) = "10,3,0.1,3,0.5,1.4,5,3,0.1,3,1.5,1.9"
+        Dim C As New CantidadElementos With {.TipoElemento = "Columna", .IndexOnly = 0}
+        C.ObtenerCantidades()
+        Assert.Equal("EC", CStr(C.DG2.Rows(0).Cells(7).Value))
+        Assert.Contains(" B=0.42 H=0.42", CStr(C.DG2.Rows(0).Cells(2).Value))
+        Assert.Equal(0.42, CDbl(C.DG2.Rows(0).Cells(8).Value), 3)
+    End Sub
+
+    ''' <summary>
     ''' Suplementario de 15 m con máximo 12 m y traslapo 0.5 m: dos barras de (15 + 0.5)/2 = 7.75 m,
     ''' la primera con el gancho inicial de 0.2 m; a 11 m cabe en una barra con los dos ganchos.
     ''' </summary>
