@@ -95,7 +95,7 @@ Partial Module ColumnsModule
             Next
             For kk = 0 To Conta
                 ' Each chunk also goes to its own file, Source_0 to Source_Conta.
-                My.Computer.FileSystem.WriteAllText(SysVar(10) & Source & "_" & kk, SB(kk).ToString, True)
+                My.Computer.FileSystem.WriteAllText(SysVar(10) & Source & "_" & kk, SB(kk).ToString, False)
             Next
 
             ' Conta is the last chunk index, so this is one less than the number of chunk files.
