@@ -346,7 +346,7 @@ Partial Public Class CantidadElementos
 ' VerticalDrawing.EstribosVerticalNudoSTR and every row gets a " NUDO" or " FUNDACIÓN" suffix.
 P_Loop1:                'Recorrido para asignar los estribos y clavos de corte en la localidad de los nudos
 
-                    If UBound(Xdim) > 5 Then
+                    If UBound(Xdim) > 4 Then
 
                         For i = 0 To UBound(Xdim) Step 6
 

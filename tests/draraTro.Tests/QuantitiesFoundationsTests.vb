@@ -76,6 +76,11 @@ Public Class QuantitiesFoundationsTests
         ColumnsModule.Av_Vertical(33, 0) = "4,5,3.0,0,90,90,0"
         C.ObtenerCantidades()
         Assert.Equal(18.76, CDbl(C.DG1.Rows(0).Cells(3).Value), 2)
+        ' Un solo tramo de estribos (un registro de 6 campos) también se lista: 10 de 0.32 x 0.42.
+        ColumnsModule.Av_Vertical(34, 0) = "10,3,0.1,3,0.5,1.4"
+        C.ObtenerCantidades()
+        Assert.Equal(10, CInt(C.DG2.Rows(0).Cells(4).Value))
+        Assert.EndsWith(" B=0.32 H=0.42", CStr(C.DG2.Rows(0).Cells(2).Value))
     End Sub
 
     ''' <summary>
