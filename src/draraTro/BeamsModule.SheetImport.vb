@@ -573,6 +573,7 @@ Partial Module BeamsModule
                             If len = 0 Then
                                 p1 = br(3 + [cType])
                             End If
+                            p2 = br(3 + [cType])
                             len = len + 1
                             pred = br(3 + [cType])
                         Loop Until loadedEnv + len > UBound(BeamStories, 1)
