@@ -554,6 +554,13 @@ Partial Module BeamsModule
                                 Else
                                     MsgBox("No se pudo encontrar la viga " & pArray(1) & " del nivel " & pArray(0), MsgBoxStyle.Critical)
                                 End If
+                                ' The rows of a beam that is not in the model are passed over. The
+                                ' beam before it has its row 17 written already.
+                                Do
+                                    loadedEnv = loadedEnv + 1
+                                Loop Until loadedEnv > UBound(BeamStories, 1) OrElse Not BeamStories(loadedEnv).StartsWith(pArray(0) & vbTab & If(SAP22, "", pArray(1) & vbTab))
+                                PredBeam = Nothing
+                                Continue Do
                             End If
                         Next
                         PredBeam = pArray(0) & "," & pArray(1)
