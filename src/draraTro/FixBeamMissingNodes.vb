@@ -14,10 +14,10 @@ Public Class FixBeamMissingNodes
                         Exit Sub
                     End If
                 Next
-                ' Only X and Y are compared, and by absolute value, so start (2, 5) and end
-                ' (-2, 5) also count as repeated. Z is not compared.
-                If Math.Abs(CDbl(Points.Rows(i).Cells(2).Value)) - Math.Abs(CDbl(Points.Rows(i).Cells(5).Value)) = 0 And _
-                Math.Abs(CDbl(Points.Rows(i).Cells(3).Value)) - Math.Abs(CDbl(Points.Rows(i).Cells(6).Value)) = 0 Then
+                ' Only X and Y are compared, so a start and an end at the same point of the plan
+                ' count as repeated. Z is not compared.
+                If CDbl(Points.Rows(i).Cells(2).Value) - CDbl(Points.Rows(i).Cells(5).Value) = 0 And _
+                CDbl(Points.Rows(i).Cells(3).Value) - CDbl(Points.Rows(i).Cells(6).Value) = 0 Then
                     MsgBox("Coordenadas repetidas. Revise la fila " & CStr(i), MsgBoxStyle.Critical, "Error")
                     Exit Sub
                 End If

@@ -983,6 +983,25 @@ Public Class BeamsTests
         Assert.Equal(0.0, CDbl(BeamsModule.DisBeams(24, 1)))
     End Sub
 
+    ''' <summary>Editar coordenadas: T0 llevado a empezar en x −5.4 (termina en x 5.4) se acepta sin aviso y queda en DisBeams.</summary>
+    <Fact>
+    Public Sub CoordenadasDeTramos_ExtremosOpuestosEnX()
+        Preparar()
+        CrearVigaDeUnVano()
+        BeamsModule.DisBeams = New Object(41, 1) {}
+        TramosDePiso(0, "P1")
+        Dim F = draraTro.My.MyProject.Forms.FormularioPpal
+        Dim D = draraTro.My.MyProject.Forms.FixBeamMissingNodes
+        Dim Textos As List(Of String) = Nothing
+        ConModal(D, Sub()
+                        D.Points.Rows(0).Cells(2).Value = "-5.4"
+                        Textos = ConMensajes(Sub() D.Aceptar.PerformClick())
+                        If D.Visible Then D.Cancelar.PerformClick()
+                    End Sub, Sub() F.EditarCoordenadasDeEstePisoToolStripMenuItem.PerformClick())
+        Assert.Empty(Textos)
+        Assert.Equal(-5.4, CDbl(BeamsModule.DisBeams(20, 0)))
+    End Sub
+
     ''' <summary>"Editar piso de viga seleccionada" (EditarPisoViga) pasa el tramo elegido de P1 a P2; el otro queda.</summary>
     <Fact>
     Public Sub EditarPisoDeTramo_PasaElElegido()
