@@ -79,6 +79,7 @@ Public Class MultiSelectionBeams
 
     Private Sub Aceptar_Click(sender As Object, e As EventArgs) Handles Aceptar.Click
         Dim i As Integer, conta As Integer = 0, Index As Integer = -1
+        Dim ValsPrevios() As Integer = SeleccionPisoMultiple_Vals, SeleccionPrevia As Boolean = SeleccionPisoMultiple
         Try
             ' No Preserve, so the old state is dropped and rebuilt from the boxes.
             ReDim Me.SeleccionPisoMultiple_Vals(UBound(Me.PisosMultiSeleccion, 2))
@@ -92,8 +93,8 @@ Public Class MultiSelectionBeams
                     SeleccionPisoMultiple_Vals(i) = 0
                 End If
             Next
-            ' Exit Sub keeps the window open, but the saved state above is already updated.
-            If conta < 2 And SeleccionMultipleCB.Checked Then MsgBox("Se necesitan 2 niveles mínimo", MsgBoxStyle.Exclamation) : Exit Sub
+            ' Exit Sub keeps the window open, and the saved state goes back to the last accepted one.
+            If conta < 2 And SeleccionMultipleCB.Checked Then MsgBox("Se necesitan 2 niveles mínimo", MsgBoxStyle.Exclamation) : SeleccionPisoMultiple_Vals = ValsPrevios : SeleccionPisoMultiple = SeleccionPrevia : Exit Sub
             If SeleccionPisoMultiple Then
                 For i = 0 To UBound(SeleccionPisoMultiple_Vals)
                     If SeleccionPisoMultiple_Vals(i) = 1 Then

@@ -872,6 +872,40 @@ Public Class BeamsTests
         End Try
     End Sub
 
+    ''' <summary>
+    ''' Rango de trabajo activado con un solo nivel: Aceptar avisa y Volver deja la elección anterior
+    ''' (sin rango) y RibbonCopiarAlRango sin habilitar.
+    ''' </summary>
+    <Fact>
+    Public Sub RangoDeTrabajo_UnSoloNivelNoQueda()
+        Preparar()
+        CrearVigaDeUnVano()
+        BeamsModule.DisBeams = New Object(41, 3) {}
+        TramosDePiso(0, "P1")
+        TramosDePiso(2, "P2")
+        BeamsModule.FillPisosVigaCB()
+        Dim F = draraTro.My.MyProject.Forms.FormularioPpal
+        Dim M = draraTro.My.MyProject.Forms.MultiSelectionBeams
+        M.SeleccionPisoMultiple = False
+        F.RibbonCopiarAlRango.Enabled = False
+        Dim Textos As List(Of String) = Nothing
+        Try
+            ConModal(M, Sub()
+                            M.SeleccionMultipleCB.Checked = True
+                            DirectCast(M.PisosMultiSeleccion(6, 0), System.Windows.Forms.CheckBox).Checked = True
+                            DirectCast(M.PisosMultiSeleccion(6, 1), System.Windows.Forms.CheckBox).Checked = False
+                            Textos = ConMensajes(Sub() M.Aceptar.PerformClick())
+                            M.Volver.PerformClick()
+                        End Sub, Sub() F.RibbonEspacioDeTrabajoVigas.PerformClick())
+            Assert.Equal({"Se necesitan 2 niveles mínimo"}, Textos)
+            Assert.False(M.SeleccionPisoMultiple)
+            Assert.False(F.RibbonCopiarAlRango.Enabled)
+        Finally
+            M.SeleccionPisoMultiple = False
+            F.RibbonCopiarAlRango.Enabled = False
+        End Try
+    End Sub
+
     ''' <summary>NotaViga abre NOTAS; al aceptar, la nota queda en el campo 3 de Av_Beams(0) y EliminarNotaViga la borra.</summary>
     <Fact>
     Public Sub Notas_AgregarYEliminar()
