@@ -279,7 +279,7 @@ Partial Public Class I_DIAG
                         If Not ZC_Drawn(ii, 0) = Nothing Then
                             ' The first zone containing the test point wins. The fiber takes that
                             ' zone's id and the zone's column 4 value from ZonasConfinadas.
-                            If ZC_Drawn(ii, 6).isvisible(CSng(Rellipse.X + Rellipse.Width / 2), CSng(Rellipse.Y - Rellipse.Height / 2)) = True Then
+                            If ZC_Drawn(ii, 6).isvisible(CSng(Rellipse.X + Rellipse.Width / 2), CSng(Rellipse.Y + Rellipse.Height / 2)) = True Then
                                 Fibras(i, 4) = ZC_Drawn(ii, 0)
                                 IsConfined = True
                                 For j = 0 To UBound(ZonasConfinadas)

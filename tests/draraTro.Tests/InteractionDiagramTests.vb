@@ -393,6 +393,37 @@ Public Class InteractionDiagramTests
     End Sub
 
     ''' <summary>
+    ''' Con fibras de 0.04 la fila de centros y = 0.02 (de 0 a 0.04) queda bajo la zona confinada
+    ''' (0.05 a 0.35): repintar la sección no la vuelve confinada.
+    ''' </summary>
+    <Fact>
+    Public Sub MomentoCurvatura_RepintarNoConfinaLaFilaBajoLaZona()
+        Dim D = Seccion(0.4, 0.4)
+        Dim F = draraTro.My.MyProject.Forms
+        Dim Z = Interaction_diagram_code.ZonasConfinadas
+        Z(0, 1) = True : Z(0, 2) = 0.3 : Z(0, 3) = 0.3 : Z(0, 4) = 0.1 : Z(0, 9) = "37.6,0.026,0.0054,1.385"
+        Try
+            Mostrar(F.AgregarZC, Function() F.AgregarZC.ZonasConfCB.Items.Count > 0)
+            F.AgregarZC.XTB.Text = "0.2" : F.AgregarZC.YTB.Text = "0.2"
+            F.AgregarZC.Agregar.PerformClick()
+            D.MomentCurvature.PerformClick()
+            F.M_PHI.TamFibra.Text = "0.04"
+            F.M_PHI.Condicion1RB.Checked = True
+            F.M_PHI.Condicion1TB.Text = "0.001"
+            Mensajes(Sub() F.M_PHI.Calcular.PerformClick())
+
+            D.Cpanel.Refresh()
+            Dim Fibras = Interaction_diagram_code.Fibras
+            For i = 0 To UBound(Fibras, 1)
+                If Math.Round(CDbl(Fibras(i, 2)), 2) = 0.02 Then Assert.Null(Fibras(i, 4))
+            Next
+        Finally
+            F.M_PHI.Close()
+            D.Close()
+        End Try
+    End Sub
+
+    ''' <summary>
     ''' Sección irregular por coordenadas (CoordenadasDI) y su edición (EditarCoordenadasDI): la L de
     ''' 0.60 x 0.60 con alas de 0.20 tiene A = 0.12 + 0.08 = 0.20 m² y centroide (0.12·0.3 +
     ''' 0.08·0.1)/0.20 = 0.22 en x e y; alargando el ala inferior a 0.80, A = 0.24, b = 0.80 y
