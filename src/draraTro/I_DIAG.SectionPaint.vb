@@ -53,6 +53,9 @@ Partial Public Class I_DIAG
             Next
 
             If DrawOnCol_Panel Then
+                ' A reopened window starts with b = h = 0 while its section stays, so the box is
+                ' measured again before the fit below divides by it.
+                If b = 0 Or h = 0 Then Centroide2(1)
                 If Not ColZoom Then
                     ' Fit scale in pixels per section unit. For a 500 x 400 panel with b = 0.5 and
                     ' h = 0.8, this gives 900, then 500 * 0.9 = 450 from the height.

@@ -424,6 +424,25 @@ Public Class InteractionDiagramTests
     End Sub
 
     ''' <summary>
+    ''' Cerrar el diseñador y abrirlo de nuevo conserva la sección de 0.40 x 0.60, que se dibuja
+    ''' otra vez con sus lados y con b y h de la sección.
+    ''' </summary>
+    <Fact>
+    Public Sub DisenadorReabierto_DibujaLaSeccionQueConserva()
+        Dim D = Seccion(0.4, 0.6)
+        Dim F = draraTro.My.MyProject.Forms
+        D.Close()
+        Try
+            F.I_DIAG.Show()
+            F.I_DIAG.Cpanel.Refresh()
+            Assert.Equal(UBound(Interaction_diagram_code.SidesInfo), UBound(F.I_DIAG.PickPointEdges))
+            Assert.Equal(0.6, Interaction_diagram_code.h, 6)
+        Finally
+            F.I_DIAG.Close()
+        End Try
+    End Sub
+
+    ''' <summary>
     ''' Sección irregular por coordenadas (CoordenadasDI) y su edición (EditarCoordenadasDI): la L de
     ''' 0.60 x 0.60 con alas de 0.20 tiene A = 0.12 + 0.08 = 0.20 m² y centroide (0.12·0.3 +
     ''' 0.08·0.1)/0.20 = 0.22 en x e y; alargando el ala inferior a 0.80, A = 0.24, b = 0.80 y
