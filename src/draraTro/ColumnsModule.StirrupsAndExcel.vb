@@ -159,7 +159,7 @@ Partial Module ColumnsModule
                 End If
                 Dim q As Double = 0
                 'Para la longitud del tramo dividida en el incremento
-                While If(ascen = True, q <= Limite, q >= Limite)
+                While m <= 2 And If(ascen = True, q <= Limite, q >= Limite)
                     'Vertical
                     'Toma la coordenada inicial del tramo y le suma el incremento
                     j = Inicio + q
