@@ -118,10 +118,10 @@ Partial Module ColumnsModule
                     H = Sec(DisCol(j, 3), 3)
                     Bw = Sec(DisCol(j, 3), 4)
                 End If
-                If (H * Bw) / ((H - (SysVar(3) / 2)) * (Bw - (SysVar(3) / 2))) Then SysVar(9) = 14
+                If (H * Bw) / ((H - (SysVar(3) / 2)) * (Bw - (SysVar(3) / 2))) Then GammaC = 14
 
-                DisCol(j, 10) = Math.Round(((H - SysVar(3)) / SysVar(9)) - 1, 0)
-                DisCol(j, 11) = Math.Round(((Bw - SysVar(3)) / SysVar(9)) - 1, 0)
+                DisCol(j, 10) = Math.Round(((H - SysVar(3)) / GammaC) - 1, 0)
+                DisCol(j, 11) = Math.Round(((Bw - SysVar(3)) / GammaC) - 1, 0)
 
                 If H / 3 < 15 And Settings.CB_DMO.Checked Then
                     DisCol(j, 6) = Math.Round(H / 3, 0)
