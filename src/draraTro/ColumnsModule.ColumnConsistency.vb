@@ -319,8 +319,8 @@ SiguienteBarra:
                             End If
 
                             If Sc > IndicesEntrePisos(t, MaxNumTipCol + 6) - 0.15 Then
-                                If Refs(1) > IndicesEntrePisos(t, MaxNumTipCol + 6) Then
-                                    Sc = Refs(1) * 1.05
+                                If Refs(1) / 100 > IndicesEntrePisos(t, MaxNumTipCol + 6) Then
+                                    Sc = Refs(1) / 100 * 1.05
                                 End If
                             End If
 
