@@ -308,7 +308,7 @@ SiguienteBarra:
 
                             ' Refs(1) is the diameter that follows the ɸ sign.
                             Refs = Split(IndicesEntrePisos(t, MaxNumTipCol + 4), "ɸ")
-                            d = GetConfine(Refs(1), Refs(1), "Circular", AdjRatioE, IndicesEntrePisos(t, MaxNumTipCol + 5), IndicesEntrePisos(t, MaxNumTipCol + 2), IndicesEntrePisos(t, MaxNumTipCol + 3), Ash, bc, False)
+                            d = GetConfine(Refs(1), Refs(1), "Circular", AdjRatioE * 100, IndicesEntrePisos(t, MaxNumTipCol + 5), IndicesEntrePisos(t, MaxNumTipCol + 2), IndicesEntrePisos(t, MaxNumTipCol + 3), Ash, bc, False)
                             Ratio = Split(RefConfinamientoActual, "/")
                             RefuerzosActualesCol(3, bo) = CStr(Round(Ratio(0) * IDUnitsConv(1) / IDUnitsConv(0), 1)) & "/" & CStr(Round(Ratio(1) * IDUnitsConv(1) / IDUnitsConv(0), 1))
                             RefuerzosActualesCol(3, bo - 1) = CStr(Round(Ratio(0) * IDUnitsConv(1) / IDUnitsConv(0), 1)) & "/" & CStr(Round(Ratio(1) * IDUnitsConv(1) / IDUnitsConv(0), 1))
