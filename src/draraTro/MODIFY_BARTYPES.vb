@@ -279,7 +279,7 @@ Public Class MODIFY_BARTYPES
                     If k - 4 = -2 Then
                         Columnas = ValorMaximo(CType(Sender, DataGridView).Rows(k).Cells((j - 1) * 2 + Limite + CeldaIzquierda).Value, CType(Sender, DataGridView).Rows(k - 1).Cells((j - 1) * 2 + Limite + CeldaIzquierda).Value, CType(Sender, DataGridView).Rows(k - 2).Cells((j - 1) * 2 + Limite + CeldaIzquierda).Value, 0)
                     End If
-                    If k - 4 >= 0 Then
+                    If k - 4 >= -1 Then
                         Columnas = ValorMaximo(CType(Sender, DataGridView).Rows(k).Cells((j - 1) * 2 + Limite + CeldaIzquierda).Value, CType(Sender, DataGridView).Rows(k - 1).Cells((j - 1) * 2 + Limite + CeldaIzquierda).Value, CType(Sender, DataGridView).Rows(k - 2).Cells((j - 1) * 2 + Limite + CeldaIzquierda).Value, CType(Sender, DataGridView).Rows(k - 3).Cells((j - 1) * 2 + Limite + CeldaIzquierda).Value)
                     End If
                     If celdacolumna = (j - 1) * 2 + Limite + CeldaIzquierda And k - 3 <= celdafila And celdafila <= k Then
@@ -321,7 +321,7 @@ Public Class MODIFY_BARTYPES
                     If k - 4 = -2 Then
                         Columnas = ValorMaximo(CType(Sender, DataGridView).Rows(k).Cells((j - 1) * 2 + Limite + CeldaIzquierda).Value, CType(Sender, DataGridView).Rows(k - 1).Cells((j - 1) * 2 + Limite + CeldaIzquierda).Value, CType(Sender, DataGridView).Rows(k - 2).Cells((j - 1) * 2 + Limite + CeldaIzquierda).Value, 0)
                     End If
-                    If k - 4 >= 0 Then
+                    If k - 4 >= -1 Then
                         Columnas = ValorMaximo(CType(Sender, DataGridView).Rows(k).Cells((j - 1) * 2 + Limite + CeldaIzquierda).Value, CType(Sender, DataGridView).Rows(k - 1).Cells((j - 1) * 2 + Limite + CeldaIzquierda).Value, CType(Sender, DataGridView).Rows(k - 2).Cells((j - 1) * 2 + Limite + CeldaIzquierda).Value, CType(Sender, DataGridView).Rows(k - 3).Cells((j - 1) * 2 + Limite + CeldaIzquierda).Value)
                     End If
                     If celdacolumna = (j - 1) * 2 + Limite + CeldaIzquierda And k - 3 <= celdafila And celdafila <= k Then
