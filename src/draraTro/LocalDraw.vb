@@ -44,13 +44,12 @@ Module LocalDraw
         Dim RedCol As String = Settings.RedondeoTB.Text
         Dim spiso As String
         Dim mBump As Double = 0.3
-        Dim oldCNiv As Double
+        Dim oldCNiv As Double = Settings.CNiv.Text
 
         If BajoAlt < 2.5 Then
             BajoAlt = 2.5
             ' The text box is raised as well, because the custom branch at the end reads CNiv
             ' again with CDbl for the level-column hatches.
-            oldCNiv = Settings.CNiv.Text
             Settings.CNiv.Text = 2.5
         End If
 
