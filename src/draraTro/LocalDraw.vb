@@ -2075,7 +2075,9 @@ SkipTR:
                 cariter1 = cariter1 + cariter2 - 1
             Loop
 
-            ' Drops the trailing " + " left by the last group.
+            ' Drops the trailing " + " left by the last group. With no stirrups recorded in
+            ' TRWeight2 there is no group and no summary to write.
+            If TR2String = "" Then Exit Sub
             TR2String = TR2String.Remove(TR2String.Length - 3)
 
             ColumnsModule.AlzadoLocal.Append("TXT90," & DibujoRefuerzoDXF.puntoinicial(0) - (Settings.EspacioCajasTB.Text * 3 / 5) & "," & ColumnsModule.AlturaFinal / 2 - (TR2String.Length * 0.05) & "," & TR2String & vbNewLine)
