@@ -352,6 +352,24 @@ Public Class InteractionDiagramTests
     End Sub
 
     ''' <summary>
+    ''' Agrega (AgregarZC) la zona confinada del núcleo de 0.30 x 0.30 centrado en (0.2, 0.2) a la
+    ''' sección D y calcula su momento-curvatura (M_PHI) con fibras de TamFibra y ɸ último 0.001.
+    ''' </summary>
+    Private Shared Sub ZonaCentralYMomentoCurvatura(D As I_DIAG, TamFibra As String)
+        Dim F = draraTro.My.MyProject.Forms
+        Dim Z = Interaction_diagram_code.ZonasConfinadas
+        Z(0, 1) = True : Z(0, 2) = 0.3 : Z(0, 3) = 0.3 : Z(0, 4) = 0.1 : Z(0, 9) = "37.6,0.026,0.0054,1.385"
+        Mostrar(F.AgregarZC, Function() F.AgregarZC.ZonasConfCB.Items.Count > 0)
+        F.AgregarZC.XTB.Text = "0.2" : F.AgregarZC.YTB.Text = "0.2"
+        F.AgregarZC.Agregar.PerformClick()
+        D.MomentCurvature.PerformClick()
+        F.M_PHI.TamFibra.Text = TamFibra
+        F.M_PHI.Condicion1RB.Checked = True
+        F.M_PHI.Condicion1TB.Text = "0.001"
+        Mensajes(Sub() F.M_PHI.Calcular.PerformClick())
+    End Sub
+
+    ''' <summary>
     ''' Zona confinada agregada (AgregarZC) y momento-curvatura (M_PHI) de 0.40 x 0.40 con P = 10 y
     ''' ángulo 0. El núcleo de 0.30 x 0.30 centrado (0.05 a 0.35) queda confinado y el borde no.
     ''' En el primer paso (ɸ = 0.00005 1/m) la sección sigue elástica: M = ɸ·(Ec·Ig + Es·ΣAs·y²) =
@@ -362,17 +380,8 @@ Public Class InteractionDiagramTests
         Dim D = Seccion(0.4, 0.4)
         Dim F = draraTro.My.MyProject.Forms
         Dim Z = Interaction_diagram_code.ZonasConfinadas
-        Z(0, 1) = True : Z(0, 2) = 0.3 : Z(0, 3) = 0.3 : Z(0, 4) = 0.1 : Z(0, 9) = "37.6,0.026,0.0054,1.385"
         Try
-            Mostrar(F.AgregarZC, Function() F.AgregarZC.ZonasConfCB.Items.Count > 0)
-            F.AgregarZC.XTB.Text = "0.2" : F.AgregarZC.YTB.Text = "0.2"
-            F.AgregarZC.Agregar.PerformClick()
-
-            D.MomentCurvature.PerformClick()
-            F.M_PHI.TamFibra.Text = "0.02"
-            F.M_PHI.Condicion1RB.Checked = True
-            F.M_PHI.Condicion1TB.Text = "0.001"
-            Mensajes(Sub() F.M_PHI.Calcular.PerformClick())
+            ZonaCentralYMomentoCurvatura(D, "0.02")
 
             Dim Fibras = Interaction_diagram_code.Fibras
             Dim Zonas As New Dictionary(Of String, Object)
@@ -400,17 +409,8 @@ Public Class InteractionDiagramTests
     Public Sub MomentoCurvatura_RepintarNoConfinaLaFilaBajoLaZona()
         Dim D = Seccion(0.4, 0.4)
         Dim F = draraTro.My.MyProject.Forms
-        Dim Z = Interaction_diagram_code.ZonasConfinadas
-        Z(0, 1) = True : Z(0, 2) = 0.3 : Z(0, 3) = 0.3 : Z(0, 4) = 0.1 : Z(0, 9) = "37.6,0.026,0.0054,1.385"
         Try
-            Mostrar(F.AgregarZC, Function() F.AgregarZC.ZonasConfCB.Items.Count > 0)
-            F.AgregarZC.XTB.Text = "0.2" : F.AgregarZC.YTB.Text = "0.2"
-            F.AgregarZC.Agregar.PerformClick()
-            D.MomentCurvature.PerformClick()
-            F.M_PHI.TamFibra.Text = "0.04"
-            F.M_PHI.Condicion1RB.Checked = True
-            F.M_PHI.Condicion1TB.Text = "0.001"
-            Mensajes(Sub() F.M_PHI.Calcular.PerformClick())
+            ZonaCentralYMomentoCurvatura(D, "0.04")
 
             D.Cpanel.Refresh()
             Dim Fibras = Interaction_diagram_code.Fibras
