@@ -130,6 +130,8 @@ Partial Public Class SolidView
 
                 Next
             End If
+            ' Only floors that got a checkbox keep a slot, so select-all finds no empty one.
+            ReDim Preserve PisosEyeS(6, contador - 1)
 
             ' When a single floor is being shown, the vertical elements menu starts unchecked.
             If PisoSeleccionado >= 0 Then

@@ -365,6 +365,23 @@ Public Class QuantitiesFoundationsTests
         Assert.Empty(Otros)
     End Sub
 
+    ''' <summary>Vista 3D de un proyecto con solo una columna (ningún piso de vigas): Ver > Seleccionar todo deja la columna a la vista.</summary>
+    <Fact>
+    Public Sub Vista3D_SinVigas_SeleccionarTodo()
+        CrearEstructura()
+        BeamsModule.DisBeams = New Object(33, 0) {}
+        FillPisosVigaCB()
+        Dim F = draraTro.My.MyProject.Forms.FormularioPpal
+        Dim Vista = Function() draraTro.My.MyProject.Forms.SolidView
+        Assert.Empty(ConDialogos(Sub()
+                                     If Vista().Visible Then Vista().Close()
+                                     GetType(FormularioPpal).GetMethod("VistaTradicional3D_Click", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(F, {Nothing, EventArgs.Empty})
+                                     Vista().SeleccionarTodoToolStripMenuItem.PerformClick()
+                                     Assert.Equal(1, Sólidos(Vista().Model1, "Column", True))
+                                     Vista().Close()
+                                 End Sub))
+    End Sub
+
     ''' <summary>
     ''' Planta y alzado del modelador a la cota 3: la planta Z = 3 tiene la planta y el eje de B1 y
     ''' B2 y la columna C1 centrada en (2, 3); el alzado Y = 3 tiene los sólidos y ejes de B2 y C1.
