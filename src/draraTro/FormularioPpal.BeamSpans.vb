@@ -29,10 +29,9 @@ Partial Public Class FormularioPpal
             Dim DatosGrillaGeomTemp(BeamGeomDG.ColumnCount - 1, BeamGeomDG.RowCount - 1), DatosGrillaCargasTemp_ENV(SolicitacionesVigasDG_ENV.ColumnCount - 1, SolicitacionesVigasDG_ENV.RowCount - 1), DatosGrillaCargasTemp(SolicitacionesVigasDG.ColumnCount - 1, SolicitacionesVigasDG.RowCount - 1) As Object 'Matrices temporales donde se copian los datos a mover la grilla
             Dim ColumnaActual As Integer = BeamGeomDG.CurrentCell.ColumnIndex 'Retorna la columna acutal de la grilla
             Dim NumeroEstacion As Integer = 1 'Número de estación de los encabezados x1 a x11 de las grillas de solicitaciones
-            ' span0 counts the spans to the left of the selected support. For support column 2k,
-            ' (2k-1)/2 + 0.5 = k, so column 4 gives 2. For odd columns the sum ends in .5, and
-            ' Integer conversion rounds it to the nearest even number.
-            Dim span0 As Integer = (ColumnaActual - 1) / 2 + 0.5
+            ' span0 counts the spans to the left of the selected column: support column 2k and
+            ' span column 2k+1 both give k, so column 4 gives 2 and column 5 gives 2.
+            Dim span0 As Integer = ColumnaActual \ 2
             Dim SpanAvB As Integer 'Posición en el arreglo de apoyos
             Dim AvBForm() As String = Split(Av_Beams(4, BeamIndex), ",") 'Areglo dinámico de dimensión 1 que guarda los apoyos de las vigas
             Dim AvBFormTemp() As String = Split(Av_Beams(4, BeamIndex), ",") 'Areglo dinámico de dimensión 1 que guarda los apoyos de las vigas

@@ -659,8 +659,11 @@ Public Class BeamsTests
         Assert.Equal("0.3,1,0.4,2.5,0,2.5,0.4,1,0.3", BeamsModule.Av_Beams(6, 1))
         ' Los vanos nuevos quedan sin sección, para llenarla; las dos mitades conservan la del dividido.
         Assert.Equal(",,,0.3,,0.3,,,", BeamsModule.Av_Beams(7, 1))
+        BeamsModule.Av_Beams(4, 1) = "T0,T1,T2,T3"
         Menu(F.EliminarApoyoToolStripMenuItem, 3)
         Assert.Equal("0.3,1,0.4,2.5,0.4,1,0.3", BeamsModule.Av_Beams(6, 1))
+        ' La lista de tramos (fila 4, uno por vano) pierde el del vano eliminado.
+        Assert.Equal("T0,T2,T3", BeamsModule.Av_Beams(4, 1))
         Assert.Equal(33, Split(CStr(BeamsModule.Av_Beams(14, 1)), ",").Length)
     End Sub
 
