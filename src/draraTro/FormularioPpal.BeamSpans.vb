@@ -60,8 +60,7 @@ Partial Public Class FormularioPpal
                 Next
             Next
 
-            ' This flag is set before the selection checks, so the early exits for a wrong
-            ' selection return with it still True.
+            ' This flag is set before the selection checks; Finally clears it on every exit.
             FillingBeamData = True
             If sender = "AddSpanRight" Then
                 ' Geometry columns alternate: even indexes are supports and odd indexes are spans,
@@ -361,6 +360,8 @@ Partial Public Class FormularioPpal
             SolicitacionesVigasDG.RowHeadersVisible = True
         Catch ex As Exception
             Consola.AppendText("Error al ejecutar la operación " & ex.Message & vbNewLine)
+        Finally
+            FillingBeamData = False
         End Try
     End Sub
 End Class

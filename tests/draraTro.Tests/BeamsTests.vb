@@ -650,6 +650,9 @@ Public Class BeamsTests
                        F.BeamGeomDG.CurrentCell = F.BeamGeomDG.Rows(0).Cells(Columna)
                        Item.PerformClick()
                    End Sub
+        ' El único vano no se elimina, y la grilla no queda marcada como en llenado.
+        Menu(F.EliminarApoyoToolStripMenuItem, 1)
+        Assert.False(BeamsModule.FillingBeamData)
         Menu(F.AdicionarVanoALaDerechaToolStripMenuItem, 2)
         Assert.Equal("0.4,5,0.4,1,0.3", BeamsModule.Av_Beams(6, 1))
         Menu(F.AdicionarVanoALaIzquierdaToolStripMenuItem, 0)
