@@ -517,9 +517,8 @@ Partial Module BeamsModule
             ' increasing. The pattern is in column 2 + cType and the station in column 3 + cType.
             Do
                 pArray = Split(BeamStories(loadedEnv), vbTab)
-                ' An empty row returns from the whole routine, so the checks, reports and plan
-                ' below are not reached.
-                If BeamStories(loadedEnv) = "" Then Return
+                ' An empty row ends the data, as the end of the file does.
+                If BeamStories(loadedEnv) = "" Then Exit Do
                 If Envolventes.Contains(pArray(2 + [cType])) Then
                     loadedEnv = loadedEnv + 1
                 Else
@@ -583,7 +582,7 @@ Partial Module BeamsModule
                             p2 = br(3 + [cType])
                             len = len + 1
                             pred = br(3 + [cType])
-                        Loop Until loadedEnv + len > UBound(BeamStories, 1)
+                        Loop Until loadedEnv + len > UBound(BeamStories, 1) OrElse BeamStories(loadedEnv + len) = ""
 
                         ' Eleven equally spaced stations run from the first to the last sampled
                         ' station. For example, p1 = 0 and p2 = 5 give 0, 0.5, 1, ..., 5.
@@ -698,8 +697,8 @@ Partial Module BeamsModule
                     loadedEnv = loadedEnv + len
                 End If
                 ' The last beam never meets a beam change, so its row 17 is written here when the
-                ' data runs out.
-                If loadedEnv > UBound(BeamStories, 1) Then
+                ' data runs out or an empty row ends it.
+                If loadedEnv > UBound(BeamStories, 1) OrElse BeamStories(loadedEnv) = "" Then
                     For c = 0 To 10
                         DisBeams(17, EnvBar) = DisBeams(17, EnvBar) & Math.Round(EnvMatrix(c, 3), 3) & ","
                         EnvMatrix(c, 3) = 0
