@@ -906,6 +906,7 @@ LOOK:               For i2 As Integer = 1 To UBound(ColumnConection, 1)
                             Exit While
                         End If
                         separar = Split(datalines(temporal + i), vbTab)
+                        ItemColDesignControl = If(SAP22, separar(0), separar(0) + separar(1))
                         i += 1
                     End While
                     separar = Split(datalines(temporal + i - 2), vbTab)
