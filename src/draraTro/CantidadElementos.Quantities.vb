@@ -451,6 +451,9 @@ P_Loop1:                'Recorrido para asignar los estribos y clavos de corte e
                                                             xmin(1) = 99999999 * -1
                                                             ymin(0) = 99999999
                                                             ymin(1) = 99999999 * -1
+                                                            If UBound(DimGH) = 0 Then
+                                                                If DimGH(0) = "" Then Continue For
+                                                            End If
                                                             For b = 0 To UBound(DimGH) Step 2
                                                                 If DimGH(b) < xmin(0) Then xmin(0) = DimGH(b)
                                                                 If DimGH(b) > xmin(1) Then xmin(1) = DimGH(b)

@@ -103,6 +103,23 @@ Public Class QuantitiesFoundationsTests
     End Sub
 
     ''' <summary>
+    ''' Sección de polígonos con un "_" final: el polígono de 0.30 x 0.40 da su estribo de
+    ''' 0.34 x 0.44 y el trozo vacío no da ninguno.
+    ''' </summary>
+    <Fact>
+    Public Sub EstriboSeccionDePoligonos_ConSeparadorFinal()
+        Preparar()
+        CrearColumna()
+        ColumnsModule.Av_Vertical(11, 0) = "SD Section"
+        ColumnsModule.Av_Vertical(13, 0) = "0,0,0.3,0,0.3,0.4,0,0.4_"
+        ColumnsModule.Av_Vertical(34, 0) = "10,3,0.1,3,0.5,1.4"
+        Dim C As New CantidadElementos With {.TipoElemento = "Columna", .IndexOnly = 0}
+        C.ObtenerCantidades()
+        Assert.EndsWith(" B=0.34 H=0.44", CStr(C.DG2.Rows(0).Cells(2).Value))
+        Assert.Equal("Total", CStr(C.DG2.Rows(1).Cells(2).Value))
+    End Sub
+
+    ''' <summary>
     ''' Suplementario de 15 m con máximo 12 m y traslapo 0.5 m: dos barras de (15 + 0.5)/2 = 7.75 m,
     ''' la primera con el gancho inicial de 0.2 m; a 11 m cabe en una barra con los dos ganchos.
     ''' </summary>
