@@ -2,8 +2,8 @@ Partial Module ColumnsModule
 
     ''' <summary>
     ''' Loads the element named in the ribbon text box into the geometry, longitudinal steel and
-    ''' stirrup grids, then sizes the drawing panels. Any exception only restores the status label,
-    ''' cursor and undo flag.
+    ''' stirrup grids, then sizes the drawing panels. Any exception is written to the console and
+    ''' restores the status label, cursor, undo flag and filling flag.
     ''' </summary>
     Public Sub SelectColumn(ByVal EditSection As Boolean)
         Dim j As Integer = 0
@@ -239,6 +239,7 @@ Partial Module ColumnsModule
             FormularioPpal.UpdateVisuals()
             DisableUndoCol = False
         Catch ex As Exception
+            FormularioPpal.Consola.AppendText("Error al ejecutar la operación(4) " & ex.Message & vbNewLine)
             FormularioPpal.ColumnStatusLabel.Text = "Listo"
             FormularioPpal.Cursor = Cursors.Arrow
             DisableUndoCol = False
