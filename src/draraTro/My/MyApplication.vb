@@ -17,6 +17,17 @@ Namespace My
         End Function
 
         ''' <summary>
+        ''' The program writes and reads its comma-separated lists of numbers in the current culture,
+        ''' so numbers take "." as the decimal separator whatever the regional settings.
+        ''' </summary>
+        Private Sub MyApplication_Startup(sender As Object, e As ApplicationServices.StartupEventArgs) Handles Me.Startup
+            Dim Cultura As Globalization.CultureInfo = CType(Globalization.CultureInfo.CurrentCulture.Clone(), Globalization.CultureInfo)
+            Cultura.NumberFormat = Globalization.CultureInfo.InvariantCulture.NumberFormat
+            Threading.Thread.CurrentThread.CurrentCulture = Cultura
+            Globalization.CultureInfo.DefaultThreadCurrentCulture = Cultura
+        End Sub
+
+        ''' <summary>
         ''' e.ExitApplication stays at its default of True, so the application still closes once
         ''' this message is dismissed.
         ''' </summary>
