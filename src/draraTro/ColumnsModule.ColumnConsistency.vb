@@ -259,7 +259,7 @@ SiguienteBarra:
                                 End If
 
                                 DiametroIndicativo = "(NSR-10 C.7.10.5.2) "
-                                If AdjRatioC * 100 > Refs(0) * 1 Or AdjRatioE * 100 > Refs(1) * 1 Then
+                                If AdjRatioC * 100 > Refs(0) * 1 Or AdjRatioC * 100 > Refs(1) * 1 Then
                                     WarningVertical(t, 1) = New GraphicsPath
                                     WarningVertical(t, 3) = WarningVertical(t, 3) & " La separación de estribos en la zona central es mayor a la menor dimensión del elemento " & DiametroIndicativo & LugarPiso & vbCrLf & vbCrLf
                                 End If
