@@ -265,7 +265,7 @@ SiguienteBarra:
                                 End If
 
                                 DiametroIndicativo = "(ACI 318-19 10.7.6.5.2) "
-                                If AdjRatioC * 100 > Refs(0) / 2 Or AdjRatioE * 100 > Refs(1) / 2 Then
+                                If AdjRatioC * 100 > Refs(0) / 2 Or AdjRatioC * 100 > Refs(1) / 2 Then
                                     WarningVertical(t, 1) = New GraphicsPath
                                     WarningVertical(t, 3) = WarningVertical(t, 3) & " La separación de estribos en la zona central es mayor a la mitad de la menor dimensión del elemento " & DiametroIndicativo & LugarPiso & vbCrLf & vbCrLf
                                 End If
