@@ -354,7 +354,7 @@ SiguienteBarra:
                                     WarningVertical(t, 3) = WarningVertical(t, 3) & " La separación de estribos en la zona central es mayor a dos veces la separación de la zona confinada " & DiametroIndicativo & vbCrLf & vbCrLf
                                 End If
 
-                                If AdjRatioE * 100 > Refs(1) * 1 Then
+                                If AdjRatioC * 100 > Refs(1) * 1 Then
                                     WarningVertical(t, 1) = New GraphicsPath
                                     WarningVertical(t, 3) = WarningVertical(t, 3) & " La separación de estribos en la zona central es mayor al diámetro del elemento " & DiametroIndicativo & LugarPiso & vbCrLf & vbCrLf
                                 End If
