@@ -77,6 +77,15 @@ Public Class BeamsTests
         Next
     End Sub
 
+    ''' <summary>La viga de un vano de CrearVigaDeUnVano y, en DisBeams, los tramos T0 y T1 del piso P1 y los del piso P2.</summary>
+    Private Shared Sub TramosEnDosPisos()
+        Preparar()
+        CrearVigaDeUnVano()
+        BeamsModule.DisBeams = New Object(41, 3) {}
+        TramosDePiso(0, "P1")
+        TramosDePiso(2, "P2")
+    End Sub
+
     ''' <summary>
     ''' Unir vigas (JoinBeams2): CrearViga pide el nombre en NombrarViga y une los dos tramos elegidos,
     ''' en ese orden, en "V-2": el apoyo común suma los dos apoyos (0.8), los tramos quedan usados y
@@ -836,12 +845,8 @@ Public Class BeamsTests
     ''' </summary>
     <Fact>
     Public Sub RangoDeTrabajo_CrearYCopiarEnLosPisos()
-        Preparar()
-        CrearVigaDeUnVano()
+        TramosEnDosPisos()
         ColumnsModule.Av_Vertical = New Object(0, 0) {}
-        BeamsModule.DisBeams = New Object(41, 3) {}
-        TramosDePiso(0, "P1")
-        TramosDePiso(2, "P2")
         BeamsModule.FillPisosVigaCB()
         Dim F = draraTro.My.MyProject.Forms.FormularioPpal
         Dim M = draraTro.My.MyProject.Forms.MultiSelectionBeams
@@ -884,11 +889,7 @@ Public Class BeamsTests
     ''' </summary>
     <Fact>
     Public Sub RangoDeTrabajo_UnSoloNivelNoQueda()
-        Preparar()
-        CrearVigaDeUnVano()
-        BeamsModule.DisBeams = New Object(41, 3) {}
-        TramosDePiso(0, "P1")
-        TramosDePiso(2, "P2")
+        TramosEnDosPisos()
         BeamsModule.FillPisosVigaCB()
         Dim F = draraTro.My.MyProject.Forms.FormularioPpal
         Dim M = draraTro.My.MyProject.Forms.MultiSelectionBeams
@@ -976,11 +977,7 @@ Public Class BeamsTests
     ''' </summary>
     <Fact>
     Public Sub CoordenadasDeTramos_EditarLasDelPiso()
-        Preparar()
-        CrearVigaDeUnVano()
-        BeamsModule.DisBeams = New Object(41, 3) {}
-        TramosDePiso(0, "P1")
-        TramosDePiso(2, "P2")
+        TramosEnDosPisos()
         Dim F = draraTro.My.MyProject.Forms.FormularioPpal
         Dim D = draraTro.My.MyProject.Forms.FixBeamMissingNodes
         Dim Filas As Integer
@@ -1045,11 +1042,7 @@ Public Class BeamsTests
     ''' <summary>"Editar piso de viga seleccionada" (EditarPisoViga) pasa el tramo elegido de P1 a P2; el otro queda.</summary>
     <Fact>
     Public Sub EditarPisoDeTramo_PasaElElegido()
-        Preparar()
-        CrearVigaDeUnVano()
-        BeamsModule.DisBeams = New Object(41, 3) {}
-        TramosDePiso(0, "P1")
-        TramosDePiso(2, "P2")
+        TramosEnDosPisos()
         BeamsModule.FillPisosVigaCB()
         Dim F = draraTro.My.MyProject.Forms.FormularioPpal
         F.RibbonPisoViga.TextBoxText = "P1"
